@@ -628,6 +628,7 @@ Public Class ArduinoBGFormulär
         Arduino.MyPortsList.Clear()
 
         If Not (IO_Form Is Nothing) Then IO_Form.cbxSerialPort.Items.Clear()
+        IOCommand.NumberOfUSBPorts = 0
 
         ' ReDim Preserve to an upper bound equal to the port count leaves one element more than
         ' there are ports, so the description lookup by index stays in range.
@@ -639,6 +640,7 @@ Public Class ArduinoBGFormulär
             strPort = MyPortName.PadRight(9)
             Arduino.MyPortsList.Add(strPort & Arduino.PortDescriptionArray(found))
             If Not IO_Form Is Nothing Then IO_Form.cbxSerialPort.Items.Add(Arduino.MyPortsList.Last)
+            IOCommand.NumberOfUSBPorts += 1
             ReDim Preserve IOCommand.PortNames(IOCommand.NumberOfUSBPorts)
             IOCommand.PortNames(IOCommand.NumberOfUSBPorts - 1) = MyPortName
         Next

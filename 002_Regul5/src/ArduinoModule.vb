@@ -153,6 +153,7 @@ Module ArduinoModule
                     Blocks.RemoveMenuStripIOInfoWait()
                     IOCommand.Connecting = False
                     IOCommand.Connected = True
+                    Arduino.Connected = True
                     Arduino.SetupMode = False
                     Arduino.ServoStatus(1) = 0
                     Arduino.ServoStatus(2) = 0

@@ -319,10 +319,10 @@ Public Class SoundSetupFormulär
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         ' Kolla att kontrollen är tagen
         If ObjectTag >= 0 Then
-            DeleteGraphicObject(ValdBild, ObjectTag)
+            Grafik.DeleteGraphicObject(ValdBild, ObjectTag)
         End If
-        AddSoundObjectToList(MyGrafikSoundObjekt, ValdBild)
-        Dim ObjCount As Integer = Grafiklista(ValdBild).Count
+        Grafik.AddSoundObjectToList(MyGrafikSoundObjekt, ValdBild)
+        Dim ObjCount As Integer = Grafik.Grafiklista(ValdBild).Count
 
         Me.Dispose()
     End Sub

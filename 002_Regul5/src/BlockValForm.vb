@@ -52,7 +52,7 @@ Public Class BlockValForm
         ' them checked.
         For i As Integer = 0 To MaxBlock
             rb_(i) = New RadioButton()
-            BlocktypStr = RegModul.BlockTyp.Item(i).Namn
+            BlocktypStr = RegModul.BlockTyp(i).Namn
             rb_(i).Text = BlocktypStr
             ' This is only a starting position, and SetPositions overwrites it for every index it
             ' places.
@@ -62,7 +62,7 @@ Public Class BlockValForm
             rb_(i).AutoSize = True
 
             ' Only the first entry of ToolTipText is shown.
-            myToolTip.SetToolTip(rb_(i), RegModul.BlockTyp.Item(i).ToolTipText(0))
+            myToolTip.SetToolTip(rb_(i), RegModul.BlockTyp(i).ToolTipText(0))
             AddHandler rb_(i).CheckedChanged, AddressOf rb_checkedChanged
             Me.Controls.Add(rb_(i))
         Next

@@ -55,6 +55,14 @@ Public Class ClassBasicInfo
     ' --- SIMULERING --
     Public PMode As Integer = 0
 
+    ''' <summary>
+    ''' Values of PMode as ClassGrafik tests them: 1 runs the simulation, 2 configures the pictures.
+    ''' </summary>
+    Public Enum ProgramMode
+        Execute = 1
+        Design = 2
+    End Enum
+
     Public CCKollType As Integer
 
     ' --- Logfile

@@ -102,7 +102,7 @@ Partial Public Class ClassBlockExecute
         If BlockLista.FirstTimeFlag = True Then
             ' Scales the DA slopes and, for card types 4 and 5, computes the servo ranges for
             ' servo channels 1 and 2 before any output block runs.
-            If BasicInfo.NIVE_PC = True Then
+            If BasicInfo.JALVELIN_PC = True Then
                 ApplyScaledSlopeOffset()
                 If (IOCommand.IO_Korttyp = 4 Or
                     IOCommand.IO_Korttyp = 5) Then
@@ -128,6 +128,7 @@ Partial Public Class ClassBlockExecute
             ' matches no Case.
             For r = 1 To BlockLista.NumberOfSubs
                 BlockListaSubs(r).CheckReturnAtEndOfList()
+                BlockListaSubs(r).CreateJMPList()
                 For s = 1 To BlockLista.NumberOfSubs
                     For t = 1 To BlockListaSubs(s).SubRoutineBlockList.NumberOfBlocks
                         If (BlockListaSubs(s).SubRoutineBlockList.Block(t).Btyp = 51 Or BlockListaSubs(s).SubRoutineBlockList.Block(t).Btyp = 52) AndAlso BlockListaSubs(s).SubRoutineBlockList.Block(t).Ipar4 = 0 Then
@@ -445,11 +446,11 @@ Partial Public Class ClassBlockExecute
     End Sub
 
     ''' <summary>
-    ''' Clears ITemp1 on the first NumberOfJMP entries of the main block array, starting at index 0.
+    ''' Clears ITemp1 on the jump rows listed in JMPList.
     ''' </summary>
     Private Sub ResetJMPBlocks()
         For nn = 0 To BlockLista.NumberOfJMP - 1 Step 1
-            BlockLista.Block(nn).ITemp1 = 0
+            BlockLista.Block(BlockLista.JMPList(nn)).ITemp1 = 0
         Next
     End Sub
     ''' <summary>
@@ -530,6 +531,18 @@ Partial Public Class ClassBlockExecute
         If Not IsNothing(BlockLista) Then
             BlockLista.NumberOfDeadtimeBlocks = 0
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Lägger till buffert nummer Count (index Count - 1) med så många platser som dödtiden DeadTime
+    ''' [s] räcker i blocklistans uppdateringstakt; DÖDTID ger ut ett värde BufferSize + 1 varv senare.
+    ''' </summary>
+    Public Sub AddDeadTimeFunctionBlock(ByVal Count As Integer, ByVal DeadTime As Single, ByVal InitValue As Single)
+        Dim BSize As Integer
+        BSize = CInt(DeadTime * 1000 / BlockLista.GetUpdateInterval()) - 1
+        If BSize < 1 Then BSize = 1
+        ReDim Preserve DödtidsFunktion(Count - 1)
+        DödtidsFunktion(Count - 1) = New Dödtider(BSize, InitValue)
     End Sub
 
     Private Sub NOP()
@@ -1949,7 +1962,7 @@ Partial Public Class ClassBlockExecute
             ' In external setpoint mode, a card of type 5 with SendPIDToCard set receives the PID
             ' values once the active and external setpoints differ by more than MaxLE_Diff, before
             ' they are made equal below.
-            If BasicInfo.NIVE_PC Then
+            If BasicInfo.JALVELIN_PC Then
                 If (IOCommand.IO_Korttyp = 5) AndAlso _
                     Arduino.SendPIDToCard AndAlso Math.Abs(Reg.Regulator(regnr).Abörvärde - Reg.Regulator(regnr).Externvärde) > Reg.Regulator(regnr).MaxLE_Diff Then
                     If Not IsNothing(Arduino.ArduinoBGForm) Then
@@ -2161,7 +2174,7 @@ Partial Public Class ClassBlockExecute
         Dim ADDAChMaxIndex As Integer
         If IOCommand.IO_Korttyp = 4 Then ADDAChMaxIndex = 2
         If IOCommand.IO_Korttyp = 3 Then ADDAChMaxIndex = 4
-        If BasicInfo.NIVE_PC Then
+        If BasicInfo.JALVELIN_PC Then
             If IOCommand.IO_Korttyp = 4 Then
                 'Analogkort 8030,
                 For i As Integer = 1 To ADDAChMaxIndex

@@ -789,7 +789,7 @@ Public Class ClassBlockSubExecute
     Private Sub ADCOPYTOA(ByVal SubIndex As Integer, ByVal BlockIndex As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer)
         Dim SubBuffIndex As Integer
 
-        If Not BasicInfo.NIVE_PC Then
+        If Not BasicInfo.JALVELIN_PC Then
             Exit Sub
         End If
         SubBuffIndex = BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).ITemp1
@@ -804,7 +804,7 @@ Public Class ClassBlockSubExecute
         ' Scales A(IPar1) to an output count for channel IPar2 using 2.56, the channel slope and
         ' the offset, rounded by CInt; 50 with slope 1 and offset 0 gives 128. Nothing is written
         ' unless NIVE_PC is set.
-        If BasicInfo.NIVE_PC Then
+        If BasicInfo.JALVELIN_PC Then
 
             '**********************************************************************************************
             'DAValues sätts noll i STOPKANAL i Form1 för säker styrning efter stop eller Break/End
@@ -823,7 +823,7 @@ Public Class ClassBlockSubExecute
     ''' </summary>
     Private Sub BINCOPYTOB(ByVal IPar1 As Integer, ByVal IPar2 As Integer)
 
-        If BasicInfo.NIVE_PC Then
+        If BasicInfo.JALVELIN_PC Then
 
             Dim BinByte As Integer
 
@@ -864,7 +864,7 @@ Public Class ClassBlockSubExecute
     ''' </summary>
     Private Sub BCOPYTOBIN(ByVal SubIndex As Integer, ByVal BlockIndex As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer)
 
-        If Not BasicInfo.NIVE_PC Then
+        If Not BasicInfo.JALVELIN_PC Then
             Exit Sub
         End If
         Dim B1, i As Integer

@@ -62,21 +62,22 @@
     Public Sub CreateJMPList()
         Dim i As Integer
         RegModul.BlockListaSubs(SubIndex).NumberOfJMP = 0
+        RegModul.BlockListaSubs(SubIndex).JMPList.Clear()
         For i = 1 To RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.NumberOfBlocks
             ' Only backward or self targets are recorded: block 20 with FPar1 15 is added, with
             ' FPar1 25 it is not.
             If ((RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).Btyp = 49) Or (RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).Btyp = 50)) _
             And (RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).FPar1 <= i) Then
-                RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.JMPList.Add(i)
-                RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.NumberOfJMP += 1
+                RegModul.BlockListaSubs(SubIndex).JMPList.Add(i)
+                RegModul.BlockListaSubs(SubIndex).NumberOfJMP += 1
             End If
         Next i
     End Sub
     Public Sub ResetJMPBlocks()
         Dim Ii As Integer
-        ' Clears ITemp1 on block slots 0 to NumberOfJMP - 1 of this subroutine's entry.
+        ' Clears ITemp1 on the jump rows listed in JMPList.
         For Ii = 0 To RegModul.BlockListaSubs(SubIndex).NumberOfJMP - 1
-            RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Ii).ITemp1 = 0
+            RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(RegModul.BlockListaSubs(SubIndex).JMPList(Ii)).ITemp1 = 0
         Next
     End Sub
 

@@ -778,6 +778,7 @@ Partial Public Class ClassGrafik
                     Call RegModul.Grafik.HideGraphicObject(BildNr, i)
                 End If
             Next i
+            Call RegModul.Grafik.StartGrafikTimers(BildNr)
         End If
         ' The shared timer is turned on in design mode even when no object uses it.
         If (BasicInfo.PMode = BasicInfo.ProgramMode.Design) Then
@@ -1535,5 +1536,250 @@ Partial Public Class ClassGrafik
         End If
     End Sub
 
+    ''' <summary>
+    ''' Sizes the page arrays for pages 0 to AntalBilder, gives every page its list with the
+    ''' placeholder at index 0 and one update per second, and sets the folder fragments and the
+    ''' signal type names shown in the graphics list.
+    ''' </summary>
+    Public Sub New()
+        Dim BNr As Integer
+        ReDim Grafiklista(ClassBasicInfo.AntalBilder)
+        ReDim AntalObjekt(ClassBasicInfo.AntalBilder)
+        ReDim AntalSoundObjekt(ClassBasicInfo.AntalBilder)
+        ReDim UpdateRate(ClassBasicInfo.AntalBilder)
+        For BNr = 0 To ClassBasicInfo.AntalBilder
+            Grafiklista(BNr) = New List(Of Object)
+            AddDummyObjectToList(BNr)
+            AntalObjekt(BNr) = Grafiklista(BNr).Count
+            UpdateRate(BNr) = 1.0F
+        Next BNr
+        ImageFolder = "\Bilder\"
+        SoundFolder = "\Ljud\"
+        SigTypText = {"", "Börvärde", "Ärvärde", "Utsignal", "Last()", "B()", "A()", "Tid"}
+    End Sub
+
+    ''' <summary>
+    ''' Creates the object's own update timer once, joined to its tick handler, and sets its
+    ''' interval from the object's update rate (zero or less gives one second).
+    ''' </summary>
+    Private Sub SetGrafikTimer(ByRef MyTimer As Timer, ByVal Rate As Single, ByVal TickHandler As EventHandler)
+        If IsNothing(MyTimer) Then
+            MyTimer = New Timer
+            AddHandler MyTimer.Tick, TickHandler
+        End If
+        If Rate > 0.0F Then
+            MyTimer.Interval = Max(1, CInt(1000.0F / Rate))
+        Else
+            MyTimer.Interval = 1000
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' List index of the object on the page shown, for the objects whose timer handler updates
+    ''' Grafiklista(VBild)(ThisItemNr); the old value stays when the tag is not in the list.
+    ''' </summary>
+    Private Function ItemNrOf(ByVal Tag As Integer, ByVal OldItemNr As Integer) As Integer
+        Dim Index As Integer = GetGrafikObjectItemIndex(BasicInfo.VBild, Tag)
+        If Index > 0 Then Return Index
+        Return OldItemNr
+    End Function
+
+    Private Function ControlGone(ByVal MyControl As Control) As Boolean
+        Return IsNothing(MyControl) OrElse MyControl.IsDisposed
+    End Function
+
+    ''' <summary>
+    ''' Each CreateAndPlace method builds (or rebuilds, after DeleteGraphicObject disposed them) the
+    ''' object's controls, places them on HuvudFormulär through the object's own Initiate method,
+    ''' gives them the object's tag, joins the double-click handler that opens its editor, and
+    ''' creates the object's own update timer.
+    ''' </summary>
+    Public Sub CreateAndPlaceVärdeLabel(ByVal MyObject As ClassGrafikVärde)
+        If ControlGone(MyObject.VärdeLabel) Then MyObject.VärdeLabel = New Label
+        MyObject.InitiateVärdeLabel()
+        MyObject.VärdeLabel.Tag = MyObject.Tag
+        RemoveHandler MyObject.VärdeLabel.MouseDoubleClick, AddressOf HandleDynamicVärdeLabelMouseDoubleclick
+        AddHandler MyObject.VärdeLabel.MouseDoubleClick, AddressOf HandleDynamicVärdeLabelMouseDoubleclick
+        HuvudFormulär.Controls.Add(MyObject.VärdeLabel)
+        MyObject.VärdeLabel.BringToFront()
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceStapelLabel(ByVal MyObject As ClassGrafikStapel)
+        If ControlGone(MyObject.StapelLabel) Then MyObject.StapelLabel = New Label
+        MyObject.InitiateStapelLabel()
+        MyObject.StapelLabel.Tag = MyObject.Tag
+        RemoveHandler MyObject.StapelLabel.MouseDoubleClick, AddressOf HandleDynamicStapelLabelMouseDoubleclick
+        AddHandler MyObject.StapelLabel.MouseDoubleClick, AddressOf HandleDynamicStapelLabelMouseDoubleclick
+        HuvudFormulär.Controls.Add(MyObject.StapelLabel)
+        MyObject.StapelLabel.BringToFront()
+        MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceSprayPanel(ByVal MyObject As ClassGrafikSpray)
+        If ControlGone(MyObject.SprayPanel) Then MyObject.SprayPanel = Nothing
+        If IsNothing(MyObject.SprayPolygonPen) Then MyObject.SetSprayColor()
+        If IsNothing(MyObject.SprayDrawDropBrush) Then MyObject.SprayDrawDropBrush = New SolidBrush(MyObject.SprayColor)
+        If IsNothing(MyObject.SprayEraseDropBrush) Then MyObject.SprayEraseDropBrush = New SolidBrush(BildEgenskaper(BasicInfo.VBild).BGColor)
+        MyObject.InitiateSprayPanel()
+        MyObject.SprayPanel.Tag = MyObject.Tag
+        RemoveHandler MyObject.SprayPanel.MouseDoubleClick, AddressOf HandleDynamicSprayMouseDoubleclick
+        AddHandler MyObject.SprayPanel.MouseDoubleClick, AddressOf HandleDynamicSprayMouseDoubleclick
+        MyObject.ConvertSprayAreaToPixels()
+        MyObject.SprayPanel.BringToFront()
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceLinjeLabel(ByVal MyObject As ClassGrafikLinje)
+        If ControlGone(MyObject.linjeLabel) Then MyObject.linjeLabel = New Label
+        If ControlGone(MyObject.StreckLabel) Then MyObject.StreckLabel = New Label
+        MyObject.InitiatelinjeLabel()
+        MyObject.linjeLabel.Tag = MyObject.Tag
+        HuvudFormulär.Controls.Add(MyObject.linjeLabel)
+        ' The drag handler finds the stroke among the form's controls by this name and the tag.
+        MyObject.StreckLabel.Name = "strecklabel"
+        MyObject.StreckLabel.Tag = MyObject.Tag
+        HuvudFormulär.Controls.Add(MyObject.StreckLabel)
+        MyObject.InitiateStreckLabel(MyObject)
+        RemoveHandler MyObject.linjeLabel.MouseDoubleClick, AddressOf HandleDynamicLinjeLabelMouseDoubleclick
+        AddHandler MyObject.linjeLabel.MouseDoubleClick, AddressOf HandleDynamicLinjeLabelMouseDoubleclick
+        MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlacerotameterPanel(ByVal MyObject As ClassGrafikRotameter)
+        If ControlGone(MyObject.RotameterPanel) Then MyObject.RotameterPanel = Nothing
+        If MyObject.BGUsed Then
+            MyObject.InitiateRotameterWithBG()
+        Else
+            MyObject.InitiateRotameterNoBG()
+        End If
+        MyObject.RotameterPanel.Tag = MyObject.Tag
+        RemoveHandler MyObject.RotameterPanel.MouseDoubleClick, AddressOf HandleDynamicRotameterMouseDoubleclick
+        AddHandler MyObject.RotameterPanel.MouseDoubleClick, AddressOf HandleDynamicRotameterMouseDoubleclick
+        MyObject.RotameterPanel.BringToFront()
+        MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceBinRutaLabel(ByVal MyObject As ClassGrafikBinRuta)
+        If ControlGone(MyObject.BinRutaLabel) Then
+            MyObject.BinRutaLabel = New Label
+            MyObject.BinRutaLabel.TextAlign = ContentAlignment.MiddleCenter
+        End If
+        MyObject.InitiateBinRutaLabel()
+        MyObject.BinRutaLabel.Tag = MyObject.Tag
+        RemoveHandler MyObject.BinRutaLabel.MouseDoubleClick, AddressOf HandleDynamicBinRutaLabelMouseDoubleclick
+        AddHandler MyObject.BinRutaLabel.MouseDoubleClick, AddressOf HandleDynamicBinRutaLabelMouseDoubleclick
+        RemoveHandler MyObject.BinRutaLabel.TextChanged, AddressOf HandleDynamicLabelTexChanged
+        AddHandler MyObject.BinRutaLabel.TextChanged, AddressOf HandleDynamicLabelTexChanged
+        HuvudFormulär.Controls.Add(MyObject.BinRutaLabel)
+        MyObject.BinRutaLabel.BringToFront()
+        MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceManometerPanel(ByVal MyObject As ClassGrafikManometer)
+        If ControlGone(MyObject.ManometerPanel) Then MyObject.ManometerPanel = New Panel
+        ' The double-click handler reads the tag from the chart control's parent, this panel.
+        MyObject.ManometerPanel.Tag = MyObject.Tag
+        MyObject.InitiateManometerControl()
+        HuvudFormulär.Controls.Add(MyObject.ManometerPanel)
+        MyObject.ManometerPanel.BringToFront()
+        MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceFärgRutaLabel(ByVal MyObject As ClassGrafikFärgRuta)
+        If ControlGone(MyObject.FärgRutaLabel) Then
+            MyObject.FärgRutaLabel = New Label
+            MyObject.FärgRutaLabel.TextAlign = ContentAlignment.MiddleCenter
+        End If
+        MyObject.InitiateFärgRutaLabel()
+        MyObject.FärgRutaLabel.Tag = MyObject.Tag
+        RemoveHandler MyObject.FärgRutaLabel.MouseDoubleClick, AddressOf HandleDynamicFärgRutaLabelMouseDoubleclick
+        AddHandler MyObject.FärgRutaLabel.MouseDoubleClick, AddressOf HandleDynamicFärgRutaLabelMouseDoubleclick
+        HuvudFormulär.Controls.Add(MyObject.FärgRutaLabel)
+        MyObject.FärgRutaLabel.BringToFront()
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+        ' The time type (SigTyp 7) cycles its colours on ColorTimer, one tick each 0.1 s.
+        If IsNothing(MyObject.ColorTimer) Then MyObject.ColorTimer = New Timer
+        RemoveHandler MyObject.ColorTimer.Tick, AddressOf MyObject.HandleDynamicTimer_Tick
+        AddHandler MyObject.ColorTimer.Tick, AddressOf MyObject.HandleDynamicTimer_Tick
+        MyObject.ColorTimer.Interval = CInt(ClassGrafikFärgRuta.TimerInterval)
+        If MyObject.SigTyp = 7 Then
+            MyObject.NextColor()
+            MyObject.ColorTimer.Enabled = True
+        Else
+            MyObject.ColorTimer.Enabled = False
+        End If
+    End Sub
+
+    Public Sub CreateAndPlaceScrollBarPanel(ByVal MyObject As ClassGrafikScrollBar)
+        If ControlGone(MyObject.ScrollBarPanel) Then MyObject.ScrollBarPanel = New Panel
+        MyObject.ScrollBarPanel.Tag = MyObject.Tag
+        MyObject.InitiateScrollBarPanel()
+        HuvudFormulär.Controls.Add(MyObject.ScrollBarPanel)
+        MyObject.ScrollBarPanel.BringToFront()
+        MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceAnimatePanel(ByVal MyObject As ClassGrafikAnimering)
+        If ControlGone(MyObject.AnimatePanel) Then MyObject.AnimatePanel = New Panel
+        If ControlGone(MyObject.AnimatePictureBox) Then MyObject.AnimatePictureBox = New PictureBox
+        MyObject.AnimatePanel.Tag = MyObject.Tag
+        MyObject.AnimatePictureBox.Tag = MyObject.Tag
+        MyObject.InitiateAnimatePanel()
+        RemoveHandler MyObject.AnimatePictureBox.MouseDoubleClick, AddressOf HandleDynamicAnimatePanelMouseDoubleclick
+        AddHandler MyObject.AnimatePictureBox.MouseDoubleClick, AddressOf HandleDynamicAnimatePanelMouseDoubleclick
+        HuvudFormulär.Controls.Add(MyObject.AnimatePanel)
+        MyObject.AnimatePanel.BringToFront()
+        ' In run mode the start and stop bits are polled on AnimateTimer; the clip length
+        ' (ClipAnimateTime) comes from splitting the animated image into its frames.
+        If IsNothing(MyObject.AnimateTimer) Then
+            MyObject.AnimateTimer = New Timer
+            AddHandler MyObject.AnimateTimer.Tick, AddressOf MyObject.HandleAnimateTimer_Tick
+        End If
+        MyObject.AnimateTimer.Interval = Max(1, CInt(MyObject.TimerInterval * 1000))
+        If BasicInfo.PMode = 1 Then
+            MyFrames = MyObject.SeparateGif(MyObject.PictureFileName)
+            MyObject.MyFrames = MyFrames
+            MyObject.AnimateTimer.Enabled = True
+        Else
+            MyObject.AnimateTimer.Enabled = False
+        End If
+    End Sub
+
+    Public Sub CreateAndPlaceBildVisningPanel(ByVal MyObject As ClassGrafikBildVisning)
+        If ControlGone(MyObject.BildVisningPanel) Then MyObject.BildVisningPanel = New Panel
+        If ControlGone(MyObject.BildVisningPictureBox) Then MyObject.BildVisningPictureBox = New PictureBox
+        MyObject.BildVisningPanel.Tag = MyObject.Tag
+        MyObject.BildVisningPictureBox.Tag = MyObject.Tag
+        MyObject.InitiateBildVisningPanel()
+        RemoveHandler MyObject.BildVisningPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVisningPanelMouseDoubleclick
+        AddHandler MyObject.BildVisningPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVisningPanelMouseDoubleclick
+        HuvudFormulär.Controls.Add(MyObject.BildVisningPanel)
+        MyObject.BildVisningPanel.BringToFront()
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
+
+    Public Sub CreateAndPlaceBildVinkelPanel(ByVal MyObject As ClassGrafikBildVinkel)
+        If ControlGone(MyObject.BildVinkelPanel) Then MyObject.BildVinkelPanel = New Panel
+        If ControlGone(MyObject.BildVinkelPictureBox) Then MyObject.BildVinkelPictureBox = New PictureBox
+        MyObject.BildVinkelPanel.Tag = MyObject.Tag
+        MyObject.BildVinkelPictureBox.Tag = MyObject.Tag
+        If MyObject.ImageNameValidated > "" Then
+            MyObject.InitiateBildVinkelPanel(MyObject.ImageNameValidated)
+        Else
+            MyObject.InitiateBildVinkelPanel(MyObject.NewImageFileName)
+        End If
+        RemoveHandler MyObject.BildVinkelPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVinkelPanelMouseDoubleclick
+        AddHandler MyObject.BildVinkelPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVinkelPanelMouseDoubleclick
+        HuvudFormulär.Controls.Add(MyObject.BildVinkelPanel)
+        MyObject.BildVinkelPanel.BringToFront()
+        SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
+    End Sub
 
 End Class

@@ -182,19 +182,19 @@ Imports System.Linq
         Dim Vardet As Single
         Dim Tjockl As Integer
 
-        Längd = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).längdP
-        SigTyp = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).sigtyp
-        SigNr = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).SigNummer
+        Längd = Grafik.Grafiklista(BildNr).Item(ItemNr).längdP
+        SigTyp = Grafik.Grafiklista(BildNr).Item(ItemNr).sigtyp
+        SigNr = Grafik.Grafiklista(BildNr).Item(ItemNr).SigNummer
 
         ' Uses the alternative colour while the digital input is True and the normal colour while
         ' it is False.
-        If B(Grafik.Grafiklista.Item(BildNr).Item(ItemNr).bindex) <> Grafik.Grafiklista.Item(BildNr).Item(ItemNr).Bstatus Then
-            If B(Grafik.Grafiklista.Item(BildNr).Item(ItemNr).bindex) = True Then
-                Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.backcolor = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).alternativlinjeColor
-                Grafik.Grafiklista.Item(BildNr).Item(ItemNr).bstatus = True
+        If B(Grafik.Grafiklista(BildNr).Item(ItemNr).bindex) <> Grafik.Grafiklista(BildNr).Item(ItemNr).Bstatus Then
+            If B(Grafik.Grafiklista(BildNr).Item(ItemNr).bindex) = True Then
+                Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.backcolor = Grafik.Grafiklista(BildNr).Item(ItemNr).alternativlinjeColor
+                Grafik.Grafiklista(BildNr).Item(ItemNr).bstatus = True
             Else
-                Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.backcolor = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeColor
-                Grafik.Grafiklista.Item(BildNr).Item(ItemNr).bstatus = False
+                Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.backcolor = Grafik.Grafiklista(BildNr).Item(ItemNr).linjeColor
+                Grafik.Grafiklista(BildNr).Item(ItemNr).bstatus = False
             End If
         End If
 
@@ -217,46 +217,46 @@ Imports System.Linq
         If Vardet > 100 Then Vardet = 100
         If Vardet < 0 Then Vardet = 0
 
-        Tjockl = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).tjocklek
+        Tjockl = Grafik.Grafiklista(BildNr).Item(ItemNr).tjocklek
         ' Example: Vardet 50 with Längd 110 gives 50 / 100 * 110 = 55 pixels from the zero end.
         ApproxPos = Vardet / 100 * Längd
 
 
         'Update the level line.
-        If ApproxPos <> Grafik.Grafiklista.Item(BildNr).Item(ItemNr).PrevPos Or ForceUpdate Then
-            Select Case Grafik.Grafiklista.Item(BildNr).Item(ItemNr).Riktning
+        If ApproxPos <> Grafik.Grafiklista(BildNr).Item(ItemNr).PrevPos Or ForceUpdate Then
+            Select Case Grafik.Grafiklista(BildNr).Item(ItemNr).Riktning
                 ' Zero sits at the bottom (YPosP + Längd) and the line rises. With YPosP 35, Längd
                 ' 110, ApproxPos 55 and Tjockl 3, Top becomes 88.5, which rounds to 88.
                 Case 1
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.top = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).YPosP + Längd - ApproxPos - Tjockl / 2
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.top = Grafik.Grafiklista(BildNr).Item(ItemNr).YPosP + Längd - ApproxPos - Tjockl / 2
                     ' A forced update also shrinks the label to the line thickness, so it no
                     ' longer covers the whole travel area.
                     If ForceUpdate Then
-                        Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.Height = Tjockl
+                        Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.Height = Tjockl
                     End If
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).PrevPos = ApproxPos
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).PrevPos = ApproxPos
                 ' Zero is at the left edge and the line moves right as the value grows.
                 Case 2
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.left = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).xposp + ApproxPos - Tjockl / 2
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.left = Grafik.Grafiklista(BildNr).Item(ItemNr).xposp + ApproxPos - Tjockl / 2
                     If ForceUpdate Then
-                        Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.width = Tjockl
+                        Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.width = Tjockl
                     End If
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).PrevPos = ApproxPos
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).PrevPos = ApproxPos
                 ' Zero is at the right edge (xposp + Längd) and the line moves left.
                 Case 4
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.left = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).xposp + Längd - ApproxPos - Tjockl / 2
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.left = Grafik.Grafiklista(BildNr).Item(ItemNr).xposp + Längd - ApproxPos - Tjockl / 2
                     If ForceUpdate Then
-                        Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.width = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).tjocklek
+                        Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.width = Grafik.Grafiklista(BildNr).Item(ItemNr).tjocklek
                     End If
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).PrevPos = ApproxPos
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).PrevPos = ApproxPos
 
                 ' Zero is at the top edge and the line moves down as the value grows.
                 Case 3
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.top = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).Yposp + ApproxPos - Tjockl / 2
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.top = Grafik.Grafiklista(BildNr).Item(ItemNr).Yposp + ApproxPos - Tjockl / 2
                     If ForceUpdate Then
-                        Grafik.Grafiklista.Item(BildNr).Item(ItemNr).linjeLabel.Height = Grafik.Grafiklista.Item(BildNr).Item(ItemNr).tjocklek
+                        Grafik.Grafiklista(BildNr).Item(ItemNr).linjeLabel.Height = Grafik.Grafiklista(BildNr).Item(ItemNr).tjocklek
                     End If
-                    Grafik.Grafiklista.Item(BildNr).Item(ItemNr).PrevPos = ApproxPos
+                    Grafik.Grafiklista(BildNr).Item(ItemNr).PrevPos = ApproxPos
             End Select
         End If 'End If, Checks if graph has been updated.
 

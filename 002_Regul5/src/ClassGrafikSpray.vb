@@ -476,4 +476,18 @@ Partial Public Class ClassGrafikSpray
         UpdateSpray(BasicInfo.VBild, False)
     End Sub
 
+    ''' <summary>
+    ''' Corner points of the spray outline in panel coordinates: the top edge TopWidthP wide and
+    ''' centred at y 0, the bottom edge the full BottomWidthP at the last pixel row. With
+    ''' BottomWidthP 70, HeightP 90 and TopWidthP 10: (30,0), (40,0), (69,89), (0,89).
+    ''' </summary>
+    Public Sub CalcTrapetsoidCoordinates()
+        Dim TopLeft As Integer = CInt((BottomWidthP - TopWidthP) / 2)
+        ReDim SprayPolygon(3)
+        SprayPolygon(0) = New Point(TopLeft, 0)
+        SprayPolygon(1) = New Point(TopLeft + TopWidthP, 0)
+        SprayPolygon(2) = New Point(BottomWidthP - 1, HeightP - 1)
+        SprayPolygon(3) = New Point(0, HeightP - 1)
+    End Sub
+
 End Class

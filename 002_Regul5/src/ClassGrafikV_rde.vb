@@ -181,10 +181,10 @@ Public Class ClassGrafikVärde
     End Sub
 
     ''' <summary>
-    ''' Each timer tick refreshes item 0 of the current bild, BasicInfo.VBild.
+    ''' Each timer tick refreshes this object's entry of the current bild, BasicInfo.VBild.
     ''' </summary>
     Sub GrafikTimerTickHandler(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        UpdateVärdeLabel(BasicInfo.VBild, 0)
+        UpdateVärdeLabel(BasicInfo.VBild, Grafik.GetGrafikObjectItemIndex(BasicInfo.VBild, Tag))
     End Sub
 
 End Class

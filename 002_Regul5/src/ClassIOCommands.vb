@@ -79,4 +79,24 @@
     ''' With no As clause this field is of type Object.
     ''' </summary>
     Public StartTimerInterval
+
+    ''' <summary>
+    ''' Allocates the channel buffers (NmbrOfSamples samples each), the per-channel lists for
+    ''' channels 1 to 8, the four D/A outputs and the serial speeds chosen by CommunicationSpeedIndex.
+    ''' </summary>
+    Public Sub New(ByVal NmbrOfSamples As Integer)
+        For i As Integer = 0 To 15
+            ADDAChannelInfo(i) = New StructAdBuffer(NmbrOfSamples)
+        Next
+        ReDim ADAverage(8)
+        ReDim ADUsedList(8)
+        ReDim DAValues(4)
+        ReDim DAValuesPrev(4)
+        BaudRate = New Integer() {300, 600, 1200, 2400, 4800, 9600, 14400, 19200, 28800, 38400, 57600, 115200}
+        CommunicationSpeedIndex = 11
+        ReDim PortNames(0)
+        NumberOfADSamples = NmbrOfSamples
+        NbrOfADSamplesToAvg = NmbrOfSamples
+        Infotid = 2
+    End Sub
 End Class

@@ -84,7 +84,7 @@ Option Strict On
         TickRatio = 0
         SetPoint = 0
 
-        If BasicInfo.NIVE_PC Then GetCalibrationFile()
+        If BasicInfo.JALVELIN_PC Then GetCalibrationFile()
 
     End Sub
 

@@ -475,3 +475,25 @@ Public Class ClassLarmHantering
     End Sub
 
 End Class
+
+''' <summary>
+''' Alarm state of a regulator (LåglarmStatus, HöglarmStatus) as ClassLarmHantering uses it:
+''' 0 no alarm, 1 new alarm, 2 acknowledged alarm.
+''' </summary>
+Public Enum AlarmStates
+    AlarmOff = 0
+End Enum
+
+''' <summary>
+''' Type of a regulator's latest alarm (SenasteLarmTyp): 0 none, 1 low, 2 high.
+''' </summary>
+Public Enum AlarmTypes
+    Inget = 0
+End Enum
+
+''' <summary>
+''' Alarm state value that clears both the alarm statuses and the latest alarm type of a regulator.
+''' </summary>
+Public Enum AlarmStatus
+    Inaktiv = 0
+End Enum

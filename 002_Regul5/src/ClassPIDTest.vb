@@ -144,6 +144,7 @@
 
         YminD = -50
         YmaxD = 50
+        Yaxis3RangeStep = 10
 
         X_offset = 0
 

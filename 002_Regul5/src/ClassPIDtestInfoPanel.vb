@@ -79,7 +79,7 @@ Public Class ClassPIDtestInfoPanel
 
     ''' <summary>
     ''' Mode 3 (PI) is the starting mode until SelectDisplayMode runs. SetSize reads
-    ''' PIDTestFormulär.RegInfoPanel, so that form must exist before this object is built.
+    ''' PidTestForm.RegInfoPanel, so the open test form must be set before this object is built.
     ''' </summary>
     Public Sub New()
         DisplayMode = 3
@@ -117,8 +117,8 @@ Public Class ClassPIDtestInfoPanel
         Dim H As Integer
         ' All width and height fields get the panel's full size at the time of the call. Resizing
         ' the panel later does not update them.
-        W = PIDTestFormulär.RegInfoPanel.Width
-        H = PIDTestFormulär.RegInfoPanel.Height
+        W = PidTestForm.RegInfoPanel.Width
+        H = PidTestForm.RegInfoPanel.Height
         Bor_Width = W
         Bor_Height = H
         Arv_Width = W
@@ -142,7 +142,7 @@ Public Class ClassPIDtestInfoPanel
     ''' </summary>
     Public Sub SetBackground(ByVal Mode As Integer)
         '1=P  2=PD 3=PI 4= PID
-        With PIDTestFormulär.RegInfoPanel
+        With PidTestForm.RegInfoPanel
 
             Select Case Mode
                 Case 1
@@ -177,7 +177,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceBorLabel()
 
-        With PIDTestFormulär
+        With PidTestForm
             .BorLabel.Left = Bor_X
             .BorLabel.Top = Bor_Y
             .BorLabel.Visible = True
@@ -186,7 +186,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceBorTextLabel()
 
-        With PIDTestFormulär
+        With PidTestForm
             .BorTextLabel.Left = Bor_Text_X
             .BorTextLabel.Top = Bor_Text_Y
             .BorLabel.Visible = True
@@ -195,7 +195,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceArvTextLabel()
 
-        With PIDTestFormulär
+        With PidTestForm
             .ArvTextLabel.Left = Arv_Text_X
             .ArvTextLabel.Top = Arv_Text_Y
             .ArvTextLabel.Visible = True
@@ -204,7 +204,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceArvLabel()
 
-        With PIDTestFormulär
+        With PidTestForm
             .ArvLabel.Left = Arv_X
             .ArvLabel.Top = Arv_Y
             .ArvLabel.Visible = True
@@ -214,7 +214,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceP_Label()
 
-        With PIDTestFormulär
+        With PidTestForm
             .P_Label.Left = P_X
             .P_Label.Top = P_Y
             .P_Label.Visible = True
@@ -224,7 +224,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceI_Label()
 
-        With PIDTestFormulär
+        With PidTestForm
             .I_Label.Left = I_X
             .I_Label.Top = I_Y
             .I_Label.Visible = True
@@ -234,7 +234,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceD_Label()
 
-        With PIDTestFormulär
+        With PidTestForm
             .D_Label.Left = D_X
             .D_Label.Top = D_Y
             .D_Label.Visible = True
@@ -244,7 +244,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceUt_Label()
 
-        With PIDTestFormulär
+        With PidTestForm
             .UtLabel.Left = Ut_X
             .UtLabel.Top = Ut_Y
             .UtLabel.Visible = True
@@ -254,7 +254,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceUtTextLabel()
 
-        With PIDTestFormulär
+        With PidTestForm
             .UtTextLabel.Left = Ut_Text_X
             .UtTextLabel.Top = Ut_Text_Y
             .UtTextLabel.Visible = True
@@ -266,7 +266,7 @@ Public Class ClassPIDtestInfoPanel
     ''' other value swaps them.
     ''' </summary>
     Private Sub PlaceSignLabels()
-        With PIDTestFormulär
+        With PidTestForm
             If Reg.Regulator(RegNr).DR_status = 1.0! Then
                 .PlusLabel.Left = SignBor_X
                 .PlusLabel.Top = SignBor_Y
@@ -286,7 +286,7 @@ Public Class ClassPIDtestInfoPanel
 
     Private Sub PlaceDR_Label()
 
-        With PIDTestFormulär
+        With PidTestForm
             .DRLabel.Left = DR_X
             .DRLabel.Top = DR_Y
             ' Uses the same DR_status = 1 test as PlaceSignLabels, so the direction text and the

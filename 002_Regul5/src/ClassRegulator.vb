@@ -410,7 +410,7 @@
         End If
         ' Samples are dropped only when all three conditions hold. These are NIVE_PC, IO_Korttyp
         ' 5, and the regulator at RegNr having RegTyp 4, the PID-Funktionsblock type.
-        If RegModul.BasicInfo.NIVE_PC Then
+        If RegModul.BasicInfo.JALVELIN_PC Then
             If (Adda_Globals_Module.IOCommand.IO_Korttyp = 5) Then
                 If RegModul.Reg.Regulator(RegNr).RegTyp = 4 Then
                     Exit Sub

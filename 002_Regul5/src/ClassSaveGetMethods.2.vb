@@ -16,6 +16,7 @@ Partial Public Class ClassSaveGetMethods
     Private Sub SaveGrafikLista_v5(ByRef objWriter As System.IO.StreamWriter)
         Dim Antal As Integer
         Dim GrafikTyp As String
+        Dim a As Integer
 
         objWriter.WriteLine(RegModul.Grafik.ToolTipUpdateTime)
 
@@ -387,6 +388,7 @@ Partial Public Class ClassSaveGetMethods
   ''' it is passed ByRef.
   ''' </summary>
   Private Sub SaveTrendTexter(ByRef objWriter As System.IO.StreamWriter, ByRef Trend As ClassTrender)
+    Dim a As Integer
     With Trend
       ' Each of the four labels writes, in order: text, Y position before X position, font, colour
       ' as ARGB, text direction and visibility.

@@ -106,6 +106,7 @@ Partial Public Class ClassSaveGetMethods
     ''' VersionMajor reads no button colours at all.
     ''' </summary>
     Public Sub DecodeConfigStrings_Knappar(ByRef Pos As Integer, ByRef currentrow As String)
+        Dim b As Integer, A As Integer
 
         For b = 1 To 20
 
@@ -277,6 +278,7 @@ Partial Public Class ClassSaveGetMethods
     ''' version 5 comment, one flag read into BoolDummy and five trailing lines.
     ''' </summary>
     Public Sub DecodeConfigStrings_BinRutor(ByRef Pos As Integer, ByRef currentrow As String)
+        Dim b As Integer, A As Integer
 
         For b = 1 To 10
             For A = 1 To 20

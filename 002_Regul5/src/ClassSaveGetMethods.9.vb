@@ -568,7 +568,7 @@ Partial Public Class ClassSaveGetMethods
                             HMeny.ConfigViewButton.Enabled = True         ' releasa knappen Blockkonfigurering i HMeny
                             HMeny.StartButton.Enabled = True              ' releasa Starta programmet knappen
                             ' On NIVE_PC the PID button stays disabled even for a valid file.
-                            If BasicInfo.NIVE_PC Then
+                            If BasicInfo.JALVELIN_PC Then
                                 HMeny.PID_Button.Enabled = False            ' "niva" ut PID-knappen i HMeny knappen
                             Else
                                 HMeny.PID_Button.Enabled = True             ' releasa PID-knappen i HMeny knappen
@@ -601,7 +601,7 @@ Partial Public Class ClassSaveGetMethods
                 HMeny.ConfigBlockButton.Enabled = True       ' Releasa knappen Blockkonfigurering
                 HMeny.ConfigViewButton.Enabled = True        ' releasa knappen Blockkonfigurering i HMeny
                 HMeny.StartButton.Enabled = True             ' Releasa Starta programmet knappen
-                If BasicInfo.NIVE_PC Then
+                If BasicInfo.JALVELIN_PC Then
                     HMeny.PID_Button.Enabled = False            ' "niva" ut PID-knappen i HMeny knappen
                 Else
                     HMeny.PID_Button.Enabled = True             ' releasa PID-knappen i HMeny knappen

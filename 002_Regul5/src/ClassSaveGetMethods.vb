@@ -44,7 +44,7 @@ Partial Public Class ClassSaveGetMethods
 
         ' The worker shutdown below applies only on NIVE_PC installations, and only when the
         ' worker form exists.
-        If BasicInfo.NIVE_PC Then
+        If BasicInfo.JALVELIN_PC Then
             If BGWorkerForm IsNot Nothing Then
 
                 '   FÖRSÖK: tömma lastbufferarna ----------------------------------

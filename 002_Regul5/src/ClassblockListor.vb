@@ -223,6 +223,7 @@ Partial Public Class ClassblockListor
         ' The counter is reset here, and matching rows are appended to JMPList in ascending row
         ' order.
         RegModul.BlockLista.NumberOfJMP = 0
+        RegModul.BlockLista.JMPList.Clear()
 
         For m = 1 To NumberOfBlocks
             If (RegModul.BlockLista.Block(m).Btyp = 49 Or RegModul.BlockLista.Block(m).Btyp = 50) And RegModul.BlockLista.Block(m).FPar1 <= m Then
@@ -258,9 +259,10 @@ Partial Public Class ClassblockListor
         Dim BlockIx As Integer
         Dim IOffset As Integer
         Dim AdressCount As Integer = 0
+        Dim Result() As String
         ' Allokera altid 1 A
-        ReDim FindAValueInBlockList(0)
-        FindAValueInBlockList(0) = ""
+        ReDim Result(0)
+        Result(0) = ""
 
         For BlockIx = 1 To NumberOfBlocks
             Block = Me.Block(BlockIx).Btyp
@@ -285,14 +287,15 @@ Partial Public Class ClassblockListor
             If AdressOut Then
                 ' Grows the array by one slot per hit, and the first hit overwrites the empty
                 ' placeholder at index 0. For example, matches on rows 3 and 9 give {" 3", " 9"}.
-                ReDim Preserve FindAValueInBlockList(AdressCount)
-                FindAValueInBlockList(AdressCount) = Str(BlockIx)
+                ReDim Preserve Result(AdressCount)
+                Result(AdressCount) = Str(BlockIx)
                 AdressCount += 1
                 AdressOut = False
             End If
 
         Next
 
+        Return Result
     End Function
 
     ''' <summary>
@@ -306,9 +309,10 @@ Partial Public Class ClassblockListor
         Dim BlockIx As Integer
         Dim IOffset As Integer
         Dim AdressCount As Integer = 0
+        Dim Result() As String
         ' Allokera altid 1 A
-        ReDim FindBValueInBlockList(0)
-        FindBValueInBlockList(0) = ""
+        ReDim Result(0)
+        Result(0) = ""
 
         For BlockIx = 1 To NumberOfBlocks
             Block = Me.Block(BlockIx).Btyp
@@ -331,14 +335,15 @@ Partial Public Class ClassblockListor
 
 
             If AdressOut Then
-                ReDim Preserve FindBValueInBlockList(AdressCount)
-                FindBValueInBlockList(AdressCount) = Str(BlockIx)
+                ReDim Preserve Result(AdressCount)
+                Result(AdressCount) = Str(BlockIx)
                 AdressCount += 1
                 AdressOut = False
             End If
 
         Next
 
+        Return Result
     End Function
 
     ''' <summary>
@@ -354,10 +359,11 @@ Partial Public Class ClassblockListor
         Dim BlockIx As Integer
         Dim IOffset As Integer
         Dim AdressCount As Integer = 0
+        Dim Result() As String
         Dim TempString As String
         ' Allokera altid 1 A
-        ReDim FindBörValueInBlockList(0)
-        FindBörValueInBlockList(0) = ""
+        ReDim Result(0)
+        Result(0) = ""
 
         For BlockIx = 1 To NumberOfBlocks
             BTyp = Block(BlockIx).Btyp
@@ -392,14 +398,15 @@ Partial Public Class ClassblockListor
             Next
 
             If AdressOut Then
-                ReDim Preserve FindBörValueInBlockList(AdressCount)
-                FindBörValueInBlockList(AdressCount) = Str(BlockIx)
+                ReDim Preserve Result(AdressCount)
+                Result(AdressCount) = Str(BlockIx)
                 AdressCount += 1
                 AdressOut = False
             End If
 
         Next
 
+        Return Result
     End Function
 
     ''' <summary>
@@ -414,10 +421,11 @@ Partial Public Class ClassblockListor
         Dim BlockIx As Integer
         Dim IOffset As Integer
         Dim AdressCount As Integer = 0
+        Dim Result() As String
         Dim TempString As String
         ' Allokera altid 1 A
-        ReDim FindÄrValueInBlockList(0)
-        FindÄrValueInBlockList(0) = ""
+        ReDim Result(0)
+        Result(0) = ""
 
         For BlockIx = 1 To NumberOfBlocks
             BTyp = Block(BlockIx).Btyp
@@ -449,14 +457,15 @@ Partial Public Class ClassblockListor
             Next
 
             If AdressOut Then
-                ReDim Preserve FindÄrValueInBlockList(AdressCount)
-                FindÄrValueInBlockList(AdressCount) = Str(BlockIx)
+                ReDim Preserve Result(AdressCount)
+                Result(AdressCount) = Str(BlockIx)
                 AdressCount += 1
                 AdressOut = False
             End If
 
         Next
 
+        Return Result
     End Function
 
     ''' <summary>
@@ -470,10 +479,11 @@ Partial Public Class ClassblockListor
         Dim BlockIx As Integer
         Dim IOffset As Integer
         Dim AdressCount As Integer = 0
+        Dim Result() As String
         Dim TempString As String
         ' Allokera altid 1 A
-        ReDim FindUtValueInBlockList(0)
-        FindUtValueInBlockList(0) = ""
+        ReDim Result(0)
+        Result(0) = ""
 
         For BlockIx = 1 To NumberOfBlocks
             BTyp = Block(BlockIx).Btyp
@@ -505,14 +515,15 @@ Partial Public Class ClassblockListor
             Next
 
             If AdressOut Then
-                ReDim Preserve FindUtValueInBlockList(AdressCount)
-                FindUtValueInBlockList(AdressCount) = Str(BlockIx)
+                ReDim Preserve Result(AdressCount)
+                Result(AdressCount) = Str(BlockIx)
                 AdressCount += 1
                 AdressOut = False
             End If
 
         Next
 
+        Return Result
     End Function
 
     ''' <summary>
@@ -526,10 +537,11 @@ Partial Public Class ClassblockListor
         Dim BlockIx As Integer
         Dim IOffset As Integer
         Dim AdressCount As Integer = 0
+        Dim Result() As String
         Dim TempString As String
         ' Allokera altid 1 A
-        ReDim FindBelValueInBlockList(0)
-        FindBelValueInBlockList(0) = ""
+        ReDim Result(0)
+        Result(0) = ""
 
         For BlockIx = 1 To NumberOfBlocks
             BTyp = Block(BlockIx).Btyp
@@ -561,14 +573,15 @@ Partial Public Class ClassblockListor
             Next
 
             If AdressOut Then
-                ReDim Preserve FindBelValueInBlockList(AdressCount)
-                FindBelValueInBlockList(AdressCount) = Str(BlockIx)
+                ReDim Preserve Result(AdressCount)
+                Result(AdressCount) = Str(BlockIx)
                 AdressCount += 1
                 AdressOut = False
             End If
 
         Next
 
+        Return Result
     End Function
 
     ''' <summary>

@@ -507,8 +507,8 @@ Public Class DebugFormulärSub
     Private Sub CheckJMPWarnings()
         Dim i As Integer
         Dim R As Integer
-        For i = 0 To RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.NumberOfJMP - 1
-            R = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.JMPList(i)
+        For i = 0 To RegModul.BlockListaSubs(SubIndex).NumberOfJMP - 1
+            R = RegModul.BlockListaSubs(SubIndex).JMPList(i)
 
             'sätt färg för de som inte existerar
             If RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(R).BoolTemp1 Then

@@ -206,10 +206,10 @@ Partial Public Class FactorySettingsFormulär
             BSlut = BildSelected
         End If
 
-        ' OStart, OSlut, BStart, BSlut, O and B are not declared in this method, so every Set
+        ' OStart, OSlut, BStart and BSlut are not declared in this method, so every Set
         ' method writes them before use and leaves them holding its last range.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 ' Each page B has its own LeftProc and TopProc entry, so one object can sit in
                 ' different places on different pages. Only the pages in range are changed.
                 With LastInfo.Last(O)
@@ -246,7 +246,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With LastInfo.Last(O)
                     ' Only left and top change here. The setup box keeps its per-page width and
                     ' height.
@@ -282,7 +282,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With LastInfo.Last(O)
                     ' Values are percent of the picture, as the help text states. A width of 10
                     ' gives each selected load a label a tenth of the picture wide on those pages.
@@ -317,7 +317,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With LastInfo.Last(O)
                     ' Only the LastSetRutaArea arrays are written, so the load label sizes set by
                     ' LastSetSize are not affected.
@@ -360,7 +360,7 @@ Partial Public Class FactorySettingsFormulär
 
         ' ObjektSelected 0 and BildSelected 5 gives 8 writes, one per controller, all on page 5.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With Reg.Regulator(O)
                     .RegAreaPosAndSize.LeftProc(B) = MyFSettings.RutaLeftProcFactory
                     .RegAreaPosAndSize.TopProc(B) = MyFSettings.RutaTopProcFactory
@@ -398,7 +398,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With Reg.Regulator(O)
                     .RegAreaPosAndSize.WidthProc(B) = MyFSettings.RutaWidthProcFactory
                     .RegAreaPosAndSize.HeightProc(B) = MyFSettings.RutaHeightProcFactory
@@ -435,7 +435,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 ' The setpoint box has its own per-page arrays, separate from RegAreaPosAndSize,
                 ' so moving it does not move the controller's main box.
                 With Reg.Regulator(O)
@@ -473,7 +473,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With Reg.Regulator(O)
                     .BorAreaPosandSize.WidthProc(B) = MyFSettings.BorRutaWidthProcFactory
                     .BorAreaPosandSize.HeightProc(B) = MyFSettings.BorRutaHeightProcFactory
@@ -509,7 +509,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With Reg.Regulator(O)
                     ' Only left and top of the output box change, and each page keeps its own
                     ' entry.
@@ -547,7 +547,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 With Reg.Regulator(O)
                     .UtAreaPosandSize.WidthProc(B) = MyFSettings.UtRutaWidthProcFactory
                     .UtAreaPosandSize.HeightProc(B) = MyFSettings.UtRutaHeightProcFactory
@@ -584,7 +584,7 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 ' These are the per-controller alarm boxes, filled from the LarmRuta values, not
                 ' from the Larm values shown in the alarm-window text boxes.
                 With Reg.Regulator(O)

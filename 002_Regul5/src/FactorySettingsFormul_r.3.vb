@@ -36,7 +36,7 @@ Partial Public Class FactorySettingsFormulär
         ' times 20, or 160 pairs. With one object and one screen it is a single pair. Index 0 of
         ' Regulator and of the per-screen arrays is never touched by these loops.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 Reg.Regulator(O).LarmAreaPosandSize.LeftProc(B) = MyFSettings.LarmRutaLeftProcFactory
                 Reg.Regulator(O).LarmAreaPosandSize.TopProc(B) = MyFSettings.LarmRutaTopProcFactory
@@ -75,7 +75,7 @@ Partial Public Class FactorySettingsFormulär
         ' PIDRutaHeightProcFactory as they stand now. Those values come from the last accepted
         ' input in the width and height boxes, or whatever MyFSettings held before.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 Reg.Regulator(O).PIDAreaPosandSize.WidthProc(B) = MyFSettings.PIDRutaWidthProcFactory
                 Reg.Regulator(O).PIDAreaPosandSize.HeightProc(B) = MyFSettings.PIDRutaHeightProcFactory
@@ -114,7 +114,7 @@ Partial Public Class FactorySettingsFormulär
         ' These are only updated by the matching TextChanged handlers when the typed text falls in
         ' range.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 Reg.Regulator(O).PIDAreaPosandSize.LeftProc(B) = MyFSettings.PIDRutaLeftProcFactory
                 Reg.Regulator(O).PIDAreaPosandSize.TopProc(B) = MyFSettings.PIDRutaTopProcFactory
@@ -155,7 +155,7 @@ Partial Public Class FactorySettingsFormulär
         ' With everything selected this writes 10 times 20, or 200 width and height pairs. Each
         ' screen index B keeps its own stored size, but all receive the same factory value.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 Trend(O).TrendAreaPosAndSize.WidthProc(B) = MyFSettings.TrendRutaWidthProcFactory
                 Trend(O).TrendAreaPosAndSize.HeightProc(B) = MyFSettings.TrendRutaHeightProcFactory
@@ -190,7 +190,7 @@ Partial Public Class FactorySettingsFormulär
         ' Only LeftProc and TopProc are written. A trend window keeps the size it had on each
         ' screen.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 Trend(O).TrendAreaPosAndSize.LeftProc(B) = MyFSettings.TrendRutaLeftProcFactory
                 Trend(O).TrendAreaPosAndSize.TopProc(B) = MyFSettings.TrendRutaTopProcFactory
@@ -229,7 +229,7 @@ Partial Public Class FactorySettingsFormulär
         ' BinRutaWidthProcFactory and BinRutaHeightProcFactory are read on every pass. Changing
         ' the text boxes while this runs is not possible because it runs on the UI thread.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 BinärRutaInfo(O).BinrutaArea.WidthProc(B) = MyFSettings.BinRutaWidthProcFactory
                 BinärRutaInfo(O).BinrutaArea.HeightProc(B) = MyFSettings.BinRutaHeightProcFactory
@@ -264,7 +264,7 @@ Partial Public Class FactorySettingsFormulär
 
         ' Each object O has one BinrutaArea holding per-screen arrays, and B indexes those arrays.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 BinärRutaInfo(O).BinrutaArea.LeftProc(B) = MyFSettings.BinRutaLeftProcFactory
                 BinärRutaInfo(O).BinrutaArea.TopProc(B) = MyFSettings.BinRutaTopProcFactory
@@ -301,7 +301,7 @@ Partial Public Class FactorySettingsFormulär
         ' All objects and screens gives 200 writes of KnappWidthProcFactory and
         ' KnappHeightProcFactory.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 BinKnapp(O).BinknappArea.WidthProc(B) = MyFSettings.KnappWidthProcFactory
                 BinKnapp(O).BinknappArea.HeightProc(B) = MyFSettings.KnappHeightProcFactory
@@ -336,7 +336,7 @@ Partial Public Class FactorySettingsFormulär
 
         ' Only the left and top arrays change, so button sizes stay as they were on every screen.
         For O = OStart To OSlut
-            For B = BStart To BSlut
+            For B As Integer = BStart To BSlut
                 'Spara Regulatorbildens läge och storlek. Relativt skärmens storlek. Med proc-tal
                 BinKnapp(O).BinknappArea.LeftProc(B) = MyFSettings.KnappLeftProcFactory
                 BinKnapp(O).BinknappArea.TopProc(B) = MyFSettings.KnappTopProcFactory

@@ -47,7 +47,7 @@ Partial Public Class ClassblockListor
     ''' </summary>
     Public JumpAliasList As List(Of Integer)
     ''' <summary>
-    ''' Marks which A numbers from 1 to MaxDimensionA are in use across the main list and every
+    ''' Marks which A numbers from 1 to maxA are in use across the main list and every
     ''' subroutine, whatever SubIndex is; SubIndex only picks which form's ListViewAfree is filled,
     ''' 0 for BlockForm and any other value for MySubForm.
     ''' </summary>
@@ -63,6 +63,7 @@ Partial Public Class ClassblockListor
         Dim VariableUsed As Boolean
 
         BlockLista.AFreeList.Clear()
+        BlockLista.AUsedList.Clear()
         ' Go through the block list and find which variables that are used and store them in Used_Avariables
         For Row = 1 To BlockLista.NumberOfBlocks
             ' The block type selects the mask that says which of the four integer parameters hold
@@ -120,7 +121,7 @@ Partial Public Class ClassblockListor
         End If
         ' One tile per A number; since the view was just cleared, item Row - 1 is the tile just
         ' added, e.g. Row 3 is item index 2.
-        For Row = 1 To MaxDimensionA
+        For Row = 1 To maxA
             ' Check if that variable has been used by any row
             If BlockLista.AUsedList.Contains(Row) = False Then
                 VariableUsed = False
@@ -162,6 +163,7 @@ Partial Public Class ClassblockListor
         Dim VariableUsed As Boolean
 
         BlockLista.BFreeList.Clear()
+        BlockLista.BUsedList.Clear()
         ' Go through the block list and find which variables that are used and store them in Used_Bvariables
         For Row = 1 To BlockLista.NumberOfBlocks
             BType = BlockLista.Block(Row).Btyp
@@ -210,8 +212,8 @@ Partial Public Class ClassblockListor
             BlockListaSubrutiner.MySubForm.ListViewBfree.Items.Clear()
 
         End If
-        ' Tiles run from 1 to MaxDimensionB, so a used number above that bound gets no tile.
-        For Row = 1 To MaxDimensionB
+        ' Tiles run from 1 to maxB, so a used number above that bound gets no tile.
+        For Row = 1 To maxB
             ' Check if that variable has been used by any row
             If BlockLista.BUsedList.Contains(Row) = False Then
                 VariableUsed = False

@@ -573,6 +573,22 @@ Public Class GrafikFärgRutaFormulär
     End Sub
 
     ''' <summary>
+    ''' Picks the colour of the clicked row; the label's Tag is its index into ColorArray. Colour
+    ''' cycling pauses while the colour dialog is open.
+    ''' </summary>
+    Private Sub HandleDynamicColorSelectLabelClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim I As Integer = CInt(CType(sender, Label).Tag)
+        MyGrafikFärgRutaObjekt.ColorSelectOpen = True
+        ColorDialog1.Color = MyGrafikFärgRutaObjekt.ColorArray(I)
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then
+            MyGrafikFärgRutaObjekt.ColorArray(I) = ColorDialog1.Color
+            ColorSelectLabel(I).BackColor = ColorDialog1.Color
+        End If
+        MyGrafikFärgRutaObjekt.ColorSelectOpen = False
+        ValidationCheck()
+    End Sub
+
+    ''' <summary>
     ''' A value is accepted only if it is numeric and greater than zero. It is then stored as
     ''' seconds for that colour in TimeArray, at the index given by the box's Tag. Otherwise the box
     ''' turns red and the stored time is unchanged.

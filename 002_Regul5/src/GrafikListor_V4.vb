@@ -59,7 +59,7 @@ Public Class GrafikListor_V4
         UpdateRate = 2.0
         ' Only slots 0 to 20 are reset here. Slots 21 to 50 keep the .NET defaults: 0, False,
         ' Color.Empty, and Nothing for the strings.
-        For A = 0 To 20
+        For A As Integer = 0 To 20
             ObjektTyp(A) = 0
             XOff(A) = 0
             YOff(A) = 0

@@ -13,9 +13,9 @@ Partial Public Class GrafikManometerFormular
 
         My.Forms.HuvudFormulär.Controls.Remove(MyGrafikManometerObjekt.ManometerPanel)
 
-        RegModul.Grafik.RemoveAllGraphicObjectsOnScreen(VBild)
+        RegModul.Grafik.RemoveAllGraphicObjectsOnScreen(BasicInfo.VBild)
 
-        RegModul.Grafik.CreateAndDrawAllObjects(VBild)
+        RegModul.Grafik.CreateAndDrawAllObjects(BasicInfo.VBild)
         Me.Dispose()
     End Sub
 

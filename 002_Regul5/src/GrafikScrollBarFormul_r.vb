@@ -925,6 +925,22 @@ Public Class GrafikScrollBarFormulär
     End Sub
 
     ''' <summary>
+    ''' Joined in New. Re-checks the object and shows it on the main form as a blinking preview
+    ''' to drag into place, then enables OK.
+    ''' </summary>
+    Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ValidationCheck()
+        If Not Objectvalidated Then Exit Sub
+        MyGrafikScrollBarObjekt.InitiateScrollBarPanel()
+        HuvudFormulär.Controls.Add(MyGrafikScrollBarObjekt.ScrollBarPanel)
+        MyGrafikScrollBarObjekt.ScrollBarPanel.BringToFront()
+        BlinkTimer.Enabled = True
+        OKButton.Enabled = True
+        InfoPlaceLabel.Visible = True
+        TextBox1.Select()
+    End Sub
+
+    ''' <summary>
     ''' Stops blinking and deletes the old list entry when editing, then appends the object and
     ''' removes the preview panel. The final panel is built from the list's last item, Count-1,
     ''' which is the entry just appended.

@@ -57,7 +57,7 @@ Public Class HMeny
                 RegModul.KonfigFileMethods.Getkonfig(RegModul.KonfigFileMethods.ConfigFilenameAndPath, False)
             End If
             ' PID-test is enabled only when NIVE_PC is false.
-            If RegModul.BasicInfo.NIVE_PC Then
+            If RegModul.BasicInfo.JALVELIN_PC Then
                 PID_Button.Enabled = False
             Else
                 PID_Button.Enabled = True
@@ -130,7 +130,7 @@ Public Class HMeny
     End Sub
     Private Sub PlaceWelcomeLabel()
         Dim S As String
-        If RegModul.BasicInfo.NIVE_PC Then
+        If RegModul.BasicInfo.JALVELIN_PC Then
             S = "NIVEMATIK PC "
         Else
             S = "PC REGLERSIMULERING "
@@ -231,7 +231,7 @@ Public Class HMeny
         ' asked to cancel. The DoEvents loop keeps messages flowing until IsBusy drops. ExitTimer
         ' (5000 ms) is started first, so the application still exits after about five seconds if
         ' the worker keeps running.
-        If RegModul.BasicInfo.NIVE_PC Then
+        If RegModul.BasicInfo.JALVELIN_PC Then
             If Adda_Globals_Module.BGWorkerForm IsNot Nothing Then
                 Adda_Globals_Module.IOCommand.OutputOff = True
                 Adda_Globals_Module.BGWorkerForm.BackgroundWorker1.CancelAsync()
@@ -273,10 +273,10 @@ Public Class HMeny
         ' Runs after the modal BlockForm closes. IO_Korttyp 3 calls K8061.ByggADLista, and
         ' IO_Korttyp 4 clears RegModul.Arduino's Connected and ConfigurationSent flags and
         ' HuvudFormulär.ConfigReceiveInformed.
-        If RegModul.BasicInfo.NIVE_PC And Adda_Globals_Module.IOCommand.IO_Korttyp = 3 Then
+        If RegModul.BasicInfo.JALVELIN_PC And Adda_Globals_Module.IOCommand.IO_Korttyp = 3 Then
             RegModul.K8061.ByggADLista()
         End If
-        If RegModul.BasicInfo.NIVE_PC And Adda_Globals_Module.IOCommand.IO_Korttyp = 4 Then
+        If RegModul.BasicInfo.JALVELIN_PC And Adda_Globals_Module.IOCommand.IO_Korttyp = 4 Then
             If Not IsNothing(RegModul.Arduino) Then
                 RegModul.Arduino.Connected = False
                 RegModul.Arduino.ConfigurationSent = False

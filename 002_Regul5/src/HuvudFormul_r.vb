@@ -711,6 +711,37 @@ Public Class HuvudFormulär
     End Sub
 
     ''' <summary>
+    ''' Ends the alarm sound once it has played for LarmHantering.SoundLength seconds, the interval
+    ''' InitiateAlarmSound gives this timer; a length of 0 never starts it, so the whole file plays.
+    ''' </summary>
+    Private Sub SoundAlarmTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SoundAlarmTimer.Tick
+        SoundAlarmTimer.Enabled = False
+        StopAlarmSound()
+    End Sub
+
+    ''' <summary>
+    ''' Ticks at the alarm blink rate in run mode (at Arduino.InitDelay for card type 4). Each tick
+    ''' counts GångTid, steps the start sequence of an Arduino (type 4) or Propeller (type 6) card
+    ''' and flips LarmHantering.BlinkStatus, so bars with a new alarm blink. Once SupressTime
+    ''' seconds have passed since the start, the limits of every used regulator are checked, then
+    ''' the binary alarms.
+    ''' </summary>
+    Private Sub AlarmTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Regnr As Integer
+        BasicInfo.GångTid += 1
+        If BasicInfo.JALVELIN_PC Then
+            If IOCommand.IO_Korttyp = 4 Then Arduino.ArduinostartTimerTickHandler(sender, e)
+            If IOCommand.IO_Korttyp = 6 Then StartPropeller()
+        End If
+        LarmHantering.BlinkStatus = Not LarmHantering.BlinkStatus
+        If BasicInfo.GångTid * AlarmTimer.Interval / 1000 < LarmHantering.SupressTime Then Exit Sub
+        For Regnr = 1 To 8
+            If Reg.Regulator(Regnr).Used Then LarmHantering.Alarmhandler(Regnr)
+        Next
+        LarmHantering.BinLarmHandler()
+    End Sub
+
+    ''' <summary>
     ''' Returns at once while BasicInfo is Nothing. Otherwise the work area is the client rectangle
     ''' below the menu: a 1231 x 755 client with the menu ending at 24 gives Y 24 and height 731.
     ''' The standard box sizes are percentages of this area, so a width of 10 percent gives

@@ -184,17 +184,31 @@ Module HuvudformulärInitiateModule
          ' the chosen card type exists: K8061 for type 3, which first builds its AD list, and
          ' Arduino for types 4 and 5. Without NIVE_PC it always starts.
          If BasicInfo.PMode = 1 Then   ' Körning
-            If BasicInfo.NIVE_PC Then
+            If BasicInfo.JALVELIN_PC Then
                If IOCommand.IO_Korttyp = 3 Then
                   If K8061 Is Nothing = False Then
                      K8061.ByggADLista()
                      HuvudFormulär.BlockTimer.Enabled = True
+                     ' Kortets arbetare läser in- och skriver utgångar via IOCommand
+                     If Not BGWorkerForm.BackgroundWorker1.IsBusy Then
+                        IOCommand.CounterStepSize = K8061.CounterStepSize
+                        BGWorkerForm.BackgroundWorker1.RunWorkerAsync(IOCommand)
+                     End If
+                     If IOCommand.ShowIOStatusForm Then K8061statusFormulär.ShowK8061StatusPanel()
                   End If
                End If
                ' Arduino i/o
                If (IOCommand.IO_Korttyp = 4) Or (IOCommand.IO_Korttyp = 5) Then
                   If Arduino IsNot Nothing Then
                      HuvudFormulär.BlockTimer.Enabled = True
+                     ' Startsekvensen mot kortet stegas av StartTimer
+                     If Arduino.StartTimer Is Nothing And Not IOCommand.Connected Then
+                        ArduinoStartSequenceIndex = 0
+                        Arduino.StartTimer = New Timer
+                        Arduino.StartTimer.Interval = Arduino.InitDelay
+                        AddHandler Arduino.StartTimer.Tick, AddressOf Arduino.ArduinostartTimerTickHandler
+                        Arduino.StartTimer.Enabled = True
+                     End If
                   End If
                End If
             Else
@@ -230,7 +244,7 @@ Module HuvudformulärInitiateModule
             ' at least 1.
             HuvudFormulär.AlarmTimer.Interval = CInt((1 / Tider.AlarmBlinkUpdateRate) * 1000)
             ' Om Arduino används... skall timervärdet nollas då det inte skall detekteras, men den går bara inte att sälla till 0
-            If BasicInfo.NIVE_PC = True And (IOCommand.IO_Korttyp = 4) Then ' Arduino
+            If BasicInfo.JALVELIN_PC = True And (IOCommand.IO_Korttyp = 4) Then ' Arduino
                HuvudFormulär.AlarmTimer.Interval = Arduino.InitDelay
             End If
          Else
@@ -249,7 +263,7 @@ Module HuvudformulärInitiateModule
             ' The alarm timer runs only in run mode, and only after its interval and the alarm
             ' sound have been set up above.
             HuvudFormulär.AlarmTimer.Enabled = True
-            If BasicInfo.NIVE_PC = True And IOCommand.IO_Korttyp = 6 Then
+            If BasicInfo.JALVELIN_PC = True And IOCommand.IO_Korttyp = 6 Then
                ' Card type 6 restarts its start sequence from step 0 each time the main page is
                ' built.
                PropellerStartSequenceIndex = 0  ' Propeller sekvens

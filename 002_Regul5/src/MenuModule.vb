@@ -1029,6 +1029,7 @@ Module MenuModule
                     If IOCommand.IO_Korttyp = 3 Then
                         IOCommand.ShowIOStatusForm = Not IOCommand.ShowIOStatusForm
                         If IOCommand.ShowIOStatusForm = True Then
+                            K8061statusFormulär.ShowK8061StatusPanel()
                             HuvudFormulär.K8061StatusPanel.Visible = True
                         Else
                             HuvudFormulär.K8061StatusPanel.Visible = False

@@ -103,14 +103,14 @@ Public Class OutLimitsFormulär
     ''' number than the one shown.
     ''' </summary>
     Private Sub OutMaxTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OutMaxTextBox.TextChanged
-        Dim Temp As String = ConvertToCorrectDecimalSeparator(OutMaxTextBox.Text)
+        Dim Temp As String = BasicMethod.ConvertToCorrectDecimalSeparator(OutMaxTextBox.Text)
         If IsNumeric(Temp) Then
             TempUtMax = Temp
         End If
     End Sub
 
     Private Sub OutMinTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OutMinTextBox.TextChanged
-        Dim Temp As String = ConvertToCorrectDecimalSeparator(OutMinTextBox.Text)
+        Dim Temp As String = BasicMethod.ConvertToCorrectDecimalSeparator(OutMinTextBox.Text)
         If IsNumeric(Temp) Then
             TempUtMin = Temp
         End If

@@ -38,20 +38,20 @@ Module PIDInfoModule
     ''' These sizes are read from the panel once, when the module's shared fields are initialized.
     ''' Resizing the panel later does not change them.
     ''' </summary>
-    Private Bor_Width As Integer = PIDTestFormulär.RegInfoPanel.Width
-    Private Bor_Height As Integer = PIDTestFormulär.RegInfoPanel.Height
-    Private Arv_Width As Integer = PIDTestFormulär.RegInfoPanel.Width
-    Private Arv_Height As Integer = PIDTestFormulär.RegInfoPanel.Height
-    Private Ut_Width As Integer = PIDTestFormulär.RegInfoPanel.Width
-    Private Ut_Height As Integer = PIDTestFormulär.RegInfoPanel.Height
-    Private P_Width As Integer = PIDTestFormulär.RegInfoPanel.Width
-    Private P_Height As Integer = PIDTestFormulär.RegInfoPanel.Height
-    Private I_Width As Integer = PIDTestFormulär.RegInfoPanel.Width
-    Private I_Height As Integer = PIDTestFormulär.RegInfoPanel.Height
-    Private D_Width As Integer = PIDTestFormulär.RegInfoPanel.Width
-    Private D_Height As Integer = PIDTestFormulär.RegInfoPanel.Height
-    Private Bias_Width As Integer = PIDTestFormulär.RegInfoPanel.Width
-    Private Bias_Height As Integer = PIDTestFormulär.RegInfoPanel.Height
+    Private Bor_Width As Integer = PidTestForm.RegInfoPanel.Width
+    Private Bor_Height As Integer = PidTestForm.RegInfoPanel.Height
+    Private Arv_Width As Integer = PidTestForm.RegInfoPanel.Width
+    Private Arv_Height As Integer = PidTestForm.RegInfoPanel.Height
+    Private Ut_Width As Integer = PidTestForm.RegInfoPanel.Width
+    Private Ut_Height As Integer = PidTestForm.RegInfoPanel.Height
+    Private P_Width As Integer = PidTestForm.RegInfoPanel.Width
+    Private P_Height As Integer = PidTestForm.RegInfoPanel.Height
+    Private I_Width As Integer = PidTestForm.RegInfoPanel.Width
+    Private I_Height As Integer = PidTestForm.RegInfoPanel.Height
+    Private D_Width As Integer = PidTestForm.RegInfoPanel.Width
+    Private D_Height As Integer = PidTestForm.RegInfoPanel.Height
+    Private Bias_Width As Integer = PidTestForm.RegInfoPanel.Width
+    Private Bias_Height As Integer = PidTestForm.RegInfoPanel.Height
     ''' <summary>
     ''' Running total of the displayed terms. UpdateInfoLabels resets it at the start of each
     ''' branch, so no value carries over between calls.

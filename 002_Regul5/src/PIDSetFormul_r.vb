@@ -552,7 +552,7 @@ Public Class PIDSetFormulär
         End If
 
         ' Om MF50 används så ska den uppdateras
-        If RegModul.BasicInfo.NIVE_PC Then 'EXKLUDERAS INLINE
+        If RegModul.BasicInfo.JALVELIN_PC Then 'EXKLUDERAS INLINE
             If Adda_Globals_Module.IOCommand.IO_Korttyp = 5 Then
                 If RegModul.Arduino.SendPIDToCard Then '930515
                     RegModul.Arduino.ArduinoBGForm.SendPIDValues(RegNr, True, False, False)
@@ -713,7 +713,7 @@ Public Class PIDSetFormulär
             RegModul.Reg.Regulator(RegNr).CreateDBuffer(True)
         End If
         ' Om MF50 används så ska den uppdateras
-        If RegModul.BasicInfo.NIVE_PC Then 'EXKLUDERAS INLINE
+        If RegModul.BasicInfo.JALVELIN_PC Then 'EXKLUDERAS INLINE
             If Adda_Globals_Module.IOCommand.IO_Korttyp = 5 Then
                 If RegModul.Arduino.SendPIDToCard Then '930515
                     RegModul.Arduino.ArduinoBGForm.SendPIDValues(RegNr, True, False, False)

@@ -402,8 +402,10 @@ Partial Public Class PIDTestFormulär
             P_TextBox.Text = BasicMethod.ConvertToCorrectDecimalSeparator(Str(Math.Round(TempRegulator.Gain, 3)))
         End If
         If TempRegulator.BiasStatus Then
+            BiasSelectLabel.Text = "Bias"
             I_TextBox.Text = BasicMethod.ConvertToCorrectDecimalSeparator(Str(Math.Round(TempRegulator.Bias, 2)))
         Else
+            BiasSelectLabel.Text = "I"
             I_TextBox.Text = BasicMethod.ConvertToCorrectDecimalSeparator(Str(Math.Round(TempRegulator.Itid, 2)))
         End If
 

@@ -775,7 +775,7 @@ Partial Public Class PIDTestFormulär
     ''' Toggles the direction of TempRegulator between 1 and -1; any value other than 1, including
     ''' 0, becomes 1. ShowPIDSettings then shows the new state.
     ''' </summary>
-    Private Sub DirRevButton_Click(sender As Object, e As EventArgs)
+    Private Sub DirRevButton_Click(sender As Object, e As EventArgs) Handles DirRevButton.Click
         If TempRegulator.DR_status = 1 Then
             TempRegulator.DR_status = -1
         Else

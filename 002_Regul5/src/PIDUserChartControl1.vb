@@ -113,7 +113,7 @@ Public Class PIDUserChartControl1
         ' Setup coordinate systems for the chart area 
         pTransform1 = New com.quinncurtis.chart2dnet.CartesianCoordinates(0.0, PIDtest.Ymin, PIDtest.Xmax - PIDtest.Xmin, PIDtest.Ymax)
         pTransform2 = New com.quinncurtis.chart2dnet.CartesianCoordinates(PIDtest.Xmin, PIDtest.Ymin, PIDtest.Xmax, PIDtest.Ymax)
-        pTransform3 = New com.quinncurtis.chart2dnet.CartesianCoordinates(0, Reg.RegInfoSettings.YminD, PIDtest.Xmax - PIDtest.Xmin, Reg.RegInfoSettings.YmaxD)
+        pTransform3 = New com.quinncurtis.chart2dnet.CartesianCoordinates(0, PIDtest.YminD, PIDtest.Xmax - PIDtest.Xmin, PIDtest.YmaxD)
         ' Setup background Object for the Chart
         graphbackground = New com.quinncurtis.chart2dnet.Background(pTransform1, 0, PIDtest.ChartBgColor)
         chartVu.AddChartObject(graphbackground)
@@ -424,7 +424,7 @@ Public Class PIDUserChartControl1
         ' again.
         If cntr > PIDtest.Xmax - PIDtest.Xmin - 1 Then
             Timer2.Enabled = False
-            PIDTestFormulär.RegPIDTimer.Enabled = False
+            PidTestForm.RegPIDTimer.Enabled = False
             PIDtest.Running = False
             PidTestForm.ScooterCheckBox.Enabled = True
         End If

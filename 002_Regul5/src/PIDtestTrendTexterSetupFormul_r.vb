@@ -29,8 +29,8 @@ Public Class PIDtestTrendTexterSetupFormulär
     ''' test-window size.
     ''' </summary>
     Private Sub TrendTexterSetup_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        PIDTestFormulär.Width = ParentWidth
-        PIDTestFormulär.Height = ParentHeight
+        PidTestForm.Width = ParentWidth
+        PidTestForm.Height = ParentHeight
     End Sub
 
     Private Sub TrendTexterSetup_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -45,10 +45,10 @@ Public Class PIDtestTrendTexterSetupFormulär
         ToolTip1.SetToolTip(TextDirLabel, "Riktning för texten.")
         ' The size is saved before shrinking so Disposed can restore it. VB's / gives a Double
         ' that is rounded on assignment, so a width of 805 becomes 80, since 80.5 rounds to even.
-        ParentWidth = PIDTestFormulär.Width
-        ParentHeight = PIDTestFormulär.Height
-        PIDTestFormulär.Width = ParentWidth / 10
-        PIDTestFormulär.Height = ParentHeight / 10
+        ParentWidth = PidTestForm.Width
+        ParentHeight = PidTestForm.Height
+        PidTestForm.Width = ParentWidth / 10
+        PidTestForm.Height = ParentHeight / 10
 
     End Sub
     Private Sub PopulateTextSettings()
@@ -214,4 +214,17 @@ Public Class PIDtestTrendTexterSetupFormulär
             Next
         End If
     End Sub
+End Class
+
+''' <summary>
+''' Shared text directions for the trend texts, as stored in TrendTexter.TextDir; the PID test
+''' chart turns 1, 2, 3, 4 into 0, 90, 270 and 180 degrees.
+''' </summary>
+Public Class SharedClass
+    Public Enum TEXT_DIRECTION
+        TEXT_DIR_HORZ = 1
+        TEXT_DIR_VERT_UP = 2
+        TEXT_DIR_VERT_DOWN = 3
+        TEXT_DIR_HORZ_INV = 4
+    End Enum
 End Class

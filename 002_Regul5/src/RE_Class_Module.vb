@@ -69,6 +69,34 @@ Imports System.Math
 
   Public X_offset As Double
 
+  ''' <summary>
+  ''' Sizes every per-regulator array to 0..Size (the regulator numbers) and gives them the same
+  ''' defaults as the PID test (ClassPIDTest); the configuration file overwrites them for 1 to 12.
+  ''' </summary>
+  Sub New(ByVal Size As Integer)
+    ReDim Ymin(Size), Ymax(Size), DX_Range(Size), Font_g(Size), SkalColor(Size), DSkalColor(Size)
+    ReDim plotarea_bgcolor(Size), DInfoChartBgColor(Size), gridcolor(Size), GridType_x(Size), GridType_y(Size)
+    ReDim GridOn(Size), tickspace_y(Size), tickspace_x(Size), AutoAxis(Size), MinorTicksPerMajor_y(Size)
+    ReDim MinorTicksPerMajor_x(Size), DX_enhet(Size), ScrollRescaleMargin(Size), TrendCreated(Size)
+    ReDim NumPoints(Size), DSinusWaveLength(Size), DSinusAmplitude(Size), TrendText(Size)
+    DPlotArea = New ClassPosAndSize(0, 1)
+    DCurveProperties = New StructDCurveProperties(0)
+    MaxLimit = 100 : MinLimit = -100 : PIDMaxLimit = 100 : PIDMinLimit = -100
+    UpdateStatus = True : UpdateTime = 0.5 : PIDUpdateTime = 0.5
+    YminD = -50 : YmaxD = 50 : pty = 1 : Decimaler = 2 : PIDDEcimaler = 2
+    For i As Integer = 0 To Size
+      Ymin(i) = 0 : Ymax(i) = 100 : DX_Range(i) = 120
+      Font_g(i) = BasicMethod.CreateFont("Arial", 13, False, False)
+      SkalColor(i) = Color.Blue : DSkalColor(i) = Color.Red
+      plotarea_bgcolor(i) = Color.LightGray : DInfoChartBgColor(i) = Color.Green : gridcolor(i) = Color.White
+      GridType_x(i) = 2 : GridType_y(i) = 2 : GridOn(i) = True
+      tickspace_y(i) = 5 : tickspace_x(i) = 10 : MinorTicksPerMajor_y(i) = 5 : MinorTicksPerMajor_x(i) = 1
+      ScrollRescaleMargin(i) = 0.9 : NumPoints(i) = 300
+      DSinusWaveLength(i) = 30 : DSinusAmplitude(i) = 20
+      TrendText(i) = New TrendTexter
+    Next
+  End Sub
+
 End Class
 ''' <summary>
 ''' The Integer argument is ignored; it exists because a VB structure cannot declare a parameterless

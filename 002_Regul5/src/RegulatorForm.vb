@@ -1215,7 +1215,7 @@ Partial Public Class RegulatorFormulär
         Reg.Regulator(CInt(Me.Tag)).MA_STATUS = Not Reg.Regulator(CInt(Me.Tag)).MA_STATUS
 
         Me.Show_MA_status()
-        If BasicInfo.NIVE_PC Then
+        If BasicInfo.JALVELIN_PC Then
             If IOCommand.IO_Korttyp = 5 Then
                 If Arduino.SendPIDToCard = True Then
                     Arduino.ArduinoBGForm.SendPIDValues(CInt(Me.Tag), True, False, False)
@@ -1232,7 +1232,7 @@ Partial Public Class RegulatorFormulär
         Reg.Regulator(CInt(Me.Tag)).LE_Status = Not Reg.Regulator(CInt(Me.Tag)).LE_Status
         Me.ShowLEstatus()
 
-        If BasicInfo.NIVE_PC Then
+        If BasicInfo.JALVELIN_PC Then
             If IOCommand.IO_Korttyp = 5 Then
                 If Arduino.SendPIDToCard = True Then
                     Arduino.ArduinoBGForm.SendPIDValues(CInt(Me.Tag), True, False, False)

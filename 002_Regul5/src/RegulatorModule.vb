@@ -789,3 +789,22 @@ Public Class ClassLaster
 		End If
 	End Sub
 End Class
+
+''' <summary>
+''' Values of ClassRegulator.RegTyp that the menus test: 1 indicator (a plain regulator box with a
+''' process value), 2 PI/PID regulator, 4 regulator display fed from a PID function block.
+''' </summary>
+Public Enum RegulatorTypeEnum
+	Regulator = 1
+	PID_Reg = 2
+	Intern_Analys = 4
+End Enum
+
+''' <summary>
+''' Version 4 regulator curve signals as ClassKurva.RegSigSpec values (1 Bör, 2 Är, 3 Ut).
+''' </summary>
+Public Enum RegulatorTyper
+	Börvärde_för = 1
+	Huvudsignal = 2
+	Arbetspunkt = 3
+End Enum

@@ -318,6 +318,8 @@ Public Class StartBild
         ' places them.
         CCLabel1.Visible = False
         CCLabel2.Visible = False
+        ' The copy-protection check runs once the screen is laid out and shown.
+        CC_RaspKoll()
 
     End Sub
     Private Sub StartButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartButton.Click
@@ -529,6 +531,13 @@ Public Class StartBild
         DeleteTextBox.Visible = True
         DeleteTextBox.Select()
 
+    End Sub
+
+    Private Sub DeleteTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles DeleteTextBox.KeyDown
+        ' Enter hands the typed text (today's date as yyyymmdd, or "n") to the key reset.
+        If e.KeyCode = Keys.Return Then
+            DeleteRaspKeys(DeleteTextBox.Text)
+        End If
     End Sub
 
     Private Sub MotKodTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles MotKodTextBox.KeyDown

@@ -280,7 +280,7 @@ Public Class UtFormulär
         ' The value goes to the card only when all three conditions hold: a JALVELIN PC, an
         ' Arduino board and SendPIDToCard set.
         If BasicInfo.JALVELIN_PC Then
-            If IOCommand.IO_Korttyp = IO_KortTyper.Arduinokort Then
+            If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
                 If Arduino.SendPIDToCard Then
                     ' The apply and scroll paths pass (False, False, True) here, while OK passes
                     ' (True, False, False).
@@ -316,7 +316,7 @@ Public Class UtFormulär
         Reg.Regulator(Regnr).Utsignal = T_UtVärde
         RegForm(Regnr).UppDateraUt()
         If BasicInfo.JALVELIN_PC Then
-            If IOCommand.IO_Korttyp = IO_KortTyper.Arduinokort Then
+            If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
                 If Arduino.SendPIDToCard Then
                     Arduino.ArduinoBGForm.SendPIDValues(Regnr, True, False, False)
                 End If
@@ -402,7 +402,7 @@ Public Class UtFormulär
         If Reg.Regulator(Regnr).ApplyOutImmediate Then
             ApplyNewOutputValue()
             If BasicInfo.JALVELIN_PC Then
-                If IOCommand.IO_Korttyp = IO_KortTyper.Arduinokort Then
+                If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
                     If Arduino.SendPIDToCard Then
                         Arduino.ArduinoBGForm.SendPIDValues(Regnr, False, False, True)
                     End If

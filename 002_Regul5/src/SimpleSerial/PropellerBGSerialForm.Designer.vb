@@ -46,7 +46,7 @@ Partial Class PropellerBGSerialForm
         Me.btnStart = New System.Windows.Forms.Button()
         Me.btnStop = New System.Windows.Forms.Button()
         Me.tbxSendData = New System.Windows.Forms.TextBox()
-        Me.SerialPort1 = New System.IO.Ports.SerialPort(Me.components)
+        Me.SerialPort1 = New SerialPort(Me.components)
         Me.button3 = New System.Windows.Forms.Button()
         Me.button4 = New System.Windows.Forms.Button()
         Me.INMessageLabel = New System.Windows.Forms.Label()
@@ -357,7 +357,7 @@ Partial Class PropellerBGSerialForm
     Private WithEvents btnStart As System.Windows.Forms.Button
     Private WithEvents btnStop As System.Windows.Forms.Button
     Private WithEvents tbxSendData As System.Windows.Forms.TextBox
-    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
+    Friend WithEvents SerialPort1 As SerialPort
     Private WithEvents button3 As System.Windows.Forms.Button
     Private WithEvents button4 As System.Windows.Forms.Button
     Private WithEvents INMessageLabel As System.Windows.Forms.Label

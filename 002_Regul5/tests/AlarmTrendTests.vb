@@ -1,0 +1,141 @@
+' Alarms: the main window's AlarmTimer feeding the alarm window, and the rules of ClassLarmHantering
+' (limit crossed, acknowledged, cleared, binary alarm). Trends: the trend window's grid and curve boxes.
+Public Class AlarmTrendTests
+
+    ' Regulator 1 is a shown PID regulator with limits 20 / 80 and its panel; a fresh alarm list of
+    ' 10 rows, no sound, no start delay.
+    Private Shared Sub SetUp()
+        RegModul.Reg = New RegulatorInfo(12)
+        RegModul.LarmHantering = New ClassLarmHantering
+        LarmHantering.SoundUsed = False
+        LarmHantering.SupressTime = 0
+        RegulatorObjekt.CreateLarmLista()
+        RegForm(1) = New RegulatorFormulär(1)
+        With Reg.Regulator(1)
+            .RegTyp = 2 : .Used = True : .KretsNamn = "LIC-01"
+            .LågLarm = 20 : .HögLarm = 80 : .Ärvärde = 50
+        End With
+        Global.Regul5.My.MyProject.Forms.HuvudFormulär.LarmfönstertoolstripMenuItem = New ToolStripMenuItem
+        B(LarmHantering.LarmToB) = False
+    End Sub
+
+    <Fact>
+    Public Sub RegulatorPastItsHighLimitShowsInTheAlarmWindowAndIsAcknowledged()
+        SetUp()
+        Dim Huvud As HuvudFormulär = Global.Regul5.My.MyProject.Forms.HuvudFormulär
+        Dim Larm As LarmFormulär = Global.Regul5.My.MyProject.Forms.LarmFormulär
+        Larm.Show()
+        Reg.Regulator(1).Ärvärde = 90
+        Huvud.AlarmTimer.Interval = 10
+        Huvud.AlarmTimer.Enabled = True
+        Dim Start As Date = Now
+        While Larmlista(1).LarmStatus = 0 AndAlso (Now - Start).TotalSeconds < 5
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Huvud.AlarmTimer.Enabled = False
+        Dim Rad As DataGridViewRow = Larm.DataGridView1.Rows(0)
+        Assert.Equal(LarmHantering.NumberOfGridRows, Larm.DataGridView1.Rows.Count)
+        Assert.Equal("LIC-01", CStr(Rad.Cells(1).Value))
+        Assert.Equal("Hög", CStr(Rad.Cells(2).Value))
+        Assert.Equal(LarmHantering.Color_ett, Rad.DefaultCellStyle.ForeColor)
+        Assert.True(B(LarmHantering.LarmToB))
+
+        LarmHantering.KvitteraLarm()
+        Assert.Equal(LarmHantering.Color_två, Rad.DefaultCellStyle.ForeColor)
+        Assert.Equal(2, Reg.Regulator(1).HöglarmStatus)
+        Assert.False(B(LarmHantering.LarmToB))
+        Larm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LowLimitCrossedGivesOneAlarmUntilClearedAfterAcknowledge()
+        SetUp()
+        Reg.Regulator(1).Ärvärde = 10
+        LarmHantering.Alarmhandler(1)
+        LarmHantering.Alarmhandler(1)
+        Assert.Equal(1, Reg.Regulator(1).LåglarmStatus)
+        Assert.Equal(1, Larmlista(1).LarmTyp)
+        Assert.Equal(0, Larmlista(2).LarmStatus)
+
+        ' Back inside the limit but not acknowledged: the alarm stays.
+        Reg.Regulator(1).Ärvärde = 50
+        LarmHantering.Alarmhandler(1)
+        Assert.Equal(1, Larmlista(1).LarmStatus)
+
+        LarmHantering.KvitteraLarm()
+        LarmHantering.Alarmhandler(1)
+        Assert.Equal(0, Reg.Regulator(1).LåglarmStatus)
+        Assert.Equal(3, Larmlista(1).LarmStatus)
+        LarmHantering.RensaLarmLista()
+        Assert.Equal(0, Larmlista(1).LarmStatus)
+
+        ' Cleared, so the next crossing is a new alarm.
+        Reg.Regulator(1).Ärvärde = 10
+        LarmHantering.Alarmhandler(1)
+        Assert.Equal(1, Larmlista(1).LarmStatus)
+    End Sub
+
+    <Fact>
+    Public Sub AcknowledgedAlarmStaysWhileValueIsOutsideItsLimit()
+        SetUp()
+        Reg.Regulator(1).Ärvärde = 95
+        LarmHantering.Alarmhandler(1)
+        LarmHantering.KvitteraLarm()
+        LarmHantering.Alarmhandler(1)
+        Assert.Equal(2, Reg.Regulator(1).HöglarmStatus)
+        Assert.Equal(2, Larmlista(1).LarmStatus)
+    End Sub
+
+    <Fact>
+    Public Sub BinaryAlarmIsRaisedOnceAcknowledgedAndClearedWhenItsInputFalls()
+        SetUp()
+        LarmHantering.NumberOfBinAlarms = 1
+        LarmHantering.CreateBinAlarmObjects(1)
+        LarmHantering.BinLarm(1).BIndex = 300
+        B(300) = True
+        LarmHantering.BinLarmHandler()
+        LarmHantering.BinLarmHandler()
+        Assert.Equal(11, Larmlista(1).LarmStatus)
+        Assert.Equal(11, Larmlista(1).Regnummer)
+        Assert.Equal(4, Larmlista(1).LarmTyp)
+        Assert.Equal(0, Larmlista(2).LarmStatus)
+
+        LarmHantering.KvitteraLarm()
+        Assert.Equal(12, LarmHantering.BinLarm(1).Status)
+        LarmHantering.AvmarkeraBinLarm()
+        Assert.Equal(12, Larmlista(1).LarmStatus)
+
+        B(300) = False
+        LarmHantering.AvmarkeraBinLarm()
+        Assert.Equal(13, Larmlista(1).LarmStatus)
+        LarmHantering.RensaLarmLista()
+        Assert.Equal(10, LarmHantering.BinLarm(1).Status)
+        Assert.Equal(0, Larmlista(1).LarmStatus)
+    End Sub
+
+    ' Trend 1 with two curves on page 1, built as InitiateMainPage builds a trend window: its
+    ' context menu switches the grid, a curve's check box hides the curve.
+    <Fact>
+    Public Sub TrendWindowSwitchesGridAndHidesACurveFromItsCheckBox()
+        SetUp()
+        BasicInfo.VBild = 1
+        Trend(1) = New ClassTrender(1)
+        Trend(1).AntalKurvor = 2
+        Trend(1).Synlig(1) = True
+        Dim f As New TrendChartFormulär(1)
+        f.UserChartControl11.InitializeGraph(1)
+        f.Show()
+        f.ApplyTrendConfiguration(1)
+        Dim Rutnät As Boolean = Trend(1).GridOn(1)
+        f.RutnätAvPåToolStripMenuItem.PerformClick()
+        Assert.Equal(Not Rutnät, Trend(1).GridOn(1))
+        Assert.Equal(Not Rutnät, f.RutnätAvPåToolStripMenuItem.Checked)
+
+        Assert.Equal(Trend(1).Kurva(1).CVisible, f.KCheckBox(1).Checked)
+        f.KCheckBox(1).Checked = Not f.KCheckBox(1).Checked
+        Assert.Equal(f.KCheckBox(1).Checked, Trend(1).Kurva(1).CVisible)
+        f.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,138 @@
+' Function-block programming: the block-list editor, the subroutine editor and the block rules
+' that a run of the list rests on (ClassBlockExecute / ClassBlockSubExecute on RegModul.A/B).
+Imports System.Reflection
+
+Public Class BlocksTests
+
+    ' A fresh main list with its block types, one empty subroutine, rate 1 update/s.
+    Private Shared Sub NyLista()
+        RegulatorObjekt.CreateBlockLista()
+        RegulatorObjekt.CreateBlockTyper()
+        RegModul.BlockLista.NumberOfSubs = 1
+        ReDim RegModul.BlockListaSubs(1)
+        RegModul.BlockListaSubs(1) = New ClassBlocklistaSubroutines(1, "Sub1")
+        RegModul.BlockLista.UpdateRateSetP = 1
+        RegModul.BlockLista.FirstTimeFlag = False
+        Array.Clear(RegModul.A, 0, RegModul.A.Length)
+    End Sub
+
+    Private Shared Sub Rad(L As ClassblockListor, Row As Integer, BTyp As Integer, I1 As Integer, I2 As Integer, I3 As Integer, Optional F1 As Single = 0, Optional F2 As Single = 0)
+        L.Block(Row).Btyp = BTyp
+        L.Block(Row).Ipar1 = I1 : L.Block(Row).Ipar2 = I2 : L.Block(Row).Ipar3 = I3
+        L.Block(Row).FPar1 = F1 : L.Block(Row).FPar2 = F2
+        If Row > L.NumberOfBlocks Then L.NumberOfBlocks = Row
+    End Sub
+
+    Private Shared Sub Anropa(o As Object, Metod As String, Arg As EventArgs)
+        o.GetType().GetMethod(Metod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, New Object() {Arg})
+    End Sub
+
+    <Fact>
+    Public Sub EditorShowsRowsAndChangesTypeAndParameter()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 12, 1, 2, 3)
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal(RegModul.BlockLista.NumberOfBlocks + 1, f.DataGridView1.RowCount)
+        Assert.Equal("ADD", f.DataGridView1.Rows(0).Cells(1).Value)
+        Assert.Equal("A 2", f.DataGridView1.Rows(0).Cells(3).Value)
+        ' A 3 is used (red tile), A 4 is free
+        Assert.Equal(Color.Red, f.ListViewAfree.Items(2).ForeColor)
+        Assert.NotEqual(Color.Red, f.ListViewAfree.Items(3).ForeColor)
+        ' New block type on row 2 (what BlockValForm's choice leads to)
+        RegModul.BlockLista.PopulateGridRow(2, 9)
+        Assert.Equal("MUL", f.DataGridView1.Rows(1).Cells(1).Value)
+        ' Double-click Par2 of row 1, type 7, Enter
+        Anropa(f.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(3, 0))
+        Assert.True(f.BTxtEdit.Visible)
+        f.BTxtEdit.Text = "7"
+        Anropa(f.BTxtEdit, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal(7, RegModul.BlockLista.Block(1).Ipar2)
+        Assert.Equal("A 7", f.DataGridView1.Rows(0).Cells(3).Value)
+        ' The subroutine menu holds the subroutine
+        Assert.Equal("&Sub1", f.MenustripSubFolders(1).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SubroutineEditorShowsItsOwnList()
+        NyLista()
+        Rad(RegModul.BlockListaSubs(1).SubRoutineBlockList, 1, 9, 4, 5, 6)
+        Dim f As New SubBlockFormulär(1)
+        BlockListaSubrutiner.MySubForm = f
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal("Subrutin Sub1", f.Text)
+        Assert.Equal("MUL", f.DataGridView1.Rows(0).Cells(1).Value)
+        Assert.Equal("A 6", f.DataGridView1.Rows(0).Cells(4).Value)
+        RegModul.BlockLista.PopulateGridRowSub(1, 2, 1)
+        Assert.Equal("ACOPYTOA", f.DataGridView1.Rows(1).Cells(1).Value)
+        f.Close()
+        BlockListaSubrutiner.MySubForm = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub AddMulAndLogicBlocksWriteAAndB()
+        NyLista()
+        RegModul.A(1) = 2 : RegModul.A(2) = 3
+        RegModul.B(1) = True : RegModul.B(2) = False
+        Rad(RegModul.BlockLista, 1, 12, 1, 2, 3)           ' A3 = A1 + A2
+        Rad(RegModul.BlockLista, 2, 12, 1, 0, 4, 10)       ' A4 = A1 + 10 (Par2 = 0)
+        Rad(RegModul.BlockLista, 3, 9, 1, 2, 5)            ' A5 = A1 * A2
+        Rad(RegModul.BlockLista, 4, 29, 1, 2, 3)           ' B3 = B1 AND B2
+        Rad(RegModul.BlockLista, 5, 30, 1, 2, 4)           ' B4 = B1 OR B2
+        RegModul.BlockLista.Block(4).Ipar4 = 0 : RegModul.BlockLista.Block(5).Ipar4 = 0
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.Equal(5.0F, RegModul.A(3))
+        Assert.Equal(12.0F, RegModul.A(4))
+        Assert.Equal(6.0F, RegModul.A(5))
+        Assert.False(RegModul.B(3))
+        Assert.True(RegModul.B(4))
+    End Sub
+
+    <Fact>
+    Public Sub CountedJumpBackRepeatsRowsOnEveryPass()
+        NyLista()
+        RegModul.A(2) = 1
+        Rad(RegModul.BlockLista, 1, 12, 1, 2, 1)           ' A1 = A1 + 1
+        Rad(RegModul.BlockLista, 2, 49, 0, 0, 0, 0, 3)     ' JMP to row 0 (runs row 1 again), 3 times
+        RegModul.BlockLista.CreateJMPList()
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.Equal(3.0F, RegModul.A(1))
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.Equal(6.0F, RegModul.A(1))
+    End Sub
+
+    <Fact>
+    Public Sub CallRunsTheSubroutineAndReturns()
+        NyLista()
+        RegModul.A(1) = 4
+        Dim S As ClassblockListor = RegModul.BlockListaSubs(1).SubRoutineBlockList
+        Rad(S, 1, 1, 1, 2, 0)                              ' sub: A2 = A1
+        Rad(S, 2, 53, 0, 0, 0)                             ' RETURN
+        Rad(S, 3, 1, 1, 3, 0)                              ' never reached
+        Rad(RegModul.BlockLista, 1, 51, 0, 0, 0)
+        RegModul.BlockLista.Block(1).Ipar4 = 1             ' CALL Sub1
+        Rad(RegModul.BlockLista, 2, 12, 2, 0, 5, 1)        ' A5 = A2 + 1 after the call
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.Equal(4.0F, RegModul.A(2))
+        Assert.Equal(0.0F, RegModul.A(3))
+        Assert.Equal(5.0F, RegModul.A(5))
+    End Sub
+
+    <Fact>
+    Public Sub DeadTimeDelaysByItsSecondsAtTheUpdateRate()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 6, 1, 2, 0, 3, 7)      ' A2 = A1 three seconds (passes) later, start 7
+        RegModul.Blocks.CreateDödstidsBlockAll()
+        RegModul.A(1) = 5
+        For i As Integer = 1 To 3
+            RegModul.Blocks.ExecuteBlockList()
+            Assert.Equal(7.0F, RegModul.A(2))
+        Next
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.Equal(5.0F, RegModul.A(2))
+    End Sub
+
+End Class

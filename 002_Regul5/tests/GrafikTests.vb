@@ -1,0 +1,92 @@
+' Process pictures: graphics objects on the pages (ClassGrafik), their editors, the graphics list
+' and the linearisation tables.
+Public Class GrafikTests
+
+    ''' <summary>Empties page Bild, shows it in the given mode (1 run, 2 configure).</summary>
+    Private Shared Sub Prepare(ByVal Mode As Integer, ByVal Bild As Integer)
+        If RegModul.BildEgenskaper(Bild) Is Nothing Then RegulatorObjekt.CreateBilder()
+        RegModul.BasicInfo.WorkArea = New Rectangle(0, 30, 1200, 800)
+        RegModul.BasicInfo.PMode = Mode
+        RegModul.BasicInfo.VBild = Bild
+        RegModul.Grafik.RemoveAllGraphicObjectsOnScreen(Bild)
+        RegModul.Grafik.Grafiklista(Bild).Clear()
+        RegModul.Grafik.AddDummyObjectToList(Bild)
+        RegModul.Grafik.EditFormOpen = False
+    End Sub
+
+    <Fact>
+    Public Sub ValueDisplayIsPlacedOnItsPageAndFollowsItsSignalOnItsOwnTimer()
+        Prepare(1, 3)
+        RegModul.A(7) = 42.5F
+        Dim v As New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 7, .DecAntal = 1, .PreText = "T=", .OwnTimerUsed = True, .UpdateRate = 50}
+        RegModul.Grafik.AddVärdeObjectToList(v, 3)
+        RegModul.Grafik.CreateAndDrawAllObjects(3)
+        Try
+            Assert.Same(Global.Regul5.My.MyProject.Forms.HuvudFormulär, v.VärdeLabel.Parent)
+            Assert.Equal(v.Tag, CInt(v.VärdeLabel.Tag))
+            Dim Expected As String = "T=" & FormatNumber(42.5, 1)
+            Dim Until As Date = Now.AddSeconds(5)
+            Do While v.VärdeLabel.Text <> Expected AndAlso Now < Until
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop
+            Assert.Equal(Expected, v.VärdeLabel.Text)
+        Finally
+            RegModul.Grafik.StopGrafikTimers(3)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BarMadeInItsEditorIsAddedToThePageAndShown()
+        Prepare(2, 4)
+        Dim s As New ClassGrafikStapel(0) With {.SigTyp = 6, .SigNummer = 1}
+        Dim f As New GrafikStapelFormulär(4, s, -1)
+        f.Show()
+        Application.DoEvents()
+        f.ApplyButton.PerformClick()
+        f.OKButton.PerformClick()
+        Assert.Equal(2, RegModul.Grafik.Grafiklista(4).Count)
+        Assert.Same(s, RegModul.Grafik.Grafiklista(4)(1))
+        Assert.Same(Global.Regul5.My.MyProject.Forms.HuvudFormulär, s.StapelLabel.Parent)
+        Assert.Equal(s.Tag, CInt(s.StapelLabel.Tag))
+        Assert.Equal(1, s.ThisItemNr)
+    End Sub
+
+    <Fact>
+    Public Sub GraphicsListShowsThePageObjectsWithTheirSignalType()
+        Prepare(2, 5)
+        RegModul.Grafik.AddVärdeObjectToList(New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 7}, 5)
+        Dim f As New GrafikListaFormulär
+        f.Show()
+        Application.DoEvents()
+        Try
+            Assert.Equal("Värdesvisning", f.DataGridView1.Rows(0).Cells(0).Value)
+            Assert.Equal("A()", f.DataGridView1.Rows(0).Cells(3).Value)
+            Assert.Equal(1, f.DataGridView1.Rows(0).Cells(5).Value)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SprayOutlineIsATrapezoidCentredInItsPanel()
+        Prepare(2, 6)
+        Dim s As New ClassGrafikSpray With {.BottomWidthP = 70, .HeightP = 90, .TopWidthP = 10}
+        s.CalcTrapetsoidCoordinates()
+        Assert.Equal({New Point(30, 0), New Point(40, 0), New Point(69, 89), New Point(0, 89)}, s.SprayPolygon)
+    End Sub
+
+    <Fact>
+    Public Sub LinearisationTableInterpolatesBetweenItsBreakpoints()
+        Dim T As New Lintabeller(2)   ' breakpoints at 0, 50 and 100 %
+        T.Offset(1) = 20              ' 50 % in gives 70 % out
+        T.CalcLinTableOutValues()
+        Assert.True(T.TableOK)
+        Assert.Equal(35.0F, T.OutValue(CInt(25 / T.StepSize)), 3)
+        Assert.Equal(85.0F, T.OutValue(CInt(75 / T.StepSize)), 3)
+        T.XValueInPt(2) = 40          ' X values must rise
+        T.CalcLinTableOutValues()
+        Assert.False(T.TableOK)
+    End Sub
+
+End Class

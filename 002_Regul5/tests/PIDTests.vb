@@ -1,0 +1,178 @@
+' Regulator panels and the PID test: the PID test run (ramp and sine), its P/I/D edits with
+' Verkställ, a regulator panel's setpoint and manual output, and the PID rule (Blocks.Reglera).
+Public Class PIDTests
+
+    ' The shipped configuration, read as HMeny_Load reads it.
+    Private Shared Sub LoadDefaultKfg()
+        If RegModul.PIDtest Is Nothing Then
+            RegModul.KonfigFileMethods.Getkonfig(RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg", False)
+        End If
+    End Sub
+
+    ' Opens the PID test as HMeny's PID button does (Show instead of ShowDialog), with a short
+    ' 0..20 s window of 0.1 s samples so that the controller starts on the first chart tick.
+    Private Shared Function OpenPidTest() As PIDTestFormulär
+        LoadDefaultKfg()
+        RegModul.PidTestForm = New PIDTestFormulär
+        RegModul.PidTestForm.Show()
+        Application.DoEvents()
+        RegModul.PIDtest.Xmin = 0 : RegModul.PIDtest.Xmax = 20 : RegModul.PIDtest.NumPoints = 200
+        Return RegModul.PidTestForm
+    End Function
+
+    Private Shared Sub Pump(ByVal ms As Integer)
+        Dim sw = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < ms
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub PidTestRunMovesTheRegulatorAgainstARamp()
+        Dim f = OpenPidTest()
+        f.RampStartTextBox.Text = "20" : f.RampSlutTextBox.Text = "80"
+        f.RegBörStartTextBox.Text = "50" : f.RegOutStartTextBox.Text = "30"
+        f.StartButton.PerformClick()
+        Dim r = RegModul.Reg.Regulator(0)
+        Assert.True(RegModul.PIDtest.Running)
+        Assert.Equal(20.0F, r.Ärvärde)
+        Assert.Equal(50.0F, r.Börvärde)
+        Pump(1500)
+        ' StartController put the regulator in auto; the ramp (3 %/s) raised the process value and
+        ' the regulator moved its output away from the start value.
+        Assert.True(r.MA_STATUS)
+        Assert.True(f.RegPIDTimer.Enabled)
+        Assert.InRange(r.Ärvärde, 20.5F, 79.0F)
+        Assert.NotEqual(30.0F, r.Utsignal)
+        f.CloseButton.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PidTestRunFollowsASine()
+        Dim f = OpenPidTest()
+        f.RadioButtonSinus.Checked = True
+        Assert.Equal(2, RegModul.PIDtest.SimSelection)
+        Assert.True(f.SinusAmplitudeTextBox.Enabled)
+        Assert.False(f.RampStartTextBox.Enabled)
+        f.SinusOffsetTextBox.Text = "60" : f.SinusAmplitudeTextBox.Text = "10" : f.SinusWaveLengthTextBox.Text = "2"
+        f.StartButton.PerformClick()
+        Assert.Equal(60.0F, RegModul.Reg.Regulator(0).Ärvärde)
+        Pump(1200)
+        Dim v = RegModul.Reg.Regulator(0).Ärvärde
+        Assert.InRange(v, 54.99F, 65.01F)
+        Assert.NotEqual(60.0F, v)
+        f.CloseButton.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PidEditsTakeEffectOnVerkställ()
+        Dim f = OpenPidTest()
+        Dim r = RegModul.Reg.Regulator(0)
+        Dim dr = r.DR_status
+        Dim g As Integer = CInt(r.Gain) + 2
+        RegModul.Reg.PBandUsed = False
+        f.ShowPIDSettings()
+        f.P_TextBox.Text = CStr(g) : f.D_TextBox.Text = "1" : f.DmaxTextBox.Text = "4"
+        f.DirRevButton.PerformClick()
+        Assert.NotEqual(CSng(g), r.Gain)
+        f.VerkställButton.PerformClick()
+        Assert.Equal(CSng(g), r.Gain)
+        Assert.Equal(1.0F, r.Dtid)
+        Assert.Equal(0.25F, r.DFilter)
+        Assert.Equal(If(dr = 1, -1.0F, 1.0F), r.DR_status)
+        Assert.Contains("P= " & g, f.Label_aktiva_paramvärden_values.Text)
+        f.CloseButton.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub RegulatorPanelSetpointAndManualOutputChangeTheRegulator()
+        LoadDefaultKfg()
+        Const n As Integer = 1
+        If RegModul.RegForm(n) Is Nothing Then RegModul.RegForm(n) = New RegulatorFormulär(n)
+        Dim r = RegModul.Reg.Regulator(n)
+        r.LE_Status = False
+        RegModul.BasicInfo.DDummyCounter = 0
+        Dim bf As New BorFormulär(n)
+        bf.Show()
+        bf.BorText.Text = CStr(30 * r.Slope + r.Offset)
+        bf.VerkställKnapp.PerformClick()
+        Assert.Equal(30.0F, r.Börvärde, 3)
+        Assert.Equal(r.Börvärde, r.Abörvärde)
+        bf.Dispose()
+        Dim uf As New UtFormulär(n)
+        uf.Show()
+        uf.UtTextBox.Text = "42"
+        uf.VerkställKnapp.PerformClick()
+        Assert.Equal(42.0F, r.Utsignal)
+        uf.Dispose()
+    End Sub
+
+    ' A PI/PID regulator (RegTyp 2) set up in code on slot 8, restored afterwards.
+    Private Shared Function WithTestRegulator(ByVal body As Action(Of ClassRegulator)) As Boolean
+        Const n As Integer = 8
+        Dim saved = RegModul.Reg.Regulator(n)
+        Dim savedPBand = RegModul.Reg.PBandUsed
+        If RegModul.RegForm(n) Is Nothing Then RegModul.RegForm(n) = New RegulatorFormulär(n)
+        Dim r As New ClassRegulator(n)
+        r.RegTyp = 2 : r.Gain = 2 : r.Itid = 0 : r.Dtid = 0 : r.DR_status = 1
+        r.UtMin = 0 : r.UtMax = 100 : r.Börvärde = 50 : r.Ärvärde = 60
+        RegModul.Reg.Regulator(n) = r
+        RegModul.Reg.PBandUsed = False
+        Try
+            body(r)
+        Finally
+            RegModul.Reg.Regulator(n) = saved
+            RegModul.Reg.PBandUsed = savedPBand
+        End Try
+        Return True
+    End Function
+
+    ' Lets Reglera see Seconds since its previous call.
+    Private Shared Sub Elapse(ByVal r As ClassRegulator, ByVal Seconds As Single)
+        r.TickLastTime = RegModul.BasicInfo.Watch.ElapsedMilliseconds - CLng(Seconds * 1000)
+    End Sub
+
+    <Fact>
+    Public Sub PRuleFollowsTheDirectionAndManualTracksBumplessly()
+        WithTestRegulator(
+            Sub(r)
+                r.Utsignal = 40 : r.MA_STATUS = False
+                RegModul.Blocks.Reglera(8)
+                Assert.Equal(20.0F, r.pdu)          ' direct: (60 - 50) * 2
+                Assert.Equal(20.0F, r.idu)          ' manual: I holds output - P
+                Assert.Equal(40.0F, r.Utsignal)
+                r.DR_status = -1
+                RegModul.Blocks.Reglera(8)
+                Assert.Equal(-20.0F, r.pdu)         ' reverse
+                r.MA_STATUS = True
+                RegModul.Blocks.Reglera(8)
+                Assert.Equal(40.0F, r.Utsignal)     ' to auto without a bump
+                r.Ärvärde = 70
+                RegModul.Blocks.Reglera(8)
+                Assert.Equal(20.0F, r.Utsignal)     ' P: 60 - 40
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub IntegratesOverTimeFiltersDAndClampsWithAntiWindup()
+        WithTestRegulator(
+            Sub(r)
+                r.Gain = 1 : r.Itid = 10 : r.MA_STATUS = True : r.idu = 50 : r.UtMax = 80
+                Elapse(r, 2)
+                RegModul.Blocks.Reglera(8)
+                Assert.InRange(r.idu, 51.99F, 52.05F)   ' 50 + 10 / 10 * 2 s
+                Assert.InRange(r.Utsignal, 61.99F, 62.05F)
+                r.Dtid = 2 : r.DFilter = 0.5 : r.Lutning = 3 : r.Ärvärde = 50
+                Elapse(r, 0.5)
+                RegModul.Blocks.Reglera(8)
+                Assert.Equal(6.0F, r.dduUnfiltered)      ' Dtid * Gain * slope
+                Assert.InRange(r.dduFinal, 2.99F, 3.02F) ' 0.5 / (0.5 + 0.5) of the step
+                r.Dtid = 0 : r.Ärvärde = 90
+                RegModul.Blocks.Reglera(8)
+                Assert.Equal(80.0F, r.Utsignal)          ' clamped to UtMax
+                Assert.Equal(40.0F, r.idu)               ' I reset so P + I sits on the limit
+            End Sub)
+    End Sub
+
+End Class

@@ -1,0 +1,123 @@
+' The start screen's copy protection, the key reset, the resize component and the menus' screens.
+Imports System.Reflection
+
+Public Class StartMenuTests
+
+    ''' <summary>Raises a control's event the way a user's action does (OnClick, OnKeyDown ...).</summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal OnEvent As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(OnEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {e})
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while closing every modal window it opens (message boxes, dialogs); returns
+    ''' "type:title" of each. Inside, if given, first runs on each modal window before it is closed.
+    ''' </summary>
+    Private Shared Function Dialogs(ByVal action As Action, Optional ByVal inside As Action(Of Form) = Nothing) As List(Of String)
+        Dim seen As New List(Of String), done As New HashSet(Of Form), failure As Exception = Nothing
+        Using t As New Timer With {.Interval = 150}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                       If f.Modal AndAlso done.Add(f) Then
+                                           seen.Add(f.GetType().Name & ":" & f.Text)
+                                           Try
+                                               If inside IsNot Nothing Then inside(f)
+                                           Catch ex As Exception
+                                               failure = ex
+                                           End Try
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+        End Using
+        If failure IsNot Nothing Then Throw failure
+        Return seen
+    End Function
+
+    Private Shared Function ShownStartBild() As StartBild
+        Dim f As StartBild = Global.Regul5.My.MyProject.Forms.StartBild
+        Dialogs(Sub()
+                    f.Show()
+                    Application.DoEvents()
+                End Sub)
+        ' The key reset (today's date) gives fresh keys, so every test starts with all tries left.
+        Dialogs(Sub() RegModul.DeleteRaspKeys(Now.ToString("yyyyMMdd")))
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub StartScreenRunsTheCheckAndStaysLocked()
+        Dim f As StartBild = ShownStartBild()
+        Assert.NotNull(RegModul.KeyWorker)
+        Assert.False(RegModul.KeyWorker.CheckCP())
+        Assert.Equal("Hjälp", f.StartButton.Text)
+        Assert.True(f.MotKodTextBox.Visible)
+        Assert.Equal("Du har 3 försök kvar.", f.CCLabel1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub StopSignOpensTheKeyResetAndTodaysDateRenewsTheTries()
+        Dim f As StartBild = ShownStartBild()
+        Dialogs(Sub() f.CheckMotkod("x"))
+        Assert.Equal(2, RegModul.KeyWorker.Value_6_Value)
+
+        Raise(f.PictureBoxStop, "OnClick", EventArgs.Empty)
+        Assert.True(f.DeleteTextBox.Visible)
+        f.DeleteTextBox.Text = Now.ToString("yyyyMMdd")
+        Raise(f.DeleteTextBox, "OnKeyDown", New KeyEventArgs(Keys.Return))
+        Assert.Equal(3, RegModul.KeyWorker.Value_6_Value)
+
+        ' Another day's date deletes nothing.
+        Dialogs(Sub() f.CheckMotkod("x"))
+        f.DeleteTextBox.Text = Now.AddDays(1).ToString("yyyyMMdd")
+        Raise(f.DeleteTextBox, "OnKeyDown", New KeyEventArgs(Keys.Return))
+        Assert.Equal(2, RegModul.KeyWorker.Value_6_Value)
+    End Sub
+
+    <Fact>
+    Public Sub WrongCounterCodeCostsATryAndSaysSo()
+        Dim f As StartBild = ShownStartBild()
+        ' A code without three digits is turned away before the check and costs nothing.
+        f.MotKodTextBox.Text = "12"
+        Dim seen As List(Of String) = Dialogs(Sub() Raise(f.MotKodTextBox, "OnKeyDown", New KeyEventArgs(Keys.Return)))
+        Assert.Equal({"MessageBoxForm:Felaktig motkod"}, seen)
+        Assert.Equal(3, RegModul.KeyWorker.Value_6_Value)
+
+        seen = Dialogs(Sub() f.CheckMotkod("x"))
+        Assert.Equal({"MessageBoxForm:Felaktig motkod"}, seen)
+        Assert.Equal(2, RegModul.KeyWorker.Value_6_Value)
+        Assert.Equal("Du har 2 försök kvar.", f.CCLabel1.Text)
+        Assert.False(RegModul.KeyWorker.CheckCP())
+    End Sub
+
+    <Fact>
+    Public Sub SpentTriesCloseTheCodeBoxAndNeverUnlock()
+        Dim f As StartBild = ShownStartBild()
+        For i As Integer = 1 To 3
+            Dialogs(Sub() f.CheckMotkod("x"))
+        Next
+        Assert.False(f.MotKodTextBox.Enabled)
+        Assert.Equal("-", f.MotKodTextBox.Text)
+        Assert.False(RegModul.KeyWorker.CheckCP())
+        ' The spent keys are deleted; a restart makes a new ID code.
+        Assert.False(RegModul.KeyWorker.CheckIfSubKey_1_KeyExists())
+        Dialogs(Sub() RegModul.DeleteRaspKeys(Now.ToString("yyyyMMdd")))
+        f.MotKodTextBox.Enabled = True
+    End Sub
+
+    <Fact>
+    Public Sub ResizeComponentScalesTheFormsControls()
+        Dim f As New DFilterFormulär(RegModul.Reg.Regulator(1))
+        f.Show()
+        Application.DoEvents()
+        Dim before As Rectangle = f.DFilterTextBox.Bounds
+        f.ClientSize = New Size(f.ClientSize.Width * 2, f.ClientSize.Height * 2)
+        Application.DoEvents()
+        Assert.InRange(f.DFilterTextBox.Left, 2 * before.Left - 1, 2 * before.Left + 1)
+        Assert.InRange(f.DFilterTextBox.Top, 2 * before.Top - 1, 2 * before.Top + 1)
+        Assert.InRange(f.DFilterTextBox.Width, 2 * before.Width - 1, 2 * before.Width + 1)
+        f.Dispose()
+    End Sub
+
+End Class
