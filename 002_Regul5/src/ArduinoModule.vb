@@ -20,6 +20,18 @@ Module ArduinoModule
     ''' </summary>
     Private RegCounter As Integer = 0
     ''' <summary>
+    ''' Starts the connection sequence at step 0, stepped by a new StartTimer every InitDelay ms,
+    ''' unless the card is connected or a sequence is already running.
+    ''' </summary>
+    Public Sub StartArduinoStartSequence()
+        If Arduino.StartTimer IsNot Nothing Or IOCommand.Connected Then Exit Sub
+        ArduinoStartSequenceIndex = 0
+        Arduino.StartTimer = New Timer
+        Arduino.StartTimer.Interval = Arduino.InitDelay
+        AddHandler Arduino.StartTimer.Tick, AddressOf Arduino.ArduinostartTimerTickHandler
+        Arduino.StartTimer.Enabled = True
+    End Sub
+    ''' <summary>
     ''' Connection sequence run on each StartTimer tick when IO_Korttyp is 4. It checks for ports,
     ''' opens the selected port, pings the card, sends the channel setup, waits for confirmation,
     ''' then marks the connection up and starts AD reading. Each wait step compares

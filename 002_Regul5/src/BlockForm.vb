@@ -371,4 +371,12 @@ Public Class BlockForm
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Huvudlistans formulär tas bort när det stängs, så att nästa öppning läser listan och
+    ''' subrutinerna på nytt (en subrutineditor skapas ny varje gång).
+    ''' </summary>
+    Private Sub BlockForm_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If ListIndex = 0 Then Me.Dispose()
+    End Sub
+
 End Class

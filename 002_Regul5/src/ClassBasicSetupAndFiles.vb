@@ -901,7 +901,7 @@ Public Class ClassBildEgenskaper
     ''' time of 0.2 and zero offsets.
     ''' </summary>
     Sub New(ByVal I As Integer)
-        Me.ÖverskriftText = "Bild " + Chr(I)
+        Me.ÖverskriftText = "Bild " + CStr(I)
         Me.BGColor = Color.LightBlue
         Me.BGBild = ""
         Me.UpdateRate = 5

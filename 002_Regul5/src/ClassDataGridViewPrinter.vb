@@ -40,11 +40,13 @@ Public Class ClassDataGridViewPrinter
 
     ''' <summary>Draws the next page; returns True when more rows are left for another page.</summary>
     Public Function DrawDataGridView(ByVal g As Graphics) As Boolean
-        Dim Bounds As Rectangle = ThePrintDocument.DefaultPageSettings.Bounds
-        Dim Margins As Margins = ThePrintDocument.DefaultPageSettings.Margins
+        Dim Settings As PageSettings = ThePrintDocument.DefaultPageSettings
+        Dim Margins As Margins = Settings.Margins
+        Dim PaperWidth As Integer = If(Settings.Landscape, Settings.PaperSize.Height, Settings.PaperSize.Width)
+        Dim PaperHeight As Integer = If(Settings.Landscape, Settings.PaperSize.Width, Settings.PaperSize.Height)
         Dim Left As Single = Margins.Left, Top As Single = Margins.Top
-        Dim PageWidth As Single = Bounds.Width - Margins.Left - Margins.Right
-        Dim Bottom As Single = Bounds.Height - Margins.Bottom
+        Dim PageWidth As Single = PaperWidth - Margins.Left - Margins.Right
+        Dim Bottom As Single = PaperHeight - Margins.Bottom
         PageNumber += 1
 
         Dim Columns As New List(Of DataGridViewColumn)

@@ -98,7 +98,6 @@ Public Class ClassNV5RegKeys
         Else
             NV5Key_1_ExistsInRegistry = True
             CheckIfSubKey_1_KeyExists = True
-            NV5Key_1EXT.Close()
         End If
 
     End Function
@@ -115,7 +114,6 @@ Public Class ClassNV5RegKeys
         Else
             NV5Key_2_ExistsInRegistry = True
             CheckIfSubKey_2_KeyExists = True
-            NV5Key_2EXT.Close()
         End If
 
     End Function

@@ -119,8 +119,8 @@ Public Class ClassStapelPanelInfo
     'Nollinjepositioner i pixelvärden
     Public zeroLineShape_Xpix As Integer
     ''' <summary>
-    ''' StapelZero is taken from this field. No method of this class assigns it, so it must already
-    ''' hold the zero line's y pixel before CalcStapelLimits runs, or it stays 0.
+    ''' StapelZero is taken from this field. CalcStapelLimits sets it to the share MaxLimit /
+    ''' (MaxLimit + |MinLimit|) of the bar range below its top, and moves the zero line there.
     ''' </summary>
     Public zeroLineShape_Ypix As Integer
     ''' <summary>
@@ -184,6 +184,10 @@ Public Class ClassStapelPanelInfo
 
         ' Bars are anchored to the zero line's y pixel and not to the midpoint of the area. This
         ' lets an asymmetric MinLimit/MaxLimit give different heights above and below.
+        zeroLineShape_Ypix = CInt(StapelSize * maxAbs + StapelTop)
+        PidTestForm.ZeroLineShape.Y1 = zeroLineShape_Ypix
+        PidTestForm.ZeroLineShape.Y2 = zeroLineShape_Ypix
+        PidTestForm.ZeroLabel.Top = zeroLineShape_Ypix - PidTestForm.ZeroLabel.Height \ 2
         StapelZero = zeroLineShape_Ypix
 
         ' Example: StapelTop 22, StapelZero 100 and StapelBottom 170 give 78 px for MaxLimit and

@@ -56,7 +56,7 @@ Public Class HMeny
             If RegModul.KonfigFileMethods.Konfig_hamtad = False Then
                 RegModul.KonfigFileMethods.Getkonfig(RegModul.KonfigFileMethods.ConfigFilenameAndPath, False)
             End If
-            ' PID-test is enabled only when NIVE_PC is false.
+            ' PID-test is enabled only when JALVELIN_PC is false.
             If RegModul.BasicInfo.JALVELIN_PC Then
                 PID_Button.Enabled = False
             Else
@@ -227,7 +227,7 @@ Public Class HMeny
     Private Sub CloseButton_Click(sender As Object, e As EventArgs) Handles CloseButton.Click
 
 
-        ' With NIVE_PC set and a BGWorkerForm present, output is switched off and the worker is
+        ' With JALVELIN_PC set and a BGWorkerForm present, output is switched off and the worker is
         ' asked to cancel. The DoEvents loop keeps messages flowing until IsBusy drops. ExitTimer
         ' (5000 ms) is started first, so the application still exits after about five seconds if
         ' the worker keeps running.

@@ -720,19 +720,16 @@ Public Class HuvudFormulär
     End Sub
 
     ''' <summary>
-    ''' Ticks at the alarm blink rate in run mode (at Arduino.InitDelay for card type 4). Each tick
-    ''' counts GångTid, steps the start sequence of an Arduino (type 4) or Propeller (type 6) card
-    ''' and flips LarmHantering.BlinkStatus, so bars with a new alarm blink. Once SupressTime
-    ''' seconds have passed since the start, the limits of every used regulator are checked, then
-    ''' the binary alarms.
+    ''' Ticks at the alarm blink rate in run mode (at Arduino.InitDelay for card type 4, whose start
+    ''' sequence Arduino.StartTimer steps). Each tick counts GångTid, steps the start sequence of a
+    ''' Propeller card (type 6) and flips LarmHantering.BlinkStatus, so bars with a new alarm blink.
+    ''' Once SupressTime seconds have passed since the start, the limits of every used regulator
+    ''' are checked, then the binary alarms.
     ''' </summary>
     Private Sub AlarmTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Regnr As Integer
         BasicInfo.GångTid += 1
-        If BasicInfo.JALVELIN_PC Then
-            If IOCommand.IO_Korttyp = 4 Then Arduino.ArduinostartTimerTickHandler(sender, e)
-            If IOCommand.IO_Korttyp = 6 Then StartPropeller()
-        End If
+        If BasicInfo.JALVELIN_PC And IOCommand.IO_Korttyp = 6 Then StartPropeller()
         LarmHantering.BlinkStatus = Not LarmHantering.BlinkStatus
         If BasicInfo.GångTid * AlarmTimer.Interval / 1000 < LarmHantering.SupressTime Then Exit Sub
         For Regnr = 1 To 8

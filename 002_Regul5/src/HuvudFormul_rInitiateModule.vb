@@ -201,14 +201,7 @@ Module HuvudformulärInitiateModule
                If (IOCommand.IO_Korttyp = 4) Or (IOCommand.IO_Korttyp = 5) Then
                   If Arduino IsNot Nothing Then
                      HuvudFormulär.BlockTimer.Enabled = True
-                     ' Startsekvensen mot kortet stegas av StartTimer
-                     If Arduino.StartTimer Is Nothing And Not IOCommand.Connected Then
-                        ArduinoStartSequenceIndex = 0
-                        Arduino.StartTimer = New Timer
-                        Arduino.StartTimer.Interval = Arduino.InitDelay
-                        AddHandler Arduino.StartTimer.Tick, AddressOf Arduino.ArduinostartTimerTickHandler
-                        Arduino.StartTimer.Enabled = True
-                     End If
+                     StartArduinoStartSequence()
                   End If
                End If
             Else

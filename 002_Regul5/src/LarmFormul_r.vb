@@ -11,12 +11,15 @@ Public Class LarmFormulär
 
     ''' <summary>
     ''' Gridhöjd is the space in pixels added to the font height of each row. With auto_size the
-    ''' window height is fitted to the header and all NumberOfGridRows rows.
+    ''' window height is fitted to the header and all NumberOfGridRows rows. The main window owns the
+    ''' alarm window, so it stays in front of it.
     ''' </summary>
     Private Sub LarmFormulär_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Owner = HuvudFormulär
         LarmHantering.SetSizeAndPosition()
         DataGridView1.Font = LarmHantering.LarmFont
         DataGridView1.ColumnHeadersDefaultCellStyle.Font = LarmHantering.LarmFont
+        DataGridView1.DefaultCellStyle.Font = LarmHantering.LarmFont
         DataGridView1.BackgroundColor = LarmHantering.Color_Bg
         DataGridView1.DefaultCellStyle.BackColor = LarmHantering.Color_Bg
         DataGridView1.DefaultCellStyle.SelectionBackColor = LarmHantering.Color_Bg

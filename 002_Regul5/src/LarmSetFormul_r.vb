@@ -84,6 +84,7 @@ Public Class LarmSetFormulär
     Private Sub LarmSetForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PlaceraLarmSetForm()
         Me.Text = Reg.Regulator(ARP).KretsNamn & " - Larmnivåer"
+        SetScrollmin(ARP)
         PlaceraObjekt()
     End Sub
     ''' <summary>

@@ -493,6 +493,7 @@ Module MenuModule
                         IOCommand.ConnectFailed = False
                         IOCommand.Connecting = False
                         IOCommand.Connected = False
+                        StartArduinoStartSequence()
                     End If
                 End If
             Else

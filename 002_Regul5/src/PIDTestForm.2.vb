@@ -36,16 +36,18 @@ Partial Public Class PIDTestFormulär
     End Sub
 
     ''' <summary>
-    ''' Draws the bar panel's scale on StapelPanel, as RegSignalInfoFormulär.RitaSkala does on its
-    ''' form: a vertical line at the zero line's X1 from the middle of the max label to the middle
-    ''' of the min label, with 11 ticks pointing left (the ends and the middle one 10 px long).
+    ''' Draws the bar panel's scale on StapelPanel's shape layer (or on g), as
+    ''' RegSignalInfoFormulär.RitaSkala does on its form: a vertical line at the zero line's X1 from
+    ''' the middle of the max label to the middle of the min label, with 11 ticks pointing left (the
+    ''' ends and the middle one 10 px long).
     ''' </summary>
-    Sub RitaStapelPanelSkala()
+    Sub RitaStapelPanelSkala(Optional ByVal g As System.Drawing.Graphics = Nothing)
         Const NumTicks As Integer = 10
         Dim MyTick(NumTicks) As Single
         Dim Xaxis, Ticky, TickStep, Tjocklek, P, MySize As Single
         Dim MyPen As New System.Drawing.Pen(Color.Black)
-        Dim g As System.Drawing.Graphics = StapelPanel.CreateGraphics
+        Dim OwnGraphics As Boolean = g Is Nothing
+        If OwnGraphics Then g = ShapeContainer2.CreateGraphics
         Dim I As Integer
 
         Xaxis = ZeroLineShape.X1
@@ -67,7 +69,15 @@ Partial Public Class PIDTestFormulär
             g.DrawLine(MyPen, Xaxis, MyTick(I), MySize, MyTick(I))
         Next
         MyPen.Dispose()
-        g.Dispose()
+        If OwnGraphics Then g.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Redraws the bar scale whenever the panel's shape layer (which covers StapelPanel) repaints,
+    ''' once Shown has placed the bar objects.
+    ''' </summary>
+    Private Sub ShapeContainer2_Paint(sender As Object, e As PaintEventArgs) Handles ShapeContainer2.Paint
+        If IsShown Then RitaStapelPanelSkala(e.Graphics)
     End Sub
 
     ''' <summary>

@@ -158,7 +158,8 @@ Partial Public Class PIDTestFormulär
     End Sub
 
     ''' <summary>
-    ''' Labels that already exist are reused, so repeated calls only reposition and reshow them.
+    ''' Labels that already exist are reused, so repeated calls only reposition and reshow them;
+    ''' labels disposed with an earlier, closed test form are made anew.
     ''' PIDtest.ScooterLabel must accept indexes 1 to 6.
     ''' </summary>
     Public Sub CreateAndPlaceScooterLabels()
@@ -166,7 +167,7 @@ Partial Public Class PIDTestFormulär
         Dim Index As Integer
 
         For Index = 1 To 6
-            If PIDtest.ScooterLabel(Index) Is Nothing Then
+            If PIDtest.ScooterLabel(Index) Is Nothing OrElse PIDtest.ScooterLabel(Index).IsDisposed Then
                 PIDtest.ScooterLabel(Index) = New Label
             End If
             PIDtest.ScooterLabel(Index).BorderStyle = BorderStyle.FixedSingle

@@ -83,7 +83,7 @@ Imports System.Math
     DCurveProperties = New StructDCurveProperties(0)
     MaxLimit = 100 : MinLimit = -100 : PIDMaxLimit = 100 : PIDMinLimit = -100
     UpdateStatus = True : UpdateTime = 0.5 : PIDUpdateTime = 0.5
-    YminD = -50 : YmaxD = 50 : pty = 1 : Decimaler = 2 : PIDDEcimaler = 2
+    YminD = -50 : YmaxD = 50 : DYaxis3RangeStep = 10 : pty = 1 : Decimaler = 2 : PIDDEcimaler = 2
     For i As Integer = 0 To Size
       Ymin(i) = 0 : Ymax(i) = 100 : DX_Range(i) = 120
       Font_g(i) = BasicMethod.CreateFont("Arial", 13, False, False)

@@ -48,6 +48,50 @@ Public Class AlarmTrendTests
         Larm.Close()
     End Sub
 
+    ' Larmgränser: the limit dialog of the active regulator (ARP) writes a typed high limit on OK.
+    <Fact>
+    Public Sub LimitDialogWritesTheTypedHighLimitToTheRegulator()
+        SetUp()
+        BasicInfo.WorkArea = New Rectangle(0, 24, 1200, 700)
+        ARP = 1
+        Dim d As New LarmSetFormulär(1)
+        d.Show()
+        d.HText.Text = "70"
+        d.OKKnapp.PerformClick()
+        Assert.Equal(70.0F, Reg.Regulator(1).HögLarm)
+        Assert.Equal(20.0F, Reg.Regulator(1).LågLarm)
+        Assert.True(d.IsDisposed)
+    End Sub
+
+    ' Alarm window settings: OK puts the edited copy in place and rebuilds the alarm list.
+    <Fact>
+    Public Sub AlarmWindowSettingsTakeEffectOnOK()
+        SetUp()
+        Dim d As New LarmInstForm
+        d.Show()
+        d.L_list_textbox.Text = "15"
+        d.LarmAutoCheck.Checked = True
+        d.OKButton.PerformClick()
+        Assert.Equal(15, LarmHantering.NumberOfGridRows)
+        Assert.True(LarmHantering.auto_size)
+        Assert.Equal(15, Larmlista.GetUpperBound(0))
+    End Sub
+
+    ' Binary alarm settings: a row added with flag B(300) reaches LarmHantering on OK.
+    <Fact>
+    Public Sub BinaryAlarmSetupAddsAnAlarmOnItsFlag()
+        SetUp()
+        Dim d As New BinLarmSetupFormulär
+        d.Show()
+        d.AddRowButton.PerformClick()
+        d.DataGridView1.Rows(0).Cells(1).Value = "B(300)"
+        d.DataGridView1.Rows(0).Cells(2).Value = "Nivå hög"
+        d.OKButton.PerformClick()
+        Assert.Equal(1, LarmHantering.NumberOfBinAlarms)
+        Assert.Equal(300, LarmHantering.BinLarm(1).BIndex)
+        Assert.Equal("Nivå hög", LarmHantering.BinLarm(1).LarmText)
+    End Sub
+
     <Fact>
     Public Sub LowLimitCrossedGivesOneAlarmUntilClearedAfterAcknowledge()
         SetUp()
@@ -120,10 +164,12 @@ Public Class AlarmTrendTests
     Public Sub TrendWindowSwitchesGridAndHidesACurveFromItsCheckBox()
         SetUp()
         BasicInfo.VBild = 1
+        Trend(0) = New ClassTrender(0)
         Trend(1) = New ClassTrender(1)
         Trend(1).AntalKurvor = 2
         Trend(1).Synlig(1) = True
-        Dim f As New TrendChartFormulär(1)
+        TrendChartForm(1) = New TrendChartFormulär(1)
+        Dim f As TrendChartFormulär = TrendChartForm(1)
         f.UserChartControl11.InitializeGraph(1)
         f.Show()
         f.ApplyTrendConfiguration(1)

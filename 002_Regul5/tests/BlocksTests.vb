@@ -24,7 +24,8 @@ Public Class BlocksTests
     End Sub
 
     Private Shared Sub Anropa(o As Object, Metod As String, Arg As EventArgs)
-        o.GetType().GetMethod(Metod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, New Object() {Arg})
+        Dim m As MethodInfo = o.GetType().GetMethod(Metod, BindingFlags.NonPublic Or BindingFlags.Instance)
+        m.Invoke(o, If(m.GetParameters().Length = 2, New Object() {Nothing, Arg}, New Object() {Arg}))
     End Sub
 
     <Fact>
@@ -70,6 +71,22 @@ Public Class BlocksTests
         Assert.Equal("ACOPYTOA", f.DataGridView1.Rows(1).Cells(1).Value)
         f.Close()
         BlockListaSubrutiner.MySubForm = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub DebuggerShowsTheValuesOfARunningList()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 12, 1, 0, 1, 1)        ' A1 = A1 + 1 each pass
+        Dim d As New DebugForm
+        d.Show()
+        Application.DoEvents()
+        RegModul.Blocks.ExecuteBlockList()
+        Anropa(d, "DebugTimer_Tick", EventArgs.Empty)
+        Assert.Equal(FormatNumber(1, 2), d.DataGridView1.Rows(0).Cells(3).Value)
+        RegModul.Blocks.ExecuteBlockList()
+        Anropa(d, "DebugTimer_Tick", EventArgs.Empty)
+        Assert.Equal(FormatNumber(2, 2), d.DataGridView1.Rows(0).Cells(3).Value)
+        d.Dispose()
     End Sub
 
     <Fact>

@@ -39,7 +39,7 @@ Public Class GrafikTests
     <Fact>
     Public Sub BarMadeInItsEditorIsAddedToThePageAndShown()
         Prepare(2, 4)
-        Dim s As New ClassGrafikStapel(0) With {.SigTyp = 6, .SigNummer = 1}
+        Dim s As New ClassGrafikStapel(0) With {.SigTyp = 5, .SigNummer = 1}
         Dim f As New GrafikStapelFormulär(4, s, -1)
         f.Show()
         Application.DoEvents()

@@ -5,6 +5,7 @@ Public Class PIDTests
     ' The shipped configuration, read as HMeny_Load reads it.
     Private Shared Sub LoadDefaultKfg()
         If RegModul.PIDtest Is Nothing Then
+            If RegModul.BasicInfo.ProgramDatafolder = "" Then RegModul.BasicInfo.SetProgramType()
             RegModul.KonfigFileMethods.Getkonfig(RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg", False)
         End If
     End Sub
@@ -71,18 +72,23 @@ Public Class PIDTests
         Dim r = RegModul.Reg.Regulator(0)
         Dim dr = r.DR_status
         Dim g As Integer = CInt(r.Gain) + 2
+        Dim SavedPBand = RegModul.Reg.PBandUsed
         RegModul.Reg.PBandUsed = False
-        f.ShowPIDSettings()
-        f.P_TextBox.Text = CStr(g) : f.D_TextBox.Text = "1" : f.DmaxTextBox.Text = "4"
-        f.DirRevButton.PerformClick()
-        Assert.NotEqual(CSng(g), r.Gain)
-        f.VerkställButton.PerformClick()
-        Assert.Equal(CSng(g), r.Gain)
-        Assert.Equal(1.0F, r.Dtid)
-        Assert.Equal(0.25F, r.DFilter)
-        Assert.Equal(If(dr = 1, -1.0F, 1.0F), r.DR_status)
-        Assert.Contains("P= " & g, f.Label_aktiva_paramvärden_values.Text)
-        f.CloseButton.PerformClick()
+        Try
+            f.ShowPIDSettings()
+            f.P_TextBox.Text = CStr(g) : f.D_TextBox.Text = "1" : f.DmaxTextBox.Text = "4"
+            f.DirRevButton.PerformClick()
+            Assert.NotEqual(CSng(g), r.Gain)
+            f.VerkställButton.PerformClick()
+            Assert.Equal(CSng(g), r.Gain)
+            Assert.Equal(1.0F, r.Dtid)
+            Assert.Equal(0.25F, r.DFilter)           ' Dtid / Dmax
+            Assert.Equal(If(dr = 1, -1.0F, 1.0F), r.DR_status)
+            Assert.Contains("P= " & g, f.Label_aktiva_paramvärden_values.Text)
+        Finally
+            RegModul.Reg.PBandUsed = SavedPBand
+            f.CloseButton.PerformClick()
+        End Try
     End Sub
 
     <Fact>
@@ -92,7 +98,7 @@ Public Class PIDTests
         If RegModul.RegForm(n) Is Nothing Then RegModul.RegForm(n) = New RegulatorFormulär(n)
         Dim r = RegModul.Reg.Regulator(n)
         r.LE_Status = False
-        RegModul.BasicInfo.DDummyCounter = 0
+        RegModul.BasicInfo.DDummyCounter = 0     ' the demo allows five changes; this test makes one
         Dim bf As New BorFormulär(n)
         bf.Show()
         bf.BorText.Text = CStr(30 * r.Slope + r.Offset)

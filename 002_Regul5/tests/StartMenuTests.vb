@@ -24,7 +24,7 @@ Public Class StartMenuTests
                                            Catch ex As Exception
                                                failure = ex
                                            End Try
-                                           f.Close()
+                                           If Not f.IsDisposed Then f.Close()
                                        End If
                                    Next
                                End Sub
@@ -104,6 +104,75 @@ Public Class StartMenuTests
         Assert.False(RegModul.KeyWorker.CheckIfSubKey_1_KeyExists())
         Dialogs(Sub() RegModul.DeleteRaspKeys(Now.ToString("yyyyMMdd")))
         f.MotKodTextBox.Enabled = True
+    End Sub
+
+    ''' <summary>HMeny with the shipped configuration; then the main window through one of its buttons.</summary>
+    Private Shared Function InMainWindow(ByVal Knapp As Func(Of HMeny, Button), ByVal inside As Action(Of HuvudFormulär)) As List(Of String)
+        ShownStartBild()
+        Dim Meny As HMeny = Global.Regul5.My.MyProject.Forms.HMeny
+        Dialogs(Sub()
+                    Meny.Show()
+                    Application.DoEvents()
+                End Sub)
+        Assert.True(Knapp(Meny).Enabled)
+        Dim seen As List(Of String) = Dialogs(Sub() Knapp(Meny).PerformClick(),
+                                              Sub(f) If TypeOf f Is HuvudFormulär Then inside(CType(f, HuvudFormulär)))
+        Meny.Hide()
+        Return seen
+    End Function
+
+    Private Shared Function MenuItem(ByVal Menu As ToolStripMenuItem, ByVal Text As String) As ToolStripMenuItem
+        Return Menu.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = Text)
+    End Function
+
+    <Fact>
+    Public Sub MainWindowMenusOpenTheirScreensAndStartStaysLocked()
+        Dim PanelWidth, BoxRight, Mode As Integer
+        Dim Inner As New List(Of String)
+        Dim seen As List(Of String) = InMainWindow(Function(m) m.ConfigViewButton,
+            Sub(h)
+                h.HjälpToolstripSubMenuItem(1).PerformClick()
+                PanelWidth = h.PrestandaPanel.Width
+                BoxRight = MyPrestandaForm.GroupBox3.Right
+                Inner.AddRange(Dialogs(Sub() h.HjälpToolstripSubMenuItem(4).PerformClick()))
+                h.StartMenuItem.PerformClick()
+                Mode = BasicInfo.PMode
+                MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+            End Sub)
+        Assert.Contains(seen, Function(s) s.StartsWith("HuvudFormulär:"))
+        Assert.Equal(BoxRight + 20, PanelWidth)
+        Assert.Contains(Inner, Function(s) s.StartsWith("AboutBox:"))
+        Assert.Equal(2, Mode)
+        Assert.Equal(0, BasicInfo.PMode)
+    End Sub
+
+    <Fact>
+    Public Sub StartProgramRunsTheMainWindow()
+        Dim Mode As Integer, Running As Boolean
+        InMainWindow(Function(m) m.StartButton,
+            Sub(h)
+                Mode = BasicInfo.PMode
+                Running = h.BlockTimer.Enabled
+                MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+            End Sub)
+        Assert.Equal(1, Mode)
+        Assert.True(Running)
+    End Sub
+
+    <Fact>
+    Public Sub OpenedFileGoesFirstInTheRecentListAndOpensFromIt()
+        Dim Cfg As String = BasicInfo.ProgramDatafolder & "\Default.kfg"
+        Dim First As ToolStripMenuItem = Nothing
+        InMainWindow(Function(m) m.ConfigViewButton,
+            Sub(h)
+                Dialogs(Sub() MenuModule.OpenFile(Cfg, False))
+                First = CType(h.OpenMenuItem.DropDownItems(0), ToolStripMenuItem)
+                KonfigFileMethods.Konfig_hamtad = False
+                Dialogs(Sub() First.PerformClick())
+                MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+            End Sub)
+        Assert.Equal(Cfg, First.Tag)
+        Assert.True(KonfigFileMethods.Konfig_hamtad)
     End Sub
 
     <Fact>

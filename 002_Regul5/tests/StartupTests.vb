@@ -5,7 +5,7 @@ Public Class StartupTests
 
     <Fact>
     Public Sub StartBildLoadFillsTheWorkingAreaAndCentresItsFrames()
-        Dim f As StartBild = My.MyProject.Forms.StartBild
+        Dim f As StartBild = Global.Regul5.My.MyProject.Forms.StartBild
         f.Show()
         Application.DoEvents()
         Assert.Equal(Screen.PrimaryScreen.WorkingArea.Size, f.Size)

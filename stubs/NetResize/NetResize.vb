@@ -35,12 +35,17 @@ Namespace Softgroup.NetResize
                 Return m_Parent
             End Get
             Set(ByVal value As Control)
-                If m_Parent IsNot Nothing Then RemoveHandler m_Parent.Resize, AddressOf Parent_Resize
+                If m_Parent IsNot Nothing Then
+                    RemoveHandler m_Parent.Resize, AddressOf Parent_Resize
+                    If TypeOf m_Parent Is Form Then RemoveHandler CType(m_Parent, Form).Load, AddressOf Parent_Load
+                End If
                 m_Parent = value
                 m_Base.Clear()
                 If m_Parent IsNot Nothing Then
                     AddHandler m_Parent.Resize, AddressOf Parent_Resize
-                    If Not m_Initializing Then TakeBase()
+                    ' A form's own layout (its font scaling) is done when it loads; sizes are scaled from there.
+                    If TypeOf m_Parent Is Form Then AddHandler CType(m_Parent, Form).Load, AddressOf Parent_Load
+                    If Not m_Initializing AndAlso Not TypeOf m_Parent Is Form Then TakeBase()
                 End If
             End Set
         End Property
@@ -51,7 +56,11 @@ Namespace Softgroup.NetResize
 
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
             m_Initializing = False
-            If m_Parent IsNot Nothing Then TakeBase()
+            If m_Parent IsNot Nothing AndAlso Not TypeOf m_Parent Is Form Then TakeBase()
+        End Sub
+
+        Private Sub Parent_Load(ByVal sender As Object, ByVal e As EventArgs)
+            If m_Base.Count = 0 Then TakeBase()
         End Sub
 
         ''' <summary>Takes in controls added since the start and lays all out again for the current size.</summary>

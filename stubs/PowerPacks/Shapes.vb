@@ -109,6 +109,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Public Sub BringToFront()
             If Parent Is Nothing Then Return
             Dim p As ShapeContainer = Parent
+            If p.Shapes.IndexOf(Me) = 0 Then Return
             p.Shapes.Remove(Me)
             p.Shapes.Insert(0, Me)
         End Sub

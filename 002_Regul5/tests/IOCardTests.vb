@@ -1,0 +1,186 @@
+' I/O cards behind the edition gate (the test sets BasicInfo.JALVELIN_PC): the main page with card
+' type 3 runs the K8061 worker on the stand-in card (libk8061.so, a loopback), with type 4 the
+' Arduino start sequence and with type 6 the Propeller start sequence against the simulated boards
+' of stubs/devices (python3 on pseudo-terminals; mono runs with LD_PRELOAD=libptyserial.so).
+' Each job: an analog output set by the block list comes back on the analog input A(2).
+Imports System.Diagnostics
+
+Public Class IOCardTests
+
+    ' Pumps messages until Done or the time is up; modal windows that open meanwhile are closed.
+    Private Shared Function Pump(ByVal Done As Func(Of Boolean), ByVal Seconds As Integer) As Boolean
+        Dim Start As Date = Now
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                       If f.Modal Then f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                                   Next
+                               End Sub
+            t.Start()
+            While Not Done() AndAlso (Now - Start).TotalSeconds < Seconds
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            End While
+        End Using
+        Return Done()
+    End Function
+
+    ' The shipped configuration, read as the main menu reads it.
+    Private Shared Sub LoadConfiguration()
+        Pump(Function()
+                 KonfigFileMethods.Getkonfig(BasicInfo.ProgramDatafolder & "\Default.kfg", False)
+                 Return True
+             End Function, 0)
+    End Sub
+
+    ' The shipped configuration, then card type Korttyp behind the gate and a block list that
+    ' sends A(1) = 50 to analog output 1 (block OutTyp) and reads analog input 1 into A(2) (InTyp).
+    Private Shared Function StartMainPage(ByVal Korttyp As Integer, ByVal OutTyp As Integer, ByVal InTyp As Integer) As HuvudFormulär
+        LoadConfiguration()
+        BasicInfo.JALVELIN_PC = True
+        IOCommand.IO_Korttyp = Korttyp
+        IOCommand.ShowIOStatusForm = (Korttyp = 3)
+        IOCommand.Infotid = 0.2
+        IOCommand.NbrOfADSamplesToAvg = 2
+        IOCommand.Connected = False : IOCommand.ConnectFailed = False
+        For n As Integer = 1 To 500
+            BlockLista.Block(n).Btyp = 0
+        Next
+        BlockLista.UpdateRateSetP = 10
+        With BlockLista.Block(1) : .Btyp = OutTyp : .Ipar1 = 1 : .Ipar2 = 1 : End With
+        With BlockLista.Block(2) : .Btyp = InTyp : .Ipar1 = 1 : .Ipar2 = 2 : End With
+        A(1) = 50 : A(2) = 0
+        BasicInfo.PMode = 1
+        Blocks.InitBlockList()
+        Dim Huvud As HuvudFormulär = Global.Regul5.My.MyProject.Forms.HuvudFormulär
+        Pump(Function()
+                 Huvud.Show()
+                 Return True
+             End Function, 0)
+        Return Huvud
+    End Function
+
+    Private Shared Sub StopMainPage(ByVal Huvud As HuvudFormulär)
+        Huvud.Close()
+        BasicInfo.PMode = 0
+        BasicInfo.JALVELIN_PC = False
+    End Sub
+
+    ' Starts a simulated board and returns it with the setting line it prints (NAME=value).
+    Private Shared Function StartBoard(ByVal Script As String, ByVal Link As String, ByRef Setting As String) As Process
+        Dim Dir As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not IO.Directory.Exists(IO.Path.Combine(Dir.FullName, "stubs", "devices"))
+            Dir = Dir.Parent
+        End While
+        Dim Info As New ProcessStartInfo("python3", IO.Path.Combine(Dir.FullName, "stubs", "devices", Script) & " --link " & Link)
+        Info.UseShellExecute = False
+        Info.RedirectStandardOutput = True
+        Dim Board As Process = Process.Start(Info)
+        Setting = Board.StandardOutput.ReadLine()
+        Dim Parts() As String = Setting.Split(New Char() {"="c}, 2)
+        Environment.SetEnvironmentVariable(Parts(0), Parts(1))
+        Return Board
+    End Function
+
+    Private Shared Sub StopBoard(ByVal Board As Process)
+        Process.Start("kill", "-TERM " & Board.Id).WaitForExit()
+        Board.WaitForExit(5000)
+    End Sub
+
+    <Fact>
+    Public Sub K8061WorkerStartedByTheMainPageLoopsTheAnalogOutputBackAndShowsItsStatus()
+        Dim Huvud As HuvudFormulär = StartMainPage(3, 25, 24)
+        Try
+            Assert.True(BGWorkerForm.BackgroundWorker1.IsBusy)
+            ' 50 % out: 50 * 2.56 * 0.76 + 48.7 = 146 on D/A 1, read back as 146 * 1023 / 255 = 585,
+            ' which is 1.26 * 585 / 10.24 - 24.8 = 47.2 %.
+            Assert.True(Pump(Function() Math.Abs(A(2) - 47.18) < 0.01, 10), "A(2) = " & A(2))
+            Assert.Equal(146, IOCommand.DAValues(1))
+            Assert.True(Pump(Function() K8061StatusForm.ADValueLabel(1).Text = " 585", 3))
+            Assert.Equal(" 146", K8061StatusForm.DAValueLabel(1).Text)
+        Finally
+            BGWorkerForm.BackgroundWorker1.CancelAsync()
+            Pump(Function() Not BGWorkerForm.BackgroundWorker1.IsBusy, 5)
+            StopMainPage(Huvud)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub K8061WithoutContactShowsTheConnectionWarningOnTheMainPage()
+        LoadConfiguration()
+        Dim Huvud As HuvudFormulär = Global.Regul5.My.MyProject.Forms.HuvudFormulär
+        Huvud.PrevIOCommand = New ClassIOCommands(9)
+        IOCommand.CardAddress = Huvud.PrevIOCommand.CardAddress
+        IOCommand.Connected = False
+        DecodeProgressInfo()
+        Assert.NotNull(Huvud.K8061ConnectPanel)
+        Assert.Equal("Problem med IO-Kort", CType(Huvud.K8061ConnectPanel.Controls(0), IOConnectFormulär).Text)
+        ' The next report while still without contact takes the warning down.
+        DecodeProgressInfo()
+        Assert.Null(Huvud.K8061ConnectPanel)
+    End Sub
+
+    <Fact>
+    Public Sub IOSetupShowsWhatTheArduinoCardSends()
+        BasicInfo.JALVELIN_PC = True
+        Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
+        Try
+            IOCommand.IO_Korttyp = 4
+            Arduino = New ClassArduino
+            Io.Show()
+            For Each Line As String In {"ConfigReceived", "Ready", "A2253", "B31", "W1234"}
+                Arduino.ArduinoBGForm.myShowStringMethod(Line)
+            Next
+            Assert.True(Io.ConfigOKLabel.Visible)
+            Assert.False(Arduino.SetupMode)
+            Assert.Equal(" 25.3", Io.ADValueLabel(2).Text)
+            Assert.Contains("True", Io.BinInStatusLabel(3).Text)
+            Assert.Equal(" 1234", Io.ExecTimeLabel.Text)
+        Finally
+            Io.Close()
+            BasicInfo.JALVELIN_PC = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ArduinoStartSequenceConnectsToTheBoardAndItsInputsFollowTheOutputs()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("arduino_sim.py", "/dev/ttyACM9", Setting)
+        Dim Huvud As HuvudFormulär = Nothing
+        Try
+            Assert.Equal("SERIALPORT_DESCRIPTIONS=/dev/ttyACM9=Arduino Uno", Setting)
+            Huvud = StartMainPage(4, 78, 77)
+            Assert.Equal(0, ArduinoStartSequenceIndex)
+            Assert.True(Pump(Function() Arduino.StartTimer Is Nothing, 20), "step " & ArduinoStartSequenceIndex)
+            Assert.True(IOCommand.Connected)
+            Assert.False(IOCommand.ConnectFailed)
+            Assert.Equal("/dev/ttyACM9", Arduino.selPort)
+            Assert.True(Huvud.BlockTimer.Enabled)
+            ' 50 % out is PWM 146; the board reads it back as 1.26 * 585.6 / 10.24 - 24.8 = 47.3.
+            Assert.True(Pump(Function() Math.Abs(A(2) - 47.3) < 0.2, 10), "A(2) = " & A(2))
+        Finally
+            If Arduino.ArduinoBGForm.SerialPort.IsOpen Then Arduino.ArduinoBGForm.CloseSerialPort()
+            If Huvud IsNot Nothing Then StopMainPage(Huvud)
+            StopBoard(Board)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PropellerStartSequenceFindsTheBoardAndItsInputsFollowTheOutputs()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("propeller_sim.py", "/dev/ttyUSB9", Setting)
+        Dim Huvud As HuvudFormulär = Nothing
+        Try
+            Huvud = StartMainPage(6, 78, 77)
+            Assert.True(Pump(Function() PropellerStartSequenceIndex = -1 AndAlso Huvud.BlockTimer.Enabled, 20), "step " & PropellerStartSequenceIndex)
+            Assert.Equal("/dev/ttyUSB9", Arduino.selPort)
+            Assert.True(PropBGSerialform.SerialPort1.IsOpen)
+            ' 50 % out is sent as A1500E; the board answers A1501, 50.1 %.
+            Assert.True(Pump(Function() Math.Abs(A(2) - 50.1) < 0.05, 10), "A(2) = " & A(2))
+        Finally
+            If PropBGSerialform IsNot Nothing Then PropBGSerialform.SerialPort1.Close()
+            If Huvud IsNot Nothing Then StopMainPage(Huvud)
+            StopBoard(Board)
+        End Try
+    End Sub
+End Class
