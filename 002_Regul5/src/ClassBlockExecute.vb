@@ -486,12 +486,14 @@ Partial Public Class ClassBlockExecute
         For BlockIndex = 1 To BlockLista.NumberOfBlocks
             If BlockLista.Block(BlockIndex).Btyp = 6 Then
                 CreateDödstidsBlock(0, BlockLista.Block(BlockIndex).FPar1, BlockLista.Block(BlockIndex).FPar2)
+                Exit For
             End If
         Next
         For [iS] = 1 To BlockLista.NumberOfSubs
             For BlockIndex = 1 To BlockListaSubs([iS]).SubRoutineBlockList.NumberOfBlocks
                 If BlockListaSubs([iS]).SubRoutineBlockList.Block(BlockIndex).Btyp = 6 Then
                     CreateDödstidsBlock([iS], BlockListaSubs([iS]).SubRoutineBlockList.Block(BlockIndex).FPar1, BlockListaSubs([iS]).SubRoutineBlockList.Block(BlockIndex).FPar2)
+                    Exit For
                 End If
             Next
         Next
@@ -499,8 +501,8 @@ Partial Public Class ClassBlockExecute
 
     ''' <summary>
     ''' Walks every type-6 block in the list chosen by SubIndex (0 = main list). For each one it
-    ''' increments the global NumberOfDeadtimeBlocks, adds a buffer built from DeadTime and
-    ''' InitValue, and stores the zero-based index in that block's ITemp1 for DÖDTID to use.
+    ''' increments the global NumberOfDeadtimeBlocks, adds a buffer built from that block's own
+    ''' dead time (FPar1) and start value (FPar2), and stores the zero-based index in that block's ITemp1 for DÖDTID to use.
     ''' </summary>
     Public Sub CreateDödstidsBlock(ByVal SubIndex As Integer, ByVal DeadTime As Single, ByVal InitValue As Single)
         Dim BlockIndex As Integer
@@ -508,7 +510,7 @@ Partial Public Class ClassBlockExecute
             For BlockIndex = 1 To BlockLista.NumberOfBlocks
                 If BlockLista.Block(BlockIndex).Btyp = 6 Then
                     BlockLista.NumberOfDeadtimeBlocks += 1
-                    AddDeadTimeFunctionBlock(BlockLista.NumberOfDeadtimeBlocks, DeadTime, InitValue)
+                    AddDeadTimeFunctionBlock(BlockLista.NumberOfDeadtimeBlocks, BlockLista.Block(BlockIndex).FPar1, BlockLista.Block(BlockIndex).FPar2)
                     BlockLista.Block(BlockIndex).ITemp1 = BlockLista.NumberOfDeadtimeBlocks - 1
                 End If
             Next
@@ -516,7 +518,7 @@ Partial Public Class ClassBlockExecute
             For BlockIndex = 1 To BlockListaSubs(SubIndex).SubRoutineBlockList.NumberOfBlocks
                 If BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).Btyp = 6 Then
                     BlockLista.NumberOfDeadtimeBlocks += 1
-                    AddDeadTimeFunctionBlock(BlockLista.NumberOfDeadtimeBlocks, DeadTime, InitValue)
+                    AddDeadTimeFunctionBlock(BlockLista.NumberOfDeadtimeBlocks, BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).FPar1, BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).FPar2)
                     BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).ITemp1 = BlockLista.NumberOfDeadtimeBlocks - 1
                 End If
             Next
@@ -534,12 +536,12 @@ Partial Public Class ClassBlockExecute
     End Sub
 
     ''' <summary>
-    ''' Lägger till buffert nummer Count (index Count - 1) med så många platser som dödtiden DeadTime
-    ''' [s] räcker i blocklistans uppdateringstakt; DÖDTID ger ut ett värde BufferSize + 1 varv senare.
+    ''' Lägger till buffert nummer Count (index Count - 1) med storleken dödtiden DeadTime [s] räknad
+    ''' i blocklistans varv; DÖDTID ger ut ett värde BufferSize + 1 varv senare, storlek 1 går rakt igenom.
     ''' </summary>
     Public Sub AddDeadTimeFunctionBlock(ByVal Count As Integer, ByVal DeadTime As Single, ByVal InitValue As Single)
         Dim BSize As Integer
-        BSize = CInt(DeadTime * 1000 / BlockLista.GetUpdateInterval()) - 1
+        BSize = CInt(DeadTime * 1000 / BlockLista.GetUpdateInterval())
         If BSize < 1 Then BSize = 1
         ReDim Preserve DödtidsFunktion(Count - 1)
         DödtidsFunktion(Count - 1) = New Dödtider(BSize, InitValue)

@@ -1591,8 +1591,8 @@ Partial Public Class ClassGrafik
     ''' <summary>
     ''' Each CreateAndPlace method builds (or rebuilds, after DeleteGraphicObject disposed them) the
     ''' object's controls, places them on HuvudFormulär through the object's own Initiate method,
-    ''' gives them the object's tag, joins the double-click handler that opens its editor, and
-    ''' creates the object's own update timer.
+    ''' gives them the object's tag and tooltip text, joins the double-click handler that opens its
+    ''' editor, and creates the object's own update timer.
     ''' </summary>
     Public Sub CreateAndPlaceVärdeLabel(ByVal MyObject As ClassGrafikVärde)
         If ControlGone(MyObject.VärdeLabel) Then MyObject.VärdeLabel = New Label
@@ -1600,6 +1600,7 @@ Partial Public Class ClassGrafik
         MyObject.VärdeLabel.Tag = MyObject.Tag
         RemoveHandler MyObject.VärdeLabel.MouseDoubleClick, AddressOf HandleDynamicVärdeLabelMouseDoubleclick
         AddHandler MyObject.VärdeLabel.MouseDoubleClick, AddressOf HandleDynamicVärdeLabelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.VärdeLabel, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.VärdeLabel)
         MyObject.VärdeLabel.BringToFront()
         SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
@@ -1611,6 +1612,7 @@ Partial Public Class ClassGrafik
         MyObject.StapelLabel.Tag = MyObject.Tag
         RemoveHandler MyObject.StapelLabel.MouseDoubleClick, AddressOf HandleDynamicStapelLabelMouseDoubleclick
         AddHandler MyObject.StapelLabel.MouseDoubleClick, AddressOf HandleDynamicStapelLabelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.StapelLabel, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.StapelLabel)
         MyObject.StapelLabel.BringToFront()
         MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
@@ -1626,6 +1628,7 @@ Partial Public Class ClassGrafik
         MyObject.SprayPanel.Tag = MyObject.Tag
         RemoveHandler MyObject.SprayPanel.MouseDoubleClick, AddressOf HandleDynamicSprayMouseDoubleclick
         AddHandler MyObject.SprayPanel.MouseDoubleClick, AddressOf HandleDynamicSprayMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.SprayPanel, MyObject.ToolTipText)
         MyObject.ConvertSprayAreaToPixels()
         MyObject.SprayPanel.BringToFront()
         SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
@@ -1644,6 +1647,7 @@ Partial Public Class ClassGrafik
         MyObject.InitiateStreckLabel(MyObject)
         RemoveHandler MyObject.linjeLabel.MouseDoubleClick, AddressOf HandleDynamicLinjeLabelMouseDoubleclick
         AddHandler MyObject.linjeLabel.MouseDoubleClick, AddressOf HandleDynamicLinjeLabelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.linjeLabel, MyObject.ToolTipText)
         MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
         SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
     End Sub
@@ -1658,6 +1662,7 @@ Partial Public Class ClassGrafik
         MyObject.RotameterPanel.Tag = MyObject.Tag
         RemoveHandler MyObject.RotameterPanel.MouseDoubleClick, AddressOf HandleDynamicRotameterMouseDoubleclick
         AddHandler MyObject.RotameterPanel.MouseDoubleClick, AddressOf HandleDynamicRotameterMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.RotameterPanel, MyObject.ToolTipText)
         MyObject.RotameterPanel.BringToFront()
         MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
         SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
@@ -1672,6 +1677,7 @@ Partial Public Class ClassGrafik
         MyObject.BinRutaLabel.Tag = MyObject.Tag
         RemoveHandler MyObject.BinRutaLabel.MouseDoubleClick, AddressOf HandleDynamicBinRutaLabelMouseDoubleclick
         AddHandler MyObject.BinRutaLabel.MouseDoubleClick, AddressOf HandleDynamicBinRutaLabelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.BinRutaLabel, MyObject.ToolTipText)
         RemoveHandler MyObject.BinRutaLabel.TextChanged, AddressOf HandleDynamicLabelTexChanged
         AddHandler MyObject.BinRutaLabel.TextChanged, AddressOf HandleDynamicLabelTexChanged
         HuvudFormulär.Controls.Add(MyObject.BinRutaLabel)
@@ -1685,6 +1691,7 @@ Partial Public Class ClassGrafik
         ' The double-click handler reads the tag from the chart control's parent, this panel.
         MyObject.ManometerPanel.Tag = MyObject.Tag
         MyObject.InitiateManometerControl()
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.UserChartcontrol11, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.ManometerPanel)
         MyObject.ManometerPanel.BringToFront()
         MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
@@ -1700,6 +1707,7 @@ Partial Public Class ClassGrafik
         MyObject.FärgRutaLabel.Tag = MyObject.Tag
         RemoveHandler MyObject.FärgRutaLabel.MouseDoubleClick, AddressOf HandleDynamicFärgRutaLabelMouseDoubleclick
         AddHandler MyObject.FärgRutaLabel.MouseDoubleClick, AddressOf HandleDynamicFärgRutaLabelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.FärgRutaLabel, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.FärgRutaLabel)
         MyObject.FärgRutaLabel.BringToFront()
         SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
@@ -1720,6 +1728,7 @@ Partial Public Class ClassGrafik
         If ControlGone(MyObject.ScrollBarPanel) Then MyObject.ScrollBarPanel = New Panel
         MyObject.ScrollBarPanel.Tag = MyObject.Tag
         MyObject.InitiateScrollBarPanel()
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.ScrollBarPanel, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.ScrollBarPanel)
         MyObject.ScrollBarPanel.BringToFront()
         MyObject.ThisItemNr = ItemNrOf(MyObject.Tag, MyObject.ThisItemNr)
@@ -1734,6 +1743,7 @@ Partial Public Class ClassGrafik
         MyObject.InitiateAnimatePanel()
         RemoveHandler MyObject.AnimatePictureBox.MouseDoubleClick, AddressOf HandleDynamicAnimatePanelMouseDoubleclick
         AddHandler MyObject.AnimatePictureBox.MouseDoubleClick, AddressOf HandleDynamicAnimatePanelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.AnimatePictureBox, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.AnimatePanel)
         MyObject.AnimatePanel.BringToFront()
         ' In run mode the start and stop bits are polled on AnimateTimer; the clip length
@@ -1760,6 +1770,7 @@ Partial Public Class ClassGrafik
         MyObject.InitiateBildVisningPanel()
         RemoveHandler MyObject.BildVisningPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVisningPanelMouseDoubleclick
         AddHandler MyObject.BildVisningPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVisningPanelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.BildVisningPictureBox, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.BildVisningPanel)
         MyObject.BildVisningPanel.BringToFront()
         SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)
@@ -1777,6 +1788,7 @@ Partial Public Class ClassGrafik
         End If
         RemoveHandler MyObject.BildVinkelPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVinkelPanelMouseDoubleclick
         AddHandler MyObject.BildVinkelPictureBox.MouseDoubleClick, AddressOf HandleDynamicBildVinkelPanelMouseDoubleclick
+        HuvudFormulär.ToolTip1.SetToolTip(MyObject.BildVinkelPictureBox, MyObject.ToolTipText)
         HuvudFormulär.Controls.Add(MyObject.BildVinkelPanel)
         MyObject.BildVinkelPanel.BringToFront()
         SetGrafikTimer(MyObject.GrafikTimer, MyObject.UpdateRate, AddressOf MyObject.GrafikTimerTickHandler)

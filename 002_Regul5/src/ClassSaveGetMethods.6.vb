@@ -350,7 +350,7 @@ Partial Public Class ClassSaveGetMethods
         BlockLista.BInitListCount = CInt(currentrow)
         ' Only the count row is consumed when the stored count is zero or less.
         If BlockLista.BInitListCount > 0 Then
-            For i = 0 To BlockLista.AInitListCount - 1
+            For i = 0 To BlockLista.BInitListCount - 1
                 Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)
                 BlockNummer = CInt(currentrow)
                 Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)

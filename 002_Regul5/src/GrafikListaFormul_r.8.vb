@@ -482,6 +482,9 @@ Partial Public Class GrafikListaFormulär
         ' Copies the object at ItemIndex within the current page's list, then redraws the grid
         ' through DisplayItems.
         CreateCopyOfGrafikObject(ItemIndex, BasicInfo.VBild)
+        ' The page is drawn again so the copy shows on it at once.
+        Grafik.RemoveAllGraphicObjectsOnScreen(BasicInfo.VBild)
+        Grafik.CreateAndDrawAllObjects(BasicInfo.VBild)
         DisplayItems()
         ' After the redraw, the current cell moves to the first cell of the last row. The
         ' SistaIndex > 0 check avoids asking for row -1 when the grid is empty.

@@ -180,6 +180,9 @@ Public Class HuvudFormulär
     End Sub
 
     Private Sub HuvudFormulär_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The page is laid out in the work area, so it is measured first (a window that opens at
+        ' its final size raises no Resize).
+        CalcWorkArea()
         InitiateMainPage()
 
         Call CreateToolstripMenu()

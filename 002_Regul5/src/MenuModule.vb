@@ -460,6 +460,8 @@ Module MenuModule
         BasicInfo.PMode = 0
 
 
+        ' Closed before it is disposed, so the modal window hands control back to HMeny.
+        HuvudFormulär.Close()
         HuvudFormulär.Dispose()
     End Sub
     ''' <summary>

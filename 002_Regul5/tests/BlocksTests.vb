@@ -139,9 +139,9 @@ Public Class BlocksTests
     End Sub
 
     <Fact>
-    Public Sub DeadTimeDelaysByItsSecondsAtTheUpdateRate()
+    Public Sub DeadTimeDelaysTheInputByItsBufferOfPasses()
         NyLista()
-        Rad(RegModul.BlockLista, 1, 6, 1, 2, 0, 3, 7)      ' A2 = A1 three seconds (passes) later, start 7
+        Rad(RegModul.BlockLista, 1, 6, 1, 2, 0, 2, 7)      ' A2 = A1 after 2 s = a buffer of 2 passes, start 7
         RegModul.Blocks.CreateDödstidsBlockAll()
         RegModul.A(1) = 5
         For i As Integer = 1 To 3

@@ -21,6 +21,7 @@ Public Class GrafikTests
         Dim v As New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 7, .DecAntal = 1, .PreText = "T=", .OwnTimerUsed = True, .UpdateRate = 50}
         RegModul.Grafik.AddVärdeObjectToList(v, 3)
         RegModul.Grafik.CreateAndDrawAllObjects(3)
+        Global.Regul5.My.MyProject.Forms.HuvudFormulär.GrafikTimer.Enabled = False ' only the object's own timer
         Try
             Assert.Same(Global.Regul5.My.MyProject.Forms.HuvudFormulär, v.VärdeLabel.Parent)
             Assert.Equal(v.Tag, CInt(v.VärdeLabel.Tag))
@@ -50,6 +51,42 @@ Public Class GrafikTests
         Assert.Same(Global.Regul5.My.MyProject.Forms.HuvudFormulär, s.StapelLabel.Parent)
         Assert.Equal(s.Tag, CInt(s.StapelLabel.Tag))
         Assert.Equal(1, s.ThisItemNr)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOnAPlacedObjectOpensItsEditor()
+        Prepare(2, 8)
+        Dim s As New ClassGrafikStapel(0) With {.SigTyp = 5, .SigNummer = 1}
+        RegModul.Grafik.AddStapelObjectToList(s, 8)
+        RegModul.Grafik.CreateAndDrawAllObjects(8)
+        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.StapelLabel, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
+        Application.DoEvents()
+        Dim f = Application.OpenForms.OfType(Of GrafikStapelFormulär).FirstOrDefault()
+        Try
+            Assert.NotNull(f)
+            Assert.True(RegModul.Grafik.EditFormOpen)
+        Finally
+            If f IsNot Nothing Then f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LinearisationEditorSavesTheTableItShows()
+        If RegModul.BlockLista Is Nothing Then RegulatorObjekt.CreateBlockLista()
+        If RegModul.BlockLista.LinTabell.Length < 4 Then RegModul.BlockLista.CreateLinTabeller()
+        RegModul.BlockLista.SelectedLinTable = 3
+        Dim OldName As String = RegModul.BlockLista.LinTabell(3).Namn
+        Dim f As New LinForm(False)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.LinTextBox.Text = "Nivå"
+            f.OKButton.PerformClick()
+            Assert.Equal("Nivå", RegModul.BlockLista.LinTabell(3).Namn)
+        Finally
+            RegModul.BlockLista.LinTabell(3).Namn = OldName
+            f.Dispose()
+        End Try
     End Sub
 
     <Fact>

@@ -27,6 +27,7 @@ Public Class IOCardTests
 
     ' The shipped configuration, read as the main menu reads it.
     Private Shared Sub LoadConfiguration()
+        If BasicInfo.ProgramDatafolder = "" Then BasicInfo.SetProgramType()
         Pump(Function()
                  KonfigFileMethods.Getkonfig(BasicInfo.ProgramDatafolder & "\Default.kfg", False)
                  Return True
@@ -37,6 +38,7 @@ Public Class IOCardTests
     ' sends A(1) = 50 to analog output 1 (block OutTyp) and reads analog input 1 into A(2) (InTyp).
     Private Shared Function StartMainPage(ByVal Korttyp As Integer, ByVal OutTyp As Integer, ByVal InTyp As Integer) As HuvudFormulär
         LoadConfiguration()
+        ConfigKorttyp = IOCommand.IO_Korttyp
         BasicInfo.JALVELIN_PC = True
         IOCommand.IO_Korttyp = Korttyp
         IOCommand.ShowIOStatusForm = (Korttyp = 3)
@@ -60,10 +62,13 @@ Public Class IOCardTests
         Return Huvud
     End Function
 
+    Private Shared ConfigKorttyp As Integer
+
     Private Shared Sub StopMainPage(ByVal Huvud As HuvudFormulär)
         Huvud.Close()
         BasicInfo.PMode = 0
         BasicInfo.JALVELIN_PC = False
+        IOCommand.IO_Korttyp = ConfigKorttyp
     End Sub
 
     ' Starts a simulated board and returns it with the setting line it prints (NAME=value).

@@ -9,11 +9,13 @@ Public Class StartMenuTests
     End Sub
 
     ''' <summary>
-    ''' Runs the action while closing every modal window it opens (message boxes, dialogs); returns
+    ''' Runs the action while closing the modal windows it opens (message boxes, dialogs); returns
     ''' "type:title" of each. Inside, if given, first runs on each modal window before it is closed.
     ''' </summary>
     Private Shared Function Dialogs(ByVal action As Action, Optional ByVal inside As Action(Of Form) = Nothing) As List(Of String)
-        Dim seen As New List(Of String), done As New HashSet(Of Form), failure As Exception = Nothing
+        Dim seen As New List(Of String), failure As Exception = Nothing
+        ' Windows already open (an outer dialog) are left alone.
+        Dim done As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
@@ -161,10 +163,11 @@ Public Class StartMenuTests
 
     <Fact>
     Public Sub OpenedFileGoesFirstInTheRecentListAndOpensFromIt()
-        Dim Cfg As String = BasicInfo.ProgramDatafolder & "\Default.kfg"
+        Dim Cfg As String = Nothing
         Dim First As ToolStripMenuItem = Nothing
         InMainWindow(Function(m) m.ConfigViewButton,
             Sub(h)
+                Cfg = BasicInfo.ProgramDatafolder & "\Default.kfg"
                 Dialogs(Sub() MenuModule.OpenFile(Cfg, False))
                 First = CType(h.OpenMenuItem.DropDownItems(0), ToolStripMenuItem)
                 KonfigFileMethods.Konfig_hamtad = False

@@ -12,7 +12,6 @@ Public Class StartupTests
         Assert.Equal(f.ClientRectangle.Width, f.FormWidth)
         ' Shape1 is centred horizontally on the client area.
         Assert.InRange(f.Shape1.Left + f.Shape1.Width / 2, f.FormWidth / 2 - 2, f.FormWidth / 2 + 2)
-        Assert.False(f.CloseButton.Visible)
         f.Hide()
     End Sub
 

@@ -308,13 +308,20 @@ Namespace com.quinncurtis.chart2dnet
         Friend Overrides Sub Draw(ByVal g As Graphics, ByVal view As ChartView)
             Dim sz = view.ClientSize, inward = axis.InwardSign(sz)
             Dim dec = If(decimals >= 0, decimals, CInt(Math.Max(0, -Math.Floor(Math.Log10(axis.MajorSpace()) + 0.000000001))))
+            Dim last = RectangleF.Empty
             For Each v In axis.TickValues(False)
-                Dim q = axis.PixelAt(v, sz), s = v.ToString("F" & Math.Min(dec, 15))
+                Dim q = axis.PixelAt(v, sz), s = v.ToString("F" & Math.Min(dec, 15)), at As PointF, xj, yj As Integer
                 If axis.AxisType = ChartObj.X_AXIS Then
-                    DrawText(g, s, TextFont, LineColor, New PointF(q.X, q.Y - 4 * inward), 1, If(inward > 0, 0, 2), 0)
+                    at = New PointF(q.X, q.Y - 4 * inward) : xj = 1 : yj = If(inward > 0, 0, 2)
                 Else
-                    DrawText(g, s, TextFont, LineColor, New PointF(q.X - 4 * inward, q.Y), If(inward > 0, 2, 0), 1, 0)
+                    at = New PointF(q.X - 4 * inward, q.Y) : xj = If(inward > 0, 2, 0) : yj = 1
                 End If
+                ' A label that would overlap the previous one is left out.
+                Dim m = g.MeasureString(s, TextFont)
+                Dim r As New RectangleF(at.X - m.Width * xj / 2, at.Y - m.Height * (2 - yj) / 2, m.Width, m.Height)
+                If Not last.IsEmpty AndAlso r.IntersectsWith(last) Then Continue For
+                last = r
+                DrawText(g, s, TextFont, LineColor, at, xj, yj, 0)
             Next
         End Sub
     End Class
