@@ -25,4 +25,6 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   sleep 2
 fi
-mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$out/Regul5.Tests.dll" -parallel none -noshadow
+# libptyserial.so gives the simulated serial boards (pseudo-terminals) the modem lines Mono asks for.
+LD_PRELOAD="$root/$out/libptyserial.so" \
+  mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$out/Regul5.Tests.dll" -parallel none -noshadow

@@ -792,6 +792,9 @@ Public Class HuvudFormulär
 
     Private Sub HuvudFormulär_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         IsShown = True
+        ' The window exists from the start (me_gr above), and such a window is not raised over
+        ' HMeny by every windowing system when it is shown.
+        Me.BringToFront()
     End Sub
 
     ''' <summary>

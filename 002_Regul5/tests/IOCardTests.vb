@@ -28,6 +28,7 @@ Public Class IOCardTests
     ' The shipped configuration, read as the main menu reads it.
     Private Shared Sub LoadConfiguration()
         If BasicInfo.ProgramDatafolder = "" Then BasicInfo.SetProgramType()
+        BasicInfo.PMode = 0
         Pump(Function()
                  KonfigFileMethods.Getkonfig(BasicInfo.ProgramDatafolder & "\Default.kfg", False)
                  Return True
@@ -164,7 +165,7 @@ Public Class IOCardTests
             ' 50 % out is PWM 146; the board reads it back as 1.26 * 585.6 / 10.24 - 24.8 = 47.3.
             Assert.True(Pump(Function() Math.Abs(A(2) - 47.3) < 0.2, 10), "A(2) = " & A(2))
         Finally
-            If Arduino.ArduinoBGForm.SerialPort.IsOpen Then Arduino.ArduinoBGForm.CloseSerialPort()
+            If Arduino IsNot Nothing AndAlso Arduino.ArduinoBGForm.SerialPort.IsOpen Then Arduino.ArduinoBGForm.CloseSerialPort()
             If Huvud IsNot Nothing Then StopMainPage(Huvud)
             StopBoard(Board)
         End Try

@@ -145,7 +145,9 @@ Public Class StartMenuTests
         Assert.Equal(BoxRight + 20, PanelWidth)
         Assert.Contains(Inner, Function(s) s.StartsWith("AboutBox:"))
         Assert.Equal(2, Mode)
+        ' Avsluta ends the main window and hands the main menu back.
         Assert.Equal(0, BasicInfo.PMode)
+        Assert.True(Global.Regul5.My.MyProject.Forms.HMeny.Enabled)
     End Sub
 
     <Fact>
