@@ -12,7 +12,7 @@ Public Class StartMenuTests
     ''' Runs the action while closing the modal windows it opens (message boxes, dialogs); returns
     ''' "type:title" of each. Inside, if given, first runs on each modal window before it is closed.
     ''' </summary>
-    Private Shared Function Dialogs(ByVal action As Action, Optional ByVal inside As Action(Of Form) = Nothing) As List(Of String)
+    Friend Shared Function Dialogs(ByVal action As Action, Optional ByVal inside As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String), failure As Exception = Nothing
         ' Windows already open (an outer dialog) are left alone.
         Dim done As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())

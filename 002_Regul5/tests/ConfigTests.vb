@@ -1,0 +1,41 @@
+' The shipped configuration, read through the program's own loader as HMeny_Load reads it.
+Public Class ConfigTests
+
+    Private Shared Function Load(ByVal FileName As String) As List(Of String)
+        RegModul.BasicInfo.SetProgramType()
+        Return StartMenuTests.Dialogs(Sub() RegModul.KonfigFileMethods.Getkonfig(FileName, False))
+    End Function
+
+    Private Shared Function Shipped() As String
+        RegModul.BasicInfo.SetProgramType()
+        Return RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg"
+    End Function
+
+    <Fact>
+    Public Sub ShippedDefaultKfgGivesItsRegulatorsTrendPageAndBlockList()
+        Assert.Empty(Load(Shipped()))
+        Assert.True(RegModul.KonfigFileMethods.Konfig_OK)
+        Assert.Equal("LIC101 Nivå", RegModul.Reg.Regulator(1).KretsNamn)
+        Assert.True(RegModul.Reg.Regulator(3).Synlig(1))
+        Assert.Equal(80.0F, RegModul.Reg.Regulator(1).HögLarm)
+        Assert.True(RegModul.Trend(1).Synlig(1))
+        Assert.Equal(3, RegModul.Trend(1).AntalKurvor)
+        ' The page's placeholder, the value display and the bar.
+        Assert.Equal(3, RegModul.Grafik.Grafiklista(1).Count)
+        Assert.Equal(5, RegModul.BlockLista.NumberOfBlocks)
+        Assert.Equal("Störning", RegModul.BlockListaSubs(1).Name)
+        Assert.True(Global.Regul5.My.MyProject.Forms.HMeny.StartButton.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationWithoutItsEndLineIsNotOK()
+        Dim Lines() As String = File.ReadAllLines(Shipped().Replace("\", "/"))
+        Dim Cut As String = Path.Combine(Path.GetTempPath(), "Avkortad.kfg")
+        File.WriteAllLines(Cut, Lines.Take(Lines.Length - 1))
+        Dim Shown As List(Of String) = Load(Cut)
+        Assert.False(RegModul.KonfigFileMethods.Konfig_OK)
+        Assert.Contains(Shown, Function(s) s.EndsWith("Problem med konfigureringsfil !"))
+        Load(Shipped())
+    End Sub
+
+End Class
