@@ -37,6 +37,7 @@ Partial Class BlockListCopyFormulär
         '
         'DataGridViewBlockLista
         '
+        Me.DataGridViewBlockLista.AllowUserToAddRows = False
         Me.DataGridViewBlockLista.AllowUserToResizeRows = False
         Me.DataGridViewBlockLista.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridViewBlockLista.Location = New System.Drawing.Point(13, 13)

@@ -196,6 +196,7 @@ Public Class BlockListCopyFormulär
             ' The grid is added to the form before its columns and rows are configured.
             Me.Controls.Add(DatagridViewSub(SubIndex))                                  'add the datagridview to the form
             DatagridViewSub(SubIndex).Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells          'resize the column width to the contents
+            DatagridViewSub(SubIndex).AllowUserToAddRows = False
             DatagridViewSub(SubIndex).AllowUserToResizeRows = False
             DatagridViewSub(SubIndex).RowHeadersVisible = False
             DatagridViewSub(SubIndex).Width = DGWidth

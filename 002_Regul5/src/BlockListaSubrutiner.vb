@@ -120,6 +120,8 @@ Module BlockListaSubrutiner
     Dim FolderNumber As Integer = ClickedMenuStripItem.Tag
     MySubForm = New SubBlockFormulär(FolderNumber)
     MySubForm.ShowDialog()
+    ' The editor's free lists replaced the main form's; show the main list's again.
+    BlockLista.UpdateAFreeList(0) : BlockLista.UpdateBFreeList(0)
   End Sub
 
   ''' <summary>

@@ -305,7 +305,7 @@ Public Class BlockValForm
 
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         ' The choice stored by rb_checkedChanged is kept as it is.
-        Dispose()
+        Close()
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
@@ -316,7 +316,7 @@ Public Class BlockValForm
             ' was checked.
             RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.BlockTypeSelected = -1
         End If
-        Dispose()
+        Close()
     End Sub
 
     ''' <summary>

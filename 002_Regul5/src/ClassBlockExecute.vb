@@ -995,12 +995,12 @@ Partial Public Class ClassBlockExecute
 
     ''' <summary>
     ''' On-delay state machine kept in ITemp1 (0 idle, 1 timing) with the deadline in LTemp1, in
-    ''' milliseconds. When a nonzero IPar1 arms it, the deadline is set FPar1 seconds ahead;
-    ''' B(IPar2) turns True once the tick count passes it. IPar1 = 0 drops the output and returns to
-    ''' idle.
+    ''' milliseconds. When B(IPar1) arms it, the deadline is set FPar1 seconds ahead;
+    ''' B(IPar2) turns True once the tick count passes it. B(IPar1) False drops the output and returns
+    ''' to idle.
     ''' </summary>
     Private Sub TIMER(ByVal Index As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer, ByVal FPar1 As Single, ByRef Itemp1 As Integer, ByRef Ltemp1 As Long)
-        Inn = IPar1
+        Inn = B(IPar1)
         Select Case Itemp1
             Case 0
                 If Inn = 0 Then

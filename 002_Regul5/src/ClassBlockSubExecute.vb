@@ -982,7 +982,7 @@ Public Class ClassBlockSubExecute
 
 
     ''' <summary>
-    ''' On-delay driven by Inn, loaded from IPar1, with the state in Itemp1 and the deadline in
+    ''' On-delay driven by Inn, loaded from B(IPar1), with the state in Itemp1 and the deadline in
     ''' Ltemp1. Both are ByRef, so they persist in the block between passes. State 0 with Inn
     ''' nonzero sets a deadline FPar1 seconds ahead and moves to state 1. State 1 sets B(IPar2) once
     ''' GetTickCount passes the deadline, so FPar1 2.5 switches on about 2500 ms after arming. Inn 0
@@ -996,7 +996,7 @@ Public Class ClassBlockSubExecute
         '    Itemp1=2 Vänta på set start)
         '    Itemp1=3 Väntar på timeout (vänta tid)
 
-        Inn = IPar1
+        Inn = B(IPar1)
 
 
         Select Case Itemp1

@@ -44,9 +44,13 @@ Public Class ClassDataGridViewPrinter
         Dim Margins As Margins = Settings.Margins
         Dim PaperWidth As Integer = If(Settings.Landscape, Settings.PaperSize.Height, Settings.PaperSize.Width)
         Dim PaperHeight As Integer = If(Settings.Landscape, Settings.PaperSize.Width, Settings.PaperSize.Height)
-        Dim Left As Single = Margins.Left, Top As Single = Margins.Top
-        Dim PageWidth As Single = PaperWidth - Margins.Left - Margins.Right
-        Dim Bottom As Single = PaperHeight - Margins.Bottom
+        ' The page is drawn in points, the one unit in which text and lines keep one scale on every
+        ' printer; the page settings are in hundredths of an inch (0.72 point).
+        g.PageUnit = GraphicsUnit.Point
+        Const U As Single = 0.72F
+        Dim Left As Single = Margins.Left * U, Top As Single = Margins.Top * U
+        Dim PageWidth As Single = (PaperWidth - Margins.Left - Margins.Right) * U
+        Dim Bottom As Single = (PaperHeight - Margins.Bottom) * U
         PageNumber += 1
 
         Dim Columns As New List(Of DataGridViewColumn)
@@ -57,13 +61,13 @@ Public Class ClassDataGridViewPrinter
                 TotalWidth += Col.Width
             End If
         Next
-        Dim Scale As Single = 1
-        If TotalWidth > PageWidth AndAlso TotalWidth > 0 Then Scale = PageWidth / TotalWidth
+        Dim Scale As Single = U
+        If TotalWidth * U > PageWidth AndAlso TotalWidth > 0 Then Scale = PageWidth / TotalWidth
         If IsCenterOnPage Then Left += (PageWidth - TotalWidth * Scale) / 2
 
         If IsWithTitle Then
             Dim TitleSize As SizeF = g.MeasureString(TheTitleText, TheTitleFont, CInt(PageWidth))
-            Dim TitleLeft As Single = Margins.Left
+            Dim TitleLeft As Single = Margins.Left * U
             If IsCenterOnPage Then TitleLeft += (PageWidth - TitleSize.Width) / 2
             Using TitleBrush As New SolidBrush(TheTitleColor)
                 g.DrawString(TheTitleText, TheTitleFont, TitleBrush, New RectangleF(TitleLeft, Top, TitleSize.Width + 1, TitleSize.Height))
@@ -114,7 +118,7 @@ Public Class ClassDataGridViewPrinter
         If IsWithPaging Then
             Dim PageText As String = "Sida " & PageNumber
             Dim PageSize As SizeF = g.MeasureString(PageText, GridFont)
-            g.DrawString(PageText, GridFont, Brushes.Black, Margins.Left + (PageWidth - PageSize.Width) / 2, Bottom - PageSize.Height)
+            g.DrawString(PageText, GridFont, Brushes.Black, Margins.Left * U + (PageWidth - PageSize.Width) / 2, Bottom - PageSize.Height)
         End If
 
         ' Rows left over go on the next page; otherwise start again from the top for a new print.

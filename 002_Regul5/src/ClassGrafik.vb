@@ -779,6 +779,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             Call RegModul.Grafik.StartGrafikTimers(BildNr)
+            ForceUpdate = True ' the new controls show their start state until the next tick redraws them
         End If
         ' The shared timer is turned on in design mode even when no object uses it.
         If (BasicInfo.PMode = BasicInfo.ProgramMode.Design) Then

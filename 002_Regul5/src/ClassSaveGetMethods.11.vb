@@ -95,9 +95,7 @@ Partial Public Class ClassSaveGetMethods
             Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).AlternativStapelcolor = Color.FromArgb(CInt(Bönsträng))
             Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).BIndex = CInt(Bönsträng)
             Pos += 1 : Bönsträng = Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).Border = Convert.ToBoolean(Bönsträng)
-            ' Only this decoder passes the comment through BasicMethod.BrädgårdKoll before storing
-            ' it.
-            Pos += 1 : Bönsträng = BasicMethod.BrädgårdKoll(Mystrings(Pos)) : .Grafiklista(BildNr)(ItemNr).comment = Bönsträng
+            Pos += 1 : Bönsträng = Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).comment = Bönsträng
             Pos += 1 : Bönsträng = Mystrings(Pos)
         End With
     End Sub

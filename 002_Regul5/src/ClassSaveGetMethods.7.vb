@@ -89,11 +89,11 @@ Partial Public Class ClassSaveGetMethods
             Pos = Pos + 1 : currentrow = RegModul.BasicInfo.Mystrings(Pos)
             'spelbar
             Pos = Pos + 1 : currentrow = RegModul.BasicInfo.Mystrings(Pos)
-            ' MinLimit comes from the fourth row after DInfoPanelBGColor. The three rows in
+            ' MaxLimit comes from the fourth row after DInfoPanelBGColor. The three rows in
             ' between are read and passed over.
-            RegModul.PIDtest.MinLimit = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(currentrow))
-            Pos = Pos + 1 : currentrow = RegModul.BasicInfo.Mystrings(Pos)
             RegModul.PIDtest.MaxLimit = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(currentrow))
+            Pos = Pos + 1 : currentrow = RegModul.BasicInfo.Mystrings(Pos)
+            RegModul.PIDtest.MinLimit = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(currentrow))
             Pos = Pos + 1 : currentrow = RegModul.BasicInfo.Mystrings(Pos)
             RegModul.PIDtest.Ymin = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(currentrow))
             Pos = Pos + 1 : currentrow = RegModul.BasicInfo.Mystrings(Pos)

@@ -180,7 +180,7 @@ Public Class ClassStapelPanelInfo
         StapelBottom = PidTestForm.StapelMinLabel.Bottom - (PidTestForm.StapelMinLabel.Height / 2)
         StapelSize = StapelBottom - StapelTop
 
-        Dim maxAbs As Single = Reg.RegInfoSettings.MaxLimit / Math.Abs(Reg.RegInfoSettings.MaxLimit + Math.Abs(Reg.RegInfoSettings.MinLimit))
+        Dim maxAbs As Single = PIDtest.MaxLimit / Math.Abs(PIDtest.MaxLimit + Math.Abs(PIDtest.MinLimit))
 
         ' Bars are anchored to the zero line's y pixel and not to the midpoint of the area. This
         ' lets an asymmetric MinLimit/MaxLimit give different heights above and below.
@@ -289,13 +289,13 @@ Public Class ClassStapelPanelInfo
     Sub PlaceObjects()
 
         'Sätt positionerna på labelen i pixels
-        PidTestForm.StapelMaxLabel.Text = Str(Reg.RegInfoSettings.MaxLimit)
+        PidTestForm.StapelMaxLabel.Text = Str(PIDtest.MaxLimit)
         ' Subtracting Width puts the label's right edge at the computed X, so longer limit texts
         ' grow to the left.
         PidTestForm.StapelMaxLabel.Left = StapelMaXLabel_Xpix - PidTestForm.StapelMaxLabel.Width
         PidTestForm.StapelMaxLabel.Top = StapelMaXLabel_Ypix
 
-        PidTestForm.StapelMinLabel.Text = Str(Reg.RegInfoSettings.MinLimit)
+        PidTestForm.StapelMinLabel.Text = Str(PIDtest.MinLimit)
         PidTestForm.StapelMinLabel.Left = StapelMinLabel_Xpix - PidTestForm.StapelMinLabel.Width
         PidTestForm.StapelMinLabel.Top = StapelMinLabel_Ypix
 
@@ -372,7 +372,7 @@ Public Class ClassStapelPanelInfo
                 ' 0.
                 If Reg.Regulator(0).pdu > 0 Then
 
-                    sizeProc = Reg.Regulator(0).pdu / Reg.RegInfoSettings.MaxLimit
+                    sizeProc = Reg.Regulator(0).pdu / PIDtest.MaxLimit
                     ' Example: pdu 25, MaxLimit 100 and StapelSizePlus 80 give sizeProc 0.25 and a
                     ' height of 20.
                     Astapelhojd = sizeProc * StapelSizePlus
@@ -389,7 +389,7 @@ Public Class ClassStapelPanelInfo
                     ' Math.Abs makes the ratio positive whatever sign MinLimit has. For example,
                     ' pdu -10 and MinLimit -50 give 0.2, and with StapelSizeMinus 60 the bar is 12
                     ' px high.
-                    sizeProc = Math.Abs(Reg.Regulator(0).pdu / Reg.RegInfoSettings.MinLimit)
+                    sizeProc = Math.Abs(Reg.Regulator(0).pdu / PIDtest.MinLimit)
                     Astapelhojd = sizeProc * StapelSizeMinus
                     PidTestForm.PStapelLabel.Height = sizeProc * StapelSizeMinus
                     ' A negative bar's Top stays on the zero line and only its Height grows
@@ -400,7 +400,7 @@ Public Class ClassStapelPanelInfo
             Case 2 'I
                 If Reg.Regulator(0).idu > 0 Then
 
-                    sizeProc = Reg.Regulator(0).idu / Reg.RegInfoSettings.MaxLimit
+                    sizeProc = Reg.Regulator(0).idu / PIDtest.MaxLimit
                     Astapelhojd = sizeProc * StapelSizePlus
                     ANeg = StapelZero - Astapelhojd
                     APos = ANeg + Astapelhojd
@@ -409,7 +409,7 @@ Public Class ClassStapelPanelInfo
                     PidTestForm.IStapelLabel.Height = Astapelhojd
                     PidTestForm.IStapelLabel.Top = ANeg + anychange + 1
                 Else
-                    sizeProc = Math.Abs(Reg.Regulator(0).idu / Reg.RegInfoSettings.MinLimit)
+                    sizeProc = Math.Abs(Reg.Regulator(0).idu / PIDtest.MinLimit)
                     PidTestForm.IStapelLabel.Height = sizeProc * StapelSizeMinus
                     PidTestForm.IStapelLabel.Top = StapelZero
 
@@ -419,7 +419,7 @@ Public Class ClassStapelPanelInfo
                 ' dduFinal is the D value used here and in the D value label.
                 If Reg.Regulator(0).dduFinal > 0 Then
 
-                    sizeProc = Reg.Regulator(0).dduFinal / Reg.RegInfoSettings.MaxLimit
+                    sizeProc = Reg.Regulator(0).dduFinal / PIDtest.MaxLimit
                     Astapelhojd = sizeProc * StapelSizePlus
                     ANeg = StapelZero - Astapelhojd
                     APos = ANeg + Astapelhojd
@@ -428,7 +428,7 @@ Public Class ClassStapelPanelInfo
                     PidTestForm.DStapelLabel.Height = Astapelhojd
                     PidTestForm.DStapelLabel.Top = ANeg + anychange + 1
                 Else
-                    sizeProc = Math.Abs(Reg.Regulator(0).dduFinal / Reg.RegInfoSettings.MinLimit)
+                    sizeProc = Math.Abs(Reg.Regulator(0).dduFinal / PIDtest.MinLimit)
                     PidTestForm.DStapelLabel.Height = sizeProc * StapelSizeMinus
                     PidTestForm.DStapelLabel.Top = StapelZero
 
@@ -438,7 +438,7 @@ Public Class ClassStapelPanelInfo
             ' The sum bar has no sign branch. It always uses the MaxLimit/StapelSizePlus formula
             ' and the upward anchoring.
             Case 4
-                sizeProc = Reg.RegInfoSettings.Summa / Reg.RegInfoSettings.MaxLimit
+                sizeProc = Reg.RegInfoSettings.Summa / PIDtest.MaxLimit
                 Astapelhojd = sizeProc * StapelSizePlus
                 ANeg = StapelZero - Astapelhojd
                 APos = ANeg + Astapelhojd

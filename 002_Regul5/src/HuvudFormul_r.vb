@@ -25,8 +25,8 @@ Public Class HuvudFormulär
     Public Const SRCCOPY As Integer = &HCC0020 'Copy Raster-Operation
 
     ''' <summary>
-    ''' Created while the form object is being constructed. GetFormImage reuses this one Graphics
-    ''' for every capture, both to set the bitmap's resolution and as the BitBlt source.
+    ''' Created while the form object is being constructed, and again by GetFormImage for each
+    ''' capture, both to set the bitmap's resolution and as the BitBlt source.
     ''' </summary>
     Private me_gr As System.Drawing.Graphics = Me.CreateGraphics()
     ''' <summary>
@@ -893,6 +893,8 @@ Public Class HuvudFormulär
     ''' </summary>
     Public Function GetFormImage() As Bitmap
         ' Return a Bitmap showing this form's current appearance.
+        ' A Graphics covers the window at the size it had when it was made, so it is made anew.
+        me_gr = Me.CreateGraphics()
 
         ' Make the Bitmap.
         Dim bm As New Bitmap( _

@@ -256,6 +256,7 @@ Module HuvudformulärInitiateModule
             ' The alarm timer runs only in run mode, and only after its interval and the alarm
             ' sound have been set up above.
             HuvudFormulär.AlarmTimer.Enabled = True
+            HuvudFormulär.GrafikTimer.Enabled = True   ' the page's graphic objects follow their signals
             If BasicInfo.JALVELIN_PC = True And IOCommand.IO_Korttyp = 6 Then
                ' Card type 6 restarts its start sequence from step 0 each time the main page is
                ' built.

@@ -93,7 +93,7 @@ Public Class InställningarFormulär
     Private Sub Ny_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ny_Button.Click
         ' After confirmation, Getkonfig replaces the whole configuration from the file in
         ' WorkingDirectory. The load message is then shown.
-        If IO.File.Exists(BasicInfo.WorkingDirectory & "\Ny.kfg") Then
+        If IO.File.Exists(BasicInfo.WorkingDirectory & "\Ny.KFG") Then
             Dim msgBoxResult As MsgBoxResult = MsgBox("Vill du läsa in filen 'Ny.KFG'. Det innebär att all konfigurering försvinner Blocklista/Grafiklistor/Visning på bilder ?", MsgBoxStyle.YesNo, "Ny konfigurering")
             If msgBoxResult = MsgBoxResult.Yes Then
                 KonfigFileMethods.Getkonfig(BasicInfo.WorkingDirectory & "\Ny.KFG", False)
@@ -112,7 +112,7 @@ Public Class InställningarFormulär
         If IO.File.Exists(BasicInfo.WorkingDirectory & "\Default_Original.kfg") Then
             Dim msgBoxResult As MsgBoxResult = MsgBox("Vill du läsa in filen 'Default_Original.kfg'. Det innebär att konfigureringen återställs till 'Grundinställningen' ?", MsgBoxStyle.YesNo, "Återställ konfigurering")
             If msgBoxResult = MsgBoxResult.Yes Then
-                KonfigFileMethods.Getkonfig(BasicInfo.WorkingDirectory & "\Default_Original.KFG", False)
+                KonfigFileMethods.Getkonfig(BasicInfo.WorkingDirectory & "\Default_Original.kfg", False)
                 KonfigFileMethods.ShowKonfigFileLoadedOrSaved(True)
             End If
         End If

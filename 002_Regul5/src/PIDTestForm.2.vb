@@ -386,6 +386,8 @@ Partial Public Class PIDTestFormulär
     ''' Copies the form's client area with BitBlt from me_gr into a new bitmap.
     ''' </summary>
     Public Function GetFormImage() As Bitmap
+        ' A Graphics covers the window at the size it had when it was made, so it is made anew.
+        me_gr = Me.CreateGraphics()
         Dim bm As New Bitmap(ClientSize.Width, ClientSize.Height, me_gr)
         Dim bm_gr As Graphics = Graphics.FromImage(bm)
         Dim bm_dc As IntPtr = bm_gr.GetHdc()

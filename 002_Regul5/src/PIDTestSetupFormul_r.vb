@@ -2,9 +2,8 @@
 ''' Lets the user edit settings for the PID test view and then pushes them onto the running display.
 ''' On load, PopulateFormControls and then PopulateStapelPanel fill the controls, and each Text
 ''' assignment fires the matching TextChanged handler, which parses the text, checks its range and
-''' stores it. Most handlers write into the working object PIDtestTemp. The regulator area, the
-''' regulator update rate and the bar Min/Max limits are written straight into the shared Reg
-''' settings instead. The display changes only when ApplyButton clones PIDtestTemp into the global
+''' stores it. Most handlers write into the working object PIDtestTemp. The regulator area and the
+''' regulator update rate are written straight into the shared Reg settings instead. The display changes only when ApplyButton clones PIDtestTemp into the global
 ''' PIDtest and reapplies layout, colours and timer intervals on PidTestForm. Text that is not
 ''' numeric or is out of range is ignored, and the previous value stays.
 ''' </summary>
@@ -75,8 +74,8 @@ Public Class PIDTestSetupFormulär
     ''' </summary>
     Sub PopulateStapelPanel()
         RegInfoPanelDecTextBox.Text = PIDtest.ReginfoPanelDecimaler
-        MaxTextBox.Text = Reg.RegInfoSettings.PIDMaxLimit
-        MinTextBox.Text = Reg.RegInfoSettings.PIDMinLimit
+        MaxTextBox.Text = PIDtest.MaxLimit
+        MinTextBox.Text = PIDtest.MinLimit
         StapelPanelUpdRateTextBox.Text = Reg.RegInfoSettings.UpdateTime
         Stapel_t_TextBox.Text = PIDtest.StapelPanelArea.TopProc(0)
         Stapel_l_TextBox.Text = PIDtest.StapelPanelArea.LeftProc(0)
@@ -176,6 +175,7 @@ Public Class PIDTestSetupFormulär
         PidTestForm.DInfoPanel.BackColor = PIDtest.DInfoPanelBGColor
         RegForm(0).SkalorRitade = False
         PidTestForm.StapelPanelInfo.CalcPix() 'Calculate line Cordinates 
+        PidTestForm.StapelPanelInfo.PlaceObjects() : PidTestForm.StapelPanelInfo.CalcStapelLimits()
 
         ' Rates are updates per second and Interval is in milliseconds. A rate of 20 gives 1 / 20
         ' * 1000 = 50 ms, and a rate of 3 gives 333.33, which is stored as 333. The handlers only
@@ -305,7 +305,7 @@ Public Class PIDTestSetupFormulär
 
     ''' <summary>
     ''' Each limit must be 0 &lt; value &lt; 99 and is checked on its own, without comparing it to
-    ''' the other limit. The result goes straight into Reg.RegInfoSettings.
+    ''' the other limit. The result is held in PIDtestTemp until Apply.
     ''' </summary>
     Private Sub MinTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinTextBox.TextChanged
         Dim myFloat As Single
@@ -313,7 +313,7 @@ Public Class PIDTestSetupFormulär
         If IsNumeric(MinTextBox.Text) Then
             myFloat = CSng(MinTextBox.Text)
             If myFloat > 0 And myFloat < 99 Then
-                Reg.RegInfoSettings.PIDMinLimit = myFloat
+                PIDtestTemp.MinLimit = myFloat
             End If
         End If
     End Sub
@@ -324,7 +324,7 @@ Public Class PIDTestSetupFormulär
         If IsNumeric(MaxTextBox.Text) Then
             myFloat = CSng(MaxTextBox.Text)
             If myFloat > 0 And myFloat < 99 Then
-                Reg.RegInfoSettings.PIDMaxLimit = myFloat
+                PIDtestTemp.MaxLimit = myFloat
             End If
         End If
     End Sub

@@ -438,7 +438,7 @@ Public Class PIDUserChartControl1
         End If
 
         ' Derivatauppdatering
-        DTrendLastPoint = inputChannel(2).GetHistoryPoint(1)    ' Senaste ärvärdets X-koordinat
+        DTrendLastPoint = inputChannel(2).GetHistoryPoint(0)    ' Senaste ärvärdets X-koordinat
         CalcDlinePoints(0, Reg.Regulator(0).Lutning, DTrendLastPoint)
         DLinetext.SetLocation(DTrendLastPoint.X, DTrendLastPoint.Y)
         ' The text shows Reg.Regulator(0).Lutning as stored. The ×60 minute conversion in

@@ -34,7 +34,7 @@ Public Class SuggestionFormulär
     End If
   End Sub
   Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
-    Me.Dispose()
+    Me.Close()
   End Sub
 
 

@@ -25,7 +25,8 @@ Public Class TrendChartFormulär
     ByVal dwRop As Int32) As Boolean
     End Function
 
-    Dim me_gr As Graphics = Me.CreateGraphics
+    ' Not made with the form: a window made before MdiParent is set stays shown under Mono when hidden.
+    Dim me_gr As Graphics
 
     ''' <summary>
     ''' Holds the Y title text object built by ApplyTrend_Y_TitleFont. Keeping it lets the next call

@@ -152,4 +152,57 @@ Public Class BlocksTests
         Assert.Equal(5.0F, RegModul.A(2))
     End Sub
 
+    <Fact>
+    Public Sub ChosenBlockTypeFillsTheRowAndLeavesTheEditorUsable()
+        NyLista()
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        ' Double-click the type of row 1, pick ADD in BlockValForm, OK
+        StartMenuTests.Dialogs(Sub() Anropa(f.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0)),
+                               Sub(v)
+                                   v.Controls.OfType(Of RadioButton)().First(Function(r) r.Text = "ADD").Checked = True
+                                   CType(v, BlockValForm).OKButton.PerformClick()
+                               End Sub)
+        Assert.Equal(12, RegModul.BlockLista.Block(1).Btyp)
+        Assert.Equal("ADD", f.DataGridView1.Rows(0).Cells(1).Value)
+        Assert.True(f.Enabled)
+        ' The subroutine editor (modal) leaves the main form's free lists filled when it closes
+        StartMenuTests.Dialogs(Sub() f.MenustripSubFolders(1).PerformClick())
+        Assert.Equal(ClassblockListor.maxA, f.ListViewAfree.Items.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CopyDialogListsEveryRow()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 12, 1, 2, 3)
+        Rad(RegModul.BlockLista, 2, 9, 1, 2, 3)
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        StartMenuTests.Dialogs(Sub() f.KopieraRaderToolStripMenuItem.PerformClick(),
+                               Sub(c)
+                                   Assert.Equal(2, CType(c, BlockListCopyFormulär).DataGridViewBlockLista.Rows.Count)
+                                   Assert.Equal("MUL", CType(c, BlockListCopyFormulär).DataGridViewBlockLista.Rows(1).Cells(1).Value)
+                               End Sub)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SettingsNewAndRestoreLoadTheirFiles()
+        RegModul.BasicInfo.SetProgramType()
+        StartMenuTests.Dialogs(Sub() RegModul.KonfigFileMethods.Getkonfig(RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg", False))
+        RegModul.BasicInfo.WorkingDirectory = IO.Path.GetDirectoryName(GetType(HMeny).Assembly.Location)
+        Dim f As InställningarFormulär = Global.Regul5.My.MyProject.Forms.InställningarFormulär
+        f.Show()
+        Application.DoEvents()
+        Dim Ja As Action(Of Form) = Sub(d) d.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")?.PerformClick()
+        Assert.Equal({"MessageBoxForm:Ny konfigurering", "ValidationFormulär:Hämta Konfigureringsfil"}, StartMenuTests.Dialogs(Sub() f.Ny_Button.PerformClick(), Ja))
+        Assert.Equal(0, RegModul.BlockLista.NumberOfSubs)
+        Assert.Equal({"MessageBoxForm:Återställ konfigurering", "ValidationFormulär:Hämta Konfigureringsfil"}, StartMenuTests.Dialogs(Sub() f.Default_återställ_Button.PerformClick(), Ja))
+        Assert.Equal("Störning", RegModul.BlockListaSubs(1).Name)
+        f.Close()
+    End Sub
+
 End Class

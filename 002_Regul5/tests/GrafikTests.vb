@@ -37,6 +37,30 @@ Public Class GrafikTests
         End Try
     End Sub
 
+    ' The shipped page 1 in run mode, started from the main menu: the value display and the bar
+    ' follow regulator 1 on the main window's graphics timer, from the first tick on.
+    <Fact>
+    Public Sub RunModePageObjectsFollowTheirSignalsFromTheStart()
+        Dim Expected, Shown As String, ExpectedTop, BarTop As Integer
+        StartMenuTests.InMainWindow(Function(m) m.StartButton,
+            Sub(h)
+                Dim v As ClassGrafikVärde = RegModul.Grafik.Grafiklista(1).OfType(Of ClassGrafikVärde)().First()
+                Dim s As ClassGrafikStapel = RegModul.Grafik.Grafiklista(1).OfType(Of ClassGrafikStapel)().First()
+                Dim Deadline As Date = Now.AddSeconds(5)
+                Do
+                    Application.DoEvents()
+                    Expected = RegModul.Grafik.CreateVärdelabelText(v)
+                    ' An upward bar keeps its foot: its top is YposP + LängdP - the output's length.
+                    ExpectedTop = s.YposP + s.LängdP - CInt(RegModul.Reg.Regulator(s.SigNummer).Utsignal / 100 * s.LängdP)
+                Loop Until (v.VärdeLabel.Text = Expected And s.StapelLabel.Top = ExpectedTop) Or Now > Deadline
+                Shown = v.VärdeLabel.Text
+                BarTop = s.StapelLabel.Top
+                h.ArkivToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Avsluta").PerformClick()
+            End Sub)
+        Assert.Equal(Expected, Shown)
+        Assert.Equal(ExpectedTop, BarTop)
+    End Sub
+
     <Fact>
     Public Sub BarMadeInItsEditorIsAddedToThePageAndShown()
         Prepare(2, 4)

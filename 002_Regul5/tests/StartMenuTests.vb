@@ -109,7 +109,7 @@ Public Class StartMenuTests
     End Sub
 
     ''' <summary>HMeny with the shipped configuration; then the main window through one of its buttons.</summary>
-    Private Shared Function InMainWindow(ByVal Knapp As Func(Of HMeny, Button), ByVal inside As Action(Of HuvudFormulär)) As List(Of String)
+    Friend Shared Function InMainWindow(ByVal Knapp As Func(Of HMeny, Button), ByVal inside As Action(Of HuvudFormulär)) As List(Of String)
         ShownStartBild()
         Dim Meny As HMeny = Global.Regul5.My.MyProject.Forms.HMeny
         Dialogs(Sub()
