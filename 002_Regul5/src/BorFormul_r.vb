@@ -233,7 +233,7 @@ Public Class BorFormulär
             Reg.Regulator(Regnr).BorAreaPosandSize.WidthProc(BasicInfo.VBild) = CSng((Me.Width) / BasicInfo.WorkArea.Width * 100)
             Reg.Regulator(Regnr).BorAreaPosandSize.HeightProc(BasicInfo.VBild) = CSng((Me.Height) / BasicInfo.WorkArea.Height * 100)
         End If
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub BorScroll_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles BorScroll.Scroll
@@ -389,7 +389,7 @@ Public Class BorFormulär
             Reg.Regulator(Regnr).BorAreaPosandSize.WidthProc(BasicInfo.VBild) = CSng((Me.Width) / BasicInfo.WorkArea.Width * 100)
             Reg.Regulator(Regnr).BorAreaPosandSize.HeightProc(BasicInfo.VBild) = CSng((Me.Height) / BasicInfo.WorkArea.Height * 100)
         End If
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
     End Sub
 

@@ -97,7 +97,7 @@ Partial Public Class ClassSaveGetMethods
         For i As Integer = 1 To 12
             ' The chart's plot area is read from the current position before the field reads below
             ' step forward from pos.
-            Reg.RegInfoSettings.DPlotArea.GetAreaFromMyStrings(pos, 1)
+            Reg.RegInfoSettings.DPlotArea.GetAreaFromMyStrings(pos, i)
             pos = pos + 1
             strval = BasicInfo.Mystrings(pos)
             Reg.RegInfoSettings.Ymin(i) = strval

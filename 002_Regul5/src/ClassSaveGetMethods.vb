@@ -418,9 +418,8 @@ Partial Public Class ClassSaveGetMethods
 
         For nx = 1 To 12
 
-            ' DPlotArea is not indexed by nx, so the same area object is saved in every chart
-            ' record, with nx and a fixed 1 passed as indices.
-            Reg.RegInfoSettings.DPlotArea.SaveToKonfigfile(objWriter, nx, 1)
+            ' Each chart record holds that regulator's plot area (DPlotArea is indexed by nx).
+            Reg.RegInfoSettings.DPlotArea.SaveToKonfigfile(objWriter, nx, nx)
 
             objWriter.WriteLine(Reg.RegInfoSettings.Ymin(nx))
             objWriter.WriteLine(Reg.RegInfoSettings.Ymax(nx))

@@ -97,11 +97,11 @@ Public Class DFilterFormulär
         ' The same size is written to both NewDBufferSize and DBufferSize.
         MyRegulator.NewDBufferSize = NewDBufferSize
         MyRegulator.DBufferSize = NewDBufferSize
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub CloseKnapp_Click(sender As Object, e As EventArgs) Handles CloseKnapp.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
 End Class

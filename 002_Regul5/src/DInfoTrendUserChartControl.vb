@@ -560,7 +560,7 @@ Public Class DInfoTrendUserChartControl
         Dim TextDirection As Integer
         Dim TextAngle As Integer
 
-        textfont = Reg.RegInfoSettings.TrendText(RegNr).TextFont(RegNr)
+        textfont = Reg.RegInfoSettings.TrendText(RegNr).TextFont(Index)
         TextDirection = Reg.RegInfoSettings.TrendText(RegNr).TextDir(Index)
         ' TextDir values 1 to 4 map to 0, 90, 180 and 270 degrees. Any other value leaves
         ' TextAngle at its default of 0.

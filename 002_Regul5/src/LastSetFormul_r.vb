@@ -22,7 +22,7 @@ Public Class LastSetFormulär
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
         ' Closes without saving the value, decimals or positions. An Auto change and its timer
         ' switch stay in effect, because the checkbox handler already applied them.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
     Private Sub LastSetFormulär_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         ' Runs for every way the dialog closes, whether Cancel or OK. It undoes the LastOpen flag
@@ -167,7 +167,7 @@ Public Class LastSetFormulär
         End If
         ' Runs last, so the label is set up from the values just stored.
         LastInfo.Last(LastNr).SetLastLabelProperties(BasicInfo.VBild)
-        Me.Dispose()             'Stäng Form
+        Me.Close() : Me.Dispose()             'Stäng Form
     End Sub
 
     Private Sub MoreButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoreButton.Click

@@ -31,7 +31,7 @@ Public Class LastSetMerFormulär
     End Sub
 
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
@@ -57,7 +57,7 @@ Public Class LastSetMerFormulär
         End If
         ' Pushes the new values onto the shared label for the current VBild.
         LastInfo.Last(LastNr).SetLastLabelProperties(BasicInfo.VBild)
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Public Sub PopulateLastSettings()

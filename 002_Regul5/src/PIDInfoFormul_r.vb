@@ -87,7 +87,7 @@ Public Class PIDInfoFormulär
     ''' stop with the dialog.
     ''' </summary>
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub PIDInfoForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -20,7 +20,7 @@ Public Class PIDTestSetupFormulär
     ''' written into PIDtestTemp or Reg.
     ''' </summary>
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     ''' <summary>

@@ -79,7 +79,7 @@ Imports System.Math
     ReDim GridOn(Size), tickspace_y(Size), tickspace_x(Size), AutoAxis(Size), MinorTicksPerMajor_y(Size)
     ReDim MinorTicksPerMajor_x(Size), DX_enhet(Size), ScrollRescaleMargin(Size), TrendCreated(Size)
     ReDim NumPoints(Size), DSinusWaveLength(Size), DSinusAmplitude(Size), TrendText(Size)
-    DPlotArea = New ClassPosAndSize(0, 1)
+    DPlotArea = New ClassPosAndSize(0, Size)
     DCurveProperties = New StructDCurveProperties(0)
     MaxLimit = 100 : MinLimit = -100 : PIDMaxLimit = 100 : PIDMinLimit = -100
     UpdateStatus = True : UpdateTime = 0.5 : PIDUpdateTime = 0.5

@@ -236,9 +236,9 @@ Public Class UtFormulär
 
     Private Sub CloseKnapp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseKnapp.Click
 
-        ' Dispose closes the window without writing anything; the Disposed handler then clears
-        ' OutOpen.
-        Me.Dispose()
+        ' Close ends the dialog (FormClosing stores its position; under Mono a dialog that is only
+        ' disposed leaves its owner disabled); the Disposed handler then clears OutOpen.
+        Me.Close() : Me.Dispose()
 
     End Sub
     Private Sub UtTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles UtTextBox.KeyDown
@@ -322,7 +322,7 @@ Public Class UtFormulär
                 End If
             End If
         End If
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
     End Sub
 

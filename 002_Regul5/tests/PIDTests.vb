@@ -46,7 +46,42 @@ Public Class PIDTests
         Assert.True(f.RegPIDTimer.Enabled)
         Assert.InRange(r.Ärvärde, 20.5F, 79.0F)
         Assert.NotEqual(30.0F, r.Utsignal)
+        ' The slope line sits on the newest process-value sample (history index 0).
+        Assert.Equal(f.PidUserChartControl11.x, f.PidUserChartControl11.DTrendLastPoint.X)
         f.CloseButton.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub BarPanelShowsTheConfiguredAndEditedLimits()
+        Dim f = OpenPidTest()
+        ' The configuration holds the max row before the min row.
+        Assert.Equal(100.0F, RegModul.PIDtest.MaxLimit)
+        Assert.Equal(-100.0F, RegModul.PIDtest.MinLimit)
+        Assert.Equal(" 100", f.StapelMaxLabel.Text)
+        Dim Temp As ClassPIDTest = RegModul.BasicMethod.CloneViaSerialization(RegModul.PIDtest)
+        Temp.ScooterLabel = RegModul.PIDtest.ScooterLabel
+        Dim s As New PIDTestSetupFormulär(Temp, RegModul.RegForm(0))
+        s.Show()
+        Assert.Equal("100", s.MaxTextBox.Text)
+        s.MaxTextBox.Text = "80" : s.MinTextBox.Text = "30"
+        s.ApplyButton.PerformClick()
+        Assert.Equal(80.0F, RegModul.PIDtest.MaxLimit)
+        Assert.Equal(" 80", f.StapelMaxLabel.Text)
+        Assert.Equal(" 30", f.StapelMinLabel.Text)
+        s.AvbrytButton.PerformClick()
+        f.CloseButton.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub DInfoOpensForAnyRegulator()
+        LoadDefaultKfg()
+        RegModul.Reg.RegInfoSettings.TrendCreated(5) = False
+        Dim d As New DInfoTrendChartFormulär(5)
+        d.Show()
+        Application.DoEvents()
+        Assert.True(RegModul.Reg.RegInfoSettings.TrendCreated(5))   ' the chart was set up
+        Assert.StartsWith("Information om D-värdet", d.Text)         ' and Load ran to its end
+        d.Close()
     End Sub
 
     <Fact>
