@@ -70,6 +70,7 @@ Partial Public Class SelectComportFormulär
     End Sub
 
     Private Sub AbortButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbortButton.Click
+        Me.Close()
         Me.Dispose()
 
         RegModul.Arduino.StartTimer.Enabled = True
@@ -91,6 +92,7 @@ Partial Public Class SelectComportFormulär
 
         Adda_Globals_Module.IOCommand.ManualComportSelectionUsed = True
 
+        Me.Close()
         Me.Dispose()
 
         RegModul.Arduino.StartTimer.Enabled = True

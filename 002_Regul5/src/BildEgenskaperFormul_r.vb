@@ -365,6 +365,7 @@ Public Class BildEgenskaperFormulär
         HuvudFormulär.Text = BildEgenskaper(BasicInfo.VBild).ÖverskriftText
 
         UpdatePageMenuToolstrip()
+        Me.Close()
         Me.Dispose()
         ' Runs after the dialog is disposed and reads the committed settings, so the new
         ' background takes effect at once.
@@ -375,6 +376,7 @@ Public Class BildEgenskaperFormulär
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         ' Closes without copying TempBildegenskaper back, discarding every edit made in the
         ' dialog.
+        Me.Close()
         Me.Dispose()
     End Sub
 

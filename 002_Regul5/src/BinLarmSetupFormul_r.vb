@@ -17,6 +17,7 @@ Public Class BinLarmSetupFormulär
     ''' is dropped.
     ''' </summary>
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -34,6 +35,7 @@ Public Class BinLarmSetupFormulär
             ' A serialized clone is stored rather than the working copy itself, so LarmHantering
             ' shares no alarm objects with this form once it is disposed.
             LarmHantering = DirectCast(BasicMethod.CloneViaSerialization(TempLarmHantering), ClassLarmHantering)
+            Me.Close()
             Me.Dispose()
         End If
     End Sub

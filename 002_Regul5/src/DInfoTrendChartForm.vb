@@ -363,6 +363,7 @@ Public Class DInfoTrendChartFormulär
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         ' Closing switches the D input back to the measured value before the form is disposed.
         RegModul.Reg.RegInfoSettings.DMeasSinusSelection = False
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -27,32 +27,38 @@ Public Class DashStyleForm
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles FormCancelButton.Click
         Index = 0
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
         Index = 1
+        Me.Close()
         Me.Dispose()
     End Sub
 
 
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
         Index = 2
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.Click
         Index = 3
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         Index = 4
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.Click
         Index = 5
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -204,6 +204,7 @@ Public Class DtrendTexterSetupFormulär
     End Sub
 
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -200,11 +200,13 @@ Public Partial Class FärgEgenskaperFormulär
         Reg.RegRutEgenskaper.Meto_farg = FärgLabel(7).BackColor
         Reg.RegRutEgenskaper.Larm_farg = FärgLabel(8).BackColor
         ' Disposing closes the form once all eight colours have been copied back.
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         ' Closing without copying discards any colours picked while the form was open.
+        Me.Close()
         Me.Dispose()
     End Sub
 

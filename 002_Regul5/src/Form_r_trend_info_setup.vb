@@ -32,6 +32,7 @@ Public Class DInfoTrendSetupFormulär
     ''' earlier Apply survive.
     ''' </summary>
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -494,12 +494,14 @@ Public Class RutEgenskaperFormulär
         RegForm(RegNr).RitaRegObjekt(True)
         ' The window title follows the name just applied, read back from the live entry.
         RegForm(RegNr).Text = Reg.Regulator(RegNr).KretsNamn
+        Me.Close()
         Me.Dispose()
     End Sub
     ''' <summary>
     ''' Discards the working copy. Anything already applied with Apply stays in Reg.Regulator.
     ''' </summary>
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
     ''' <summary>

@@ -556,6 +556,7 @@ Partial Public Class ClassblockListor
     ''' Disposing the form ends ShowDialog without touching any row, so Ipar4 keeps its old value.
     ''' </summary>
     Private Sub CancelButton_Clicked(ByVal sender As Object, ByVal e As EventArgs)
+        sender.parent.Close()
         sender.parent.Dispose()
     End Sub
     ''' <summary>

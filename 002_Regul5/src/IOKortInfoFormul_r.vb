@@ -23,6 +23,7 @@ Public Class IOKortInfoFormulär
     End Sub
     Private Sub K8061InfoLabelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoLabelTimer.Tick
         InfoLabelTimer.Enabled = False
+        Close()
         Dispose()
     End Sub
 

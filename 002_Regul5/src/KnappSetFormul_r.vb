@@ -169,6 +169,7 @@ Public Class KnappSetFormulär
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles AvbrytButton.Click
         ' Writes nothing back, but anything already stored by Apply stays in BinKnapp.
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -178,6 +179,7 @@ Public Class KnappSetFormulär
         ' through a shared reference.
         BinKnapp(KnappNr) = BasicMethod.CloneViaSerialization(TempKnapp)
         BinKnapp(KnappNr).SetKnappProperties(BildNr)
+        Me.Close()
         Me.Dispose()
     End Sub
 

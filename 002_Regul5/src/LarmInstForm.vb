@@ -123,6 +123,7 @@ Public Class LarmInstForm
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
         ' Closes without copying LarmHanteringTemp back, so the edits held in the copy are
         ' discarded.
+        Close()
         Dispose()
     End Sub
 

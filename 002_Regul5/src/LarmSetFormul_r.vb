@@ -294,6 +294,7 @@ Public Class LarmSetFormulär
     ''' Closes without writing anything to the regulator; the working values are discarded.
     ''' </summary>
     Private Sub CloseKnapp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseKnapp.Click
+        Close()
         Dispose()
     End Sub
 
@@ -489,6 +490,7 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
             If Reg.Regulator(ARP).LarmFnuttOn Then
                 RegForm(ARP).UppDateraLarm()
             End If
+            Close()
             Dispose()
         Else
             If LLarmOK Then

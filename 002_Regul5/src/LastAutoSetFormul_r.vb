@@ -230,6 +230,7 @@ Public Class LastAutoSetFormulär
 
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
         ' Nothing is written to LastInfo, so all edits in TempLast are dropped.
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -256,6 +257,7 @@ Public Class LastAutoSetFormulär
         If IsNothing(LastInfo.Last(LastNr).LastLabel) Then
             LastInfo.Last(LastNr).LastLabel = TempLastLabel
         End If
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -42,6 +42,7 @@ Public Class LinSelectForm
                 Exit For
             End If
         Next
+        Me.Close()
         Me.Dispose()
     End Sub
 

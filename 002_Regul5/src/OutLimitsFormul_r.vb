@@ -40,6 +40,7 @@ Public Class OutLimitsFormulär
     ''' Closes without writing anything back to the regulator.
     ''' </summary>
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormCancelButton.Click
+        Close()
         Dispose()
         Exit Sub
     End Sub
@@ -73,9 +74,11 @@ Public Class OutLimitsFormulär
         If TempOk = True Then
             Reg.Regulator(RegNr).UtMax = TempUtMax
             Reg.Regulator(RegNr).UtMin = TempUtMin
+            Close()
             Dispose()
         Else
             Beep()
+            Close()
             Dispose()
         End If
         ' The steps after Dispose still run, because they only use RegNr and shared objects.

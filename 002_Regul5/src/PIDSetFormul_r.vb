@@ -263,6 +263,7 @@ Public Class PIDSetFormulär
     ''' that the key handlers already wrote into the live regulator stay in effect.
     ''' </summary>
     Private Sub CloseKnapp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseKnapp.Click
+        Me.Close()
         Me.Dispose()
     End Sub
     ''' <summary>

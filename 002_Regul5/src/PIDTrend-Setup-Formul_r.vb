@@ -30,6 +30,7 @@ Public Class PIDTrendSetupFormulär
     ''' PIDtest stays as it was.
     ''' </summary>
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

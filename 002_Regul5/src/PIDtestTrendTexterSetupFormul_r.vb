@@ -187,6 +187,7 @@ Public Class PIDtestTrendTexterSetupFormulär
     ''' Closes without cloning into PIDtest, so edits not yet applied never reach the active test.
     ''' </summary>
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

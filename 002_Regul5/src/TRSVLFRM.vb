@@ -364,6 +364,7 @@ Public Class TRSVLFRM
         TrendChartForm(ATP).PopulateTrendlabels()
         TrendChartForm(ATP).UserChartControl11.SetCurveAttributes(SelectedCurve, Trend(ATP).Kurva(SelectedCurve).Kurvfarg, Trend(ATP).Kurva(SelectedCurve).Tjocklek, Trend(ATP).Kurva(SelectedCurve).DashStyle)
 
+        Close()
         Dispose()
     End Sub
 #End Region

@@ -16,6 +16,7 @@ Partial Public Class TR_VAL_GEM_EG
     ''' anything already applied stays on the live trend.
     ''' </summary>
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
     ''' <summary>

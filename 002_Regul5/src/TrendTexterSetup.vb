@@ -222,6 +222,7 @@ Public Class TrendTexterSetup
     End Sub
 
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Close()
         Dispose()
     End Sub
     ''' <summary>

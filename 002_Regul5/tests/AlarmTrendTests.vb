@@ -184,4 +184,17 @@ Public Class AlarmTrendTests
         f.Close()
     End Sub
 
+    ' A modal alarm dialog closed by its Avbryt button hands the window below back (under Mono a
+    ' form ended by Dispose alone left its owner disabled).
+    <Fact>
+    Public Sub BinaryAlarmDialogCancelledLeavesTheOwnerUsable()
+        SetUp()
+        Dim Owner As New Form
+        Owner.Show()
+        StartMenuTests.Dialogs(Sub() Call New BinLarmSetupFormulär().ShowDialog(),
+                               Sub(d) CType(d, BinLarmSetupFormulär).AvbrytButton.PerformClick())
+        Assert.True(Owner.Enabled)
+        Owner.Close()
+    End Sub
+
 End Class
