@@ -194,4 +194,23 @@ Public Class StartMenuTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub RightClickOnARegulatorOpensItsPIDSettingsWithTheButtonsInside()
+        Dim Outside As New List(Of String)
+        Dim seen As List(Of String) = Nothing
+        InMainWindow(Function(m) m.StartButton,
+            Sub(h)
+                ' The form sizes itself when it loads; the resize component lays the controls out for that size.
+                seen = Dialogs(Sub() Raise(RegModul.RegForm(1), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)),
+                               Sub(f)
+                                   For Each b As Control In f.Controls.OfType(Of Button)()
+                                       If Not f.ClientRectangle.Contains(b.Bounds) Then Outside.Add(b.Name)
+                                   Next
+                               End Sub)
+                MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+            End Sub)
+        Assert.Contains(seen, Function(s) s.StartsWith("PIDSetFormulär:"))
+        Assert.Empty(Outside)
+    End Sub
+
 End Class

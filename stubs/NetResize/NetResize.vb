@@ -37,15 +37,14 @@ Namespace Softgroup.NetResize
             Set(ByVal value As Control)
                 If m_Parent IsNot Nothing Then
                     RemoveHandler m_Parent.Resize, AddressOf Parent_Resize
-                    If TypeOf m_Parent Is Form Then RemoveHandler CType(m_Parent, Form).Load, AddressOf Parent_Load
+                    RemoveHandler m_Parent.HandleCreated, AddressOf Parent_HandleCreated
                 End If
                 m_Parent = value
                 m_Base.Clear()
                 If m_Parent IsNot Nothing Then
                     AddHandler m_Parent.Resize, AddressOf Parent_Resize
-                    ' A form's own layout (its font scaling) is done when it loads; sizes are scaled from there.
-                    If TypeOf m_Parent Is Form Then AddHandler CType(m_Parent, Form).Load, AddressOf Parent_Load
-                    If Not m_Initializing AndAlso Not TypeOf m_Parent Is Form Then TakeBase()
+                    AddHandler m_Parent.HandleCreated, AddressOf Parent_HandleCreated
+                    If Not m_Initializing Then TakeBase()
                 End If
             End Set
         End Property
@@ -56,11 +55,8 @@ Namespace Softgroup.NetResize
 
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
             m_Initializing = False
-            If m_Parent IsNot Nothing AndAlso Not TypeOf m_Parent Is Form Then TakeBase()
-        End Sub
-
-        Private Sub Parent_Load(ByVal sender As Object, ByVal e As EventArgs)
-            If m_Base.Count = 0 Then TakeBase()
+            ' The designer's layout: the controls' bounds and the parent's size, both as the designer set them.
+            If m_Parent IsNot Nothing Then TakeBase()
         End Sub
 
         ''' <summary>Takes in controls added since the start and lays all out again for the current size.</summary>
@@ -102,8 +98,16 @@ Namespace Softgroup.NetResize
             Return m_Parent.ClientSize.Height / m_BaseSize.Height
         End Function
 
+        ' The parent's window is made before it loads: its size now (after its own font scaling, which
+        ' under Mono need not keep the designer's proportions) is the first one the controls are laid out for.
+        Private Sub Parent_HandleCreated(ByVal sender As Object, ByVal e As EventArgs)
+            If m_Base.Count > 0 Then Rescale()
+        End Sub
+
         Private Sub Parent_Resize(ByVal sender As Object, ByVal e As EventArgs)
-            If m_Initializing OrElse m_Base.Count = 0 Then Return
+            ' Before the parent has its window its own font scaling (Mono: at the end of InitializeComponent)
+            ' moves the controls as well; they are laid out once, when the window is made.
+            If m_Initializing OrElse m_Base.Count = 0 OrElse Not m_Parent.IsHandleCreated Then Return
             If TypeOf m_Parent Is Form AndAlso CType(m_Parent, Form).WindowState = FormWindowState.Minimized Then Return
             Rescale()
         End Sub
