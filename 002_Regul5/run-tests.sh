@@ -16,6 +16,8 @@ if command -v cupsd >/dev/null; then
   for i in $(seq 20); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.5; done
   lpadmin -p PDF -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null || true
   lpadmin -d PDF 2>/dev/null || true
+  # Prints land in this user's ~/PDF, where the tests look for them.
+  sed -i "s|^Out .*|Out $HOME/PDF|" /etc/cups/cups-pdf.conf 2>/dev/null || true
 fi
 export MONO_IOMAP=all LD_LIBRARY_PATH="$root/$out${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 if [ -z "${DISPLAY:-}" ]; then
