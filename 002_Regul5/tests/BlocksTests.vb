@@ -191,8 +191,7 @@ Public Class BlocksTests
 
     <Fact>
     Public Sub SettingsNewAndRestoreLoadTheirFiles()
-        RegModul.BasicInfo.SetProgramType()
-        StartMenuTests.Dialogs(Sub() RegModul.KonfigFileMethods.Getkonfig(RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg", False))
+        ConfigTests.LoadShipped()
         RegModul.BasicInfo.WorkingDirectory = IO.Path.GetDirectoryName(GetType(HMeny).Assembly.Location)
         Dim f As InställningarFormulär = Global.Regul5.My.MyProject.Forms.InställningarFormulär
         f.Show()

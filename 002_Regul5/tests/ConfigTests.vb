@@ -6,6 +6,11 @@ Public Class ConfigTests
         Return StartMenuTests.Dialogs(Sub() RegModul.KonfigFileMethods.Getkonfig(FileName, False))
     End Function
 
+    ''' <summary>The shipped Default.kfg through Getkonfig, as HMeny_Load reads it; the other tests start from it.</summary>
+    Friend Shared Function LoadShipped() As List(Of String)
+        Return Load(Shipped())
+    End Function
+
     Private Shared Function Shipped() As String
         RegModul.BasicInfo.SetProgramType()
         Return RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg"
@@ -13,7 +18,7 @@ Public Class ConfigTests
 
     <Fact>
     Public Sub ShippedDefaultKfgGivesItsRegulatorsTrendPageAndBlockList()
-        Assert.Empty(Load(Shipped()))
+        Assert.Empty(LoadShipped())
         Assert.True(RegModul.KonfigFileMethods.Konfig_OK)
         Assert.Equal("LIC101 Nivå", RegModul.Reg.Regulator(1).KretsNamn)
         Assert.True(RegModul.Reg.Regulator(3).Synlig(1))
@@ -35,7 +40,7 @@ Public Class ConfigTests
         Dim Shown As List(Of String) = Load(Cut)
         Assert.False(RegModul.KonfigFileMethods.Konfig_OK)
         Assert.Contains(Shown, Function(s) s.EndsWith("Problem med konfigureringsfil !"))
-        Load(Shipped())
+        LoadShipped()
     End Sub
 
 End Class

@@ -27,12 +27,8 @@ Public Class IOCardTests
 
     ' The shipped configuration, read as the main menu reads it.
     Private Shared Sub LoadConfiguration()
-        If BasicInfo.ProgramDatafolder = "" Then BasicInfo.SetProgramType()
         BasicInfo.PMode = 0
-        Pump(Function()
-                 KonfigFileMethods.Getkonfig(BasicInfo.ProgramDatafolder & "\Default.kfg", False)
-                 Return True
-             End Function, 0)
+        ConfigTests.LoadShipped()
     End Sub
 
     ' The shipped configuration, then card type Korttyp behind the gate and a block list that

@@ -4,10 +4,7 @@ Public Class PIDTests
 
     ' The shipped configuration, read as HMeny_Load reads it.
     Private Shared Sub LoadDefaultKfg()
-        If RegModul.PIDtest Is Nothing Then
-            If RegModul.BasicInfo.ProgramDatafolder = "" Then RegModul.BasicInfo.SetProgramType()
-            RegModul.KonfigFileMethods.Getkonfig(RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg", False)
-        End If
+        If RegModul.PIDtest Is Nothing Then ConfigTests.LoadShipped()
     End Sub
 
     ' Opens the PID test as HMeny's PID button does (Show instead of ShowDialog), with a short

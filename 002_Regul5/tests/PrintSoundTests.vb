@@ -86,8 +86,7 @@ Public Class PrintSoundTests
     ' stand-in: the devices they open close with 0 (MCI's "done").
     <Fact>
     Public Sub AlarmSoundAndPageSoundPlayFromTheSoundFolder()
-        If RegModul.BasicInfo.ProgramDatafolder = "" Then RegModul.BasicInfo.SetProgramType()
-        RegModul.KonfigFileMethods.Getkonfig(RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg", False)
+        ConfigTests.LoadShipped()
         Assert.True(LarmHantering.SoundUsed)
         Dim Huvud As HuvudFormulär = Global.Regul5.My.MyProject.Forms.HuvudFormulär
         Huvud.InitiateAlarmSound()
@@ -102,8 +101,7 @@ Public Class PrintSoundTests
     ' A 3 s WAV file (8000 bytes a second): the sound dialog reads its length through Shell.Application.
     <Fact>
     Public Sub SoundDialogReadsTheLengthOfAWavFile()
-        If RegModul.BasicInfo.ProgramDatafolder = "" Then RegModul.BasicInfo.SetProgramType()
-        RegModul.KonfigFileMethods.Getkonfig(RegModul.BasicInfo.ProgramDatafolder & "\Default.kfg", False)
+        ConfigTests.LoadShipped()
         Dim Wav As String = Path.Combine(Path.GetTempPath(), "Regul5Test3s.wav")
         Using w As New BinaryWriter(File.Create(Wav))
             w.Write("RIFF".ToCharArray()) : w.Write(36 + 24000) : w.Write("WAVEfmt ".ToCharArray())
