@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 ''' <summary>
 ''' Prints a DataGridView page by page for the print and preview buttons of the debug and list
 ''' forms. Each call of DrawDataGridView draws one page (title, column headers, as many rows as fit)
-''' and returns True while rows remain. Columns wider than the page are scaled down to fit.
+''' and returns True while rows remain. Columns wider than the page are scaled down to fit, with their text.
 ''' </summary>
 Public Class ClassDataGridViewPrinter
     Private ReadOnly TheDataGridView As DataGridView
@@ -45,9 +45,10 @@ Public Class ClassDataGridViewPrinter
         Dim PaperWidth As Integer = If(Settings.Landscape, Settings.PaperSize.Height, Settings.PaperSize.Width)
         Dim PaperHeight As Integer = If(Settings.Landscape, Settings.PaperSize.Width, Settings.PaperSize.Height)
         ' The page is drawn in points, the one unit in which text and lines keep one scale on every
-        ' printer; the page settings are in hundredths of an inch (0.72 point).
+        ' printer; the page settings are in hundredths of an inch (0.72 point), the grid's column
+        ' widths in screen pixels (1/96 inch, 0.75 point).
         g.PageUnit = GraphicsUnit.Point
-        Const U As Single = 0.72F
+        Const U As Single = 0.72F, PX As Single = 0.75F
         Dim Left As Single = Margins.Left * U, Top As Single = Margins.Top * U
         Dim PageWidth As Single = (PaperWidth - Margins.Left - Margins.Right) * U
         Dim Bottom As Single = (PaperHeight - Margins.Bottom) * U
@@ -61,8 +62,8 @@ Public Class ClassDataGridViewPrinter
                 TotalWidth += Col.Width
             End If
         Next
-        Dim Scale As Single = U
-        If TotalWidth * U > PageWidth AndAlso TotalWidth > 0 Then Scale = PageWidth / TotalWidth
+        Dim Scale As Single = PX
+        If TotalWidth * PX > PageWidth AndAlso TotalWidth > 0 Then Scale = PageWidth / TotalWidth
         If IsCenterOnPage Then Left += (PageWidth - TotalWidth * Scale) / 2
 
         If IsWithTitle Then
@@ -75,7 +76,20 @@ Public Class ClassDataGridViewPrinter
             Top += TitleSize.Height + 10
         End If
 
+        ' The text prints smaller where a cell would not hold it whole (a grid scaled down to the page).
         Dim GridFont As Font = TheDataGridView.Font
+        Dim Fit As Single = 1
+        For Each Col As DataGridViewColumn In Columns
+            Dim Texts As New List(Of String) From {Col.HeaderText}
+            For Each Row As DataGridViewRow In TheDataGridView.Rows
+                If Not Row.IsNewRow Then Texts.Add(Convert.ToString(Row.Cells(Col.Index).FormattedValue))
+            Next
+            For Each T As String In Texts
+                Dim W As Single = g.MeasureString(T, GridFont).Width
+                If W > 0 Then Fit = Math.Min(Fit, (Col.Width * Scale - 2) / W)
+            Next
+        Next
+        If Fit < 1 Then GridFont = New Font(GridFont.FontFamily, GridFont.SizeInPoints * Fit, GridFont.Style, GraphicsUnit.Point)
         Dim RowHeight As Single = GridFont.GetHeight(g) + 6
         Dim Format As New StringFormat With {.Trimming = StringTrimming.EllipsisCharacter, .LineAlignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.NoWrap}
 
@@ -108,6 +122,15 @@ Public Class ClassDataGridViewPrinter
                     End Using
                 End If
                 g.DrawRectangle(Pens.Black, Cell.X, Cell.Y, Cell.Width, Cell.Height)
+                ' Each cell keeps the alignment the grid shows it with.
+                Select Case CellStyle.Alignment
+                    Case DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.BottomCenter
+                        Format.Alignment = StringAlignment.Center
+                    Case DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.BottomRight
+                        Format.Alignment = StringAlignment.Far
+                    Case Else
+                        Format.Alignment = StringAlignment.Near
+                End Select
                 g.DrawString(Convert.ToString(Row.Cells(Col.Index).FormattedValue), GridFont, Brushes.Black, Cell, Format)
                 X += Cell.Width
             Next

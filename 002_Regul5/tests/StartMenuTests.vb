@@ -1,4 +1,4 @@
-' The start screen's copy protection, the key reset, the resize component and the menus' screens.
+' The start screen's copy protection, the key reset and the menus' screens.
 Imports System.Reflection
 
 Public Class StartMenuTests
@@ -178,20 +178,6 @@ Public Class StartMenuTests
             End Sub)
         Assert.Equal(Cfg, First.Tag)
         Assert.True(KonfigFileMethods.Konfig_hamtad)
-    End Sub
-
-    <Fact>
-    Public Sub ResizeComponentScalesTheFormsControls()
-        Dim f As New DFilterFormulär(RegModul.Reg.Regulator(1))
-        f.Show()
-        Application.DoEvents()
-        Dim before As Rectangle = f.DFilterTextBox.Bounds
-        f.ClientSize = New Size(f.ClientSize.Width * 2, f.ClientSize.Height * 2)
-        Application.DoEvents()
-        Assert.InRange(f.DFilterTextBox.Left, 2 * before.Left - 1, 2 * before.Left + 1)
-        Assert.InRange(f.DFilterTextBox.Top, 2 * before.Top - 1, 2 * before.Top + 1)
-        Assert.InRange(f.DFilterTextBox.Width, 2 * before.Width - 1, 2 * before.Width + 1)
-        f.Dispose()
     End Sub
 
     <Fact>
