@@ -27,6 +27,7 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   sleep 2
 fi
-# libptyserial.so gives the simulated serial boards (pseudo-terminals) the modem lines Mono asks for.
-LD_PRELOAD="$root/$out/libptyserial.so" \
+# libptyserial.so gives the simulated serial boards (pseudo-terminals) the modem lines Mono asks for;
+# libwinpath.so lets libgdiplus open the program's image paths, written with backslashes.
+LD_PRELOAD="$root/$out/libptyserial.so $root/$out/libwinpath.so" \
   mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$out/Regul5.Tests.dll" -parallel none -noshadow

@@ -77,6 +77,21 @@ Public Class GrafikTests
         Assert.Equal(1, s.ThisItemNr)
     End Sub
 
+    ' The program joins the image path with backslashes; libgdiplus opens it (libwinpath.so).
+    <Fact>
+    Public Sub RotameterEditorShowsTheShippedBackgroundPicture()
+        ConfigTests.LoadShipped()
+        Prepare(2, 9)
+        Dim f As New GrafikRotameterFormulär(9, New ClassGrafikRotameter(0), -1)
+        Try
+            Assert.Empty(StartMenuTests.Dialogs(Sub() f.Show()))
+            Assert.NotNull(f.PictureBox1.BackgroundImage)
+            Assert.Equal("RotameterDefault.png", f.FileTextBox.Text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DoubleClickOnAPlacedObjectOpensItsEditor()
         Prepare(2, 8)
