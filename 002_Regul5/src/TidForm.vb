@@ -58,10 +58,11 @@ Public Class TidForm
         'Dessa uppdaterar texten/värden i gridderna för att visa/ändra alla tider samtidigt.
 
         'GRID1
-        DataGridView1.RowCount = 1             ' Behövs en rad för texten och en rad för värden
         ' Nine columns: index 0 is the label column and indexes 1-8 are the regulators. The loop
         ' below starts at 1, so the label column keeps the default alignment.
         DataGridView1.ColumnCount = 9          ' Sätt antalet kolumner 
+        DataGridView1.AllowUserToAddRows = False  ' Under Mono the new row for adding keeps no values
+        DataGridView1.RowCount = 1             ' Behövs en rad för texten och en rad för värden
         ' Fill spreads the columns over the grid width. Column 0 is later switched to AllCells, so
         ' it sizes to its text and columns 1-8 share the rest.
         DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
@@ -94,10 +95,11 @@ Public Class TidForm
         DataGridView1.Columns(8).HeaderText = "8"
 
         'GRID2
-        DataGridView2.RowCount = 1             ' Behövs en rad för texten och en rad för värden
         ' Fifteen columns: index 0 is the label and indexes 1-14 are the pictures, matching the 1
         ' To 14 loops in ShowUpdateRates and DataGridView2_CellEndEdit.
         DataGridView2.ColumnCount = 15          ' Sätt antalet kolumner 
+        DataGridView2.AllowUserToAddRows = False  ' Under Mono the new row for adding keeps no values
+        DataGridView2.RowCount = 1             ' Behövs en rad för texten och en rad för värden
         DataGridView2.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         For I = 1 To 14
             DataGridView2.Columns(I).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -128,9 +130,10 @@ Public Class TidForm
         DataGridView2.Columns(14).HeaderText = "14"
 
         'GRID3
-        DataGridView3.RowCount = 1             ' Behövs en rad
         ' Nine columns: index 0 is the label and indexes 1-8 map to RegulatorBildUpdateRate(1..8).
         DataGridView3.ColumnCount = 9          ' Sätt antalet kolumner 
+        DataGridView3.AllowUserToAddRows = False  ' Under Mono the new row for adding keeps no values
+        DataGridView3.RowCount = 1             ' Behövs en rad
         DataGridView3.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         For I = 1 To 8
             DataGridView3.Columns(I).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -154,9 +157,10 @@ Public Class TidForm
         DataGridView3.Columns(8).HeaderText = "8"
 
         'GRID4
-        DataGridView4.RowCount = 1             ' Behövs en rad
         ' Eleven columns: index 0 is the label and indexes 1-10 map to LastUpdateRate(1..10).
         DataGridView4.ColumnCount = 11          ' Sätt antalet kolumner 
+        DataGridView4.AllowUserToAddRows = False  ' Under Mono the new row for adding keeps no values
+        DataGridView4.RowCount = 1             ' Behövs en rad
         DataGridView4.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         For I = 1 To 10
             DataGridView4.Columns(I).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter

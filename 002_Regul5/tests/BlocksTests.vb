@@ -204,4 +204,25 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
+    ' Inställningar → Tider: the table shows regulator 2's rate; a rate typed there reaches it on OK.
+    <Fact>
+    Public Sub TimesTableShowsAndTakesTheUpdateRates()
+        ConfigTests.LoadShipped()
+        Dim Rate As Integer = RegModul.Reg.Regulator(2).UpdateRateRegleringSetpoint
+        Dim Shown As Object = Nothing
+        Dim f As InställningarFormulär = Global.Regul5.My.MyProject.Forms.InställningarFormulär
+        f.Show()
+        StartMenuTests.Dialogs(Sub() f.Tid_Button.PerformClick(),
+                               Sub(d)
+                                   Dim t As TidForm = CType(d, TidForm)
+                                   Shown = t.DataGridView1.Rows(0).Cells(2).Value
+                                   t.DataGridView1.Rows(0).Cells(2).Value = CStr(Rate + 50)
+                                   Anropa(t.DataGridView1, "OnCellEndEdit", New DataGridViewCellEventArgs(2, 0))
+                                   t.OKButton.PerformClick()
+                               End Sub)
+        Assert.Equal(CSng(Rate), CSng(Shown))
+        Assert.Equal(Rate + 50, RegModul.Reg.Regulator(2).UpdateRateRegleringSetpoint)
+        f.Close()
+    End Sub
+
 End Class
