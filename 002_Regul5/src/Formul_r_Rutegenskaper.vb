@@ -32,12 +32,12 @@ Public Class RutEgenskaperFormulär
     Public Sub RutEgenEgenskaperForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label1.Text = CStr(35)
         ' The dialog opens when RegNr is positive, or when BasicInfo.VBild is 0. Otherwise the
-        ' form disposes itself and stops here, before any control is created.
+        ' form closes itself and stops here, before any control is created.
         If RegNr > 0 Or BasicInfo.VBild = 0 Then
             Me.Text = "Egenskaper för ruta " & Str(RegNr)
         Else
             MsgBox("Ingen ruta vald")
-            Dispose()
+            Close()
             Exit Sub
         End If
         ' Must run before FillValues, which reads every shown value from TempRegulator.

@@ -4,7 +4,7 @@ Imports System.Reflection
 Public Class StartMenuTests
 
     ''' <summary>Raises a control's event the way a user's action does (OnClick, OnKeyDown ...).</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal OnEvent As String, ByVal e As EventArgs)
+    Friend Shared Sub Raise(ByVal c As Control, ByVal OnEvent As String, ByVal e As EventArgs)
         c.GetType().GetMethod(OnEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {e})
     End Sub
 
@@ -148,6 +148,19 @@ Public Class StartMenuTests
         ' Avsluta ends the main window and hands the main menu back.
         Assert.Equal(0, BasicInfo.PMode)
         Assert.True(Global.Regul5.My.MyProject.Forms.HMeny.Enabled)
+    End Sub
+
+    ' Egenskaper → Rutor with no box chosen says so and opens no dialog; the main window goes on.
+    <Fact>
+    Public Sub BoxPropertiesWithNoBoxChosenOpensNoDialog()
+        Dim Inner As List(Of String) = Nothing
+        InMainWindow(Function(m) m.ConfigViewButton,
+            Sub(h)
+                ARP = 0
+                Inner = Dialogs(Sub() h.PropertiesToolStripSubMenuItem(3).PerformClick())
+                MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+            End Sub)
+        Assert.Contains("MessageBoxForm:Regul5", Inner)
     End Sub
 
     <Fact>
