@@ -194,9 +194,10 @@ Public Class TrendChartFormulär
     End Sub
 
     ''' <summary>
-    ''' Makes this trend the active one (RegModul.ATP) whenever the window gets focus.
+    ''' Makes this trend the active one (RegModul.ATP) whenever the window gets focus or its chart
+    ''' is clicked.
     ''' </summary>
-    Private Sub TrendChartFormulär_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub TrendChartFormulär_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, UserChartControl11.MouseDown
 
         ' The constructor stores the trend number in Tag.
         TrendNr = Me.Tag

@@ -158,10 +158,10 @@ Public Class AlarmTrendTests
         Assert.Equal(0, Larmlista(1).LarmStatus)
     End Sub
 
-    ' Trend 1 with two curves on page 1, built as InitiateMainPage builds a trend window: its
-    ' context menu switches the grid, a curve's check box hides the curve.
+    ' Trend 1 with two curves on page 1, built as InitiateMainPage builds a trend window: a click
+    ' on its chart chooses it, its context menu switches the grid, a curve's check box hides the curve.
     <Fact>
-    Public Sub TrendWindowSwitchesGridAndHidesACurveFromItsCheckBox()
+    Public Sub TrendWindowIsChosenByAClickSwitchesGridAndHidesACurve()
         SetUp()
         BasicInfo.VBild = 1
         Trend(0) = New ClassTrender(0)
@@ -173,6 +173,9 @@ Public Class AlarmTrendTests
         f.UserChartControl11.InitializeGraph(1)
         f.Show()
         f.ApplyTrendConfiguration(1)
+        ATP = 0
+        StartMenuTests.Raise(f.UserChartControl11, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Equal(1, ATP)
         Dim Rutnät As Boolean = Trend(1).GridOn(1)
         f.RutnätAvPåToolStripMenuItem.PerformClick()
         Assert.Equal(Not Rutnät, Trend(1).GridOn(1))
