@@ -81,8 +81,7 @@ Public Class GrafikTests
     <Fact>
     Public Sub RotameterEditorShowsTheShippedBackgroundPicture()
         ConfigTests.LoadShipped()
-        Prepare(2, 9)
-        Dim f As New GrafikRotameterFormulär(9, New ClassGrafikRotameter(0), -1)
+        Dim f As New GrafikRotameterFormulär(1, New ClassGrafikRotameter(0), -1)
         Try
             Assert.Empty(StartMenuTests.Dialogs(Sub() f.Show()))
             Assert.NotNull(f.PictureBox1.BackgroundImage)
