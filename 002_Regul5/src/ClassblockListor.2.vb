@@ -109,7 +109,7 @@ Partial Public Class ClassblockListor
         ' The 'S' is character 13, the first character of the Par5 column (13 to 15). It labels
         ' the filter constant as seconds, matching ToolTipText(5) 'Filterkonstant [S]'.
         BlockTyp(3).EndText = "            S           "
-        BlockTyp(3).PreText = "A  A  ------   ---------"
+        BlockTyp(3).PreText = "A  A  ------      ------"
         BlockTyp(3).ParamEmptyText = "------------------------"
         BlockTyp(3).ParameterTyp = "11002200"
         BlockTyp(3).ParameterSpec = "00000000"
@@ -730,31 +730,29 @@ Partial Public Class ClassblockListor
         BlockTyp(27).ToolTipText(0) = "Kopiera värdet i en binär minnesplats, till en binär utgång (1-8)."
 
 
-        ' Sets a binary location to 1 when an analog value is above Par5, and to 0 otherwise. The
-        ' '%' at character 13 labels Par5 as a percentage, and FParInit(1) gives it a default of
-        ' 50: an input of 60 sets the binary to 1, and 40 sets it to 0.
+        ' Sets B(Par5) to 1 when A(Par1) is above A(Par2), and to 0 otherwise, as the executor's
+        ' ALIMSETB does: the B number is kept in Par5 (FPar1), labelled 'B' at character 13.
         BlockTyp(28).Namn = "ALIMSETB"
-        BlockTyp(28).EndText = "            %           "
-        BlockTyp(28).PreText = "A  B  ------   ---------"
+        BlockTyp(28).EndText = "                        "
+        BlockTyp(28).PreText = "A  A  ------B  ---------"
         BlockTyp(28).ParamEmptyText = "------------------------"
         BlockTyp(28).ParameterTyp = "11002000"
         BlockTyp(28).ParameterSpec = "00000000"
         BlockTyp(28).ParKonst = "00000000"
-        ' The analog source is Par1 and the binary result is Par2, so A_mask(1) and B_mask(2) are
-        ' the two True flags.
+        ' Par1 and Par2 are the two analog values compared, so A_mask(1) and A_mask(2) are the two
+        ' True flags; the binary result in Par5 lies outside the masks.
         BlockTyp(28).A_mask(1) = True
-        BlockTyp(28).A_mask(2) = False
+        BlockTyp(28).A_mask(2) = True
         BlockTyp(28).A_mask(3) = False
         BlockTyp(28).A_mask(4) = False
         BlockTyp(28).B_mask(1) = False
-        BlockTyp(28).B_mask(2) = True
+        BlockTyp(28).B_mask(2) = False
         BlockTyp(28).B_mask(3) = False
         BlockTyp(28).B_mask(4) = False
-        BlockTyp(28).FParInit(1) = 50
         For int1 = 1 To 8
             BlockTyp(28).Selstart(int1) = 1
         Next int1
-        BlockTyp(28).ToolTipText(0) = "Om värdet i en analog minnesplats är större än Par5, sätt en binär minnesplats till 1. Annars sätt den till 0."
+        BlockTyp(28).ToolTipText(0) = "Om värdet i A(Par1) är större än värdet i A(Par2), sätt B(Par5) till 1. Annars sätt den till 0."
 
         ' Binary AND with the result in Par3, per the tooltip. All four B_mask flags are True and
         ' no A_mask flag is.
@@ -762,7 +760,7 @@ Partial Public Class ClassblockListor
         BlockTyp(29).EndText = "                        "
         BlockTyp(29).PreText = "B  B  B  B              "
         BlockTyp(29).ParamEmptyText = "-  -  -  -  -  -  -  -  "
-        BlockTyp(29).ParameterTyp = "111111111  '1= Värde A eller B"
+        BlockTyp(29).ParameterTyp = "11110000"
         BlockTyp(29).ParameterSpec = "00000000"
         BlockTyp(29).ParKonst = "00000000"
         BlockTyp(29).A_mask(1) = False
@@ -871,7 +869,7 @@ Partial Public Class ClassblockListor
         ' labels that delay as seconds.
         BlockTyp(34).Namn = "TIMER"
         BlockTyp(34).EndText = "             S          "
-        BlockTyp(34).PreText = "B  B  ------------------"
+        BlockTyp(34).PreText = "B  B  ------   ---------"
         BlockTyp(34).ParamEmptyText = "------------------------"
         BlockTyp(34).ParameterTyp = "11002000"
         BlockTyp(34).ParameterSpec = "00000000"
@@ -1038,7 +1036,7 @@ Partial Public Class ClassblockListor
         Next int1
         BlockTyp(41).ToolTipText(0) = "Sätter en analog signal till antingen 0 eller 100 (valbara värden) beroende på om inkommande B-signal är 0 eller 1"
         BlockTyp(41).ToolTipText(5) = "Sätter den analoga signalen till detta värde om B-signalen är 0"
-        BlockTyp(41).ToolTipText(6) = "Sätter den analoga signalen till detta värde om B-signalen är 100"
+        BlockTyp(41).ToolTipText(6) = "Sätter den analoga signalen till detta värde om B-signalen är 1"
 
         ' Generates a sine into A(Par1). Par5 is the period in seconds and Par6 the amplitude in
         ' percent; the 'S' at character 14 and '%' at character 17 sit in those two columns.
@@ -1088,7 +1086,7 @@ Partial Public Class ClassblockListor
         For int1 = 1 To 8
             BlockTyp(43).Selstart(int1) = 1
         Next int1
-        BlockTyp(43).ToolTipText(0) = "Tar absolutvärdet av ett analogt värde och lagrar resultatet i en analog minnesplats. Multiplicerar även med en konstant par5 "
+        BlockTyp(43).ToolTipText(0) = "Tar absolutvärdet av ett analogt värde och lagrar resultatet i en analog minnesplats."
 
         ' Copies one of two analog inputs, Par1 or Par2, into Par3, choosing by the binary in
         ' Par4. Column 4 shows 'B', so the fourth slot is marked in B_mask rather than A_mask.
@@ -1523,7 +1521,7 @@ Partial Public Class ClassblockListor
         Next int1
         BlockTyp(59).ToolTipText(0) = "Tidmätning. När en binär signal B(Par1) ändrar sig 0-->1 startar tidmätningen. A(Par3) innehåller tiden [mSek]."
         BlockTyp(59).ToolTipText(1) = "När binär signal B(Par1) ändrar sig 0-->1 så nollställs A(Par3) och tidmätningen startar."
-        BlockTyp(59).ToolTipText(2) = "När binär signal B(Par1) ändrar sig 0-->1 stoppar tidmätningen, B(Par1) och B(Par2) nollställs."
+        BlockTyp(59).ToolTipText(2) = "När binär signal B(Par2) ändrar sig 0-->1 stoppar tidmätningen, B(Par1) och B(Par2) nollställs."
         BlockTyp(61).ToolTipText(5) = "Tid i millisekunder"
 
         ' Measures the length of a pulse: when B(Par1) goes 0 to 1 the time is cleared and timing
@@ -1630,11 +1628,11 @@ Partial Public Class ClassblockListor
         BlockTyp(63).ParameterTyp = "10000022"
         BlockTyp(63).ParameterSpec = "00000000"
         BlockTyp(63).ParKonst = "00000000"
-        BlockTyp(63).A_mask(1) = False
-        BlockTyp(63).A_mask(2) = True
+        BlockTyp(63).A_mask(1) = True
+        BlockTyp(63).A_mask(2) = False
         BlockTyp(63).A_mask(3) = False
         BlockTyp(63).A_mask(4) = False
-        BlockTyp(63).B_mask(1) = True
+        BlockTyp(63).B_mask(1) = False
         BlockTyp(63).B_mask(2) = False
         BlockTyp(63).B_mask(3) = False
         BlockTyp(63).B_mask(4) = False
@@ -1927,7 +1925,7 @@ Partial Public Class ClassblockListor
         BlockTyp(72).EndText = "                        "
         BlockTyp(72).PreText = "A  A  A   A             "
         BlockTyp(72).ParamEmptyText = "-  -  -  -  -  -  -  -  "
-        BlockTyp(72).ParameterTyp = "11002000"
+        BlockTyp(72).ParameterTyp = "11110000"
         BlockTyp(72).ParameterSpec = "00000000"
         BlockTyp(72).ParKonst = "00000000"
         BlockTyp(72).A_mask(1) = True
@@ -1950,15 +1948,15 @@ Partial Public Class ClassblockListor
         BlockTyp(72).ToolTipText(0) = "Bilda medelvärde av två eller tre analoga signaler. Lagra svaret i A(Par4)"
         BlockTyp(72).ToolTipText(1) = "Värde 1"
         BlockTyp(72).ToolTipText(2) = "Värde 2"
-        BlockTyp(72).ToolTipText(5) = "Värde 3"
-        BlockTyp(72).ToolTipText(6) = "Medelvärde"
+        BlockTyp(72).ToolTipText(3) = "Värde 3"
+        BlockTyp(72).ToolTipText(4) = "Medelvärde"
         BlockTyp(72).ToolTipText(7) = ""
         BlockTyp(72).ToolTipText(8) = ""
 
         ' Switches a controller between auto and manual, driven by a binary signal. Par1 is the
         ' controller, 1 to 8. When the B signal in ToolTipText(2) becomes 1 the change is made,
         ' and that signal is then reset to 0. The new state is 0 for manual and 1 for auto
-        ' (ToolTipText(5)).
+        ' (ToolTipText(3)).
         BlockTyp(73).Namn = "SETAMSTATUS"
         BlockTyp(73).EndText = "                        "
         ' PreText reads 'REG' in column 1, 'B' in column 2, 'AM' in column 3 and 'B' in column 4.
@@ -1968,13 +1966,13 @@ Partial Public Class ClassblockListor
         BlockTyp(73).ParameterSpec = "00000000"
         BlockTyp(73).ParKonst = "00000000"
         BlockTyp(73).A_mask(1) = False
-        BlockTyp(73).A_mask(2) = True
+        BlockTyp(73).A_mask(2) = False
         BlockTyp(73).A_mask(3) = False
-        BlockTyp(73).A_mask(4) = True
+        BlockTyp(73).A_mask(4) = False
         BlockTyp(73).B_mask(1) = False
-        BlockTyp(73).B_mask(2) = False
+        BlockTyp(73).B_mask(2) = True
         BlockTyp(73).B_mask(3) = False
-        BlockTyp(73).B_mask(4) = False
+        BlockTyp(73).B_mask(4) = True
         BlockTyp(73).FParInit(1) = 0
         BlockTyp(73).FParInit(2) = 0
         BlockTyp(73).FParInit(3) = 0
@@ -1985,8 +1983,8 @@ Partial Public Class ClassblockListor
         BlockTyp(73).ToolTipText(0) = "Sätt status auto/manuell för en regulator. Styrs av en binär signal"
         BlockTyp(73).ToolTipText(1) = "Nummer på regulatorn 1 - 8"
         BlockTyp(73).ToolTipText(2) = "B-värde som styr när status skall ändras. När B(xx) blir 1 utförs ändringen. Därefter återställs B(xx) till 0."
-        BlockTyp(73).ToolTipText(5) = "Ny status för regulatorn 0=Manuell 1=Auto."
-        BlockTyp(73).ToolTipText(6) = "Om B(xx) är större än 0, används inte Par3, utan innehållet i B(xx) bestämmer ny status."
+        BlockTyp(73).ToolTipText(3) = "Ny status för regulatorn 0=Manuell 1=Auto."
+        BlockTyp(73).ToolTipText(4) = "Om B(xx) är större än 0, används inte Par3, utan innehållet i B(xx) bestämmer ny status."
         BlockTyp(73).ToolTipText(7) = ""
         BlockTyp(73).ToolTipText(8) = ""
 
@@ -2001,13 +1999,13 @@ Partial Public Class ClassblockListor
         BlockTyp(74).ParameterSpec = "00000000"
         BlockTyp(74).ParKonst = "00000000"
         BlockTyp(74).A_mask(1) = False
-        BlockTyp(74).A_mask(2) = True
+        BlockTyp(74).A_mask(2) = False
         BlockTyp(74).A_mask(3) = False
-        BlockTyp(74).A_mask(4) = True
+        BlockTyp(74).A_mask(4) = False
         BlockTyp(74).B_mask(1) = False
-        BlockTyp(74).B_mask(2) = False
+        BlockTyp(74).B_mask(2) = True
         BlockTyp(74).B_mask(3) = False
-        BlockTyp(74).B_mask(4) = False
+        BlockTyp(74).B_mask(4) = True
         BlockTyp(74).FParInit(1) = 0
         BlockTyp(74).FParInit(2) = 0
         BlockTyp(74).FParInit(3) = 0
@@ -2018,8 +2016,8 @@ Partial Public Class ClassblockListor
         BlockTyp(74).ToolTipText(0) = "Sätt status Extern/Lokal för en regulator. Styrs av en binär signal"
         BlockTyp(74).ToolTipText(1) = "Nummer på regulatorn 1 - 8"
         BlockTyp(74).ToolTipText(2) = "B-värde som styr när status skall ändras. När B(xx) blir 1 utförs ändringen. Därefter återställs B(xx) till 0."
-        BlockTyp(74).ToolTipText(5) = "Ny status för regulatorn 0=Lokal 1=Extern"
-        BlockTyp(74).ToolTipText(6) = "Om B(xx) är större än 0, används inte Par3, utan innehållet i B(xx) bestämmer ny status."
+        BlockTyp(74).ToolTipText(3) = "Ny status för regulatorn 0=Lokal 1=Extern"
+        BlockTyp(74).ToolTipText(4) = "Om B(xx) är större än 0, används inte Par3, utan innehållet i B(xx) bestämmer ny status."
         BlockTyp(74).ToolTipText(7) = ""
         BlockTyp(74).ToolTipText(8) = ""
 
@@ -2033,11 +2031,11 @@ Partial Public Class ClassblockListor
         BlockTyp(75).ParameterSpec = "00000000"
         BlockTyp(75).ParKonst = "00000000"
         BlockTyp(75).A_mask(1) = False
-        BlockTyp(75).A_mask(2) = True
+        BlockTyp(75).A_mask(2) = False
         BlockTyp(75).A_mask(3) = False
-        BlockTyp(75).A_mask(4) = True
+        BlockTyp(75).A_mask(4) = False
         BlockTyp(75).B_mask(1) = False
-        BlockTyp(75).B_mask(2) = False
+        BlockTyp(75).B_mask(2) = True
         BlockTyp(75).B_mask(3) = False
         BlockTyp(75).B_mask(4) = False
         BlockTyp(75).FParInit(1) = 0
@@ -2065,11 +2063,11 @@ Partial Public Class ClassblockListor
         BlockTyp(76).ParameterSpec = "00000000"
         BlockTyp(76).ParKonst = "00000000"
         BlockTyp(76).A_mask(1) = False
-        BlockTyp(76).A_mask(2) = True
+        BlockTyp(76).A_mask(2) = False
         BlockTyp(76).A_mask(3) = False
-        BlockTyp(76).A_mask(4) = True
+        BlockTyp(76).A_mask(4) = False
         BlockTyp(76).B_mask(1) = False
-        BlockTyp(76).B_mask(2) = False
+        BlockTyp(76).B_mask(2) = True
         BlockTyp(76).B_mask(3) = False
         BlockTyp(76).B_mask(4) = False
         BlockTyp(76).FParInit(1) = 0
@@ -2122,7 +2120,7 @@ Partial Public Class ClassblockListor
         BlockTyp(78).EndText = "                        "
         BlockTyp(78).PreText = "A  UT ------------------"
         BlockTyp(78).ParamEmptyText = "------------------------"
-        BlockTyp(78).ParameterTyp = "11002000"
+        BlockTyp(78).ParameterTyp = "11000000"
         BlockTyp(78).ParameterSpec = "00000000"
         BlockTyp(78).ParKonst = "00000000"
         BlockTyp(78).A_mask(1) = True
@@ -2333,7 +2331,7 @@ Partial Public Class ClassblockListor
         For int1 = 1 To 8
             BlockTyp(85).Selstart(int1) = 1
         Next int1
-        BlockTyp(85).ToolTipText(0) = "Ger tidsdifferens från blocklistans förra cykel [mSek]. Värdet sparas i en analog signal. Par5 = multiplikator för värdet. "
+        BlockTyp(85).ToolTipText(0) = "Ger tidsdifferens från blocklistans förra cykel [mSek]. Värdet sparas i en analog signal. Par5 = divisor för värdet. "
         BlockTyp(85).ToolTipText(1) = "A-värde där tidsvärdet sparas"
         BlockTyp(85).ToolTipText(2) = ""
         BlockTyp(85).ToolTipText(5) = "Divisor för tiden i MSekunder. 1000 ger svar i Sekunder"
