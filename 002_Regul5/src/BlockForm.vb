@@ -120,15 +120,14 @@ Public Class BlockForm
     End Sub
 
     ''' <summary>
-    ''' Texten för parameter i (1-4 Ipar, 5-8 FPar) efter blocktypens ParameterTyp: 0 tom, 1 och 2
+    ''' Texten för parameter i (1-4 Ipar, 5-8 FPar) efter ParameterTypFör: 0 tom, 1 och 2
     ''' PreText + värde + EndText, 3 subrutinens namn.
     ''' </summary>
     Private Function ParameterText(ByVal Blk As ClassBlock, ByVal i As Integer) As String
         Dim Typ As ClassBlockTyper = RegModul.BlockTyp(Blk.Btyp)
         Dim Värde As String = Trim(Str(ParameterVärde(Blk, i)))
-        Select Case Mid(Typ.ParameterTyp, i, 1)
+        Select Case ParameterTypFör(Blk, i)
             Case "1", "2"
-                If i = 5 And Mid(Typ.Nollkoll, 2, 1) = "1" And Blk.Ipar2 = 0 Then Return Värde
                 Return Trim(Trim(Mid(Typ.PreText, (i - 1) * 3 + 1, 3)) & " " & Värde & " " & Mid(Typ.EndText, (i - 1) * 3 + 1, 3))
             Case "3"
                 If Blk.Ipar4 > 0 And Blk.Ipar4 <= RegModul.BlockLista.NumberOfSubs Then Return RegModul.BlockListaSubs(Blk.Ipar4).Name
@@ -136,6 +135,15 @@ Public Class BlockForm
             Case Else
                 Return Mid(Typ.ParamEmptyText, (i - 1) * 3 + 1, 1)
         End Select
+    End Function
+
+    ''' <summary>
+    ''' Blocktypens ParameterTyp för parameter i, men Par5 är en konstant (typ 2) när Nollkoll märker
+    ''' Par2 och Par2 är 0: då räknar ADD, SUB, MUL och DIV med Par5 i stället för A(Par2).
+    ''' </summary>
+    Private Function ParameterTypFör(ByVal Blk As ClassBlock, ByVal i As Integer) As String
+        If i = 5 And Mid(RegModul.BlockTyp(Blk.Btyp).Nollkoll, 2, 1) = "1" And Blk.Ipar2 = 0 Then Return "2"
+        Return Mid(RegModul.BlockTyp(Blk.Btyp).ParameterTyp, i, 1)
     End Function
 
     Private Function ParameterVärde(ByVal Blk As ClassBlock, ByVal i As Integer) As Single
@@ -170,7 +178,7 @@ Public Class BlockForm
                     UppdateraFriLista()
                 End If
             Case 2 To 9
-                ParTyp = Mid(RegModul.BlockTyp(Lista.Block(Row).Btyp).ParameterTyp, e.ColumnIndex - 1, 1)
+                ParTyp = ParameterTypFör(Lista.Block(Row), e.ColumnIndex - 1)
                 If ParTyp = "3" Then
                     RegModul.BlockLista.SelectSubroutine(ListIndex, Row)
                     Skrivgridrad(Row)
@@ -225,6 +233,7 @@ Public Class BlockForm
                 Case 2 To 5
                     Tmp = RegModul.BasicMethod.GetNumericInt(BTxtEdit.Text)
                     If Not IsNumeric(Tmp) Then Exit Sub
+                    If UtanförAB(CSng(Tmp)) Then Beep() : Exit Sub
                     Select Case EditCol
                         Case 2 : .Ipar1 = CInt(Tmp)
                         Case 3 : .Ipar2 = CInt(Tmp)
@@ -234,6 +243,7 @@ Public Class BlockForm
                 Case 6 To 9
                     Tmp = RegModul.BasicMethod.GetNumericFloat(BTxtEdit.Text)
                     If Not IsNumeric(Tmp) Then Exit Sub
+                    If UtanförAB(CSng(Tmp)) Then Beep() : Exit Sub
                     Select Case EditCol
                         Case 6 : .FPar1 = CSng(Tmp)
                         Case 7 : .FPar2 = CSng(Tmp)
@@ -247,6 +257,18 @@ Public Class BlockForm
         Skrivgridrad(EditRow)
         If EditCol <= 5 Then UppdateraFriLista()
     End Sub
+
+    ''' <summary>
+    ''' Sant när den redigerade parametern är ett A- eller B-nummer (PreText "A" eller "B") utanför
+    ''' A(0 till maxA) respektive B(0 till maxB), som exekveringen annars skulle läsa utanför.
+    ''' </summary>
+    Private Function UtanförAB(ByVal Värde As Single) As Boolean
+        Select Case Trim(Mid(RegModul.BlockTyp(Lista.Block(EditRow).Btyp).PreText, (EditCol - 2) * 3 + 1, 3))
+            Case "A" : Return Värde < 0 Or Värde > ClassblockListor.maxA
+            Case "B" : Return Värde < 0 Or Värde > ClassblockListor.maxB
+        End Select
+        Return False
+    End Function
 
     Private Sub UppdateraFriLista()
         RegModul.BlockLista.UpdateAFreeList(ListIndex)
@@ -358,8 +380,10 @@ Public Class BlockForm
         MyABInfoForm.TopLevel = False
         MyPanel = New Panel
         MyPanel.BorderStyle = BorderStyle.FixedSingle
-        MyPanel.Size = MyABInfoForm.Size
         MyPanel.Location = New Point(DataGridView1.Left + 20, DataGridView1.Top + 20)
+        ' Inom formulärets kant, så att dess Stäng syns
+        MyABInfoForm.Height = Math.Min(MyABInfoForm.Height, Me.ClientSize.Height - MyPanel.Top - 2)
+        MyPanel.Size = MyABInfoForm.Size
         MyPanel.Controls.Add(MyABInfoForm)
         Me.Controls.Add(MyPanel)
         MyPanel.BringToFront()
