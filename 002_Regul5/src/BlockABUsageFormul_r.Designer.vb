@@ -40,6 +40,7 @@ Partial Class BlockABUsageFormulär
         'CloseButton
         '
         Me.CloseButton.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CloseButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.CloseButton.Location = New System.Drawing.Point(702, 675)
         Me.CloseButton.Margin = New System.Windows.Forms.Padding(4)
         Me.CloseButton.Name = "CloseButton"
@@ -52,6 +53,8 @@ Partial Class BlockABUsageFormulär
         '
         Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.DataGridView1.Location = New System.Drawing.Point(12, 38)
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.RowHeadersVisible = False
@@ -72,6 +75,7 @@ Partial Class BlockABUsageFormulär
         Me.PrintPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PrintPanel.Controls.Add(Me.PrintButton)
         Me.PrintPanel.Controls.Add(Me.Button1)
+        Me.PrintPanel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.PrintPanel.Location = New System.Drawing.Point(429, 668)
         Me.PrintPanel.Name = "PrintPanel"
         Me.PrintPanel.Size = New System.Drawing.Size(266, 46)
