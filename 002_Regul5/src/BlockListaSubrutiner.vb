@@ -190,11 +190,14 @@ Module BlockListaSubrutiner
     If MySubForm IsNot Nothing Then
       Index = MySubForm.ThisFormSubIndex
       ' Count is NumberOfSubs plus one because of slot 0, so an editor whose subroutine number no
-      ' longer exists is skipped.
+      ' longer exists is dropped.
       If BlockListaSubs.Count > Index Then
         For n As Integer = 1 To BlockListaSubs(Index).SubRoutineBlockList.NumberOfBlocks
           MySubForm.Skrivgridrad(n)
         Next n
+      Else
+        ' Its subroutine is gone: let the editor go, so that nothing reads the deleted list through it
+        MySubForm = Nothing
       End If
     End If
     BlockForm.SetupAutoCompleteList()
