@@ -295,9 +295,9 @@ Public Class BlockValForm
         rb_(87).Left = Col1 : rb_(87).Top = Row9
 
         OKButton.Left = Col7
-        ' The buttons go 10 pixels below type 68, the lowest entry in column 2 at Row14, so they
-        ' follow that button's auto-sized height.
-        OKButton.Top = rb_(68).Bottom + 10
+        ' The buttons go 10 pixels below type 72, the lowest entry in column 2 at Row16, so they
+        ' follow that button's auto-sized height and leave NOP at Row15 of column 8 free.
+        OKButton.Top = rb_(72).Bottom + 10
         CloseButton.Left = OKButton.Right + 10
         CloseButton.Top = OKButton.Top
 
