@@ -414,6 +414,15 @@ Public Class InitListFormulär
         ReadDataFromDataGridView2()
     End Sub
 
+    ''' <summary>
+    ''' A value the cell can't hold (e.g. "abc" as a start value) is turned away: the cell gets its
+    ''' old value back and leaves edit mode, so a later rebuild of the grid finds no open edit.
+    ''' </summary>
+    Private Sub DataGridView_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError, DataGridView2.DataError
+        Beep()
+        CType(sender, DataGridView).CancelEdit()
+    End Sub
+
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
 
     End Sub
