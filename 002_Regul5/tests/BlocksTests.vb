@@ -189,6 +189,112 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
+    ' Double-click a parameter cell of row 1, type, Enter (what a user does in the editor).
+    Private Shared Sub Skriv(f As BlockForm, Col As Integer, Text As String)
+        Anropa(f.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(Col, 0))
+        f.BTxtEdit.Text = Text
+        Anropa(f.BTxtEdit, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub EditorShowsAndTakesTheParametersTheBlocksUse()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 28, 0, 0, 0)                      ' ALIMSETB
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        Skriv(f, 2, "10") : Skriv(f, 3, "11") : Skriv(f, 6, "5")
+        Assert.Equal({"A 10", "A 11", "B 5"}, {f.DataGridView1.Rows(0).Cells(2).Value, f.DataGridView1.Rows(0).Cells(3).Value, f.DataGridView1.Rows(0).Cells(6).Value})
+        RegModul.A(10) = 30 : RegModul.A(11) = 20 : RegModul.B(5) = False
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.True(RegModul.B(5))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EditorShowsAndEditsTheConstantOfAddWhenPar2IsZero()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 12, 1, 0, 3, 5)                   ' A3 = A1 + 5
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal("5", f.DataGridView1.Rows(0).Cells(6).Value)
+        Skriv(f, 6, "7")
+        Assert.Equal(7.0F, RegModul.BlockLista.Block(1).FPar1)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EditorRefusesAnANumberPastTheArray()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 4, 1, 1, 0)                       ' UTCOPYTOA UT 1 -> A 1
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        Skriv(f, 3, "600")
+        Assert.Equal(1, RegModul.BlockLista.Block(1).Ipar2)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeletedSubroutineLeavesNoEditorBehind()
+        NyLista()
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        StartMenuTests.Dialogs(Sub() f.MenustripSubFolders(1).PerformClick())
+        f.SubDeleteItem(1).PerformClick()
+        Assert.Null(BlockListaSubrutiner.MySubForm)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BlockPickerLeavesNopFreeOfItsButtons()
+        NyLista()
+        StartMenuTests.Dialogs(Sub() Call New BlockValForm(0).ShowDialog(),
+                               Sub(v)
+                                   Dim Nop As RadioButton = v.Controls.OfType(Of RadioButton)().First(Function(r) r.Text = "NOP")
+                                   Assert.False(Nop.Bounds.IntersectsWith(CType(v, BlockValForm).CloseButton.Bounds))
+                                   Assert.False(Nop.Bounds.IntersectsWith(CType(v, BlockValForm).OKButton.Bounds))
+                               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ABUsageStängLiesInsideTheEditor()
+        ConfigTests.LoadShipped()
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        f.ABAnvändningToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.True(f.MyPanel.Top + f.MyABInfoForm.CloseButton.Bottom <= f.ClientSize.Height)
+        f.MyABInfoForm.CloseButton.PerformClick()
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InitListTurnsAwayAValueThatIsNoNumber()
+        NyLista()
+        RegModul.BlockLista.AInitList.Clear()
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        StartMenuTests.Dialogs(Sub() f.InitListaToolStripMenuItem.PerformClick(),
+                               Sub(d)
+                                   Dim i As InitListFormulär = CType(d, InitListFormulär)
+                                   i.AddARowButton.PerformClick()
+                                   i.DataGridView1.CurrentCell = i.DataGridView1.Rows(0).Cells(1)
+                                   i.DataGridView1.BeginEdit(True)
+                                   i.DataGridView1.EditingControl.Text = "abc"
+                                   i.DataGridView1.EndEdit()                   ' the grid commits as it loses focus
+                                   i.AddARowButton.PerformClick()
+                                   i.DataGridView1.CurrentCell = i.DataGridView1.Rows(1).Cells(2)
+                                   Assert.Equal(2, RegModul.BlockLista.AInitList.Count)
+                                   Assert.Equal(0.0F, CSng(i.DataGridView1.Rows(0).Cells(1).Value))
+                               End Sub)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub SettingsNewAndRestoreLoadTheirFiles()
         ConfigTests.LoadShipped()
