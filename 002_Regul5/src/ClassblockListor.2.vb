@@ -638,7 +638,7 @@ Partial Public Class ClassblockListor
         For int1 = 1 To 8
             BlockTyp(23).Selstart(int1) = 1
         Next int1
-        BlockTyp(23).ToolTipText(0) = "Ta roten av värdet i en analog minnesplats. Lagra resultatet i en annan plats"
+        BlockTyp(23).ToolTipText(0) = "Ta roten av värdet i en analog minnesplats, gånger Par5. Lagra resultatet i en annan plats"
 
         ' Reads one of analog inputs 1 to 8 into an analog location. Column 1 reads 'IN', so Par1
         ' is an input number rather than an address: A_mask(1) is False and A_mask(2) marks the
@@ -1164,7 +1164,7 @@ Partial Public Class ClassblockListor
         Next int1
         BlockTyp(46).ToolTipText(0) = "Logikblock SR-VIPPA. Ingång Par1 sätter utgången Par3 till 1. Ingång Par2 sätter utgången Par3 till 0  "
         BlockTyp(46).ToolTipText(1) = "Ingång Par1 sätter utgången Par3 till 1"
-        BlockTyp(46).ToolTipText(2) = "Ingång Par21 sätter utgången Par3 till 0"
+        BlockTyp(46).ToolTipText(2) = "Ingång Par2 sätter utgången Par3 till 0"
 
         ' Pulse train on B(Par1), with high time Par5 and low time Par6, both in seconds ('S' in
         ' the Par5 and Par6 columns). The defaults of 5 and 5 give a 10-second cycle that is high
