@@ -8,37 +8,37 @@ Partial Public Class ClassSaveGetMethods
     'declares functions and modules that calculates and operate on regul-parameters
     Private MyColor As Color
     Private BoolDummy As Boolean
+    Public CanceledByUser As Boolean
 
 
     ''' <summary>
     ''' Replaces the running configuration with one read from a .kfg file. When AskForFile is True,
-    ''' the operator's dialog choice replaces PathAndFileName. Timers are switched off first and the
-    ''' background worker is cancelled and waited for. Only then are the objects on the page
-    ''' disposed, the file read and decoded, and the main page rebuilt.
+    ''' the operator's dialog choice replaces PathAndFileName; Cancel changes nothing. Timers are
+    ''' then switched off and the background worker is cancelled and waited for. Only then are the
+    ''' objects on the page disposed, the file read and decoded, and the main page rebuilt.
     ''' </summary>
     Public Sub Getkonfig(ByVal PathAndFileName As String, ByVal AskForFile As Boolean)
 
 
         Dim n As Integer
-        Dim CanceledByUser As Boolean
 
         CanceledByUser = False
-        ' Timers go off before the dialog opens, so no tick runs while the operator chooses or
-        ' while the configuration is replaced. Nothing in this method switches them back on.
-        HuvudFormulär.setTimers(False)
         If AskForFile Then
             HMeny.OpenFileDialog1.InitialDirectory = BasicInfo.ProgramDatafolder
             HMeny.OpenFileDialog1.Filter = "(*.kfg)|*.kfg"
             HMeny.OpenFileDialog1.FileName = ""
-            ' Cancel only sets a flag. The version read and the file-name assignment below still
-            ' run with the unchanged PathAndFileName; only the reload block is skipped.
+            ' Cancel leaves the running configuration, its timers and the file name as they were;
+            ' OpenFile reads the flag and leaves the recent list alone.
             If HMeny.OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 CanceledByUser = True
-
+                Exit Sub
             Else
                 PathAndFileName = HMeny.OpenFileDialog1.FileName
             End If
         End If
+        ' Timers go off once the file is known, so no tick runs while the configuration is
+        ' replaced. Nothing in this method switches them back on.
+        HuvudFormulär.setTimers(False)
 
 
 

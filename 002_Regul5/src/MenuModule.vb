@@ -279,7 +279,7 @@ Module MenuModule
         With MyForm
             Try
                 KonfigFileMethods.Getkonfig(FileNameAndPath, AskForFile)
-                If KonfigFileMethods.Konfig_hamtad Then
+                If KonfigFileMethods.Konfig_hamtad And Not KonfigFileMethods.CanceledByUser Then
                     KonfigFileMethods.ShowKonfigFileLoadedOrSaved(True)
                     ' When the user was asked for a file, the chosen path may differ from the one
                     ' passed in. In that case the path that Getkonfig left in

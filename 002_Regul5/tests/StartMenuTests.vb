@@ -152,15 +152,21 @@ Public Class StartMenuTests
 
     <Fact>
     Public Sub StartProgramRunsTheMainWindow()
-        Dim Mode As Integer, Running As Boolean
+        Dim Mode As Integer, Running, AfterCancel As Boolean
+        Dim Cancelled As List(Of String) = Nothing
         InMainWindow(Function(m) m.StartButton,
             Sub(h)
                 Mode = BasicInfo.PMode
                 Running = h.BlockTimer.Enabled
+                ' Öppna, then Cancel: the simulation goes on and nothing was loaded.
+                Cancelled = Dialogs(Sub() h.OpenMenuItem.PerformClick())
+                AfterCancel = h.BlockTimer.Enabled
                 MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
             End Sub)
         Assert.Equal(1, Mode)
         Assert.True(Running)
+        Assert.True(AfterCancel)
+        Assert.Equal(1, Cancelled.Count)
     End Sub
 
     <Fact>
