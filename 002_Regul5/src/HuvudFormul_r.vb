@@ -470,6 +470,7 @@ Public Class HuvudFormulär
         ' full pass.
         BasicInfo.PrevBild = NyBild
         Grafik.ForceUpdate = True
+        GrafikTimer.Enabled = True   ' stopped above with the old page's timers
 
     End Sub
 

@@ -112,7 +112,7 @@ Partial Public Class RegulatorFormulär
     Public ScreenSkalPoint As Point
     ''' <summary>
     ''' Gates all direct drawing: RitaSkalor and RitaSkala return at once while it is False.
-    ''' Activated and Shown set it, and VisibleChanged clears it when the form is hidden.
+    ''' Activated and Shown set it, and VisibleChanged follows the form's Visible.
     ''' </summary>
     Private IsShown As Boolean = False
 
@@ -940,6 +940,8 @@ Partial Public Class RegulatorFormulär
         ' Str puts a leading space before non-negative numbers, and Trim removes it only from
         ' UtMax, so UtMin 10 and UtMax 90 give " 10-90 %".
         UT_Limit_Label.Text = Str(Reg.Regulator(CInt(Me.Tag)).UtMin) & "-" & Trim(Str(Reg.Regulator(CInt(Me.Tag)).UtMax)) & " %"
+        ' As wide as its text, so the designer width does not run past the panel's edge.
+        UT_Limit_Label.Width = UT_Limit_Label.PreferredWidth
     End Sub
     ''' <summary>
     ''' The caption follows RegTyp: "Bör" for 2 and 4, "Kvot" for 3. Other types keep the text the
@@ -1635,8 +1637,8 @@ Partial Public Class RegulatorFormulär
     End Sub
 
     Private Sub RegulatorFormulär_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        ' Hiding stops all direct drawing until Activated or Shown set IsShown again.
-        If Not Visible Then IsShown = False
+        ' Hiding stops all direct drawing; showing the panel again (a page switch back) allows it.
+        IsShown = Visible
     End Sub
 
     ''' <summary>

@@ -61,6 +61,24 @@ Public Class GrafikTests
         Assert.Equal(ExpectedTop, BarTop)
     End Sub
 
+    ' Bilder → Bild 2 → Processbild: the regulator panels shown again draw their scales, and the
+    ' page's objects are updated again.
+    <Fact>
+    Public Sub PanelsShownAgainAfterAPageSwitchDrawTheirScales()
+        Dim Drawn, Ticking As Boolean
+        StartMenuTests.InMainWindow(Function(m) m.StartButton,
+            Sub(h)
+                h.PageMenuItem(2).PerformClick()
+                h.PageMenuItem(1).PerformClick()
+                Application.DoEvents()
+                Drawn = RegModul.RegForm(1).SkalorRitade
+                Ticking = h.GrafikTimer.Enabled     ' the page's value displays follow their signals
+                h.ArkivToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Avsluta").PerformClick()
+            End Sub)
+        Assert.True(Drawn)
+        Assert.True(Ticking)
+    End Sub
+
     <Fact>
     Public Sub BarMadeInItsEditorIsAddedToThePageAndShown()
         Prepare(2, 4)
