@@ -182,8 +182,8 @@ Partial Public Class ClassSaveGetMethods
         Dim MyText As String
 
         ' Nothing is shown for a file that failed to load, so the failure path stays with
-        ' ShowKonfigValidationMessage.
-        If Konfig_OK = False Then
+        ' ShowKonfigValidationMessage, nor when the settings turned the message off.
+        If Konfig_OK = False Or ShowLoadSaveInfo = False Then
             Exit Sub
         End If
 

@@ -43,4 +43,16 @@ Public Class ConfigTests
         LoadShipped()
     End Sub
 
+    ' Inställningar: with "Visa meddelande när man hämtar/sparar fil" unticked no load message shows.
+    <Fact>
+    Public Sub LoadMessageFollowsItsSetting()
+        LoadShipped()
+        Dim f As New InställningarFormulär
+        StartMenuTests.Dialogs(Sub() f.Show())
+        f.ShowKonfigInfoCheckBox.Checked = False
+        f.Close()
+        Assert.Empty(StartMenuTests.Dialogs(Sub() RegModul.KonfigFileMethods.ShowKonfigFileLoadedOrSaved(True)))
+        LoadShipped()
+    End Sub
+
 End Class
