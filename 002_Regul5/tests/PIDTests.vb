@@ -69,6 +69,17 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
+    ' The configuration's P/I/D scale (-50 to 50) stands the right way up, and ↑ widens it.
+    <Fact>
+    Public Sub PidScaleIsTheRightWayUpAndUpWidensIt()
+        ConfigTests.LoadShipped()
+        Dim f = OpenPidTest()
+        f.UpButton.PerformClick()
+        Dim Axis = f.PidUserChartControl11.yaxis3
+        Assert.True(Axis.AxisMin < -50 And Axis.AxisMax > 50)
+        f.CloseButton.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub DInfoOpensForAnyRegulator()
         LoadDefaultKfg()
