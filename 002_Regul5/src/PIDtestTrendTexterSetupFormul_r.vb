@@ -195,8 +195,10 @@ Public Class PIDtestTrendTexterSetupFormulär
         Dim FormName As String
         Dim OpenForm As Object
         ' The clone separates PIDtest from the working object, so later edits in this dialog need
-        ' another Apply.
+        ' another Apply. The scooter labels are not serialized: the live test's are put back.
+        Dim ScooterLabel() As Label = PIDtest.ScooterLabel
         PIDtest = BasicMethod.CloneViaSerialization(MyPIDTestTemp)
+        PIDtest.ScooterLabel = ScooterLabel
         Dim tX As Single = PIDtest.TrendText.TextPos_x(2)
 
         'Uppdatera visuella komponenter:

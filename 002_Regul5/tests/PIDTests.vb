@@ -80,6 +80,22 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
+    ' Inställningar → a trend text → Verkställ, Stäng: the test form still lays out its value labels.
+    <Fact>
+    Public Sub TrendTextVerkställKeepsTheValueLabels()
+        Dim f = OpenPidTest()
+        Dim s As New PIDTrendSetupFormulär
+        s.Show()
+        Dim t As New PIDtestTrendTexterSetupFormulär(1, s, s.PIDtestTemp)
+        t.Show()
+        t.ApplyButton.PerformClick()
+        t.AvbrytButton.PerformClick()
+        s.AvbrytButton.PerformClick()
+        f.Width += 10                    ' Resize places the value labels again
+        Assert.NotNull(RegModul.PIDtest.ScooterLabel)
+        f.CloseButton.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub DInfoOpensForAnyRegulator()
         LoadDefaultKfg()
