@@ -261,6 +261,8 @@ Public Class HMeny
             Next
         End If
         RegModul.PidTestForm.ShowDialog()
+        ' A closed modal form is only hidden: disposing it stops its chart and regulator timers.
+        RegModul.PidTestForm.Dispose()
     End Sub
     Private Sub ConfigBlockButton_Click(sender As Object, e As EventArgs) Handles ConfigBlockButton.Click
         ' Recomputes the output values of each LinTabell from index 1 to AntalLintabeller before

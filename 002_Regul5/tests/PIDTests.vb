@@ -80,6 +80,23 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
+    ' HMeny → PID-test, Start, then Avsluta during the run: the closed test stops running.
+    <Fact>
+    Public Sub AvslutaDuringARunStopsTheTest()
+        LoadDefaultKfg()
+        Dim Meny As HMeny = Global.Regul5.My.MyProject.Forms.HMeny
+        Dim f As PIDTestFormulär = Nothing
+        StartMenuTests.Dialogs(Sub() Meny.Show())
+        StartMenuTests.Dialogs(Sub() Meny.PID_Button.PerformClick(),
+                               Sub(d)
+                                   f = CType(d, PIDTestFormulär)
+                                   f.StartButton.PerformClick()
+                                   f.CloseButton.PerformClick()
+                               End Sub)
+        Meny.Hide()
+        Assert.False(f.PidUserChartControl11.Timer2.Enabled)
+    End Sub
+
     ' Inställningar → a trend text → Verkställ, Stäng: the test form still lays out its value labels.
     <Fact>
     Public Sub TrendTextVerkställKeepsTheValueLabels()
