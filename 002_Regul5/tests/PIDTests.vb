@@ -113,6 +113,15 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
+    ' The shipped layout puts the panel with the ramp end, the sine choice and Start on the screen.
+    <Fact>
+    Public Sub ShippedLayoutShowsTheStartPanel()
+        ConfigTests.LoadShipped()
+        Dim f = OpenPidTest()
+        Assert.True(Screen.PrimaryScreen.Bounds.Contains(f.RectangleToScreen(f.Panel1.Bounds)))
+        f.CloseButton.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub DInfoOpensForAnyRegulator()
         LoadDefaultKfg()
