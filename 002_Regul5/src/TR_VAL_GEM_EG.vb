@@ -310,14 +310,17 @@ Partial Public Class TR_VAL_GEM_EG
     ''' it for the current picture.
     ''' </summary>
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
+        ' TrendTexterSetup edits the live trend's texts, so those are carried over. The curve count
+        ' is compared before the apply, while Trend(ATP) still holds the old one.
+        TrendSetup.TrendText = Trend(ATP).TrendText
+        If TrendSetup.AntalKurvor <> Trend(ATP).AntalKurvor Then
+            TrendChartForm(ATP).ReCreateTrendLabels()
+        End If
         ' Cloning again keeps TrendSetup separate from the live trend, so the dialog can go on
         ' editing and apply again later.
         Trend(ATP) = CType(BasicMethod.CloneViaSerialization(TrendSetup), ClassTrender)
         ' The dialog caption takes the applied heading.
         Me.Text = Trend(ATP).Överskrift
-        If TrendSetup.AntalKurvor <> Trend(ATP).AntalKurvor Then
-            TrendChartForm(ATP).ReCreateTrendLabels()
-        End If
         ' ApplyTrendConfiguration receives VBild so the chart reads the per-picture entries being
         ' edited here.
         If IsNothing(TrendChartForm(ATP)) = False Then

@@ -158,10 +158,8 @@ Public Class AlarmTrendTests
         Assert.Equal(0, Larmlista(1).LarmStatus)
     End Sub
 
-    ' Trend 1 with two curves on page 1, built as InitiateMainPage builds a trend window: its
-    ' context menu switches the grid, a curve's check box hides the curve.
-    <Fact>
-    Public Sub TrendWindowSwitchesGridAndHidesACurveFromItsCheckBox()
+    ' Trend 1 with two curves on page 1, built as InitiateMainPage builds a trend window.
+    Private Shared Function TrendWindow() As TrendChartFormulär
         SetUp()
         BasicInfo.VBild = 1
         Trend(0) = New ClassTrender(0)
@@ -173,6 +171,13 @@ Public Class AlarmTrendTests
         f.UserChartControl11.InitializeGraph(1)
         f.Show()
         f.ApplyTrendConfiguration(1)
+        Return f
+    End Function
+
+    ' The trend window's context menu switches the grid, a curve's check box hides the curve.
+    <Fact>
+    Public Sub TrendWindowSwitchesGridAndHidesACurveFromItsCheckBox()
+        Dim f As TrendChartFormulär = TrendWindow()
         Dim Rutnät As Boolean = Trend(1).GridOn(1)
         f.RutnätAvPåToolStripMenuItem.PerformClick()
         Assert.Equal(Not Rutnät, Trend(1).GridOn(1))
@@ -182,6 +187,27 @@ Public Class AlarmTrendTests
         f.KCheckBox(1).Checked = Not f.KCheckBox(1).Checked
         Assert.Equal(f.KCheckBox(1).Checked, Trend(1).Kurva(1).CVisible)
         f.Close()
+    End Sub
+
+    ' Trend properties: a text typed in the text editor stays after Verkställ, and a changed curve
+    ' count rebuilds the trend window's labels (which says so).
+    <Fact>
+    Public Sub TrendTextFromItsEditorStaysAfterVerkställ()
+        Dim f As TrendChartFormulär = TrendWindow()
+        If BildEgenskaper(1) Is Nothing Then RegulatorObjekt.CreateBilder()
+        ATP = 1
+        Dim p As TR_VAL_GEM_EG = Global.Regul5.My.MyProject.Forms.TR_VAL_GEM_EG
+        p.Show()
+        Dim t As New TrendTexterSetup(1, 1, 1)
+        t.Show()
+        t.TrendTextBox.Text = "Nivå i tanken"
+        t.Close()
+        p.Ant_kurv_text.Text = "3"
+        Dim seen As List(Of String) = StartMenuTests.Dialogs(Sub() p.ApplyButton.PerformClick())
+        p.AvbrytButton.PerformClick()
+        f.Close()
+        Assert.Equal("Nivå i tanken", Trend(1).TrendText.Text(1))
+        Assert.Contains(seen, Function(s) s.StartsWith("MessageBoxForm:"))
     End Sub
 
     ' A modal alarm dialog closed by its Avbryt button hands the window below back (under Mono a
