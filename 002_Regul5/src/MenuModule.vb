@@ -269,7 +269,8 @@ Module MenuModule
     End Sub
     ''' <summary>
     ''' Loading is delegated to KonfigFileMethods.Getkonfig, and success is read afterwards from
-    ''' Konfig_hamtad rather than from a return value. The recent list is updated only on success.
+    ''' Konfig_hamtad rather than from a return value. The recent list is updated only on success
+    ''' and shown again as it was after a cancelled dialog.
     ''' Any exception removes FileNameAndPath from the list and shows the exception message, so a
     ''' recent entry that can no longer be loaded disappears from the menu.
     ''' </summary>
@@ -279,7 +280,12 @@ Module MenuModule
         With MyForm
             Try
                 KonfigFileMethods.Getkonfig(FileNameAndPath, AskForFile)
-                If KonfigFileMethods.Konfig_hamtad And Not KonfigFileMethods.CanceledByUser Then
+                If KonfigFileMethods.CanceledByUser Then
+                    ' Cancel: the recent entries that OpenMenuItem_Click hid come back as they were.
+                    For Each Item As ToolStripItem In .OpenMenuItem.DropDownItems
+                        Item.Visible = True
+                    Next
+                ElseIf KonfigFileMethods.Konfig_hamtad Then
                     KonfigFileMethods.ShowKonfigFileLoadedOrSaved(True)
                     ' When the user was asked for a file, the chosen path may differ from the one
                     ' passed in. In that case the path that Getkonfig left in

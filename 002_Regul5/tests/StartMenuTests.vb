@@ -152,27 +152,22 @@ Public Class StartMenuTests
 
     <Fact>
     Public Sub StartProgramRunsTheMainWindow()
-        Dim Mode As Integer, Running, AfterCancel As Boolean
-        Dim Cancelled As List(Of String) = Nothing
+        Dim Mode As Integer, Running As Boolean
         InMainWindow(Function(m) m.StartButton,
             Sub(h)
                 Mode = BasicInfo.PMode
                 Running = h.BlockTimer.Enabled
-                ' Öppna, then Cancel: the simulation goes on and nothing was loaded.
-                Cancelled = Dialogs(Sub() h.OpenMenuItem.PerformClick())
-                AfterCancel = h.BlockTimer.Enabled
                 MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
             End Sub)
         Assert.Equal(1, Mode)
         Assert.True(Running)
-        Assert.True(AfterCancel)
-        Assert.Equal(1, Cancelled.Count)
     End Sub
 
     <Fact>
     Public Sub OpenedFileGoesFirstInTheRecentListAndOpensFromIt()
         Dim Cfg As String = Nothing
         Dim First As ToolStripMenuItem = Nothing
+        Dim Cancelled As List(Of String) = Nothing, SameList, Running As Boolean
         InMainWindow(Function(m) m.ConfigViewButton,
             Sub(h)
                 Cfg = BasicInfo.ProgramDatafolder & "\Default.kfg"
@@ -180,10 +175,18 @@ Public Class StartMenuTests
                 First = CType(h.OpenMenuItem.DropDownItems(0), ToolStripMenuItem)
                 KonfigFileMethods.Konfig_hamtad = False
                 Dialogs(Sub() First.PerformClick())
+                ' Öppna, then Cancel: nothing loaded, the list shown as it was, the timers still on.
+                First = CType(h.OpenMenuItem.DropDownItems(0), ToolStripMenuItem)
+                Cancelled = Dialogs(Sub() h.OpenMenuItem.PerformClick())
+                SameList = First Is h.OpenMenuItem.DropDownItems(0) And First.Available
+                Running = h.GrafikTimer.Enabled
                 MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
             End Sub)
         Assert.Equal(Cfg, First.Tag)
         Assert.True(KonfigFileMethods.Konfig_hamtad)
+        Assert.Equal(1, Cancelled.Count)
+        Assert.True(SameList)
+        Assert.True(Running)
     End Sub
 
     <Fact>
