@@ -66,7 +66,7 @@ Partial Public Class ClassSaveGetMethods
 
         End If
 
-        ' This runs before the cancel and empty-path check, and the version tests below read
+        ' This runs before the empty-path check, and the version tests below read
         ' VersionMajor after this call.
         GetConfigFileVersion(PathAndFileName)
 
