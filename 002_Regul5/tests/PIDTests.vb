@@ -69,6 +69,59 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
+    ' The configuration's P/I/D scale (-50 to 50) stands the right way up, and ↑ widens it.
+    <Fact>
+    Public Sub PidScaleIsTheRightWayUpAndUpWidensIt()
+        ConfigTests.LoadShipped()
+        Dim f = OpenPidTest()
+        f.UpButton.PerformClick()
+        Dim Axis = f.PidUserChartControl11.yaxis3
+        Assert.True(Axis.AxisMin < -50 And Axis.AxisMax > 50)
+        f.CloseButton.PerformClick()
+    End Sub
+
+    ' HMeny → PID-test, Start, then Avsluta during the run: the closed test stops running.
+    <Fact>
+    Public Sub AvslutaDuringARunStopsTheTest()
+        LoadDefaultKfg()
+        Dim Meny As HMeny = Global.Regul5.My.MyProject.Forms.HMeny
+        Dim f As PIDTestFormulär = Nothing
+        StartMenuTests.Dialogs(Sub() Meny.Show())
+        StartMenuTests.Dialogs(Sub() Meny.PID_Button.PerformClick(),
+                               Sub(d)
+                                   f = CType(d, PIDTestFormulär)
+                                   f.StartButton.PerformClick()
+                                   f.CloseButton.PerformClick()
+                               End Sub)
+        Meny.Hide()
+        Assert.False(f.PidUserChartControl11.Timer2.Enabled)
+    End Sub
+
+    ' Inställningar → a trend text → Verkställ, Stäng: the test form still lays out its value labels.
+    <Fact>
+    Public Sub TrendTextVerkställKeepsTheValueLabels()
+        Dim f = OpenPidTest()
+        Dim s As New PIDTrendSetupFormulär
+        s.Show()
+        Dim t As New PIDtestTrendTexterSetupFormulär(1, s, s.PIDtestTemp)
+        t.Show()
+        t.ApplyButton.PerformClick()
+        t.AvbrytButton.PerformClick()
+        s.AvbrytButton.PerformClick()
+        f.Width += 10                    ' Resize places the value labels again
+        Assert.NotNull(RegModul.PIDtest.ScooterLabel)
+        f.CloseButton.PerformClick()
+    End Sub
+
+    ' The shipped layout puts the panel with the ramp end, the sine choice and Start on the screen.
+    <Fact>
+    Public Sub ShippedLayoutShowsTheStartPanel()
+        ConfigTests.LoadShipped()
+        Dim f = OpenPidTest()
+        Assert.True(Screen.PrimaryScreen.Bounds.Contains(f.RectangleToScreen(f.Panel1.Bounds)))
+        f.CloseButton.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub DInfoOpensForAnyRegulator()
         LoadDefaultKfg()

@@ -180,6 +180,7 @@ Public Class StartMenuTests
     Public Sub OpenedFileGoesFirstInTheRecentListAndOpensFromIt()
         Dim Cfg As String = Nothing
         Dim First As ToolStripMenuItem = Nothing
+        Dim Cancelled As List(Of String) = Nothing, SameList, Running As Boolean
         InMainWindow(Function(m) m.ConfigViewButton,
             Sub(h)
                 Cfg = BasicInfo.ProgramDatafolder & "\Default.kfg"
@@ -187,10 +188,18 @@ Public Class StartMenuTests
                 First = CType(h.OpenMenuItem.DropDownItems(0), ToolStripMenuItem)
                 KonfigFileMethods.Konfig_hamtad = False
                 Dialogs(Sub() First.PerformClick())
+                ' Öppna, then Cancel: nothing loaded, the list shown as it was, the timers still on.
+                First = CType(h.OpenMenuItem.DropDownItems(0), ToolStripMenuItem)
+                Cancelled = Dialogs(Sub() h.OpenMenuItem.PerformClick())
+                SameList = First Is h.OpenMenuItem.DropDownItems(0) And First.Available
+                Running = h.GrafikTimer.Enabled
                 MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
             End Sub)
         Assert.Equal(Cfg, First.Tag)
         Assert.True(KonfigFileMethods.Konfig_hamtad)
+        Assert.Equal(1, Cancelled.Count)
+        Assert.True(SameList)
+        Assert.True(Running)
     End Sub
 
     <Fact>
