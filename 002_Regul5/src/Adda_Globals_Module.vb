@@ -186,6 +186,13 @@ Module Adda_Globals_Module
 
         ' När vi har kontakt så kolla vidare om inget fel på ström eller kort
         If IOCommand.Connected Then
+            ' Kontakt igen: ta bort varningen om ingen kontakt
+            If Not K8061ConnectForm Is Nothing Then
+                K8061ConnectForm.Dispose()
+                K8061ConnectForm = Nothing
+                HuvudFormulär.K8061ConnectPanel.Dispose()
+                HuvudFormulär.K8061ConnectPanel = Nothing
+            End If
 
             ' Kolla om matningsspänningen till kortet finns
             If Not IOCommand.PowerGood Then

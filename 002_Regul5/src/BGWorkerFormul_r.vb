@@ -97,6 +97,7 @@ Public Class K8061BGWorkerFormulär
 
 
             ShowInitInfo(Myiocommand, K8061BGworker)
+            K8061BGworker.CheckIOCardStatus(Myiocommand)
         ElseIf i8061Stat = -1 Then
             Dim i1 As Integer = MsgBox("I/O-kort K8061 redan öppnat", vbOKOnly, "Problem med I/O-kort")
 

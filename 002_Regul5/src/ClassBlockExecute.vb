@@ -838,11 +838,11 @@ Partial Public Class ClassBlockExecute
     End Sub
 
     ''' <summary>
-    ''' Converts the averaged AD reading of channel ITemp1 with the channel slope and offset, then
+    ''' Converts the averaged AD reading of channel IPar1 with the channel slope and offset, then
     ''' clamps to 0..100. Example: slope 1, offset 0 and an average of 512 give 50.
     ''' </summary>
     Private Sub ADCOPYTOA(ByVal Index As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer)
-        Dim ADA As Integer = BlockLista.Block(Index).ITemp1
+        Dim ADA As Integer = IPar1
         A(IPar2) = CSng((IOCommand.ADDAChannelInfo(ADA).ADslope * IOCommand.ADAverage(ADA) / 10.24) + IOCommand.ADDAChannelInfo(ADA).ADOffset)
         If A(IPar2) < 0 Then
             A(IPar2) = 0

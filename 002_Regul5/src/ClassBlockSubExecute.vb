@@ -783,7 +783,7 @@ Public Class ClassBlockSubExecute
     End Sub
 
     ''' <summary>
-    ''' When NIVE_PC is set, reads the analog channel given by the block's ITemp1. It scales
+    ''' When NIVE_PC is set, reads the analog channel given by the block's IPar1. It scales
     ''' ADAverage with that channel's slope and offset, then clamps to 0 to 100.
     ''' </summary>
     Private Sub ADCOPYTOA(ByVal SubIndex As Integer, ByVal BlockIndex As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer)
@@ -792,7 +792,7 @@ Public Class ClassBlockSubExecute
         If Not BasicInfo.JALVELIN_PC Then
             Exit Sub
         End If
-        SubBuffIndex = BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).ITemp1
+        SubBuffIndex = IPar1
 
         ' For example, ADAverage 512 with slope 1 and offset 0 gives 512/10.24 = 50.
         A(IPar2) = CSng(Adda_Globals_Module.IOCommand.ADDAChannelInfo(SubBuffIndex).ADslope * Adda_Globals_Module.IOCommand.ADAverage(SubBuffIndex) / 10.24 + Adda_Globals_Module.IOCommand.ADDAChannelInfo(SubBuffIndex).ADOffset)

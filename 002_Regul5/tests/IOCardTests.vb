@@ -42,6 +42,7 @@ Public Class IOCardTests
         IOCommand.Infotid = 0.2
         IOCommand.NbrOfADSamplesToAvg = 2
         IOCommand.Connected = False : IOCommand.ConnectFailed = False
+        ReDim IOCommand.DAValuesPrev(4)     ' nothing sent to the card yet
         For n As Integer = 1 To 500
             BlockLista.Block(n).Btyp = 0
         Next
@@ -62,6 +63,8 @@ Public Class IOCardTests
     Private Shared ConfigKorttyp As Integer
 
     Private Shared Sub StopMainPage(ByVal Huvud As HuvudFormulär)
+        BGWorkerForm.BackgroundWorker1.CancelAsync()
+        Pump(Function() Not BGWorkerForm.BackgroundWorker1.IsBusy, 5)
         Huvud.Close()
         BasicInfo.PMode = 0
         BasicInfo.JALVELIN_PC = False
@@ -100,9 +103,27 @@ Public Class IOCardTests
             Assert.Equal(146, IOCommand.DAValues(1))
             Assert.True(Pump(Function() K8061StatusForm.ADValueLabel(1).Text = " 585", 3))
             Assert.Equal(" 146", K8061StatusForm.DAValueLabel(1).Text)
+            ' The card answers, so no contact warning is up.
+            Assert.Null(Huvud.K8061ConnectPanel)
         Finally
-            BGWorkerForm.BackgroundWorker1.CancelAsync()
-            Pump(Function() Not BGWorkerForm.BackgroundWorker1.IsBusy, 5)
+            StopMainPage(Huvud)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub K8061InputsListedOutOfChannelOrderEachReadTheirOwnChannel()
+        Dim Huvud As HuvudFormulär = StartMainPage(3, 25, 24)
+        Try
+            ' Channel 2 listed first, into A(4), then channel 1 into A(2); A(3) = 20 goes out on D/A 2.
+            With BlockLista.Block(2) : .Ipar1 = 2 : .Ipar2 = 4 : End With
+            With BlockLista.Block(3) : .Btyp = 24 : .Ipar1 = 1 : .Ipar2 = 2 : End With
+            With BlockLista.Block(4) : .Btyp = 25 : .Ipar1 = 3 : .Ipar2 = 2 : End With
+            A(3) = 20
+            Blocks.InitBlockList()
+            K8061.ByggADLista()
+            ' 20 % is 88 on D/A 2, read back as 353: 1.26 * 353 / 10.24 - 24.8 = 18.64 %.
+            Assert.True(Pump(Function() Math.Abs(A(4) - 18.64) < 0.01 AndAlso Math.Abs(A(2) - 47.18) < 0.01, 10), "A(2) = " & A(2) & ", A(4) = " & A(4))
+        Finally
             StopMainPage(Huvud)
         End Try
     End Sub
@@ -118,6 +139,11 @@ Public Class IOCardTests
         Assert.NotNull(Huvud.K8061ConnectPanel)
         Assert.Equal("Problem med IO-Kort", CType(Huvud.K8061ConnectPanel.Controls(0), IOConnectFormulär).Text)
         ' The next report while still without contact takes the warning down.
+        DecodeProgressInfo()
+        Assert.Null(Huvud.K8061ConnectPanel)
+        ' So does the first report once the card answers.
+        DecodeProgressInfo()
+        IOCommand.Connected = True : IOCommand.PowerGood = True
         DecodeProgressInfo()
         Assert.Null(Huvud.K8061ConnectPanel)
     End Sub
