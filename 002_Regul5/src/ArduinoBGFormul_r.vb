@@ -44,7 +44,8 @@ Public Class ArduinoBGFormulär
     Public Delegate Sub myMethodDelegate(ByVal [text] As String) 'delegate declaration
 
     Private Sub ArduinoBGFormulär_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call CreateInfoLabels()
+        ' Load comes again when ShowArduinoBGForm sets TopLevel = False; the labels are made once.
+        If ADValueLabel Is Nothing Then Call CreateInfoLabels()
 
     End Sub
 
@@ -795,7 +796,9 @@ Public Class ArduinoBGFormulär
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+        IOCommand.ShowIOStatusForm = False
         CloseArduinoBGForm()
+        UpdateMenuToolstripCheckmarks()
     End Sub
 
     ''' <summary>

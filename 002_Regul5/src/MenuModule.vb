@@ -1050,8 +1050,8 @@ Module MenuModule
                         IOCommand.ShowIOStatusForm = Not IOCommand.ShowIOStatusForm
                         If IOCommand.ShowIOStatusForm = True Then
                             ShowPropellerBGForm()
-                        Else
-                            CloseArduinoBGForm()
+                        ElseIf HuvudFormulär.PropellerPanel IsNot Nothing Then
+                            ShowPropellerBGForm()
                         End If
 
                     End If
@@ -1136,7 +1136,7 @@ Module MenuModule
             Arduino.ArduinoBGForm.Show()
             HuvudFormulär.ArduinoPanel.BringToFront()
             HuvudFormulär.ArduinoPanel.Left = BasicInfo.WorkArea.Width / 2 - HuvudFormulär.ArduinoPanel.Width / 2
-            HuvudFormulär.ArduinoPanel.Top = BasicInfo.WorkArea.Height / 2 - HuvudFormulär.ArduinoPanel.Height / 2
+            HuvudFormulär.ArduinoPanel.Top = Math.Max(BasicInfo.WorkArea.Height / 2 - HuvudFormulär.ArduinoPanel.Height / 2, HuvudFormulär.MenuStrip1.Bottom)
             SetArduinoBGFormSize()
         Else
             If Arduino.ArduinoBGForm IsNot Nothing Then
@@ -1149,10 +1149,11 @@ Module MenuModule
     End Sub
     ''' <summary>
     ''' Hosts the existing serial form in a new PropellerPanel with the same 30-pixel allowance and
-    ''' centring as the Arduino panel. SetPropellerBGFormSize then offsets it by 15 pixels.
+    ''' centring as the Arduino panel, or removes it again on the next call. SetPropellerBGFormSize
+    ''' then offsets it by 15 pixels.
     ''' </summary>
     Private Sub ShowPropellerBGForm()
-        If HuvudFormulär.ArduinoPanel Is Nothing Then
+        If HuvudFormulär.PropellerPanel Is Nothing Then
             PropBGSerialform.TopLevel = False
             HuvudFormulär.PropellerPanel = New Panel
             HuvudFormulär.PropellerPanel.BorderStyle = BorderStyle.FixedSingle
@@ -1166,12 +1167,10 @@ Module MenuModule
             HuvudFormulär.PropellerPanel.Top = BasicInfo.WorkArea.Height / 2 - HuvudFormulär.PropellerPanel.Height / 2
             SetPropellerBGFormSize()
         Else
-            If Arduino.ArduinoBGForm IsNot Nothing Then
-                HuvudFormulär.ArduinoPanel.Controls.Remove(Arduino.ArduinoBGForm)
-                HuvudFormulär.ArduinoPanel = Nothing
-                Arduino.ArduinoBGForm.Visible = False
-
-            End If
+            HuvudFormulär.PropellerPanel.Controls.Remove(PropBGSerialform)
+            HuvudFormulär.PropellerPanel.Hide()
+            HuvudFormulär.PropellerPanel = Nothing
+            PropBGSerialform.Visible = False
         End If
     End Sub
     ''' <summary>

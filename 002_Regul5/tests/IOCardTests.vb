@@ -32,8 +32,9 @@ Public Class IOCardTests
     End Sub
 
     ' The shipped configuration, then card type Korttyp behind the gate and a block list that
-    ' sends A(1) = 50 to analog output 1 (block OutTyp) and reads analog input 1 into A(2) (InTyp).
-    Private Shared Function StartMainPage(ByVal Korttyp As Integer, ByVal OutTyp As Integer, ByVal InTyp As Integer) As HuvudFormulär
+    ' sends A(1) = 50 to analog output 1 (block OutTyp) and reads analog input 1 into A(2) (InTyp);
+    ' PMode 0 shows the page without running it.
+    Private Shared Function StartMainPage(ByVal Korttyp As Integer, ByVal OutTyp As Integer, ByVal InTyp As Integer, Optional ByVal PMode As Integer = 1) As HuvudFormulär
         LoadConfiguration()
         ConfigKorttyp = IOCommand.IO_Korttyp
         BasicInfo.JALVELIN_PC = True
@@ -50,7 +51,7 @@ Public Class IOCardTests
         With BlockLista.Block(1) : .Btyp = OutTyp : .Ipar1 = 1 : .Ipar2 = 1 : End With
         With BlockLista.Block(2) : .Btyp = InTyp : .Ipar1 = 1 : .Ipar2 = 2 : End With
         A(1) = 50 : A(2) = 0
-        BasicInfo.PMode = 1
+        BasicInfo.PMode = PMode
         Blocks.InitBlockList()
         Dim Huvud As HuvudFormulär = Global.Regul5.My.MyProject.Forms.HuvudFormulär
         Pump(Function()
@@ -146,6 +147,45 @@ Public Class IOCardTests
         IOCommand.Connected = True : IOCommand.PowerGood = True
         DecodeProgressInfo()
         Assert.Null(Huvud.K8061ConnectPanel)
+    End Sub
+
+    <Fact>
+    Public Sub ArduinoStatusPanelShowsTheValuesBelowTheMenuAndClosesWithStängOrTheMenu()
+        Dim Huvud As HuvudFormulär = StartMainPage(4, 78, 77, 0)
+        Try
+            Dim Status As ArduinoBGFormulär = Arduino.ArduinoBGForm
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Status.myShowStringMethod("Ready")
+            Status.myShowStringMethod("A2253")
+            ' The label that gets the value is the one on show.
+            Assert.Same(Status.ADValueLabel(2), Status.FilterGroupBox.GetChildAtPoint(Status.ADValueLabel(2).Location))
+            Assert.Equal(" 25.3", Status.ADValueLabel(2).Text)
+            Assert.True(Huvud.ArduinoPanel.Top >= Huvud.MenuStrip1.Bottom)
+            Status.CloseButton.PerformClick()
+            Assert.Null(Huvud.ArduinoPanel)
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.NotNull(Huvud.ArduinoPanel)
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.Null(Huvud.ArduinoPanel)
+        Finally
+            StopMainPage(Huvud)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PropellerStatusPanelComesAndGoesWithTheMenu()
+        Dim Huvud As HuvudFormulär = StartMainPage(6, 78, 77, 0)
+        Try
+            PropBGSerialform = New Regul5.SimpleSerial.PropellerBGSerialForm
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.True(PropBGSerialform.Visible)
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.Null(Huvud.PropellerPanel)
+            Assert.False(PropBGSerialform.Visible)
+        Finally
+            PropBGSerialform = Nothing
+            StopMainPage(Huvud)
+        End Try
     End Sub
 
     <Fact>
