@@ -240,13 +240,17 @@ Public Class ArduinoBGFormulär
 
     ''' <summary>
     ''' Does nothing while no port is selected. A port that is already open goes through
-    ''' CloseSerialPort first, which also detaches the DataReceived handler and waits one second.
+    ''' CloseSerialPort first, which also detaches the DataReceived handler and waits one second;
+    ''' the handler is then attached again.
     ''' </summary>
     Public Sub OpenSerialPort()
         If Arduino.selPort = "" Then
             Exit Sub
         End If
-        If SerialPort.IsOpen Then Call CloseSerialPort()
+        If SerialPort.IsOpen Then
+            Call CloseSerialPort()
+            AddHandler SerialPort.DataReceived, AddressOf SerialPort_DataReceived
+        End If
         Try
 
             With SerialPort
@@ -636,9 +640,9 @@ Public Class ArduinoBGFormulär
         If My.Computer.Ports.SerialPortNames.Count > Arduino.PortDescriptionArray.Count Then ReDim Preserve Arduino.PortDescriptionArray(My.Computer.Ports.SerialPortNames.Count)
         For Each MyPortName In My.Computer.Ports.SerialPortNames
             found = Arduino.MyPortsList.Count
-            ' The name is padded to nine characters so descriptions line up, e.g. "COM3" plus five
-            ' spaces followed by its description.
-            strPort = MyPortName.PadRight(9)
+            ' The name is padded to nine characters so descriptions line up, and a space always
+            ' follows it, e.g. "COM3" plus six spaces followed by its description.
+            strPort = MyPortName.PadRight(9) & " "
             Arduino.MyPortsList.Add(strPort & Arduino.PortDescriptionArray(found))
             If Not IO_Form Is Nothing Then IO_Form.cbxSerialPort.Items.Add(Arduino.MyPortsList.Last)
             IOCommand.NumberOfUSBPorts += 1

@@ -4,7 +4,7 @@
 ''' the character and value counts, the A/D value and binary input state per channel, the card's
 ''' execution time and whether it confirmed the configuration. The port list is filled by
 ''' ArduinoBGFormulär.ReadPortNames or PropellerBGSerialForm.DetectPort; the button sends the
-''' setup to an Arduino card, or connects a detected Propeller ("Anslut").
+''' setup to an Arduino card, or detects a Propeller and then connects it ("Anslut").
 ''' </summary>
 Public Class IO_Form
     Public txtSerialTextPausFlag As Boolean = False
@@ -49,10 +49,8 @@ Public Class IO_Form
         ConfigOKLabel.Visible = Arduino IsNot Nothing AndAlso Arduino.ConfigurationRecieved
         ' Arduino cards list the ports read by ReadPortNames; the Propeller list is filled by DetectPort.
         If IOCommand.IO_Korttyp <> IOKorttyper.Propeller AndAlso Arduino IsNot Nothing Then
-            cbxSerialPort.Items.Clear()
-            For Each PortEntry As String In Arduino.MyPortsList
-                cbxSerialPort.Items.Add(PortEntry)
-            Next
+            Arduino.GetComPortDescriptions()
+            Arduino.ArduinoBGForm.ReadPortNames()
         End If
     End Sub
 
@@ -65,7 +63,8 @@ Public Class IO_Form
 
     Private Sub SendSetupButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SendSetupButton.Click
         If IOCommand.IO_Korttyp = IOKorttyper.Propeller Then
-            PropBGSerialform.StartPropCommunication()
+            If IsNothing(PropBGSerialform) Then PropBGSerialform = New Regul5.SimpleSerial.PropellerBGSerialForm
+            If Arduino.selPort = "" Then PropBGSerialform.DetectPort() Else PropBGSerialform.StartPropCommunication()
         Else
             ConfigOKLabel.Visible = False
             Arduino.SetupMode = True

@@ -211,6 +211,58 @@ Public Class IOCardTests
     End Sub
 
     <Fact>
+    Public Sub IOSetupListsThePortsAndSendsTheConfigurationToTheChosenBoard()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("arduino_sim.py", "/dev/ttyACM10", Setting)
+        LoadConfiguration()
+        BasicInfo.JALVELIN_PC = True
+        IOCommand.IO_Korttyp = 4
+        Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
+        Try
+            Io.Show()
+            ' The user picks the board's entry, "/dev/ttyACM10 Arduino Uno".
+            Io.cbxSerialPort.SelectedIndex = Io.cbxSerialPort.FindString("/dev/ttyACM10")
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Io.cbxSerialPort, {EventArgs.Empty})
+            Assert.Equal("/dev/ttyACM10", Arduino.selPort)
+            ' Sent twice: the second time the port is open already.
+            For Each Send As Integer In {1, 2}
+                Io.SendSetupButton.PerformClick()
+                Assert.True(Pump(Function() Io.ConfigOKLabel.Visible, 5), "send " & Send)
+            Next
+            Assert.Contains("Ready", Io.txtSerialText.Text)
+        Finally
+            Arduino.ArduinoBGForm.CloseSerialPort()
+            Io.Close()
+            BasicInfo.JALVELIN_PC = False
+            StopBoard(Board)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IOSetupDetectsAndConnectsAPropellerFromAFreshStart()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("propeller_sim.py", "/dev/ttyUSB10", Setting)
+        LoadConfiguration()
+        BasicInfo.JALVELIN_PC = True
+        IOCommand.IO_Korttyp = 6
+        PropBGSerialform = Nothing
+        Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
+        Try
+            Io.Show()
+            ' Pressed twice: it detects the board, then connects it ("Anslut").
+            Io.BeginInvoke(New MethodInvoker(AddressOf Io.SendSetupButton.PerformClick))
+            Assert.True(Pump(Function() Arduino.selPort = "/dev/ttyUSB10", 10))
+            Io.BeginInvoke(New MethodInvoker(AddressOf Io.SendSetupButton.PerformClick))
+            Assert.True(Pump(Function() PropBGSerialform.SerialPort1.IsOpen, 10))
+        Finally
+            If PropBGSerialform IsNot Nothing Then PropBGSerialform.SerialPort1.Close()
+            Io.Close()
+            BasicInfo.JALVELIN_PC = False
+            StopBoard(Board)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ArduinoStartSequenceConnectsToTheBoardAndItsInputsFollowTheOutputs()
         Dim Setting As String = ""
         Dim Board As Process = StartBoard("arduino_sim.py", "/dev/ttyACM9", Setting)
