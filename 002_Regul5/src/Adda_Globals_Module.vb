@@ -126,8 +126,8 @@ Module Adda_Globals_Module
     ''' <summary>
     ''' Compares the card address in IOCommand with the last one seen and reopens the info dialog if
     ''' it changed. If the card is disconnected it handles the connection warning; otherwise it
-    ''' handles the power warning. Each warning is a borderless form inside a panel centred on the
-    ''' main window.
+    ''' takes that warning down and handles the power warning. Each warning is a borderless form
+    ''' inside a panel centred on the main window.
     ''' </summary>
     Public Sub DecodeProgressInfo()
 
