@@ -126,8 +126,8 @@ Module Adda_Globals_Module
     ''' <summary>
     ''' Compares the card address in IOCommand with the last one seen and reopens the info dialog if
     ''' it changed. If the card is disconnected it handles the connection warning; otherwise it
-    ''' handles the power warning. Each warning is a borderless form inside a panel centred on the
-    ''' main window.
+    ''' takes that warning down and handles the power warning. Each warning is a borderless form
+    ''' inside a panel centred on the main window.
     ''' </summary>
     Public Sub DecodeProgressInfo()
 
@@ -186,6 +186,13 @@ Module Adda_Globals_Module
 
         ' När vi har kontakt så kolla vidare om inget fel på ström eller kort
         If IOCommand.Connected Then
+            ' Kontakt igen: ta bort varningen om ingen kontakt
+            If Not K8061ConnectForm Is Nothing Then
+                K8061ConnectForm.Dispose()
+                K8061ConnectForm = Nothing
+                HuvudFormulär.K8061ConnectPanel.Dispose()
+                HuvudFormulär.K8061ConnectPanel = Nothing
+            End If
 
             ' Kolla om matningsspänningen till kortet finns
             If Not IOCommand.PowerGood Then

@@ -32,8 +32,9 @@ Public Class IOCardTests
     End Sub
 
     ' The shipped configuration, then card type Korttyp behind the gate and a block list that
-    ' sends A(1) = 50 to analog output 1 (block OutTyp) and reads analog input 1 into A(2) (InTyp).
-    Private Shared Function StartMainPage(ByVal Korttyp As Integer, ByVal OutTyp As Integer, ByVal InTyp As Integer) As HuvudFormulär
+    ' sends A(1) = 50 to analog output 1 (block OutTyp) and reads analog input 1 into A(2) (InTyp);
+    ' PMode 0 shows the page without running it.
+    Private Shared Function StartMainPage(ByVal Korttyp As Integer, ByVal OutTyp As Integer, ByVal InTyp As Integer, Optional ByVal PMode As Integer = 1) As HuvudFormulär
         LoadConfiguration()
         ConfigKorttyp = IOCommand.IO_Korttyp
         BasicInfo.JALVELIN_PC = True
@@ -42,6 +43,7 @@ Public Class IOCardTests
         IOCommand.Infotid = 0.2
         IOCommand.NbrOfADSamplesToAvg = 2
         IOCommand.Connected = False : IOCommand.ConnectFailed = False
+        ReDim IOCommand.DAValuesPrev(4)     ' nothing sent to the card yet
         For n As Integer = 1 To 500
             BlockLista.Block(n).Btyp = 0
         Next
@@ -49,7 +51,7 @@ Public Class IOCardTests
         With BlockLista.Block(1) : .Btyp = OutTyp : .Ipar1 = 1 : .Ipar2 = 1 : End With
         With BlockLista.Block(2) : .Btyp = InTyp : .Ipar1 = 1 : .Ipar2 = 2 : End With
         A(1) = 50 : A(2) = 0
-        BasicInfo.PMode = 1
+        BasicInfo.PMode = PMode
         Blocks.InitBlockList()
         Dim Huvud As HuvudFormulär = Global.Regul5.My.MyProject.Forms.HuvudFormulär
         Pump(Function()
@@ -62,6 +64,8 @@ Public Class IOCardTests
     Private Shared ConfigKorttyp As Integer
 
     Private Shared Sub StopMainPage(ByVal Huvud As HuvudFormulär)
+        BGWorkerForm.BackgroundWorker1.CancelAsync()
+        Pump(Function() Not BGWorkerForm.BackgroundWorker1.IsBusy, 5)
         Huvud.Close()
         BasicInfo.PMode = 0
         BasicInfo.JALVELIN_PC = False
@@ -100,9 +104,27 @@ Public Class IOCardTests
             Assert.Equal(146, IOCommand.DAValues(1))
             Assert.True(Pump(Function() K8061StatusForm.ADValueLabel(1).Text = " 585", 3))
             Assert.Equal(" 146", K8061StatusForm.DAValueLabel(1).Text)
+            ' The card answers, so no contact warning is up.
+            Assert.Null(Huvud.K8061ConnectPanel)
         Finally
-            BGWorkerForm.BackgroundWorker1.CancelAsync()
-            Pump(Function() Not BGWorkerForm.BackgroundWorker1.IsBusy, 5)
+            StopMainPage(Huvud)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub K8061InputsListedOutOfChannelOrderEachReadTheirOwnChannel()
+        Dim Huvud As HuvudFormulär = StartMainPage(3, 25, 24)
+        Try
+            ' Channel 2 listed first, into A(4), then channel 1 into A(2); A(3) = 20 goes out on D/A 2.
+            With BlockLista.Block(2) : .Ipar1 = 2 : .Ipar2 = 4 : End With
+            With BlockLista.Block(3) : .Btyp = 24 : .Ipar1 = 1 : .Ipar2 = 2 : End With
+            With BlockLista.Block(4) : .Btyp = 25 : .Ipar1 = 3 : .Ipar2 = 2 : End With
+            A(3) = 20
+            Blocks.InitBlockList()
+            K8061.ByggADLista()
+            ' 20 % is 88 on D/A 2, read back as 353: 1.26 * 353 / 10.24 - 24.8 = 18.64 %.
+            Assert.True(Pump(Function() Math.Abs(A(4) - 18.64) < 0.01 AndAlso Math.Abs(A(2) - 47.18) < 0.01, 10), "A(2) = " & A(2) & ", A(4) = " & A(4))
+        Finally
             StopMainPage(Huvud)
         End Try
     End Sub
@@ -120,6 +142,50 @@ Public Class IOCardTests
         ' The next report while still without contact takes the warning down.
         DecodeProgressInfo()
         Assert.Null(Huvud.K8061ConnectPanel)
+        ' So does the first report once the card answers.
+        DecodeProgressInfo()
+        IOCommand.Connected = True : IOCommand.PowerGood = True
+        DecodeProgressInfo()
+        Assert.Null(Huvud.K8061ConnectPanel)
+    End Sub
+
+    <Fact>
+    Public Sub ArduinoStatusPanelShowsTheValuesBelowTheMenuAndClosesWithStängOrTheMenu()
+        Dim Huvud As HuvudFormulär = StartMainPage(4, 78, 77, 0)
+        Try
+            Dim Status As ArduinoBGFormulär = Arduino.ArduinoBGForm
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Status.myShowStringMethod("Ready")
+            Status.myShowStringMethod("A2253")
+            ' The label that gets the value is the one on show.
+            Assert.Same(Status.ADValueLabel(2), Status.FilterGroupBox.GetChildAtPoint(Status.ADValueLabel(2).Location))
+            Assert.Equal(" 25.3", Status.ADValueLabel(2).Text)
+            Assert.True(Huvud.ArduinoPanel.Top >= Huvud.MenuStrip1.Bottom)
+            Status.CloseButton.PerformClick()
+            Assert.Null(Huvud.ArduinoPanel)
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.NotNull(Huvud.ArduinoPanel)
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.Null(Huvud.ArduinoPanel)
+        Finally
+            StopMainPage(Huvud)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PropellerStatusPanelComesAndGoesWithTheMenu()
+        Dim Huvud As HuvudFormulär = StartMainPage(6, 78, 77, 0)
+        Try
+            PropBGSerialform = New Regul5.SimpleSerial.PropellerBGSerialForm
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.True(PropBGSerialform.Visible)
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            Assert.Null(Huvud.PropellerPanel)
+            Assert.False(PropBGSerialform.Visible)
+        Finally
+            PropBGSerialform = Nothing
+            StopMainPage(Huvud)
+        End Try
     End Sub
 
     <Fact>
@@ -141,6 +207,58 @@ Public Class IOCardTests
         Finally
             Io.Close()
             BasicInfo.JALVELIN_PC = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IOSetupListsThePortsAndSendsTheConfigurationToTheChosenBoard()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("arduino_sim.py", "/dev/ttyACM10", Setting)
+        LoadConfiguration()
+        BasicInfo.JALVELIN_PC = True
+        IOCommand.IO_Korttyp = 4
+        Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
+        Try
+            Io.Show()
+            ' The user picks the board's entry, "/dev/ttyACM10 Arduino Uno".
+            Io.cbxSerialPort.SelectedIndex = Io.cbxSerialPort.FindString("/dev/ttyACM10")
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Io.cbxSerialPort, {EventArgs.Empty})
+            Assert.Equal("/dev/ttyACM10", Arduino.selPort)
+            ' Sent twice: the second time the port is open already.
+            For Each Send As Integer In {1, 2}
+                Io.SendSetupButton.PerformClick()
+                Assert.True(Pump(Function() Io.ConfigOKLabel.Visible, 5), "send " & Send)
+            Next
+            Assert.Contains("Ready", Io.txtSerialText.Text)
+        Finally
+            Arduino.ArduinoBGForm.CloseSerialPort()
+            Io.Close()
+            BasicInfo.JALVELIN_PC = False
+            StopBoard(Board)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IOSetupDetectsAndConnectsAPropellerFromAFreshStart()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("propeller_sim.py", "/dev/ttyUSB10", Setting)
+        LoadConfiguration()
+        BasicInfo.JALVELIN_PC = True
+        IOCommand.IO_Korttyp = 6
+        PropBGSerialform = Nothing
+        Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
+        Try
+            Io.Show()
+            ' Pressed twice: it detects the board, then connects it ("Anslut").
+            Io.BeginInvoke(New MethodInvoker(AddressOf Io.SendSetupButton.PerformClick))
+            Assert.True(Pump(Function() Arduino.selPort = "/dev/ttyUSB10", 10))
+            Io.BeginInvoke(New MethodInvoker(AddressOf Io.SendSetupButton.PerformClick))
+            Assert.True(Pump(Function() PropBGSerialform.SerialPort1.IsOpen, 10))
+        Finally
+            If PropBGSerialform IsNot Nothing Then PropBGSerialform.SerialPort1.Close()
+            Io.Close()
+            BasicInfo.JALVELIN_PC = False
+            StopBoard(Board)
         End Try
     End Sub
 
