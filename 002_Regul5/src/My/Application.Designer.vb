@@ -6,6 +6,8 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Public Sub New()
             MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            ' Compatible (GDI+) text rendering: under Mono, GDI rendering sizes a bordered AutoSize label too low to draw its text.
+            Global.System.Windows.Forms.Application.SetCompatibleTextRenderingDefault(True)
             Me.IsSingleInstance = False
             Me.EnableVisualStyles = True
             Me.SaveMySettingsOnExit = True
