@@ -70,6 +70,16 @@ Public Class PIDTests
     End Sub
 
     <Fact>
+    Public Sub BarPanelValueLabelsAreHighEnoughForTheirText()
+        ' The compiler's Sub Main sets GDI text rendering before it makes My.Application.
+        Application.SetCompatibleTextRenderingDefault(False)
+        Dim App As New Global.Regul5.My.MyApplication()
+        Dim f = OpenPidTest()
+        Assert.InRange(f.PLabel.Height, f.PLabel.Font.Height + 2, 100)
+        f.CloseButton.PerformClick()
+    End Sub
+
+    <Fact>
     Public Sub DInfoOpensForAnyRegulator()
         LoadDefaultKfg()
         RegModul.Reg.RegInfoSettings.TrendCreated(5) = False
