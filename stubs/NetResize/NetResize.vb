@@ -1,7 +1,7 @@
 ' Stand-in for Softgroup.NetResize (a resize component for forms; not to be had here).
 ' Only the members Regul5's forms call, written from those callers: a component put on a form with
-' ParentControl = Me that, whenever the form is resized, scales the bounds of the form's controls
-' in proportion to the form's size at start. License only keeps the values it is given.
+' ParentControl = Me that, whenever the form is resized, scales the bounds and fonts of the form's
+' controls in proportion to the form's size at start. License only keeps the values it is given.
 Namespace Softgroup.NetResize
 
     Public NotInheritable Class License
@@ -21,6 +21,8 @@ Namespace Softgroup.NetResize
         Private m_BaseSize As Size
         ' The bounds each control had when the parent had m_BaseSize.
         Private ReadOnly m_Base As New Dictionary(Of Control, Rectangle)
+        ' The font size each control had then; fonts follow the smaller of the two scales, so text keeps within its control.
+        Private ReadOnly m_BaseFont As New Dictionary(Of Control, Single)
 
         Public Sub New()
         End Sub
@@ -41,6 +43,7 @@ Namespace Softgroup.NetResize
                 End If
                 m_Parent = value
                 m_Base.Clear()
+                m_BaseFont.Clear()
                 If m_Parent IsNot Nothing Then
                     AddHandler m_Parent.Resize, AddressOf Parent_Resize
                     AddHandler m_Parent.HandleCreated, AddressOf Parent_HandleCreated
@@ -73,6 +76,7 @@ Namespace Softgroup.NetResize
         ' The layout as it stands now is the one that later sizes are scaled from.
         Private Sub TakeBase()
             m_Base.Clear()
+            m_BaseFont.Clear()
             m_BaseSize = m_Parent.ClientSize
             AddNew(m_Parent)
         End Sub
@@ -83,6 +87,7 @@ Namespace Softgroup.NetResize
                 If Not m_Base.ContainsKey(child) Then
                     Dim b As Rectangle = child.Bounds
                     m_Base(child) = New Rectangle(CInt(b.X / sx), CInt(b.Y / sy), CInt(b.Width / sx), CInt(b.Height / sy))
+                    m_BaseFont(child) = CSng(child.Font.Size / Math.Min(sx, sy))
                 End If
                 If HoldsLayout(child) Then AddNew(child)
             Next
@@ -125,6 +130,10 @@ Namespace Softgroup.NetResize
                 Dim b As Rectangle
                 If m_Base.TryGetValue(child, b) AndAlso Placed(child) Then
                     child.SetBounds(CInt(b.X * sx), CInt(b.Y * sy), CInt(b.Width * sx), CInt(b.Height * sy))
+                End If
+                Dim f As Single
+                If m_BaseFont.TryGetValue(child, f) AndAlso child.Font.Size <> CSng(f * Math.Min(sx, sy)) Then
+                    child.Font = New Font(child.Font.FontFamily, CSng(f * Math.Min(sx, sy)), child.Font.Style, child.Font.Unit)
                 End If
                 If HoldsLayout(child) Then ScaleChildren(child, sx, sy)
             Next
