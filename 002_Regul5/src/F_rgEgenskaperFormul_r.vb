@@ -52,6 +52,8 @@ Public Partial Class FärgEgenskaperFormulär
             InfoLabel(j).Font = FontBold
             InfoLabel(j).BorderStyle = BorderStyle.FixedSingle
             InfoLabel(j).AutoSize = False
+            ' Mono draws no line a label can't hold whole: room for the font's line (22 px at 13 pt here) and the border.
+            InfoLabel(j).Height = FontBold.Height + 3
             Me.Controls.Add(InfoLabel(j))
         Next
         ReDim FärgLabel(AlarmStylePos)
