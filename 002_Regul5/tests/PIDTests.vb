@@ -70,13 +70,19 @@ Public Class PIDTests
     End Sub
 
     <Fact>
-    Public Sub BarPanelValueLabelsAreHighEnoughForTheirText()
+    Public Sub PanelLabelsAreHighEnoughForTheirText()
         ' The compiler's Sub Main sets GDI text rendering before it makes My.Application.
         Application.SetCompatibleTextRenderingDefault(False)
         Dim App As New Global.Regul5.My.MyApplication()
         Dim f = OpenPidTest()
         Assert.InRange(f.PLabel.Height, f.PLabel.Font.Height + 2, 100)
         f.CloseButton.PerformClick()
+        ' Egenskaper -> Färger: a caption holds its whole line (Mono draws none it can't hold whole).
+        Dim c As New FärgEgenskaperFormulär
+        c.Show()
+        Dim l = c.Controls.OfType(Of Label)().First(Function(x) x.Text = "Bakgrund")
+        Assert.InRange(l.ClientSize.Height, CInt(Math.Ceiling(l.CreateGraphics().MeasureString(l.Text, l.Font).Height)), 100)
+        c.Dispose()
     End Sub
 
     <Fact>
