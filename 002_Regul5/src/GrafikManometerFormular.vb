@@ -90,7 +90,7 @@ Partial Public Class GrafikManometerFormular
     Dim ValdBild As Integer
 #Region "graph"
     Private MyGrafikManometerObjekt As ClassGrafikManometer
-    Private ObjectTag As Integer
+    Private ObjectTag As Integer = -1
     Private outsideTemperatureValue As Double
     ''' <summary>
     ''' In QCRTGraphNet a process variable holds the current value that real-time indicators such as
