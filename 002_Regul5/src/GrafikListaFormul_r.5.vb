@@ -30,7 +30,8 @@ Partial Public Class GrafikListaFormulär
             DisplayItems()
 
             ' After the rebuild no object counts as chosen, so both buttons stay disabled until a
-            ' new choice is made.
+            ' new choice is made, and the stored row goes back to the first.
+            RowIndex = 0
             EditButton.Enabled = False
 
             DeleteButton.Enabled = False
