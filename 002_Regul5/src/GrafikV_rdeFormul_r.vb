@@ -1141,4 +1141,45 @@ Public Class GrafikVärdeFormulär
 
     Private Sub ToolTipTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolTipTextBox.TextChanged
     End Sub
+
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+        MyGrafikVärdeObjekt.Comment = CommentTextBox.Text
+    End Sub
+
+    ''' <summary>
+    ''' Stores the flag, then reruns PopulateForm, which enables UpdateRateTextBox only when the
+    ''' object's own timer is used.
+    ''' </summary>
+    Private Sub OwnTimerUsedCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OwnTimerUsedCheckBox.CheckedChanged
+        MyGrafikVärdeObjekt.OwnTimerUsed = OwnTimerUsedCheckBox.Checked
+        PopulateForm()
+    End Sub
+
+    ''' <summary>
+    ''' Accepts any rate above 0 (updates per second); anything else turns the box red and keeps
+    ''' the old UpdateRate.
+    ''' </summary>
+    Private Sub UpdateRateTextBox_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateRateTextBox.LostFocus
+        Dim ValueTekst As String
+        Dim TestSingle As Single
+
+        ValueTekst = UpdateRateTextBox.Text
+        If IsNumeric(ValueTekst) Then
+            TestSingle = CType(ValueTekst, Single)
+            'check range
+            If TestSingle > 0.0 Then
+                UpdateRateTextBox.Text = Str(TestSingle)
+                MyGrafikVärdeObjekt.UpdateRate = TestSingle
+            Else
+                UpdateRateTextBox.BackColor = System.Drawing.Color.Red
+            End If
+        Else
+            UpdateRateTextBox.BackColor = System.Drawing.Color.Red
+        End If
+        ValidationCheck()
+    End Sub
+
+    Private Sub UpdateRateTextBox_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateRateTextBox.TextChanged
+        UpdateRateTextBox.BackColor = System.Drawing.Color.White
+    End Sub
 End Class
