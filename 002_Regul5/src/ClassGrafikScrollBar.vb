@@ -137,7 +137,10 @@ Public Class ClassGrafikScrollBar
 
 
         ' A new chart control is created on each call. It stays unsized until
-        ' InitializeTrackBarControl positions it and points chartVu at it.
+        ' InitializeTrackBarControl positions it and points chartVu at it. A panel built before
+        ' (the editor's preview, an earlier page show) is emptied first, so only this track bar
+        ' lies in it.
+        ScrollBarPanel.Controls.Clear()
         userchartcontrol11 = New PIDtestUserChartControl1
         userchartcontrol11.Parent = ScrollBarPanel
         Call InitializeBackgroundPanel()
