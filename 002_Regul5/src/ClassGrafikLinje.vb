@@ -258,6 +258,11 @@ Imports System.Linq
                     End If
                     Grafik.Grafiklista(BildNr).Item(ItemNr).PrevPos = ApproxPos
             End Select
+            ' The stroke is the form's own label, not a child of linjeLabel, so it is carried to
+            ' the frame's leading edge, where the signal's position lies.
+            With Grafik.Grafiklista(BildNr).Item(ItemNr)
+                If .Riktning = 1 Or .Riktning = 3 Then .StreckLabel.Top = .linjeLabel.Top Else .StreckLabel.Left = .linjeLabel.Left
+            End With
         End If 'End If, Checks if graph has been updated.
 
     End Sub
