@@ -46,6 +46,8 @@ Public Class DInfoTrendChartFormulär
         ' The radio buttons must exist before UpdateDMeasValueSettings checks one of them.
         CreateMValueSelectRadioButtons()
         UpdateDMeasValueSettings()
+        ' The first layout, which Paint alone would otherwise give only once the form is drawn.
+        ResizePanel1()
 
     End Sub
     ''' <summary>
