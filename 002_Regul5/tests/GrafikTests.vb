@@ -77,6 +77,76 @@ Public Class GrafikTests
         Assert.Equal(1, s.ThisItemNr)
     End Sub
 
+    ''' <summary>Raises a control's protected event method, as a user's action does.</summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal OnEvent As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(OnEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ' A new gauge from the list (no object, the list's tag) is added after the page's objects.
+    <Fact>
+    Public Sub GaugeMadeInItsEditorKeepsThePageObjects()
+        Prepare(2, 9)
+        Dim v As New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 7}
+        RegModul.Grafik.AddVärdeObjectToList(v, 9)
+        Dim f As New GrafikManometerFormular(9, Nothing, 0)
+        f.Show()
+        Application.DoEvents()
+        f.GroupBox1.Controls.OfType(Of RadioButton)().First().PerformClick()   ' Börvärde
+        f.GroupBox2.Controls.OfType(Of RadioButton)().First().PerformClick()   ' regulator 1
+        f.ApplyButton.PerformClick()
+        f.OKButton.PerformClick()
+        Assert.Equal(3, RegModul.Grafik.Grafiklista(9).Count)
+        Assert.Same(v, RegModul.Grafik.Grafiklista(9)(1))
+    End Sub
+
+    <Fact>
+    Public Sub ValueDisplayEditorStoresCommentAndOwnTimer()
+        Prepare(2, 10)
+        Dim v As New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 7}
+        Dim f As New GrafikVärdeFormulär(10, v, -1)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.CommentTextBox.Text = "Nivå i tanken"
+            f.OwnTimerUsedCheckBox.Checked = True
+            Assert.True(f.UpdateRateTextBox.Enabled)
+            f.UpdateRateTextBox.Text = "4"
+            Raise(f.UpdateRateTextBox, "OnLostFocus", EventArgs.Empty)
+            Assert.Equal("Nivå i tanken", v.Comment)
+            Assert.True(v.OwnTimerUsed)
+            Assert.Equal(4.0F, v.UpdateRate)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ' The scroll bar made in its editor (Verkställ, then OK) holds one track bar: the one it reads.
+    <Fact>
+    Public Sub ScrollBarMadeInItsEditorHoldsTheTrackBarItReads()
+        Prepare(2, 11)
+        Dim s As New ClassGrafikScrollBar(0) With {.SigTyp = 1, .SigNummer = 2}
+        Dim f As New GrafikScrollBarFormulär(11, s, -1)
+        f.Show()
+        Application.DoEvents()
+        f.ApplyButton.PerformClick()
+        f.OKButton.PerformClick()
+        Dim Bars = s.ScrollBarPanel.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.OfType(Of TrackBar)())
+        Assert.Same(s.RullningsList, Assert.Single(Bars))
+    End Sub
+
+    ' Run mode: the line's stroke sits on the signal's position, 20 % up from the foot.
+    <Fact>
+    Public Sub LineStrokeFollowsItsSignal()
+        Prepare(1, 12)
+        RegModul.A(8) = 20.0F
+        Dim l As New ClassGrafikLinje(0) With {.SigTyp = 6, .SigNummer = 8}
+        RegModul.Grafik.AddLinjeObjectToList(l, 12)
+        RegModul.Grafik.CreateAndDrawAllObjects(12)
+        RegModul.Grafik.StopGrafikTimers(12)
+        l.GrafikTimerTickHandler(Nothing, EventArgs.Empty)
+        Assert.InRange(l.StreckLabel.Top + l.Tjocklek / 2, l.YPosP + l.LängdP * 0.8 - 1, l.YPosP + l.LängdP * 0.8 + 1)
+    End Sub
+
     <Fact>
     Public Sub DoubleClickOnAPlacedObjectOpensItsEditor()
         Prepare(2, 8)
@@ -124,6 +194,31 @@ Public Class GrafikTests
             Assert.Equal("Värdesvisning", f.DataGridView1.Rows(0).Cells(0).Value)
             Assert.Equal("A()", f.DataGridView1.Rows(0).Cells(3).Value)
             Assert.Equal(1, f.DataGridView1.Rows(0).Cells(5).Value)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ' Deleting the last row, then clicking a remaining one, chooses that row's object.
+    <Fact>
+    Public Sub GraphicsListRowClickAfterDeletingTheLastRow()
+        Prepare(2, 13)
+        For n = 1 To 2
+            RegModul.Grafik.AddVärdeObjectToList(New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = n}, 13)
+        Next
+        RegModul.Grafik.CreateAndDrawAllObjects(13)
+        Dim f As New GrafikListaFormulär
+        f.Show()
+        Application.DoEvents()
+        Try
+            Dim Click = Sub(Row As Integer)
+                            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(Row).Cells(0)
+                            Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(0, Row))
+                        End Sub
+            Click(1)
+            StartMenuTests.Dialogs(Sub() f.DeleteButton.PerformClick(), Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Yes").PerformClick())
+            Click(0)
+            Assert.Equal(RegModul.Grafik.Grafiklista(13)(1).Tag, f.ObjectTag)
         Finally
             f.Dispose()
         End Try

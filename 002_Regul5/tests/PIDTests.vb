@@ -81,6 +81,31 @@ Public Class PIDTests
         d.Close()
     End Sub
 
+    ' From a regulator's values window (a PID with a D time): D-Info's window keeps its check boxes
+    ' and Stäng clear of the chart, and Stäng closes it.
+    <Fact>
+    Public Sub DInfoFromTheRegulatorValuesShowsItsControlsAndClosesWithStäng()
+        LoadDefaultKfg()
+        Dim Dtid As Single = RegModul.Reg.Regulator(3).Dtid, Clear As Boolean
+        RegModul.Reg.Regulator(3).Dtid = 10
+        Dim r As New RegSignalInfoFormulär(3)
+        Try
+            r.Show()
+            Application.DoEvents()
+            StartMenuTests.Dialogs(Sub() r.D_InfoButton.PerformClick(),
+                Sub(f)
+                    Dim d As DInfoTrendChartFormulär = CType(f, DInfoTrendChartFormulär), Chart As Rectangle = d.DInfoTrendUserChartControl1.Bounds
+                    Clear = Not Chart.IntersectsWith(d.CloseButton.Bounds) And d.Controls.OfType(Of CheckBox)().All(Function(c) Not Chart.IntersectsWith(c.Bounds))
+                    d.CloseButton.PerformClick()
+                End Sub)
+            Assert.True(Clear)
+            Assert.True(RegModul.DInfoTrendChartForm.IsDisposed)
+        Finally
+            RegModul.Reg.Regulator(3).Dtid = Dtid
+            r.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PidTestRunFollowsASine()
         Dim f = OpenPidTest()
