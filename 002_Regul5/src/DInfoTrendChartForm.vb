@@ -168,8 +168,10 @@ Public Class DInfoTrendChartFormulär
     End Sub
     Private Sub TrendChartFormulär_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
-        ' Only the chart is moved here, and the panel follows on the Paint that comes after.
+        ' The chart is moved here, and once Load has built the check boxes the panel, check boxes
+        ' and radio buttons follow at once, not only on the Paint that comes after.
         SetChartControlPos()
+        If DCurveCheckboxesCreated Then ResizePanel1()
     End Sub
     Private Sub CreateDCurveCheckboxes()
         ' ReDim(5) gives indices 0 to 5, and only 1 to 5 are used.
