@@ -1,6 +1,14 @@
 ' Process pictures: graphics objects on the pages (ClassGrafik), their editors, the graphics list
 ' and the linearisation tables.
 Public Class GrafikTests
+    Implements IDisposable
+    Private ReadOnly Mode As Integer = RegModul.BasicInfo.PMode, Bild As Integer = RegModul.BasicInfo.VBild
+
+    ''' <summary>Each test leaves the program's mode and page as it found them.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RegModul.BasicInfo.PMode = Mode
+        RegModul.BasicInfo.VBild = Bild
+    End Sub
 
     ''' <summary>Empties page Bild, shows it in the given mode (1 run, 2 configure).</summary>
     Private Shared Sub Prepare(ByVal Mode As Integer, ByVal Bild As Integer)
