@@ -384,9 +384,10 @@ Namespace com.quinncurtis.rtgraphnet
                 setting = False
             End Set
         End Property
-        Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
+        ' Mono's Value setter (a drag, a key) raises ValueChanged without calling OnValueChanged, so
+        ' the event itself is handled; this handler, joined first, runs before the callers' ones.
+        Private Sub UserMoved(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ValueChanged
             If Not setting Then rtv = rtMin + Value * rtStep
-            MyBase.OnValueChanged(e)
         End Sub
     End Class
 
