@@ -128,18 +128,31 @@ Public Class GrafikTests
         End Try
     End Sub
 
-    ' The scroll bar made in its editor (Verkställ, then OK) holds one track bar: the one it reads.
+    ' Run mode: a scroll bar made in its editor (Verkställ, then OK) on FIC102's setpoint holds one
+    ' track bar, and dragging it to 80 % sets the setpoint.
     <Fact>
-    Public Sub ScrollBarMadeInItsEditorHoldsTheTrackBarItReads()
-        Prepare(2, 11)
-        Dim s As New ClassGrafikScrollBar(0) With {.SigTyp = 1, .SigNummer = 2}
-        Dim f As New GrafikScrollBarFormulär(11, s, -1)
-        f.Show()
-        Application.DoEvents()
-        f.ApplyButton.PerformClick()
-        f.OKButton.PerformClick()
-        Dim Bars = s.ScrollBarPanel.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.OfType(Of TrackBar)())
-        Assert.Same(s.RullningsList, Assert.Single(Bars))
+    Public Sub ScrollBarMadeInItsEditorHasOneTrackBarThatSetsItsSignal()
+        Dim Bars As List(Of TrackBar) = Nothing, Setpoint, Old As Single
+        StartMenuTests.InMainWindow(Function(m) m.StartButton,
+            Sub(h)
+                Old = RegModul.Reg.Regulator(2).Börvärde
+                Dim s As New ClassGrafikScrollBar(0) With {.SigTyp = 1, .SigNummer = 2}
+                Dim f As New GrafikScrollBarFormulär(1, s, -1)
+                f.Show()
+                Application.DoEvents()
+                f.ApplyButton.PerformClick()
+                f.OKButton.PerformClick()
+                Bars = s.ScrollBarPanel.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.OfType(Of TrackBar)()).ToList()
+                s.GrafikTimerTickHandler(Nothing, EventArgs.Empty)
+                Bars(0).Value = 800
+                s.GrafikTimerTickHandler(Nothing, EventArgs.Empty)
+                Setpoint = RegModul.Reg.Regulator(2).Börvärde
+                RegModul.Reg.Regulator(2).Börvärde = Old
+                RegModul.Grafik.DeleteGraphicObject(1, s.Tag)
+                h.ArkivToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Avsluta").PerformClick()
+            End Sub)
+        Assert.Single(Bars)
+        Assert.Equal(80.0F, Setpoint)
     End Sub
 
     ' Run mode: the line's stroke sits on the signal's position, 20 % up from the foot.
