@@ -28,6 +28,21 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
         End Property
 
+        ' The container is laid over the whole form, so it belongs behind the form's other controls.
+        ' Mono stacks the windows as their handles are made (a control whose handle came early ends
+        ' up below), so once they are all made the others are stacked again in front, in their order.
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            BeginInvoke(New MethodInvoker(AddressOf StackBehind))
+        End Sub
+
+        Private Sub StackBehind()
+            If Parent Is Nothing Then Exit Sub
+            For Each c As Control In Parent.Controls.Cast(Of Control)().Reverse().ToArray()
+                If c IsNot Me Then c.BringToFront()
+            Next
+        End Sub
+
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
             For i As Integer = m_Shapes.Count - 1 To 0 Step -1
