@@ -85,7 +85,7 @@ Public Class PIDTests
     ' and Stäng clear of the chart, and Stäng closes it.
     <Fact>
     Public Sub DInfoFromTheRegulatorValuesShowsItsControlsAndClosesWithStäng()
-        LoadDefaultKfg()
+        ConfigTests.LoadShipped()
         Dim Dtid As Single = RegModul.Reg.Regulator(3).Dtid, Clear As Boolean
         RegModul.Reg.Regulator(3).Dtid = 10
         Dim r As New RegSignalInfoFormulär(3)
