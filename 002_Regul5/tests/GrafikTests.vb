@@ -78,8 +78,11 @@ Public Class GrafikTests
             Sub(h)
                 h.PageMenuItem(2).PerformClick()
                 h.PageMenuItem(1).PerformClick()
-                Application.DoEvents()
-                Drawn = RegModul.RegForm(1).SkalorRitade
+                Dim Until As Date = Now.AddSeconds(5)
+                Do
+                    Application.DoEvents()
+                    Drawn = RegModul.RegForm(1).SkalorRitade
+                Loop Until Drawn OrElse Now > Until
                 Ticking = h.GrafikTimer.Enabled     ' the page's value displays follow their signals
                 h.ArkivToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Avsluta").PerformClick()
             End Sub)

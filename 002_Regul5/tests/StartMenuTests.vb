@@ -110,6 +110,8 @@ Public Class StartMenuTests
 
     ''' <summary>HMeny with the shipped configuration; then the main window through one of its buttons.</summary>
     Friend Shared Function InMainWindow(ByVal Knapp As Func(Of HMeny, Button), ByVal inside As Action(Of HuvudFormulär)) As List(Of String)
+        ' From the shipped configuration, whatever another test loaded last.
+        ConfigTests.LoadShipped()
         ShownStartBild()
         Dim Meny As HMeny = Global.Regul5.My.MyProject.Forms.HMeny
         Dialogs(Sub()
