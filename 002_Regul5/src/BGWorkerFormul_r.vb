@@ -19,8 +19,10 @@ Public Class K8061BGWorkerFormulär
             Dim d As New SetTextCallback(AddressOf SetPerFormanceText)
             Me.Invoke(d, New Object() {text1, text2})
         Else
-            Label1.Text = text1
+            ' Label2 first: the block timer reads Label2 once Label1 holds a number, and the form is
+            ' never shown, so without a handle these lines run on the worker thread itself.
             Label2.Text = text2
+            Label1.Text = text1
         End If
     End Sub
 
