@@ -222,7 +222,7 @@ Public Class IOCardTests
             Io.Show()
             ' The user picks the board's entry, "/dev/ttyACM10 Arduino Uno".
             Io.cbxSerialPort.SelectedIndex = Io.cbxSerialPort.FindString("/dev/ttyACM10")
-            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Io.cbxSerialPort, {EventArgs.Empty})
+            StartMenuTests.Raise(Io.cbxSerialPort, "OnSelectionChangeCommitted", EventArgs.Empty)
             Assert.Equal("/dev/ttyACM10", Arduino.selPort)
             ' Sent twice: the second time the port is open already.
             For Each Send As Integer In {1, 2}
