@@ -290,8 +290,10 @@ Option Strict On
         If System.IO.File.Exists(FileString1) Then
             ReadCalibrationFromFile(FileString1)
         Else
-            ' The button pressed is ignored; defaults are applied either way.
-            MsgBox("Kalibreringsfil ADDA_KAL.DAT saknas. Grundkalibrering kommer att användas.", MsgBoxStyle.OkCancel, "Kalibreringsfil för I/O-kortet")
+            ' The button pressed is ignored; defaults are applied either way. The card's worker
+            ' thread creates this class too: the box is shown on the UI thread, since two threads
+            ' drawing windows at once crash Mono's X and GDI+ libraries.
+            Application.OpenForms(0).Invoke(New MethodInvoker(Sub() MsgBox("Kalibreringsfil ADDA_KAL.DAT saknas. Grundkalibrering kommer att användas.", MsgBoxStyle.OkCancel, "Kalibreringsfil för I/O-kortet")))
             ApplyDefaultSlopeAndOffset()
         End If
 

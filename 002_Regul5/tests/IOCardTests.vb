@@ -7,13 +7,16 @@ Imports System.Diagnostics
 
 Public Class IOCardTests
 
+    ' Set when a modal window came on another thread than the tests' (the UI thread).
+    Private Shared ModalOffTheUIThread As Boolean
+
     ' Pumps messages until Done or the time is up; modal windows that open meanwhile are closed.
     Private Shared Function Pump(ByVal Done As Func(Of Boolean), ByVal Seconds As Integer) As Boolean
         Dim Start As Date = Now
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                       If f.Modal Then f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                                       If f.Modal Then ModalOffTheUIThread = ModalOffTheUIThread Or f.InvokeRequired : f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
                                    Next
                                End Sub
             t.Start()
@@ -106,6 +109,9 @@ Public Class IOCardTests
             Assert.Equal(" 146", K8061StatusForm.DAValueLabel(1).Text)
             ' The card answers, so no contact warning is up.
             Assert.Null(Huvud.K8061ConnectPanel)
+            ' The worker's calibration message came on the UI thread: two threads drawing at once
+            ' crash Mono's X and GDI+ libraries.
+            Assert.False(ModalOffTheUIThread)
         Finally
             StopMainPage(Huvud)
         End Try

@@ -554,10 +554,14 @@ Partial Public Class PropellerBGSerialForm
                 threadObjD.Start(i)
                 System.Threading.Thread.Sleep(500)
 
-                winresult = FindWindow(vbNullString, "Väntar på comporten....")
                 ' WM_SYSCOMMAND with SC_CLOSE closes the message box as its close button would. If
-                ' the title is not found, winresult is zero and nothing is closed.
-                Dim aa As IntPtr = SendMessage(winresult, WM_SYSCOMMAND, SC_CLOSE, 0)
+                ' the title is not found yet, winresult is zero and it is looked for again. The box's
+                ' thread must end before this one goes on: two threads drawing windows at once
+                ' crash Mono's X and GDI+ libraries.
+                Do
+                    winresult = FindWindow(vbNullString, "Väntar på comporten....")
+                    Dim aa As IntPtr = SendMessage(winresult, WM_SYSCOMMAND, SC_CLOSE, 0)
+                Loop Until threadObjD.Join(100)
 
                 Try
                     ' Open failures are swallowed here; success is judged only by IsOpen on the
