@@ -393,7 +393,7 @@ Public Class PIDTrendSetupFormulär
     ''' <summary>
     ''' Shared by Apply and Save. The working copy is re-cloned so that the dialog keeps editing an
     ''' object that shares no references with the new PIDtest. PIDtest is then cloned from that
-    ''' copy, and the scooter label references are put back.
+    ''' copy, and the scooter label references are put back in both.
     ''' </summary>
     Sub ApplyNewSettings() 'Kopierar innehåll i PIDtestTemp till PIDtest, dvs verkställer ändringarna
         Dim ScootLabelArray(6) As Label
@@ -405,6 +405,7 @@ Public Class PIDTrendSetupFormulär
         ' After this line PIDtestTemp is a new instance, and every handler from now on writes into
         ' the new copy.
         PIDtestTemp = BasicMethod.CloneViaSerialization(PIDtestTemp)
+        PIDtestTemp.ScooterLabel = ScootLabelArray
         PIDtest = BasicMethod.CloneViaSerialization(PIDtestTemp)
         PIDtest.ScooterLabel = ScootLabelArray
 

@@ -97,7 +97,8 @@ Public Class PIDTests
         Assert.False(f.PidUserChartControl11.Timer2.Enabled)
     End Sub
 
-    ' Inställningar → a trend text → Verkställ, Stäng: the test form still lays out its value labels.
+    ' Inställningar → a trend text → Verkställ, Stäng, then Verkställ twice in the trend setup: the
+    ' test form still lays out its value labels.
     <Fact>
     Public Sub TrendTextVerkställKeepsTheValueLabels()
         Dim f = OpenPidTest()
@@ -107,6 +108,8 @@ Public Class PIDTests
         t.Show()
         t.ApplyButton.PerformClick()
         t.AvbrytButton.PerformClick()
+        s.ApplyButton.PerformClick()
+        s.ApplyButton.PerformClick()
         s.AvbrytButton.PerformClick()
         f.Width += 10                    ' Resize places the value labels again
         Assert.NotNull(RegModul.PIDtest.ScooterLabel)
