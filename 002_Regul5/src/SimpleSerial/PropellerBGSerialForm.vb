@@ -545,6 +545,11 @@ Partial Public Class PropellerBGSerialForm
                 SerialPort1.StopBits = StopBits.Two
         End Select
 
+        ' The window handle must exist before the port opens: while Mono is still making it,
+        ' InvokeRequired is False and the Invoke in SerialPort1_DataReceived runs DisplayText on the
+        ' serial thread itself, beside the UI thread.
+        If Not IsHandleCreated Then CreateHandle()
+
         If SerialPort1.IsOpen = False Then
             ' Up to eleven attempts, i = 0 to 10. Each one shows a countdown box on its own
             ' thread, waits 500 ms, closes that box by its caption, tries Open, and pauses 100 ms
@@ -593,8 +598,8 @@ Partial Public Class PropellerBGSerialForm
 
             tbxSerialData.ReadOnly = False
 
-            ' Showing the form once creates its window handle, which the Invoke in
-            ' SerialPort1_DataReceived needs. The form can then be hidden again without losing it.
+            ' Shown once, then hidden again unless the status form is wanted; the window handle,
+            ' which the Invoke in SerialPort1_DataReceived needs, stays.
             Me.Show()
             If IOCommand.ShowIOStatusForm = False Then Me.Visible = False
 
