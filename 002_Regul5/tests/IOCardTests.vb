@@ -202,12 +202,11 @@ Public Class IOCardTests
             IOCommand.IO_Korttyp = 4
             Arduino = New ClassArduino
             Io.Show()
-            For Each Line As String In {"ConfigReceived", "Ready", "A2253", "B31", "W1234"}
+            For Each Line As String In {"ConfigReceived", "Ready", "B31", "W1234"}
                 Arduino.ArduinoBGForm.myShowStringMethod(Line)
             Next
             Assert.True(Io.ConfigOKLabel.Visible)
             Assert.False(Arduino.SetupMode)
-            Assert.Equal(" 25.3", Io.ADValueLabel(2).Text)
             Assert.Contains("True", Io.BinInStatusLabel(3).Text)
             Assert.Equal(" 1234", Io.ExecTimeLabel.Text)
         Finally

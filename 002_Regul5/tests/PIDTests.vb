@@ -98,10 +98,11 @@ Public Class PIDTests
     End Sub
 
     ' Inställningar → a trend text → Verkställ, Stäng, then Verkställ twice in the trend setup: the
-    ' test form still lays out its value labels.
+    ' test form still lays out its value labels, and they show the running values.
     <Fact>
     Public Sub TrendTextVerkställKeepsTheValueLabels()
         Dim f = OpenPidTest()
+        Dim Shown As Label = RegModul.PIDtest.ScooterLabel(1)    ' the setpoint's, on the form
         Dim s As New PIDTrendSetupFormulär
         s.Show()
         Dim t As New PIDtestTrendTexterSetupFormulär(1, s, s.PIDtestTemp)
@@ -112,7 +113,11 @@ Public Class PIDTests
         s.ApplyButton.PerformClick()
         s.AvbrytButton.PerformClick()
         f.Width += 10                    ' Resize places the value labels again
-        Assert.NotNull(RegModul.PIDtest.ScooterLabel)
+        f.RegBörStartTextBox.Text = "50"
+        f.StartButton.PerformClick()
+        Pump(1000)
+        Dim r = RegModul.Reg.Regulator(0)
+        Assert.Equal(FormatNumber(50, r.Bördec), Shown.Text)
         f.CloseButton.PerformClick()
     End Sub
 

@@ -14,12 +14,13 @@ Public Class StartMenuTests
     ''' </summary>
     Friend Shared Function Dialogs(ByVal action As Action, Optional ByVal inside As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String), failure As Exception = Nothing
-        ' Windows already open (an outer dialog) are left alone.
+        ' Windows already open (an outer dialog) are left alone; one disabled under another's modal
+        ' window waits its turn (it can't close until then).
         Dim done As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                       If f.Modal AndAlso done.Add(f) Then
+                                       If f.Modal AndAlso f.Enabled AndAlso done.Add(f) Then
                                            seen.Add(f.GetType().Name & ":" & f.Text)
                                            Try
                                                If inside IsNot Nothing Then inside(f)
@@ -155,14 +156,16 @@ Public Class StartMenuTests
     ' Egenskaper → Rutor with no box chosen says so and opens no dialog; the main window goes on.
     <Fact>
     Public Sub BoxPropertiesWithNoBoxChosenOpensNoDialog()
-        Dim Inner As List(Of String) = Nothing
+        Dim Inner As List(Of String) = Nothing, GoesOn As Boolean
         InMainWindow(Function(m) m.ConfigViewButton,
             Sub(h)
                 ARP = 0
                 Inner = Dialogs(Sub() h.PropertiesToolStripSubMenuItem(3).PerformClick())
+                GoesOn = h.Visible And h.DialogResult = DialogResult.None
                 MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
             End Sub)
-        Assert.Contains("MessageBoxForm:Regul5", Inner)
+        Assert.Equal({"MessageBoxForm:Regul5"}, Inner)
+        Assert.True(GoesOn)
     End Sub
 
     <Fact>
