@@ -4,7 +4,7 @@
 ''' in engineering units. CalcLinTableOutValues fills OutValue, one value per input step of
 ''' StepSize percent, which the ALINA blocks look up.
 ''' </summary>
-Public Class Lintabeller
+<Serializable()> Public Class Lintabeller
     Public Namn As String
     Public NumberOfBreakPoints As Integer
     Public Decimals As Integer

@@ -249,6 +249,23 @@ Public Class BlocksTests
     End Sub
 
     <Fact>
+    Public Sub DeletingASubroutineBeforeAnotherKeepsTheOtherWithItsBlocks()
+        NyLista()
+        RegModul.BlockLista.NumberOfSubs = 2
+        ReDim Preserve RegModul.BlockListaSubs(2)
+        RegModul.BlockListaSubs(2) = New ClassBlocklistaSubroutines(2, "Larm")
+        Rad(RegModul.BlockListaSubs(2).SubRoutineBlockList, 1, 1, 1, 2, 0)
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        Assert.Empty(StartMenuTests.Dialogs(Sub() f.SubDeleteItem(1).PerformClick()))
+        Assert.Equal(1, RegModul.BlockLista.NumberOfSubs)
+        Assert.Equal("Larm", RegModul.BlockListaSubs(1).Name)
+        Assert.Equal(1, RegModul.BlockListaSubs(1).SubRoutineBlockList.Block(1).Btyp)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub BlockPickerLeavesNopFreeOfItsButtons()
         NyLista()
         StartMenuTests.Dialogs(Sub() Call New BlockValForm(0).ShowDialog(),

@@ -251,6 +251,7 @@ Public Class IOCardTests
         LoadConfiguration()
         BasicInfo.JALVELIN_PC = True
         IOCommand.IO_Korttyp = 6
+        IOCommand.ShowIOStatusForm = False
         PropBGSerialform = Nothing
         Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
         Try
@@ -258,8 +259,14 @@ Public Class IOCardTests
             ' Pressed twice: it detects the board, then connects it ("Anslut").
             Io.BeginInvoke(New MethodInvoker(AddressOf Io.SendSetupButton.PerformClick))
             Assert.True(Pump(Function() Arduino.selPort = "/dev/ttyUSB10", 10))
+            Dim SerialFormShown As Boolean = False
+            AddHandler PropBGSerialform.VisibleChanged, Sub() SerialFormShown = SerialFormShown Or PropBGSerialform.Visible
             Io.BeginInvoke(New MethodInvoker(AddressOf Io.SendSetupButton.PerformClick))
             Assert.True(Pump(Function() PropBGSerialform.SerialPort1.IsOpen, 10))
+            ' I/O-setup shows the board's lines, and the serial form, not wanted on screen, never came
+            ' up: shown and at once hidden, it stays over I/O-setup as an empty frame under a window manager.
+            Assert.True(Pump(Function() Io.txtSerialText.Text.Contains("A1"), 5))
+            Assert.False(SerialFormShown)
         Finally
             If PropBGSerialform IsNot Nothing Then PropBGSerialform.SerialPort1.Close()
             Io.Close()

@@ -598,10 +598,10 @@ Partial Public Class PropellerBGSerialForm
 
             tbxSerialData.ReadOnly = False
 
-            ' Shown once, then hidden again unless the status form is wanted; the window handle,
-            ' which the Invoke in SerialPort1_DataReceived needs, stays.
-            Me.Show()
-            If IOCommand.ShowIOStatusForm = False Then Me.Visible = False
+            ' Shown only when the status form is wanted; the window handle, which the Invoke in
+            ' SerialPort1_DataReceived needs, is made above. A window shown and at once hidden
+            ' again can stay on screen under a window manager, an empty frame never drawn.
+            If IOCommand.ShowIOStatusForm Then Me.Show()
 
             PropellerStartSequenceIndex = 5
 
