@@ -2120,7 +2120,7 @@ Partial Public Class ClassblockListor
         BlockTyp(78).EndText = "                        "
         BlockTyp(78).PreText = "A  UT ------------------"
         BlockTyp(78).ParamEmptyText = "------------------------"
-        BlockTyp(78).ParameterTyp = "11000000"
+        BlockTyp(78).ParameterTyp = "11002000"
         BlockTyp(78).ParameterSpec = "00000000"
         BlockTyp(78).ParKonst = "00000000"
         BlockTyp(78).A_mask(1) = True

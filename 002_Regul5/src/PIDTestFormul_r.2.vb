@@ -341,8 +341,9 @@ Partial Public Class PIDTestFormulär
     End Sub 'ApplyTrendPlotAreaBGColor
 
     ''' <summary>
-    ''' Frames the plot: yaxis2 sits at the right end of the X range, xaxis2 at the top of the Y
-    ''' range and xaxis1 at the bottom; this relies on ApplyTrendMinMax having run first.
+    ''' Frames the plot: yaxis2 and yaxis3 (on pTransform3, whose x runs from 0) sit at the right end
+    ''' of the X range, xaxis2 at the top of the Y range and xaxis1 at the bottom; this relies on
+    ''' ApplyTrendMinMax having run first.
     ''' </summary>
     Sub ApplyAxisIntercept()
         '==============================================================================================================================================
@@ -357,6 +358,7 @@ Partial Public Class PIDTestFormulär
         Me.PidUserChartControl11.yaxis2.AxisIntercept = Me.PidUserChartControl11.xaxis1.AxisMax
         Me.PidUserChartControl11.xaxis2.AxisIntercept = Me.PidUserChartControl11.yaxis1.AxisMax
         Me.PidUserChartControl11.xaxis1.AxisIntercept = Me.PidUserChartControl11.yaxis1.AxisMin
+        Me.PidUserChartControl11.yaxis3.AxisIntercept = Me.PidUserChartControl11.xaxis1.AxisMax - PIDtest.Xmin
     End Sub 'ApplyAxisIntercept
 
     ''' <summary>

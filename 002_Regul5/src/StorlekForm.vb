@@ -56,14 +56,13 @@ Public Class StorlekForm
         PID_Ruta_höjd_TextBox.Text = Str(TempStorlekar.PIDStdHöjd)
 
         'Check-boxarna på formen sätts
-        If TempStorlekar.RutaStällbar = True Then Ruta_ställbar_Checkbox.Checked = True
-        ' Boxes are only ever checked here, never cleared; on first load they start unchecked, so
-        ' a false flag leaves them as they are. Each assignment raises the matching CheckedChanged
-        ' handler.
-        If TempStorlekar.BorRutaStällbar = True Then Bor_Ruta_Ställbar_check.Checked = True
-        If TempStorlekar.UtRutaStällbar = True Then Ut_Ruta_Ställbar_check.Checked = True
-        If TempStorlekar.LarminsRutaStällbar = True Then Larmins_Ruta_Ställbar_check.Checked = True
-        If TempStorlekar.PIDRutaStällbar = True Then PID_Ruta_Ställbar_check.Checked = True
+        Ruta_ställbar_Checkbox.Checked = TempStorlekar.RutaStällbar
+        ' Each box shows its setting, also when the dialog opens again after Avbryt. Each change
+        ' raises the matching CheckedChanged handler.
+        Bor_Ruta_Ställbar_check.Checked = TempStorlekar.BorRutaStällbar
+        Ut_Ruta_Ställbar_check.Checked = TempStorlekar.UtRutaStällbar
+        Larmins_Ruta_Ställbar_check.Checked = TempStorlekar.LarminsRutaStällbar
+        PID_Ruta_Ställbar_check.Checked = TempStorlekar.PIDRutaStällbar
 
         'Ruta-textboxarna Disablas om de är ställbara
         If TempStorlekar.RutaStällbar = True Then
@@ -105,7 +104,7 @@ Public Class StorlekForm
         End If
 
         'Checkarna på bilder-sidan sätts
-        If Storlekar.Bild1_standard_storlek Then Bild1_standard_checkbox.Checked = True
+        Bild1_standard_checkbox.Checked = Storlekar.Bild1_standard_storlek
 
         ' vbCrLf splits the caption over two lines inside the 41-pixel-high button, replacing the
         ' placeholder text from the designer.

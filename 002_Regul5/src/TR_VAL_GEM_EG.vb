@@ -310,8 +310,10 @@ Partial Public Class TR_VAL_GEM_EG
     ''' it for the current picture.
     ''' </summary>
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
-        ' TrendTexterSetup edits the live trend's texts, so those are carried over. The curve count
-        ' is compared before the apply, while Trend(ATP) still holds the old one.
+        ' TrendTexterSetup edits the live trend's texts, so those are carried over, with the
+        ' visibility the check boxes wrote into the copy. The curve count is compared before the
+        ' apply, while Trend(ATP) still holds the old one.
+        Trend(ATP).TrendText.Synlig = TrendSetup.TrendText.Synlig
         TrendSetup.TrendText = Trend(ATP).TrendText
         If TrendSetup.AntalKurvor <> Trend(ATP).AntalKurvor Then
             TrendChartForm(ATP).ReCreateTrendLabels()

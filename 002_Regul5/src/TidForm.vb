@@ -207,24 +207,25 @@ Public Class TidForm
         'Regul_Reglering
         For i = 1 To 8
             ' Column i of row 0 shows item i, so the columns run 1-8 and the label in column 0 is
-            ' left untouched.
-            DataGridView1.Rows(0).Cells(i).Value = TiderTemp.RegulatorRegleringUpdateRate(i)
+            ' left untouched. The cells hold text, which takes whatever is typed, so the edit ends
+            ' and the CellEndEdit check gets it (Mono's grid stays in edit mode on "abc" in a Single).
+            DataGridView1.Rows(0).Cells(i).Value = CStr(TiderTemp.RegulatorRegleringUpdateRate(i))
         Next
 
         'grafikObjekt
         For i = 1 To 14
-            DataGridView2.Rows(0).Cells(i).Value = TiderTemp.GrafikObjektUpdateRate(i)
+            DataGridView2.Rows(0).Cells(i).Value = CStr(TiderTemp.GrafikObjektUpdateRate(i))
         Next
 
         'regul_bilduppdatering
         For i = 1 To 8
-            DataGridView3.Rows(0).Cells(i).Value = TiderTemp.RegulatorBildUpdateRate(i)
+            DataGridView3.Rows(0).Cells(i).Value = CStr(TiderTemp.RegulatorBildUpdateRate(i))
 
         Next
 
         'LastUpdateRate
         For i = 1 To 10
-            DataGridView4.Rows(0).Cells(i).Value = TiderTemp.LastUpdateRate(i)
+            DataGridView4.Rows(0).Cells(i).Value = CStr(TiderTemp.LastUpdateRate(i))
         Next
 
         'Last_Temp_AlarmLices_BilduppUdateRat - används ej i Regul3

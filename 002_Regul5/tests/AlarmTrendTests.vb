@@ -193,10 +193,10 @@ Public Class AlarmTrendTests
         f.Close()
     End Sub
 
-    ' Trend properties: a text typed in the text editor stays after Verkställ, and a changed curve
-    ' count rebuilds the trend window's labels (which says so).
+    ' Trend properties: a text typed in the text editor stays after Verkställ, an unticked text is
+    ' hidden by it, and a changed curve count rebuilds the trend window's labels (which says so).
     <Fact>
-    Public Sub TrendTextFromItsEditorStaysAfterVerkställ()
+    Public Sub TrendTextFromItsEditorStaysAndItsCheckBoxHidesItAfterVerkställ()
         Dim f As TrendChartFormulär = TrendWindow()
         If BildEgenskaper(1) Is Nothing Then RegulatorObjekt.CreateBilder()
         ATP = 1
@@ -206,11 +206,13 @@ Public Class AlarmTrendTests
         t.Show()
         t.TrendTextBox.Text = "Nivå i tanken"
         t.Close()
+        p.TrendTextCheckBox_1.Checked = False
         p.Ant_kurv_text.Text = "3"
         Dim seen As List(Of String) = StartMenuTests.Dialogs(Sub() p.ApplyButton.PerformClick())
         p.AvbrytButton.PerformClick()
         f.Close()
         Assert.Equal("Nivå i tanken", Trend(1).TrendText.Text(1))
+        Assert.False(Trend(1).TrendText.Synlig(1))
         Assert.Contains(seen, Function(s) s.StartsWith("MessageBoxForm:"))
     End Sub
 

@@ -200,11 +200,13 @@ Public Class BlocksTests
     Public Sub EditorShowsAndTakesTheParametersTheBlocksUse()
         NyLista()
         Rad(RegModul.BlockLista, 1, 28, 0, 0, 0)                      ' ALIMSETB
+        Rad(RegModul.BlockLista, 2, 78, 1, 1, 0)                      ' ARDACOPYTODA, its Par5 column tells where servo is chosen
         Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
         f.Show()
         Application.DoEvents()
         Skriv(f, 2, "10") : Skriv(f, 3, "11") : Skriv(f, 6, "5")
         Assert.Equal({"A 10", "A 11", "B 5"}, {f.DataGridView1.Rows(0).Cells(2).Value, f.DataGridView1.Rows(0).Cells(3).Value, f.DataGridView1.Rows(0).Cells(6).Value})
+        Assert.NotEqual("-", f.DataGridView1.Rows(1).Cells(6).Value)
         RegModul.A(10) = 30 : RegModul.A(11) = 20 : RegModul.B(5) = False
         RegModul.Blocks.ExecuteBlockList()
         Assert.True(RegModul.B(5))
@@ -310,7 +312,8 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
-    ' Inställningar → Tider: the table shows regulator 2's rate; a rate typed there reaches it on OK.
+    ' Inställningar → Tider: the table shows regulator 2's rate; a rate typed there reaches it on OK;
+    ' "abc" typed in a rate cell ends its edit and the cell shows its number again.
     <Fact>
     Public Sub TimesTableShowsAndTakesTheUpdateRates()
         ConfigTests.LoadShipped()
@@ -324,10 +327,35 @@ Public Class BlocksTests
                                    Shown = t.DataGridView1.Rows(0).Cells(2).Value
                                    t.DataGridView1.Rows(0).Cells(2).Value = CStr(Rate + 50)
                                    Anropa(t.DataGridView1, "OnCellEndEdit", New DataGridViewCellEventArgs(2, 0))
+                                   t.DataGridView1.CurrentCell = t.DataGridView1.Rows(0).Cells(3)
+                                   t.DataGridView1.BeginEdit(True)
+                                   t.DataGridView1.EditingControl.Text = "abc"
+                                   t.DataGridView1.EndEdit()
+                                   Assert.False(t.DataGridView1.IsCurrentCellInEditMode)
+                                   Assert.True(IsNumeric(t.DataGridView1.Rows(0).Cells(3).Value))
                                    t.OKButton.PerformClick()
                                End Sub)
         Assert.Equal(CSng(Rate), CSng(Shown))
         Assert.Equal(Rate + 50, RegModul.Reg.Regulator(2).UpdateRateRegleringSetpoint)
+        f.Close()
+    End Sub
+
+    ' Inställningar → Storlekar: "Ställbar storlek" ticked and left with Avbryt shows its setting
+    ' (off) when the dialog opens again.
+    <Fact>
+    Public Sub SizesBoxShowsItsSettingAfterAvbryt()
+        ConfigTests.LoadShipped()
+        RegModul.Storlekar.RutaStällbar = False
+        Dim Shown As Boolean = True
+        Dim f As InställningarFormulär = Global.Regul5.My.MyProject.Forms.InställningarFormulär
+        f.Show()
+        StartMenuTests.Dialogs(Sub() f.Storlek_Button.PerformClick(),
+                               Sub(d)
+                                   CType(d, StorlekForm).Ruta_ställbar_Checkbox.Checked = True
+                                   CType(d, StorlekForm).AvbrytButton.PerformClick()
+                               End Sub)
+        StartMenuTests.Dialogs(Sub() f.Storlek_Button.PerformClick(), Sub(d) Shown = CType(d, StorlekForm).Ruta_ställbar_Checkbox.Checked)
+        Assert.False(Shown)
         f.Close()
     End Sub
 

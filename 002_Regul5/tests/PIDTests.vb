@@ -116,6 +116,20 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
+    ' Setup → Egenskaper för trend, X max 40, Verkställ: the right P/I/D scale stays at the right
+    ' end of the time axis.
+    <Fact>
+    Public Sub RightPidScaleFollowsANewXMax()
+        Dim f = OpenPidTest()
+        Dim s As New PIDTrendSetupFormulär
+        s.Show()
+        s.Xmax_textbox.Text = "40"
+        s.ApplyButton.PerformClick()
+        s.AvbrytButton.PerformClick()
+        Assert.Equal(f.PidUserChartControl11.pTransform3.ScaleStopX, f.PidUserChartControl11.yaxis3.AxisIntercept)
+        f.CloseButton.PerformClick()
+    End Sub
+
     ' The shipped layout puts the panel with the ramp end, the sine choice and Start on the screen.
     <Fact>
     Public Sub ShippedLayoutShowsTheStartPanel()
