@@ -1434,6 +1434,7 @@ Partial Class FactorySettingsFormulär
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.GroupBoxLast)
         Me.Name = "FactorySettingsFormulär"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Grundinställningar positioner och storlekar "
         Me.GroupBoxLast.ResumeLayout(False)
         Me.GroupBoxLast.PerformLayout()

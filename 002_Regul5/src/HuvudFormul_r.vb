@@ -376,6 +376,8 @@ Public Class HuvudFormulär
             Next LocalBild
 
         End If
+        ' The new page is laid out on the window's present size.
+        CalcWorkArea()
         ' From here on BasicInfo.VBild names the new page, so every call below that is passed
         ' BasicInfo.VBild works on NyBild.
         BasicInfo.VBild = NyBild
@@ -532,8 +534,14 @@ Public Class HuvudFormulär
 
 
     Private Sub HuvudFormulär_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' The work area and the standard box sizes are recomputed on every resize.
-        CalcWorkArea()
+        ' The work area and the standard box sizes are recomputed on every resize. A page already
+        ' shown is laid out again on them (under a window manager the maximize comes after Shown);
+        ' BytBild stores the page's areas before it recomputes the work area.
+        If IsShown Then
+            BytBild(BasicInfo.VBild, BasicInfo.VBild)
+        Else
+            CalcWorkArea()
+        End If
     End Sub
 
     ''' <summary>

@@ -1133,6 +1133,9 @@ Module MenuModule
     Private Sub ShowArduinoBGForm()
         If HuvudFormulär.ArduinoPanel Is Nothing Then
             Arduino.ArduinoBGForm.TopLevel = False
+            ' Its window was made (and hidden) at configuration load, so Mono disabled it with the
+            ' other forms when HuvudFormulär was opened with ShowDialog.
+            Arduino.ArduinoBGForm.Enabled = True
             HuvudFormulär.ArduinoPanel = New Panel
             HuvudFormulär.ArduinoPanel.BorderStyle = BorderStyle.FixedSingle
             HuvudFormulär.Controls.Add(HuvudFormulär.ArduinoPanel)

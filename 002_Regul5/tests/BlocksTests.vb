@@ -310,6 +310,22 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
+    ' Storlekar → Grund-Inställningar opens in the middle of the screen each time (Mono moves each new
+    ' window further in), so it lies whole on the README's 1920x1080.
+    <Fact>
+    Public Sub FactorySettingsOpenInTheMiddleOfTheScreen()
+        ConfigTests.LoadShipped()
+        Dim Centres As New List(Of Point)
+        Dim f As StorlekForm = Global.Regul5.My.MyProject.Forms.StorlekForm
+        f.Show()
+        For n As Integer = 1 To 11
+            StartMenuTests.Dialogs(Sub() f.FactoryButton.PerformClick(), Sub(d) Centres.Add(New Point(d.Left + d.Width \ 2, d.Top + d.Height \ 2)))
+        Next
+        f.Close()
+        Dim Area As Rectangle = Screen.PrimaryScreen.WorkingArea
+        Assert.All(Centres, Sub(c) Assert.True(Math.Abs(c.X - Area.X - Area.Width \ 2) <= 1 And Math.Abs(c.Y - Area.Y - Area.Height \ 2) <= 1, c.ToString()))
+    End Sub
+
     ' Inställningar → Tider: the table shows regulator 2's rate; a rate typed there reaches it on OK.
     <Fact>
     Public Sub TimesTableShowsAndTakesTheUpdateRates()

@@ -178,6 +178,34 @@ Public Class IOCardTests
         End Try
     End Sub
 
+    ' In the main window as the main menu opens it (a modal dialog), the panel takes clicks: Stäng closes it and clears the mark.
+    <Fact>
+    Public Sub ArduinoStatusPanelInTheModalMainWindowClosesWithStäng()
+        Dim Closed, Marked As Boolean
+        Try
+            ' The gate opens once the configuration is read, before the main window makes its menu.
+            StartMenuTests.InMainWindow(Function(m)
+                                            BasicInfo.JALVELIN_PC = True
+                                            Return m.ConfigViewButton
+                                        End Function,
+                Sub(h)
+                    ConfigKorttyp = IOCommand.IO_Korttyp
+                    IOCommand.IO_Korttyp = 4
+                    IOCommand.ShowIOStatusForm = False
+                    h.HjälpToolstripSubMenuItem(4).PerformClick()
+                    Arduino.ArduinoBGForm.CloseButton.PerformClick()
+                    Closed = h.ArduinoPanel Is Nothing
+                    Marked = h.HjälpToolstripSubMenuItem(4).Checked
+                    IOCommand.IO_Korttyp = ConfigKorttyp
+                    StartMenuTests.MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+                End Sub)
+        Finally
+            BasicInfo.JALVELIN_PC = False
+        End Try
+        Assert.True(Closed)
+        Assert.False(Marked)
+    End Sub
+
     <Fact>
     Public Sub PropellerStatusPanelComesAndGoesWithTheMenu()
         Dim Huvud As HuvudFormulär = StartMainPage(6, 78, 77, 0)

@@ -125,7 +125,7 @@ Public Class StartMenuTests
         Return seen
     End Function
 
-    Private Shared Function MenuItem(ByVal Menu As ToolStripMenuItem, ByVal Text As String) As ToolStripMenuItem
+    Friend Shared Function MenuItem(ByVal Menu As ToolStripMenuItem, ByVal Text As String) As ToolStripMenuItem
         Return Menu.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = Text)
     End Function
 
@@ -176,6 +176,22 @@ Public Class StartMenuTests
             End Sub)
         Assert.Equal(1, Mode)
         Assert.True(Running)
+    End Sub
+
+    ' A window manager maximizes the main window after it is shown: the page is laid out again on the final size.
+    <Fact>
+    Public Sub PageIsLaidOutAgainWhenTheWindowGetsItsSize()
+        Dim Before, After As Double
+        InMainWindow(Function(m) m.StartButton,
+            Sub(h)
+                Before = RegModul.RegForm(1).Width / BasicInfo.WorkArea.Width
+                h.WindowState = FormWindowState.Normal
+                h.ClientSize = New Size(CInt(h.ClientSize.Width * 0.75), CInt(h.ClientSize.Height * 0.75))
+                Application.DoEvents()
+                After = RegModul.RegForm(1).Width / BasicInfo.WorkArea.Width
+                MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+            End Sub)
+        Assert.Equal(Before, After, 2)
     End Sub
 
     <Fact>
