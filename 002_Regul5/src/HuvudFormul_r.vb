@@ -536,8 +536,9 @@ Public Class HuvudFormulär
     Private Sub HuvudFormulär_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' The work area and the standard box sizes are recomputed on every resize. A page already
         ' shown is laid out again on them (under a window manager the maximize comes after Shown);
-        ' BytBild stores the page's areas before it recomputes the work area.
-        If IsShown Then
+        ' BytBild stores the page's areas before it recomputes the work area. A minimize or restore
+        ' that leaves the size as the page was laid out on lays nothing out.
+        If IsShown AndAlso WindowState <> FormWindowState.Minimized AndAlso ClientSize <> New Size(BasicInfo.WorkArea.Width, BasicInfo.WorkArea.Bottom) Then
             BytBild(BasicInfo.VBild, BasicInfo.VBild)
         Else
             CalcWorkArea()
