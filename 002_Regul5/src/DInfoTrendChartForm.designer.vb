@@ -141,7 +141,7 @@ Partial Class DInfoTrendChartFormulär
         Me.LutLabel.Name = "LutLabel"
         Me.LutLabel.Size = New System.Drawing.Size(63, 18)
         Me.LutLabel.TabIndex = 18
-        Me.LutLabel.Text = "LutLabel"
+        Me.LutLabel.Text = "0.00"
         Me.LutLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'CloseButton

@@ -941,7 +941,7 @@ Public Class DInfoTrendUserChartControl
         yaxis3.AxisMax = pTransform3.ScaleStopY
         yaxis3.CalcAutoAxis()
         ' CalcAutoAxis can move the intercept, so it is set back to the right edge afterwards.
-        yaxis3.AxisIntercept = xaxis1.AxisMax
+        yaxis3.AxisIntercept = pTransform3.ScaleStopX
 
     End Sub
 
@@ -963,7 +963,7 @@ Public Class DInfoTrendUserChartControl
         yaxis3.AxisMax = pTransform3.ScaleStopY
         yaxis3.CalcAutoAxis()
 
-        yaxis3.AxisIntercept = xaxis1.AxisMax
+        yaxis3.AxisIntercept = pTransform3.ScaleStopX
     End Sub
 
 

@@ -140,9 +140,9 @@ Partial Class PIDTrendSetupFormulär
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(117, 11)
+        Me.Label5.Location = New System.Drawing.Point(117, 8)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(84, 13)
+        Me.Label5.Size = New System.Drawing.Size(84, 16)
         Me.Label5.TabIndex = 5
         Me.Label5.Text = "Font för skalor"
         '
@@ -162,7 +162,7 @@ Partial Class PIDTrendSetupFormulär
         '
         Me.Label13.Location = New System.Drawing.Point(144, 340)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(90, 13)
+        Me.Label13.Size = New System.Drawing.Size(90, 16)
         Me.Label13.TabIndex = 22
         Me.Label13.Text = "X maxvärde"
         '
@@ -170,7 +170,7 @@ Partial Class PIDTrendSetupFormulär
         '
         Me.Label14.Location = New System.Drawing.Point(240, 340)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(65, 13)
+        Me.Label14.Size = New System.Drawing.Size(65, 16)
         Me.Label14.TabIndex = 23
         Me.Label14.Text = "Enhet X"
         '
@@ -178,7 +178,7 @@ Partial Class PIDTrendSetupFormulär
         '
         Me.Label15.Location = New System.Drawing.Point(336, 340)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(90, 13)
+        Me.Label15.Size = New System.Drawing.Size(90, 16)
         Me.Label15.TabIndex = 24
         Me.Label15.Text = "Y minvärde"
         '
@@ -186,7 +186,7 @@ Partial Class PIDTrendSetupFormulär
         '
         Me.Label16.Location = New System.Drawing.Point(437, 340)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(90, 13)
+        Me.Label16.Size = New System.Drawing.Size(90, 16)
         Me.Label16.TabIndex = 25
         Me.Label16.Text = "Y maxvärde"
         '
@@ -224,7 +224,7 @@ Partial Class PIDTrendSetupFormulär
         '
         Me.Label18.Location = New System.Drawing.Point(311, 397)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(116, 15)
+        Me.Label18.Size = New System.Drawing.Size(130, 16)
         Me.Label18.TabIndex = 32
         Me.Label18.Text = "Antal punkter i kurvan"
         '
@@ -332,25 +332,25 @@ Partial Class PIDTrendSetupFormulär
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(405, 27)
+        Me.Label25.Location = New System.Drawing.Point(405, 24)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(73, 13)
+        Me.Label25.Size = New System.Drawing.Size(73, 16)
         Me.Label25.TabIndex = 48
         Me.Label25.Text = "Färg plotarea"
         '
         'Label26
         '
-        Me.Label26.Location = New System.Drawing.Point(479, 27)
+        Me.Label26.Location = New System.Drawing.Point(479, 24)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(68, 13)
+        Me.Label26.Size = New System.Drawing.Size(68, 16)
         Me.Label26.TabIndex = 49
         Me.Label26.Text = "Färg rutnät"
         '
         'Label27
         '
-        Me.Label27.Location = New System.Drawing.Point(553, 26)
+        Me.Label27.Location = New System.Drawing.Point(553, 23)
         Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(74, 13)
+        Me.Label27.Size = New System.Drawing.Size(74, 16)
         Me.Label27.TabIndex = 50
         Me.Label27.Text = "Färg skalor"
         '
@@ -1067,7 +1067,7 @@ Partial Class PIDTrendSetupFormulär
         '
         Me.Label37.Location = New System.Drawing.Point(48, 337)
         Me.Label37.Name = "Label37"
-        Me.Label37.Size = New System.Drawing.Size(90, 13)
+        Me.Label37.Size = New System.Drawing.Size(90, 16)
         Me.Label37.TabIndex = 136
         Me.Label37.Text = "X minvärde"
         '

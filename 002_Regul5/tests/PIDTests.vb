@@ -116,7 +116,8 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
-    ' The shipped layout puts the panel with the ramp end, the sine choice and Start on the screen.
+    ' The shipped layout puts the panel with the ramp end, the sine choice and Start on the screen,
+    ' and the info, bar and D-info panels clear of each other and of the active parameters.
     <Fact>
     Public Sub ShippedLayoutShowsTheStartPanel()
         ConfigTests.LoadShipped()
@@ -124,6 +125,11 @@ Public Class PIDTests
         ' Within the form and within a screen's width from the form's left edge (Mono without a
         ' window manager moves each new window further right).
         Assert.InRange(f.Panel1.Right, 0, Math.Min(f.ClientSize.Width, Screen.PrimaryScreen.Bounds.Width))
+        Dim Info = f.RegInfoPanel.Bounds
+        Assert.False(Info.IntersectsWith(f.Label_aktiva_paramvärden_values.Bounds) Or Info.IntersectsWith(f.StapelPanel.Bounds))
+        Assert.False(f.Panel1.Bounds.IntersectsWith(f.StapelPanel.Bounds) Or f.DInfoPanel.Bounds.IntersectsWith(f.StapelPanel.Bounds))
+        ' The D-info panel holds its four values and the line under them.
+        Assert.True(f.DInfoPanel.Controls.Cast(Of Control)().All(Function(c) f.DInfoPanel.ClientRectangle.Contains(c.Bounds)))
         f.CloseButton.PerformClick()
     End Sub
 
@@ -134,6 +140,13 @@ Public Class PIDTests
         Dim App As New Global.Regul5.My.MyApplication()
         Dim f = OpenPidTest()
         Assert.InRange(f.PLabel.Height, f.PLabel.Font.Height + 2, 100)
+        ' Setup -> Egenskaper för trend: each one-line caption holds its text (X min ... Antal punkter i kurvan).
+        Dim s As New PIDTrendSetupFormulär
+        s.Show()
+        For Each t In s.Controls.OfType(Of Label)().Where(Function(x) x.Visible AndAlso x.Text <> "" AndAlso x.Height < 25)
+            Assert.InRange(t.ClientSize.Height, CInt(Math.Ceiling(t.CreateGraphics().MeasureString(t.Text, t.Font, t.ClientSize.Width).Height)), 100)
+        Next
+        s.Dispose()
         f.CloseButton.PerformClick()
         ' Egenskaper -> Färger: a caption holds its whole line (Mono draws none it can't hold whole).
         Dim c As New FärgEgenskaperFormulär
@@ -156,11 +169,11 @@ Public Class PIDTests
     End Sub
 
     ' From a regulator's values window (a PID with a D time): D-Info's window keeps its check boxes
-    ' and Stäng clear of the chart, and Stäng closes it.
+    ' and Stäng clear of the chart, shows each value label whole, and Stäng closes it.
     <Fact>
     Public Sub DInfoFromTheRegulatorValuesShowsItsControlsAndClosesWithStäng()
         ConfigTests.LoadShipped()
-        Dim Dtid As Single = RegModul.Reg.Regulator(3).Dtid, Clear As Boolean
+        Dim Dtid As Single = RegModul.Reg.Regulator(3).Dtid, Clear, Whole As Boolean
         RegModul.Reg.Regulator(3).Dtid = 10
         Dim r As New RegSignalInfoFormulär(3)
         Try
@@ -170,14 +183,36 @@ Public Class PIDTests
                 Sub(f)
                     Dim d As DInfoTrendChartFormulär = CType(f, DInfoTrendChartFormulär), Chart As Rectangle = d.DInfoTrendUserChartControl1.Bounds
                     Clear = Not Chart.IntersectsWith(d.CloseButton.Bounds) And d.Controls.OfType(Of CheckBox)().All(Function(c) Not Chart.IntersectsWith(c.Bounds))
+                    Dim Labels = d.Panel1.Controls.OfType(Of Label)().ToList()
+                    Whole = Labels.All(Function(l) d.Panel1.ClientRectangle.Contains(l.Bounds) And Labels.All(Function(o) o Is l OrElse Not o.Bounds.IntersectsWith(l.Bounds)))
                     d.CloseButton.PerformClick()
                 End Sub)
             Assert.True(Clear)
+            Assert.True(Whole)
             Assert.True(RegModul.DInfoTrendChartForm.IsDisposed)
         Finally
             RegModul.Reg.Regulator(3).Dtid = Dtid
             r.Dispose()
         End Try
+    End Sub
+
+    ' D-info: once the chart scrolls on past its 120 s, the red D scale stays at the plot's right edge
+    ' (after a resize and after ↑ too) and its zero line within the plot.
+    <Fact>
+    Public Sub DInfoScaleKeepsItsPlaceWhenTheChartScrolls()
+        LoadDefaultKfg()
+        Dim d As New DInfoTrendChartFormulär(3)
+        d.Show()
+        Dim c = d.DInfoTrendUserChartControl1
+        For i = 1 To 400 : c.AddDataToTrendCurves(3) : Next
+        c.Refresh()
+        d.Width += 100
+        c.UpButton.PerformClick()
+        c.Refresh()
+        Dim DScale As com.quinncurtis.chart2dnet.LinearAxis = c.GetType().GetField("yaxis3", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c)
+        Assert.Equal(c.pTransform3.ScaleStopX, DScale.AxisIntercept)
+        Assert.Equal(c.pTransform3.ScaleStartX, c.xaxis3.AxisMin)
+        d.Close()
     End Sub
 
     <Fact>

@@ -205,22 +205,30 @@ Public Class StartMenuTests
     End Sub
 
     <Fact>
-    Public Sub RightClickOnARegulatorOpensItsPIDSettingsWithTheButtonsInside()
-        Dim Outside As New List(Of String)
-        Dim seen As List(Of String) = Nothing
+    Public Sub RegulatorDialogsOpenWithTheirButtonsInsideAndReadable()
+        Dim Outside, Small As New List(Of String)
+        Dim seen As New List(Of String)
         InMainWindow(Function(m) m.StartButton,
             Sub(h)
-                ' The form sizes itself when it loads; the resize component lays the controls out for that size.
-                seen = Dialogs(Sub() Raise(RegModul.RegForm(1), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)),
-                               Sub(f)
-                                   For Each b As Control In f.Controls.OfType(Of Button)()
-                                       If Not f.ClientRectangle.Contains(b.Bounds) Then Outside.Add(b.Name)
-                                   Next
-                               End Sub)
+                ' The forms size themselves when they load; the resize component lays the controls out for that size.
+                ' Their text is readable (this main window is smaller than the README's screen, where it is 8 pt or more).
+                Dim Check = Sub(f As Form)
+                                For Each b As Control In f.Controls.OfType(Of Button)()
+                                    If Not f.ClientRectangle.Contains(b.Bounds) Then Outside.Add(b.Name)
+                                    If b.Font.SizeInPoints < 6.5 Then Small.Add(f.Name & "." & b.Name)
+                                Next
+                            End Sub
+                seen.AddRange(Dialogs(Sub() Raise(RegModul.RegForm(1), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)), Check))
+                ' The setpoint and output dialogs of FIC102 (manual), at their shipped sizes.
+                seen.AddRange(Dialogs(Sub() RegModul.RegForm(2).Bör_knapp.PerformClick(), Check))
+                seen.AddRange(Dialogs(Sub() RegModul.RegForm(2).UT_Knapp.PerformClick(), Check))
                 MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
             End Sub)
         Assert.Contains(seen, Function(s) s.StartsWith("PIDSetFormulär:"))
+        Assert.Contains(seen, Function(s) s.StartsWith("BorFormulär:"))
+        Assert.Contains(seen, Function(s) s.StartsWith("UtFormulär:"))
         Assert.Empty(Outside)
+        Assert.Empty(Small)
     End Sub
 
 End Class

@@ -76,6 +76,7 @@ Namespace com.quinncurtis.rtgraphnet
     ''' <summary>
     ''' Scrolls the x scale of its coordinates: when the newest point of a process variable passes
     ''' ScaleStopX, the scale moves so that it ends ScrollRescaleMargin of its width beyond that point.
+    ''' The axes on these coordinates move with it, so they keep their places in the plot.
     ''' </summary>
     Public Class RTScrollFrame
         Inherits GraphObj
@@ -95,9 +96,16 @@ Namespace com.quinncurtis.rtgraphnet
                 If pv.Count > 0 Then newest = Math.Max(newest, pv.GetHistoryPoint(0).X)
             Next
             If newest <= Coords.ScaleStopX Then Exit Sub
-            Dim width = Coords.ScaleStopX - Coords.ScaleStartX
-            Coords.ScaleStopX = newest + width * ScrollRescaleMargin
-            Coords.ScaleStartX = Coords.ScaleStopX - width
+            Dim width = Coords.ScaleStopX - Coords.ScaleStartX, shift = newest + width * ScrollRescaleMargin - Coords.ScaleStopX
+            Coords.ScaleStopX += shift
+            Coords.ScaleStartX += shift
+            For Each ax In view.ChartObjects.OfType(Of LinearAxis)().Where(Function(a) a.Coords Is Coords)
+                If ax.AxisType = ChartObj.X_AXIS Then
+                    ax.AxisMin += shift : ax.AxisMax += shift
+                Else
+                    ax.AxisIntercept += shift
+                End If
+            Next
         End Sub
     End Class
 
