@@ -358,7 +358,10 @@ Public Class BlockForm
 
     Private Sub BytParametrarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BytParametrarToolStripMenuItem.Click
         Dim Tools As New BlockToolsForm
-        Tools.Show(Me)
+        ' Modal, like the copy and init-list dialogs: under Mono a window shown with Show while
+        ' this modal editor is up has its activation handed back to the editor once any dialog
+        ' has been opened here, so it gets no keyboard.
+        Tools.ShowDialog(Me)
     End Sub
 
     Private Sub KopieraRaderToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopieraRaderToolStripMenuItem.Click

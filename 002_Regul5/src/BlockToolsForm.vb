@@ -25,10 +25,12 @@ Public Class BlockToolsForm
 
     
     ''' <summary>
-    ''' The form has no control box, so this button is the only way shown here to close it;
-    ''' disposing closes the tool window.
+    ''' The form has no control box, so this button is the only way shown here to close it.
+    ''' Closing ends the modal loop and enables BlockForm again (disposing alone would leave it
+    ''' disabled under Mono); the window is then disposed.
     ''' </summary>
     Private Sub AvbrytButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AvbrytButton.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 

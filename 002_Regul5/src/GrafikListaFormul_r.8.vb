@@ -190,16 +190,20 @@ Partial Public Class GrafikListaFormulär
         ' Fit dialog size appropriately and show
         ' it modally to the user.
         SelectGrafikTypForm.Height = GrafikTypBtn.Bottom + 50
+        ' The dialog disposes itself as it closes, inside its modal loop, as the property dialogs
+        ' do (Close, then Dispose). Mono ends a nested modal loop by clearing HuvudFormulär's
+        ' context and would then hand each activation of the editor opened below back to
+        ' HuvudFormulär, keyboard included; a dialog disposed in its loop stays Mono's top modal
+        ' window, so the editor keeps the activation.
+        AddHandler SelectGrafikTypForm.FormClosed, Sub() SelectGrafikTypForm.Dispose()
         ' =================================================================================
         SelectGrafikTypForm.ShowDialog()
         ' =================================================================================
 
 
         Dim GrafikTyp As String = ""        ' Används för att skapa ett nytt av användaren önskat grafikobjekt
-        ' Name is read before Dispose. A form shown with ShowDialog is not disposed when it
-        ' closes, so this code disposes it explicitly.
+        ' Name can still be read once the dialog has disposed itself.
         GrafikTyp = SelectGrafikTypForm.Name
-        SelectGrafikTypForm.Dispose()
         Dim VärdeFormulär As GrafikVärdeFormulär
         Dim StapelFormulär As GrafikStapelFormulär
         Dim SprayFormulär As GrafikSprayFormulär

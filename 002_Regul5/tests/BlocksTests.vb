@@ -189,6 +189,21 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
+    ' The A/B tools open as a dialog of the editor, like the copy dialog (a window shown beside the
+    ' modal editor gets no keyboard under Mono and openbox once a dialog has been used there);
+    ' Stäng gives the editor back.
+    <Fact>
+    Public Sub ToolsWindowIsADialogOfTheEditor()
+        NyLista()
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal({"BlockToolsForm:Vertyg För Blocklista"},
+                     StartMenuTests.Dialogs(Sub() f.BytParametrarToolStripMenuItem.PerformClick(), Sub(t) CType(t, BlockToolsForm).AvbrytButton.PerformClick()))
+        Assert.True(f.Enabled)
+        f.Close()
+    End Sub
+
     ' Double-click a parameter cell of row 1, type, Enter (what a user does in the editor).
     Private Shared Sub Skriv(f As BlockForm, Col As Integer, Text As String)
         Anropa(f.DataGridView1, "OnCellDoubleClick", New DataGridViewCellEventArgs(Col, 0))

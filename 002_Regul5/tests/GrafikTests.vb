@@ -275,6 +275,26 @@ Public Class GrafikTests
         End Try
     End Sub
 
+    ' Lägg till objekt: the type chooser disposes itself inside its modal loop before the chosen
+    ' editor opens (closed only, Mono hands the editor's activation and keyboard back to the main
+    ' window under openbox).
+    <Fact>
+    Public Sub AddedObjectsEditorOpensAfterTheTypeChooserHasDisposedItself()
+        Prepare(2, 7)
+        Dim f As New GrafikListaFormulär
+        f.Show()
+        Application.DoEvents()
+        Dim ChooserDisposed As Boolean
+        StartMenuTests.Dialogs(Sub() f.AddButton.PerformClick(),
+                               Sub(d)
+                                   d.Controls.OfType(Of RadioButton)().First(Function(r) r.Text = "Värdesvisning").PerformClick()
+                                   ChooserDisposed = d.IsDisposed
+                               End Sub)
+        Application.OpenForms.OfType(Of GrafikVärdeFormulär)().Single().Dispose()
+        f.Dispose()
+        Assert.True(ChooserDisposed)
+    End Sub
+
     <Fact>
     Public Sub SprayOutlineIsATrapezoidCentredInItsPanel()
         Prepare(2, 6)
