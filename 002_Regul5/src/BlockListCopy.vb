@@ -66,6 +66,9 @@ Public Class BlockListCopyFormulär
     ''' is hidden.
     ''' </summary>
     Private Sub BlockListCopyFormulär_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' GetListSize left the bare last used row in NumberOfBlocks; the editors show at least BlocklistMin rows
+        RegModul.BlockLista.CalcBlockListsize()
+        RegModul.BlockLista.CalcBlockListsizeSub(SubDestinationIndex)
         BlockForm.RefreshDataGridView()
         BlockForm.BTxtEdit.Visible = False
         If Not BlockListaSubrutiner.MySubForm Is Nothing Then

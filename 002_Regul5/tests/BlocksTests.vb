@@ -189,6 +189,26 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
+    ' Closing the copy dialog without a copy leaves both editors at their 10 rows and the free row.
+    <Fact>
+    Public Sub CopyDialogClosedKeepsTheEditorsSize()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 12, 1, 2, 3)
+        Rad(RegModul.BlockListaSubs(1).SubRoutineBlockList, 1, 9, 4, 5, 6)
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        Dim s As New SubBlockFormulär(1)
+        BlockListaSubrutiner.MySubForm = s
+        f.Show()
+        s.Show()
+        Application.DoEvents()
+        StartMenuTests.Dialogs(Sub() s.KopieraRaderToolStripMenuItem.PerformClick())
+        Assert.Equal(11, f.DataGridView1.RowCount)
+        Assert.Equal(11, s.DataGridView1.RowCount)
+        s.Close()
+        BlockListaSubrutiner.MySubForm = Nothing
+        f.Close()
+    End Sub
+
     ' The A/B tools open as a dialog of the editor, like the copy dialog (a window shown beside the
     ' modal editor gets no keyboard under Mono and openbox once a dialog has been used there);
     ' Stäng gives the editor back.
