@@ -237,7 +237,9 @@ Public Class StartMenuTests
                                     If b.Font.SizeInPoints < 6.5 Then Small.Add(f.Name & "." & b.Name)
                                 Next
                                 ' Closed with its Avbryt, as a user does, which also clears BorOpen/OutOpen for the tests after.
-                                f.Controls.Find("CloseKnapp", False).OfType(Of Button)().ToList().ForEach(Sub(b) b.PerformClick())
+                                For Each b As Button In f.Controls.Find("CloseKnapp", False)
+                                    b.PerformClick()
+                                Next
                             End Sub
                 seen.AddRange(Dialogs(Sub() Raise(RegModul.RegForm(1), "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)), Check))
                 ' The setpoint and output dialogs of FIC102 (manual), at their shipped sizes.
