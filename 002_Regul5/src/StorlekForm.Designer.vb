@@ -479,6 +479,7 @@ Partial Class StorlekForm
         Me.Controls.Add(Me.OKButton)
         Me.Controls.Add(Me.ShapeContainer1)
         Me.Name = "StorlekForm"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Storlek"
         Me.ResumeLayout(False)
         Me.PerformLayout()

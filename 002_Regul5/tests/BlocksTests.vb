@@ -409,7 +409,7 @@ Public Class BlocksTests
     End Sub
 
     ' Inställningar → Storlekar: "Ställbar storlek" ticked and left with Avbryt shows its setting
-    ' (off) when the dialog opens again.
+    ' (off) when the dialog opens again, in the middle of the screen (not cascaded below it).
     <Fact>
     Public Sub SizesBoxShowsItsSettingAfterAvbryt()
         ConfigTests.LoadShipped()
@@ -422,7 +422,12 @@ Public Class BlocksTests
                                    CType(d, StorlekForm).Ruta_ställbar_Checkbox.Checked = True
                                    CType(d, StorlekForm).AvbrytButton.PerformClick()
                                End Sub)
-        StartMenuTests.Dialogs(Sub() f.Storlek_Button.PerformClick(), Sub(d) Shown = CType(d, StorlekForm).Ruta_ställbar_Checkbox.Checked)
+        Dim Area As Rectangle = Screen.PrimaryScreen.WorkingArea
+        StartMenuTests.Dialogs(Sub() f.Storlek_Button.PerformClick(),
+                               Sub(d)
+                                   Shown = CType(d, StorlekForm).Ruta_ställbar_Checkbox.Checked
+                                   Assert.Equal(New Point(Area.X + (Area.Width - d.Width) \ 2, Area.Y + (Area.Height - d.Height) \ 2), d.Location)
+                               End Sub)
         Assert.False(Shown)
         f.Close()
     End Sub
