@@ -19,6 +19,7 @@ Public Class PrestandaFormulär
     Public Sub New()
         Text = "Prestanda"
         FormBorderStyle = FormBorderStyle.FixedToolWindow
+        ControlBox = False
         ClientSize = New Size(560, 370)
 
         GroupBox1 = NewGroupBox("Blocklista", 10, 10, 265, 110)

@@ -132,13 +132,14 @@ Public Class StartMenuTests
 
     <Fact>
     Public Sub MainWindowMenusOpenTheirScreensAndStartStaysLocked()
-        Dim PanelWidth, BoxRight, Mode As Integer
+        Dim PanelWidth, BoxRight, Mode As Integer, CloseBox As Boolean
         Dim Inner As New List(Of String)
         Dim seen As List(Of String) = InMainWindow(Function(m) m.ConfigViewButton,
             Sub(h)
                 h.HjälpToolstripSubMenuItem(1).PerformClick()
                 PanelWidth = h.PrestandaPanel.Width
                 BoxRight = MyPrestandaForm.GroupBox3.Right
+                CloseBox = MyPrestandaForm.ControlBox
                 Inner.AddRange(Dialogs(Sub() h.HjälpToolstripSubMenuItem(4).PerformClick()))
                 h.StartMenuItem.PerformClick()
                 Mode = BasicInfo.PMode
@@ -146,6 +147,8 @@ Public Class StartMenuTests
             End Sub)
         Assert.Contains(seen, Function(s) s.StartsWith("HuvudFormulär:"))
         Assert.Equal(BoxRight + 20, PanelWidth)
+        ' Prestanda has no ✕ of its own, which would leave its panel over the menu: the menu removes it.
+        Assert.False(CloseBox)
         Assert.Contains(Inner, Function(s) s.StartsWith("AboutBox:"))
         Assert.Equal(2, Mode)
         ' Avsluta ends the main window and hands the main menu back.
