@@ -140,6 +140,16 @@ Partial Public Class GrafikListaFormulär
 
         GrafikTyp = Grafik.Grafiklista(MyBild)(ItemIndex).GrafikTyp
 
+        ' Under Mono a dialog that has ended (a file list, a property dialog, a message box) leaves
+        ' HuvudFormulär, still the top modal window, without its modal context, and each activation
+        ' of a window shown beside it, as the editor below, is handed back to it, keyboard included.
+        ' A dialog disposed as it closes stays on top instead and leaves the editor its activation
+        ' (as the type chooser does): a blank one is shown and closed at once.
+        Dim Tom As New Form With {.FormBorderStyle = FormBorderStyle.None, .ShowInTaskbar = False, .Size = New Size(1, 1)}
+        AddHandler Tom.Shown, Sub() Tom.BeginInvoke(New MethodInvoker(AddressOf Tom.Close))
+        AddHandler Tom.FormClosed, Sub() Tom.Dispose()
+        Tom.ShowDialog()
+
         ' Each case builds the matching settings window with the screen number, the object itself
         ' and ObjectTag. It opens with Show, so this list stays usable while it is open. A type
         ' string that matches no case opens nothing.

@@ -295,6 +295,24 @@ Public Class GrafikTests
         Assert.True(ChooserDisposed)
     End Sub
 
+    ' Editera: a blank dialog that disposes itself as it closes runs before the editor opens (else
+    ' Mono hands the editor's keyboard back to the main window once any dialog has ended), and the
+    ' windows it disabled are enabled again.
+    <Fact>
+    Public Sub EditeraOpensTheEditorAfterADialogThatDisposedItself()
+        Prepare(2, 7)
+        RegModul.Grafik.AddVärdeObjectToList(New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 7}, 7)
+        Dim f As New GrafikListaFormulär
+        f.Show()
+        Application.DoEvents()
+        Dim Steps As New List(Of Boolean)
+        AddHandler f.EnabledChanged, Sub() Steps.Add(f.Enabled)
+        f.OpenGrafikObjectForm(1, 7)
+        Application.OpenForms.OfType(Of GrafikVärdeFormulär)().Single().Dispose()
+        f.Dispose()
+        Assert.Equal({False, True}, Steps)
+    End Sub
+
     <Fact>
     Public Sub SprayOutlineIsATrapezoidCentredInItsPanel()
         Prepare(2, 6)
