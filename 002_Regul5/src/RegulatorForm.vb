@@ -1642,7 +1642,8 @@ Partial Public Class RegulatorFormulär
     End Sub
 
     ''' <summary>
-    ''' Copies the screen pixel at ScreenSkalPoint into a 1 by 1 bitmap and compares it with
+    ''' Takes ScreenSkalPoint again from SkalPoint (the window may have moved or been minimized since
+    ''' RitaSkala took it), copies that screen pixel into a 1 by 1 bitmap and compares it with
     ''' Skal_farg. A different color means something drew over the line, so the scales are redrawn.
     ''' If CopyFromScreen throws, the tick is skipped, and hidden forms are not checked.
     ''' </summary>
@@ -1654,6 +1655,7 @@ Partial Public Class RegulatorFormulär
         Dim SkalPixelColor As Color
         If Not Me.Visible Then Exit Sub
 
+        ScreenSkalPoint = Me.PointToScreen(SkalPoint)
         Using grabit As Graphics = Graphics.FromImage(Skalbackground)
             Try
                 grabit.CopyFromScreen(ScreenSkalPoint.X, ScreenSkalPoint.Y, 0, 0, SkalScreenSize, CopyPixelOperation.SourceCopy)

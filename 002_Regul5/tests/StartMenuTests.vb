@@ -197,6 +197,26 @@ Public Class StartMenuTests
         Assert.Equal(Before, After, 2)
     End Sub
 
+    ' A restore wipes the scale lines; the point a panel took while the window was being minimized lies off the screen.
+    <Fact>
+    Public Sub ScalesComeBackWhenTheirPointLiesOffTheScreen()
+        Dim Pixel As Color
+        InMainWindow(Function(m) m.StartButton,
+            Sub(h)
+                Dim f As RegulatorFormulär = RegModul.RegForm(1), r = RegModul.Reg.Regulator(1)
+                f.Refresh()
+                f.ScreenSkalPoint = New Point(0, Screen.PrimaryScreen.Bounds.Bottom + 400)
+                GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.PixelTimer, {EventArgs.Empty})
+                ' The top of the Br scale.
+                Using b As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(b)
+                    g.CopyFromScreen(f.PointToScreen(New Point(r.X_Pos_Bor, r.Stapel_Topp_pos_y)), Point.Empty, New Size(1, 1))
+                    Pixel = b.GetPixel(0, 0)
+                End Using
+                MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
+            End Sub)
+        Assert.Equal(RegModul.Reg.RegRutEgenskaper.Skal_farg.ToArgb(), Pixel.ToArgb())
+    End Sub
+
     <Fact>
     Public Sub OpenedFileGoesFirstInTheRecentListAndOpensFromIt()
         Dim Cfg As String = Nothing
