@@ -125,6 +125,21 @@ Partial Public Class GrafikListaFormulär
 
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a dialog that has ended (a file list, a property dialog, a message box) leaves
+    ''' HuvudFormulär, still the top modal window, without its modal context, and each activation
+    ''' of a window shown beside it, as an object's editor, is handed back to it, keyboard included.
+    ''' A dialog disposed as it closes stays on top instead and leaves the next window its
+    ''' activation (as the type chooser does): a blank one is shown and ended at once, by its
+    ''' DialogResult, since Mono ignores a Close while another modal window is the active one.
+    ''' </summary>
+    Shared Sub LetNextWindowKeepKeyboard()
+        Dim Tom As New Form With {.FormBorderStyle = FormBorderStyle.None, .ShowInTaskbar = False, .Size = New Size(1, 1)}
+        AddHandler Tom.Shown, Sub() Tom.BeginInvoke(New MethodInvoker(Sub() Tom.DialogResult = DialogResult.Cancel))
+        AddHandler Tom.FormClosed, Sub() Tom.Dispose()
+        Tom.ShowDialog()
+    End Sub
+
     Overloads Sub OpenGrafikObjectForm(ByVal ItemIndex As Integer, ByVal MyBild As Integer)
 
         ' The timer is stopped before the range check, so even a rejected index leaves it off.
@@ -140,15 +155,7 @@ Partial Public Class GrafikListaFormulär
 
         GrafikTyp = Grafik.Grafiklista(MyBild)(ItemIndex).GrafikTyp
 
-        ' Under Mono a dialog that has ended (a file list, a property dialog, a message box) leaves
-        ' HuvudFormulär, still the top modal window, without its modal context, and each activation
-        ' of a window shown beside it, as the editor below, is handed back to it, keyboard included.
-        ' A dialog disposed as it closes stays on top instead and leaves the editor its activation
-        ' (as the type chooser does): a blank one is shown and closed at once.
-        Dim Tom As New Form With {.FormBorderStyle = FormBorderStyle.None, .ShowInTaskbar = False, .Size = New Size(1, 1)}
-        AddHandler Tom.Shown, Sub() Tom.BeginInvoke(New MethodInvoker(AddressOf Tom.Close))
-        AddHandler Tom.FormClosed, Sub() Tom.Dispose()
-        Tom.ShowDialog()
+        LetNextWindowKeepKeyboard()
 
         ' Each case builds the matching settings window with the screen number, the object itself
         ' and ObjectTag. It opens with Show, so this list stays usable while it is open. A type
