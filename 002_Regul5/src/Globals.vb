@@ -111,11 +111,13 @@ Partial Public Class ClassblockListor
             ' other is left empty.
             BlockForm.ListViewAfree.View = View.Tile
             BlockForm.ListViewAfree.TileSize = New System.Drawing.Size(50, 13)
+            BlockForm.ListViewAfree.BeginUpdate()
             BlockForm.ListViewAfree.Items.Clear()
         End If
         If BlockListaSubrutiner.MySubForm IsNot Nothing Then
             BlockListaSubrutiner.MySubForm.ListViewAfree.View = View.Tile
             BlockListaSubrutiner.MySubForm.ListViewAfree.TileSize = New System.Drawing.Size(50, 13)
+            BlockListaSubrutiner.MySubForm.ListViewAfree.BeginUpdate()
             BlockListaSubrutiner.MySubForm.ListViewAfree.Items.Clear()
 
         End If
@@ -149,6 +151,12 @@ Partial Public Class ClassblockListor
 
 
         Next
+        If BlockForm IsNot Nothing Then
+            BlockForm.ListViewAfree.EndUpdate()
+        End If
+        If BlockListaSubrutiner.MySubForm IsNot Nothing Then
+            BlockListaSubrutiner.MySubForm.ListViewAfree.EndUpdate()
+        End If
     End Sub
     ''' <summary>
     ''' Same scan as UpdateAFreeList but with each block type's B_mask, gathering B numbers into
@@ -204,11 +212,13 @@ Partial Public Class ClassblockListor
         If BlockForm IsNot Nothing Then
             BlockForm.ListViewBfree.View = View.Tile
             BlockForm.ListViewBfree.TileSize = New System.Drawing.Size(50, 13)
+            BlockForm.ListViewBfree.BeginUpdate()
             BlockForm.ListViewBfree.Items.Clear()
         End If
         If BlockListaSubrutiner.MySubForm IsNot Nothing Then
             BlockListaSubrutiner.MySubForm.ListViewBfree.View = View.Tile
             BlockListaSubrutiner.MySubForm.ListViewBfree.TileSize = New System.Drawing.Size(50, 13)
+            BlockListaSubrutiner.MySubForm.ListViewBfree.BeginUpdate()
             BlockListaSubrutiner.MySubForm.ListViewBfree.Items.Clear()
 
         End If
@@ -237,6 +247,12 @@ Partial Public Class ClassblockListor
                 End If
             End If
         Next
+        If BlockForm IsNot Nothing Then
+            BlockForm.ListViewBfree.EndUpdate()
+        End If
+        If BlockListaSubrutiner.MySubForm IsNot Nothing Then
+            BlockListaSubrutiner.MySubForm.ListViewBfree.EndUpdate()
+        End If
     End Sub
     ''' <summary>
     ''' Shows a modal dialog with one radio button per subroutine, so the user can choose which
