@@ -159,11 +159,14 @@ Public Class StartMenuTests
     ' Egenskaper → Rutor with no box chosen says so and opens no dialog; the main window goes on.
     <Fact>
     Public Sub BoxPropertiesWithNoBoxChosenOpensNoDialog()
-        Dim Inner As List(Of String) = Nothing, GoesOn As Boolean
+        Dim Inner As New List(Of String), GoesOn As Boolean
         InMainWindow(Function(m) m.ConfigViewButton,
             Sub(h)
                 ARP = 0
-                Inner = Dialogs(Sub() h.PropertiesToolStripSubMenuItem(3).PerformClick())
+                ' Only windows still open raise FormClosing as Dialogs closes them: not the dialog that its
+                ' Load has already closed (under Mono it stays modal and enabled until its loop sees it).
+                Dialogs(Sub() h.PropertiesToolStripSubMenuItem(3).PerformClick(),
+                        Sub(f) AddHandler f.FormClosing, Sub() Inner.Add(f.GetType().Name & ":" & f.Text))
                 GoesOn = h.Visible And h.DialogResult = DialogResult.None
                 MenuItem(h.ArkivToolStripMenuItem, "Avsluta").PerformClick()
             End Sub)
