@@ -297,19 +297,41 @@ Public Class GrafikTests
 
     ' Editera: a blank dialog that disposes itself as it closes runs before the editor opens (else
     ' Mono hands the editor's keyboard back to the main window once any dialog has ended), and the
-    ' windows it disabled are enabled again.
+    ' windows it disabled are enabled again. It runs, as in the program, while a modal window (here
+    ' Huvud, given the X keyboard focus as a window manager does) is the active one, where Mono
+    ' ignores a Close; a blank dialog left open is ended by the timer so the run goes on.
     <Fact>
     Public Sub EditeraOpensTheEditorAfterADialogThatDisposedItself()
         Prepare(2, 7)
         RegModul.Grafik.AddVärdeObjectToList(New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 7}, 7)
-        Dim f As New GrafikListaFormulär
-        f.Show()
-        Application.DoEvents()
+        Dim f As New GrafikListaFormulär, Huvud As New Form, Active As Form = Nothing, LeftOpen As Boolean
         Dim Steps As New List(Of Boolean)
         AddHandler f.EnabledChanged, Sub() Steps.Add(f.Enabled)
-        f.OpenGrafikObjectForm(1, 7)
+        AddHandler Huvud.Shown, Sub()
+                                    Dim X11 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11")
+                                    Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+                                    X11.GetMethod("XSetInputFocus", Flags).Invoke(Nothing, {X11.GetField("DisplayHandle", Flags).GetValue(Nothing), Huvud.Handle, 1, IntPtr.Zero})
+                                    Active = Form.ActiveForm
+                                    f.Show()
+                                    Application.DoEvents()
+                                    f.OpenGrafikObjectForm(1, 7)
+                                    Huvud.DialogResult = DialogResult.OK
+                                End Sub
+        Using t As New Timer With {.Interval = 3000}
+            AddHandler t.Tick, Sub()
+                                   For Each d As Form In Application.OpenForms.OfType(Of Form)().Where(Function(o) o.Modal AndAlso o IsNot Huvud).ToArray()
+                                       LeftOpen = True
+                                       d.DialogResult = DialogResult.Cancel
+                                   Next
+                               End Sub
+            t.Start()
+            Huvud.ShowDialog()
+        End Using
         Application.OpenForms.OfType(Of GrafikVärdeFormulär)().Single().Dispose()
         f.Dispose()
+        Huvud.Dispose()
+        Assert.Same(Huvud, Active)
+        Assert.False(LeftOpen)
         Assert.Equal({False, True}, Steps)
     End Sub
 
