@@ -1175,6 +1175,7 @@ Partial Public Class ClassGrafik
         ' a beep.
         If (VärdeObject.GrafikTyp = "värdesvisning") Then
             FrmVärde = New GrafikVärdeFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmVärde.Show()
         Else
             Beep()
@@ -1205,6 +1206,7 @@ Partial Public Class ClassGrafik
         Next i
         ' TopMost is set after Show, so the dialog stays above the main form while the user edits.
         FRMStapel = New GrafikStapelFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+        GrafikListaFormulär.LetNextWindowKeepKeyboard()
         FRMStapel.Show()
         FRMStapel.TopMost = True
     End Sub
@@ -1229,6 +1231,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmLinje = New GrafikLinjeFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmLinje.Show()
             FrmLinje.TopMost = True
 
@@ -1253,6 +1256,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmRotameter = New GrafikRotameterFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FRMRotameter.Show()
             FRMRotameter.TopMost = True
         Else
@@ -1276,6 +1280,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmSpray = New GrafikSprayFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmSpray.Show()
             FrmSpray.TopMost = True
         Else
@@ -1298,6 +1303,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmBinRuta = New GrafikBinRutaFormular(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FRMBinruta.Show()
             FrmBinRuta.TopMost = True
         Else
@@ -1410,6 +1416,7 @@ Partial Public Class ClassGrafik
             Next i
             FrmManometer = New GrafikManometerFormular(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
 
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmManometer.Show()
             FrmManometer.TopMost = True
         Else
@@ -1432,6 +1439,7 @@ Partial Public Class ClassGrafik
 
 
             FrmFärgRuta = New GrafikFärgRutaFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmFärgRuta.Show()
             FRMFärgRuta.TopMost = True
         Else
@@ -1453,6 +1461,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmScrollBar = New GrafikScrollBarFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FRMScrollBar.Show()
             FrmScrollBar.TopMost = True
         Else
@@ -1479,6 +1488,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmAnimate = New GrafikAnimeringFormular(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmAnimate.Show()
             FrmAnimate.TopMost = True
         Else
@@ -1506,6 +1516,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmBildVisning = New GrafikBildVisningFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmBildVisning.Show()
             FrmBildVisning.TopMost = True
         Else
@@ -1530,6 +1541,7 @@ Partial Public Class ClassGrafik
                 End If
             Next i
             FrmBildVinkel = New GrafikBildVinkelFormulär(BasicInfo.VBild, RegModul.Grafik.Grafiklista(BasicInfo.VBild)(i), TagNr)
+            GrafikListaFormulär.LetNextWindowKeepKeyboard()
             FrmBildVinkel.Show()
             FrmBildVinkel.TopMost = True
         Else

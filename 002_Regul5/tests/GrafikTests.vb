@@ -309,8 +309,11 @@ Public Class GrafikTests
         AddHandler f.EnabledChanged, Sub() Steps.Add(f.Enabled)
         f.OpenGrafikObjectForm(1, 7)
         Application.OpenForms.OfType(Of GrafikVärdeFormulär)().Single().Dispose()
+        RegModul.Grafik.CreateAndDrawAllObjects(7) ' and a double-click on the object on the page
+        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(RegModul.Grafik.Grafiklista(7)(1).VärdeLabel, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
+        Application.OpenForms.OfType(Of GrafikVärdeFormulär)().Single().Dispose()
         f.Dispose()
-        Assert.Equal({False, True}, Steps)
+        Assert.Equal({False, True, False, True}, Steps)
     End Sub
 
     <Fact>
