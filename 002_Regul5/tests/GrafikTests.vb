@@ -295,11 +295,12 @@ Public Class GrafikTests
         Assert.True(ChooserDisposed)
     End Sub
 
-    ' Editera: a blank dialog that disposes itself as it closes runs before the editor opens (else
-    ' Mono hands the editor's keyboard back to the main window once any dialog has ended), and the
-    ' windows it disabled are enabled again. It runs, as in the program, while a modal window (here
-    ' Huvud, given the X keyboard focus as a window manager does) is the active one, where Mono
-    ' ignores a Close; a blank dialog left open is ended by the timer so the run goes on.
+    ' Editera and a double-click on the page: a blank dialog that disposes itself as it closes runs
+    ' before the editor opens (else Mono hands the editor's keyboard back to the main window once any
+    ' dialog has ended), and the windows it disabled are enabled again. It runs, as in the program,
+    ' while a modal window (here Huvud, given the X keyboard focus as a window manager does) is the
+    ' active one, where Mono ignores a Close; a blank dialog left open is ended by the timer so the
+    ' run goes on.
     <Fact>
     Public Sub EditeraOpensTheEditorAfterADialogThatDisposedItself()
         Prepare(2, 7)
@@ -315,6 +316,9 @@ Public Class GrafikTests
                                     f.Show()
                                     Application.DoEvents()
                                     f.OpenGrafikObjectForm(1, 7)
+                                    Application.OpenForms.OfType(Of GrafikVärdeFormulär)().Single().Dispose()
+                                    RegModul.Grafik.CreateAndDrawAllObjects(7) ' and a double-click on the object on the page
+                                    GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(RegModul.Grafik.Grafiklista(7)(1).VärdeLabel, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
                                     Huvud.DialogResult = DialogResult.OK
                                 End Sub
         Using t As New Timer With {.Interval = 3000}
@@ -332,7 +336,7 @@ Public Class GrafikTests
         Huvud.Dispose()
         Assert.Same(Huvud, Active)
         Assert.False(LeftOpen)
-        Assert.Equal({False, True}, Steps)
+        Assert.Equal({False, True, False, True}, Steps)
     End Sub
 
     <Fact>
