@@ -198,13 +198,18 @@ Public Class GrafikTests
         Assert.InRange(l.StreckLabel.Top + l.Tjocklek / 2, l.YPosP + l.LängdP * 0.8 - 1, l.YPosP + l.LängdP * 0.8 + 1)
     End Sub
 
+    ' A double-click on a control of the page, as the page raises it.
+    Private Shared Sub DoubleClick(ByVal c As Control)
+        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
+    End Sub
+
     <Fact>
     Public Sub DoubleClickOnAPlacedObjectOpensItsEditor()
         Prepare(2, 8)
         Dim s As New ClassGrafikStapel(0) With {.SigTyp = 5, .SigNummer = 1}
         RegModul.Grafik.AddStapelObjectToList(s, 8)
         RegModul.Grafik.CreateAndDrawAllObjects(8)
-        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.StapelLabel, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
+        DoubleClick(s.StapelLabel)
         Application.DoEvents()
         Dim f = Application.OpenForms.OfType(Of GrafikStapelFormulär).FirstOrDefault()
         Try
@@ -318,7 +323,7 @@ Public Class GrafikTests
                                     f.OpenGrafikObjectForm(1, 7)
                                     Application.OpenForms.OfType(Of GrafikVärdeFormulär)().Single().Dispose()
                                     RegModul.Grafik.CreateAndDrawAllObjects(7) ' and a double-click on the object on the page
-                                    GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(RegModul.Grafik.Grafiklista(7)(1).VärdeLabel, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)})
+                                    DoubleClick(RegModul.Grafik.Grafiklista(7)(1).VärdeLabel)
                                     Huvud.DialogResult = DialogResult.OK
                                 End Sub
         Using t As New Timer With {.Interval = 3000}
