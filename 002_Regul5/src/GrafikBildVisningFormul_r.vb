@@ -657,7 +657,7 @@ Public Class GrafikBildVisningFormulär
         ValidationCheck()
         If MyGrafikBildVisningObjekt.NumberOfImages = 0 Then
             Beep()
-            MessageBox.Show("Listan med bildfiler är tom !", "Tom bildlista", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(Me, "Listan med bildfiler är tom !", "Tom bildlista", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
         MyGrafikBildVisningObjekt.InitiateBildVisningPanel()
