@@ -554,7 +554,7 @@ Public Class GrafikBildVisningFormulär
         g.DrawLine(p, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
     End Sub
 
-    Private Sub GrafikBildVisningFormulär_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GrafikBildVisningFormulär_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
 
         Me.TopMost = True
 
