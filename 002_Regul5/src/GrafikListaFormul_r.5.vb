@@ -11,7 +11,7 @@ Partial Public Class GrafikListaFormulär
 
         ' With YesNo the answer is Yes or No; any answer other than Yes leaves the screen and the
         ' grid untouched.
-        MyAns = MsgBox(MyMsg, MsgBoxStyle.YesNo)
+        MyAns = MessageBox.Show(Me, MyMsg, My.Application.Info.Title, MessageBoxButtons.YesNo)
 
         If MyAns = MsgBoxResult.Yes Then
 

@@ -255,7 +255,8 @@ Public Class GrafikTests
         End Try
     End Sub
 
-    ' Deleting the last row, then clicking a remaining one, chooses that row's object.
+    ' Deleting the last row (the list owns its question, so the box stays above the TopMost list),
+    ' then clicking a remaining one, chooses that row's object.
     <Fact>
     Public Sub GraphicsListRowClickAfterDeletingTheLastRow()
         Prepare(2, 13)
@@ -272,7 +273,11 @@ Public Class GrafikTests
                             StartMenuTests.Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(0, Row))
                         End Sub
             Click(1)
-            StartMenuTests.Dialogs(Sub() f.DeleteButton.PerformClick(), Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Yes").PerformClick())
+            StartMenuTests.Dialogs(Sub() f.DeleteButton.PerformClick(),
+                                   Sub(d)
+                                       Assert.Same(f, d.Owner)
+                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Yes").PerformClick()
+                                   End Sub)
             Click(0)
             Assert.Equal(RegModul.Grafik.Grafiklista(13)(1).Tag, f.ObjectTag)
         Finally
