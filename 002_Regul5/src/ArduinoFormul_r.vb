@@ -70,7 +70,7 @@ Public Class ArduinoFormulär
         On Error Resume Next
         ' Closes first because SerialPort will not accept a new PortName while it is open.
         If SerialPort.IsOpen Then CloseSerialPort()
-        SerialPort.PortName = selPort
+        SerialPort.PortName = txtPort.Text
         SerialPort.BaudRate = 9600
         SerialPort.DataBits = 8
         SerialPort.StopBits = IO.Ports.StopBits.One
@@ -85,7 +85,7 @@ Public Class ArduinoFormulär
             SerialPort.Write(Trim("E" & (vbLf)))
         Else
             SPSetup()
-            SerialPort.Write(Trim("E" & (vbLf)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("E" & (vbLf)))
 
         End If
     End Sub
@@ -97,7 +97,7 @@ Public Class ArduinoFormulär
             SerialPort.Write(Trim("T" & txtSendData.Text & (vbLf)))
         Else
             SPSetup()
-            SerialPort.Write(Trim("T" & txtSendData.Text & (vbLf)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("T" & txtSendData.Text & (vbLf)))
 
         End If
     End Sub
@@ -107,7 +107,7 @@ Public Class ArduinoFormulär
             SerialPort.Write(Trim("A" & txtNAvgSendData.Text & (vbLf)))
         Else
             SPSetup()
-            SerialPort.Write(Trim("A" & txtNAvgSendData.Text & (vbLf)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("A" & txtNAvgSendData.Text & (vbLf)))
 
         End If
     End Sub
@@ -117,7 +117,7 @@ Public Class ArduinoFormulär
             SerialPort.Write(Trim("F" & txtAfltSendData.Text & (vbLf)))
         Else
             SPSetup()
-            SerialPort.Write(Trim("F" & txtAfltSendData.Text & (vbLf)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("F" & txtAfltSendData.Text & (vbLf)))
 
         End If
     End Sub
@@ -128,7 +128,7 @@ Public Class ArduinoFormulär
             SerialPort.Write(Trim("D" & txtDecimalsSendData.Text & (vbLf)))
         Else
             SPSetup()
-            SerialPort.Write(Trim("D" & txtDecimalsSendData.Text & (vbLf)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("D" & txtDecimalsSendData.Text & (vbLf)))
 
         End If
     End Sub
@@ -153,7 +153,7 @@ Public Class ArduinoFormulär
             SerialPort.Write(Trim("U" & txtADUsedSendData.Text & (vbLf)))
         Else
             SPSetup()
-            SerialPort.Write(Trim("U" & txtADUsedSendData.Text & (vbLf)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("U" & txtADUsedSendData.Text & (vbLf)))
 
         End If
     End Sub
