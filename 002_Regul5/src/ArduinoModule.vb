@@ -375,7 +375,7 @@ Module ArduinoModule
     Public Sub SendType4PIDValuesToArduino()
         Arduino.StartTimerSpecial.Interval = 5000
         RegCounter = 0
-        AddHandler Arduino.StartTimer.Tick, AddressOf ArduinostartTimerSpecialTickHandler
+        AddHandler Arduino.StartTimerSpecial.Tick, AddressOf ArduinostartTimerSpecialTickHandler
         Arduino.StartTimerSpecial.Enabled = True
     End Sub
     ''' <summary>
