@@ -86,7 +86,7 @@ Public Class K8061BGWorkerFormulär
         ' Still 0 here, so in the -1 case the loop starts with no sleep and only the tick-ratio
         ' adjustment can raise it.
         Dim sleeptimesingle As Single = sleeptimeinteger
-        Blockstarttid = GetTickCount()
+        Blockstarttid = GetTickCount() And &HFFFFFFFFL
         If i8061Stat >= 0 Then
             If K8061BGworker.SetPoint > 0 Then
                 ' The 0.8 factor leaves time for the I/O work in each pass; for example, SetPoint
@@ -106,6 +106,7 @@ Public Class K8061BGWorkerFormulär
 
         Else
             Dim i1 As Integer = MsgBox("I/O-kort K8061 gick inte att initiera", vbOKOnly, "Problem med I/O-kort")
+            Myiocommand.Started = False
             Exit Sub
         End If
         ' Code 0 makes ProgressChanged copy the card address on the UI thread.
@@ -216,11 +217,11 @@ NextBlock:
             sleeptimeinteger = sleeptimesingle
             ' Roughly every ten seconds the card status is checked, the worker pauses once more,
             ' and a code 0 refresh is sent.
-            If GetTickCount() - Blockstarttid > 10000 Then
+            If (((GetTickCount() And &HFFFFFFFFL) - Blockstarttid + &H100000000L) And &HFFFFFFFFL) > 10000 Then
                 '----Displayinfo
                 K8061BGworker.CheckIOCardStatus(Myiocommand)
                 Thread.Sleep(sleeptimeinteger)
-                Blockstarttid = GetTickCount()
+                Blockstarttid = GetTickCount() And &HFFFFFFFFL
                 BackgroundWorker1.ReportProgress(0)
                 infocounter = infocounter + 1
                 ' On the eleventh block, about 110 seconds, the rate counters restart, and a ratio
@@ -308,6 +309,7 @@ jump:
             Dim s As String = "A/D-omvandlaren hinner inte uppdatera tillräckligt fort. Se Inställningar - IO-Setup i huvudmenyn."
             Dim s1 As String = "Problem med A/D-omvandling på I/O-kort."
             Dim IOKortInfoFormulär2 As New IOKortInfoFormulär(s, IOCommand.Infotid * 1000, s1)
+            IOKortInfoFormulär2.Dispose()
             IOKortInfoFormulär2 = New IOKortInfoFormulär(s, IOCommand.Infotid * 2000, s1)
             ' ShowDialog blocks the UI thread until the warning form is closed.
             IOKortInfoFormulär2.ShowDialog()
