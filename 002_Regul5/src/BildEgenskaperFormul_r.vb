@@ -141,9 +141,9 @@ Public Class BildEgenskaperFormulär
         TempBildegenskaper(I).BGBildUsed = Checkbox.Checked
         If TempBildegenskaper(I).BGBildUsed Then
             Me.BGPictureLabel(I).Enabled = True
-            ' The file name comes from the live settings, not the working copy, so an image picked
-            ' earlier in this session is not shown here.
-            Me.BGPictureLabel(I).Text = Path.GetFileName(BildEgenskaper(I).BGBild)
+            ' The file name comes from the working copy, so an image picked earlier in this
+            ' session is shown here.
+            Me.BGPictureLabel(I).Text = Path.GetFileName(TempBildegenskaper(I).BGBild)
         Else
             Me.BGPictureLabel(I).Text = "---------------"
             Me.BGPictureLabel(I).Enabled = False
@@ -343,10 +343,10 @@ Public Class BildEgenskaperFormulär
             ' Non-numeric text, and values at or below 0 or at or above 50, leave the previous
             ' rate in place.
             If IsNumeric(UpDateRateText(I).Text) Then
-                TempValue = CSng(UpDateRateText(I).Text)
+                TempValue = CInt(CSng(UpDateRateText(I).Text))
                 If TempValue > 0 And TempValue < 50 Then
                     ' CInt rounds half to even, so 2.5 becomes 2, 49.6 becomes 50 and 0.3 becomes
-                    ' 0 even though each passed the range check.
+                    ' 0; the range check applies to the rounded value.
                     TempBildegenskaper(I).UpdateRate = CInt(TempValue)
                 End If
             End If
