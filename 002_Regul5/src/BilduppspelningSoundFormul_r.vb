@@ -192,6 +192,7 @@ Public Class SoundSetupFormulär
         End If
 
         ApplyButton.Enabled = TestOK
+        If Not TestOK Then OKButton.Enabled = False
         Objectvalidated = TestOK
     End Sub
 
@@ -332,7 +333,7 @@ Public Class SoundSetupFormulär
     ''' </summary>
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         ValidationCheck()
-        OKButton.Enabled = True
+        OKButton.Enabled = Objectvalidated
         Me.TextBox1.Select()
 
     End Sub
