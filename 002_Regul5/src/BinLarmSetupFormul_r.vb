@@ -182,7 +182,7 @@ Public Class BinLarmSetupFormulär
         Dim ColNr As Integer
         Dim TipText As String = ""
 
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
             ColNr = e.ColumnIndex
             ' Sets a general tip for the whole grid; the per-cell text set below is empty for
             ' column 0.
@@ -260,6 +260,8 @@ Public Class BinLarmSetupFormulär
 
     Private Sub DeleteLineButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteLineButton.Click
         Dim i As Integer
+        ' Typed text is stored before PopulateForm rewrites all rows from the data.
+        StoreAlarmList()
         If CurrentIndex < TempLarmHantering.NumberOfBinAlarms Then
             ' Moves each later alarm down one slot using a clone. For N = 4 and row 2: slot 2 gets
             ' 3, slot 3 gets 4, and the array is cut to 3.
