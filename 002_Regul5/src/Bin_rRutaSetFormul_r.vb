@@ -89,9 +89,9 @@ Public Class BinärRutaSetFormulär
         ' the copy's previous value in place while the box still shows the typed text.
         If IsNumeric(Knapp_B_signal_TextBox.Text) Then
             ' CInt rounds fractions, so "12.6" is stored as 13.
-            Dim a As Integer = CInt(Knapp_B_signal_TextBox.Text)
+            Dim a As Double = Math.Round(CDbl(Knapp_B_signal_TextBox.Text))
             If a > 0 And a <= 500 Then
-                TempBinärRuta.Knapp_B_signal = a
+                TempBinärRuta.Knapp_B_signal = CInt(a)
             End If
         End If
     End Sub
@@ -101,9 +101,9 @@ Public Class BinärRutaSetFormulär
     ''' </summary>
     Private Sub Indikator_B_signal_TextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Indikator_B_signal_TextBox.TextChanged
         If IsNumeric(Indikator_B_signal_TextBox.Text) Then
-            Dim a As Integer = CInt(Indikator_B_signal_TextBox.Text)
+            Dim a As Double = Math.Round(CDbl(Indikator_B_signal_TextBox.Text))
             If a > 0 And a <= 500 Then
-                TempBinärRuta.Indikator_B_signal = a
+                TempBinärRuta.Indikator_B_signal = CInt(a)
             End If
         End If
     End Sub
