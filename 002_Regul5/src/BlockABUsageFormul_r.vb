@@ -197,7 +197,7 @@ Public Class BlockABUsageFormulär
                     DataGridView1.Rows(Rad).Cells(0).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                     DataGridView1.Rows(Rad).Cells(0).Value = Info.Text(1)
                     ' For page 3 this reads " 3 " followed by the page heading. The double-click
-                    ' handler reads the page number from the first two characters of this text.
+                    ' handler reads the page number from the first three characters of this text.
                     DataGridView1.Rows(Rad).Cells(1).Value = (Str(BildSida) & " " & BildEgenskaper(BildSida).ÖverskriftText)
                     DataGridView1.Rows(Rad).Cells(2).Value = Info.UpdRate
                     DataGridView1.Rows(Rad).Cells(3).Value = Info.Text(2)
@@ -534,7 +534,7 @@ Public Class BlockABUsageFormulär
                 CreateColumn5Text(Info)
             Case "bildvinkel"
                 ' "Grafik Bildvinkel (picturerotate)"
-                Info.Grafiktyp = "bildvinkel" & Str(Grafik.Grafiklista(Bild)(itemNr).tag) & " Bildvinkel"
+                Info.Grafiktyp = "Grafik" & Str(Grafik.Grafiklista(Bild)(itemNr).tag) & " Bildvinkel"
                 Info.SigTyp = Grafik.Grafiklista(Bild)(itemNr).sigtyp
                 Info.SigNummer = Grafik.Grafiklista(Bild)(itemNr).sigNummer
                 Info.Text(1) = Info.Grafiktyp
@@ -589,7 +589,7 @@ Public Class BlockABUsageFormulär
         If InStr(TempText.ToLower, "grafik") > 0 Then
             GrafikIndex = BasicMethod.GetNumericInt(TempText)
             ' Get page number from next column
-            TempText = Mid(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 1).Value.ToString, 1, 2)
+            TempText = Mid(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 1).Value.ToString, 1, 3)
             If IsNumeric(TempText) Then
                 Bild = CInt(TempText)
             End If
@@ -743,6 +743,7 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
 
@@ -752,10 +753,10 @@ Public Class BlockABUsageFormulär
             ' For an animation, or a sound without autostart, the start index is searched, and
             ' only when it is positive. Every other binary item has its SigNummer searched.
             If (InStr(MyGrafikInfoObject.Grafiktyp.ToLower, "animering")) > 0 Or
-                (InStr(MyGrafikInfoObject.Grafiktyp.ToLower, "ljud") > 0 And
-                Not MyGrafikInfoObject.Always) Then
+                (InStr(MyGrafikInfoObject.Grafiktyp.ToLower, "ljud") > 0) Then
 
-                If MyGrafikInfoObject.BStartIndex > 0 Then
+                If MyGrafikInfoObject.BStartIndex > 0 And
+                    Not (InStr(MyGrafikInfoObject.Grafiktyp.ToLower, "ljud") > 0 And MyGrafikInfoObject.Always) Then
                     Str = BlockLista.FindBValueInBlockList(MyGrafikInfoObject.BStartIndex)
                 End If
             Else
@@ -773,17 +774,17 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
 
         ' Find all blocklist nr for the B stop signal
         If MyGrafikInfoObject.SigTyp = 5 Then
-            ' The stop index is searched under the same type condition, and only when the start
+            ' The stop index is searched for animations and sounds, and only when the stop
             ' index is positive.
             If (InStr(MyGrafikInfoObject.Grafiktyp.ToLower, "animering")) > 0 Or
-                (InStr(MyGrafikInfoObject.Grafiktyp.ToLower, "ljud") > 0 And
-                Not MyGrafikInfoObject.Always) Then
-                If MyGrafikInfoObject.BStartIndex > 0 Then
+                (InStr(MyGrafikInfoObject.Grafiktyp.ToLower, "ljud") > 0) Then
+                If MyGrafikInfoObject.BStopIndex > 0 Then
                     Str = BlockLista.FindBValueInBlockList(MyGrafikInfoObject.BStopIndex)
                 End If
             End If
@@ -797,6 +798,7 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
 
@@ -816,6 +818,7 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
 
@@ -834,6 +837,7 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
 
@@ -852,6 +856,7 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
 
@@ -869,6 +874,7 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
 
@@ -887,6 +893,7 @@ Public Class BlockABUsageFormulär
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
             Array.Clear(Str, 0, Str.Length)
+            Str = Nothing
             HoldString = ""
         End If
     End Sub
