@@ -211,6 +211,9 @@ Public Class BlockListCopyFormulär
             End If
             DatagridViewSub(SubIndex).Columns(0).HeaderText = ""
             DatagridViewSub(SubIndex).Columns(1).HeaderText = RegModul.BlockListaSubs(SubIndex).Name
+            For Each column As DataGridViewColumn In DatagridViewSub(SubIndex).Columns
+                column.SortMode = DataGridViewColumnSortMode.NotSortable
+            Next
             ' Position example: the main grid sits at left 13 with width 170, so subroutine 1
             ' starts at 193 and subroutine 2 starts 10 pixels after the right edge of subroutine
             ' 1.
@@ -375,10 +378,14 @@ Public Class BlockListCopyFormulär
         If Ready = False Then Exit Sub
         SelectedRowCount = DataGridViewBlockLista.Rows.GetRowCount(DataGridViewElementStates.Selected)
         If SelectedRowCount < 1 Then Exit Sub
-        ' The start row is the one-based index of the last entry in SelectedRows. For example, if
-        ' that entry is grid row 2, the copy starts at list row 3 and covers SelectedRowCount rows
-        ' from there, whichever rows are actually highlighted.
-        SourceStartRow = DataGridViewBlockLista.SelectedRows(SelectedRowCount - 1).Index + 1
+        ' The start row is the one-based index of the topmost selected row. For example, if that
+        ' is grid row 2, the copy starts at list row 3 and covers SelectedRowCount rows from there;
+        ' a selection with gaps leaves Apply disabled.
+        If Not SetSourceStartRow(DataGridViewBlockLista) Then
+            CopyInfoLabel.Text = ""
+            ApplyButton.Enabled = False
+            Exit Sub
+        End If
         CopyInfoLabel.Text = Str(SourceStartRow) & "  " & Str(SelectedRowCount)
         ' The message shows the same range that ApplyButton_Click will use, given the current
         ' mode.
@@ -404,7 +411,11 @@ Public Class BlockListCopyFormulär
         If Ready = False Then Exit Sub
         SelectedRowCount = DatagridViewSub(DGVTag).Rows.GetRowCount(DataGridViewElementStates.Selected)
         If SelectedRowCount < 1 Then Exit Sub
-        SourceStartRow = DatagridViewSub(DGVTag).SelectedRows(SelectedRowCount - 1).Index + 1
+        If Not SetSourceStartRow(DatagridViewSub(DGVTag)) Then
+            CopyInfoLabel.Text = ""
+            ApplyButton.Enabled = False
+            Exit Sub
+        End If
         CopyInfoLabel.Text = Str(SourceStartRow) & "  " & Str(SelectedRowCount)
         If InsertMode = True Then
             DisplayCopyInfoInsert(CInt(SubSourceIndex), SubDestinationIndex, SourceStartRow, BlockRowDestination, SelectedRowCount)
@@ -413,6 +424,21 @@ Public Class BlockListCopyFormulär
         End If
         ApplyButton.Enabled = True
     End Sub
+    ''' <summary>
+    ''' Sets SourceStartRow to the one-based list row of the topmost selected row of the grid and
+    ''' returns True when the selected rows form one unbroken run.
+    ''' </summary>
+    Private Function SetSourceStartRow(ByVal dgv As DataGridView) As Boolean
+        Dim Row As DataGridViewRow, MinIndex As Integer, MaxIndex As Integer
+        MinIndex = dgv.RowCount
+        MaxIndex = -1
+        For Each Row In dgv.SelectedRows
+            If Row.Index < MinIndex Then MinIndex = Row.Index
+            If Row.Index > MaxIndex Then MaxIndex = Row.Index
+        Next Row
+        SourceStartRow = MinIndex + 1
+        Return MaxIndex - MinIndex + 1 = SelectedRowCount
+    End Function
     ''' <summary>
     ''' Builds the insert message from list names and one-based row numbers. For example, source
     ''' rows 3 to 4 of the main list with destination row 7 produce a message with rows 3 - 4
@@ -560,6 +586,16 @@ Public Class BlockListCopyFormulär
     End Sub
 
     ''' <summary>
+    ''' Returns where a source row stands after InsertRows has opened the gap: in insert mode within
+    ''' one list, rows at or after BlockRowDestination have moved down by SelectedRowCount.
+    ''' </summary>
+    Private Function ShiftedSourceRow(ByVal Row As Integer) As Integer
+        If InsertMode AndAlso CInt(SubSourceIndex) = SubDestinationIndex AndAlso Row >= BlockRowDestination Then
+            Return Row + SelectedRowCount
+        End If
+        Return Row
+    End Function
+    ''' <summary>
     ''' Copies SelectedRowCount blocks starting at SourceStartRow in the source list over the
     ''' destination rows starting at BlockRowDestination. It runs in two passes through
     ''' BlockListaTemp, so that rows which overlap within one list are read before anything is
@@ -574,12 +610,12 @@ Public Class BlockListCopyFormulär
             ' PlacementIndex walks the source rows: for example, with SourceStartRow 3 and a count
             ' of 2, rows 3 and 4 go into temp rows 1 and 2.
             For Indexfrom = 1 To SelectedRowCount
-                BlockListaTemp.Block(Indexfrom) = CType(RegModul.BasicMethod.CloneViaSerialization(RegModul.BlockLista.Block(SourceStartRow + PlacementIndex)), ClassBlock)
+                BlockListaTemp.Block(Indexfrom) = CType(RegModul.BasicMethod.CloneViaSerialization(RegModul.BlockLista.Block(ShiftedSourceRow(SourceStartRow + PlacementIndex))), ClassBlock)
                 PlacementIndex += 1
             Next Indexfrom
         Else
             For Indexfrom = 1 To SelectedRowCount
-                BlockListaTemp.Block(Indexfrom) = CType(RegModul.BasicMethod.CloneViaSerialization(RegModul.BlockListaSubs(CInt(SubSourceIndex)).SubRoutineBlockList.Block(SourceStartRow + PlacementIndex)), ClassBlock)
+                BlockListaTemp.Block(Indexfrom) = CType(RegModul.BasicMethod.CloneViaSerialization(RegModul.BlockListaSubs(CInt(SubSourceIndex)).SubRoutineBlockList.Block(ShiftedSourceRow(SourceStartRow + PlacementIndex))), ClassBlock)
                 PlacementIndex += 1
             Next Indexfrom
         End If
