@@ -70,6 +70,8 @@ Module BlockListaSubrutiner
       ReDim Preserve BlockListaSubs(BlockLista.NumberOfSubs)
       BlockListaSubs(BlockLista.NumberOfSubs) = New ClassBlocklistaSubroutines(BlockLista.NumberOfSubs, NewName)
       CreateSubRoutineMenus()
+    Else
+      SuggestionForm.Dispose()
     End If
   End Sub
 
@@ -180,6 +182,8 @@ Module BlockListaSubrutiner
           BlockForm.MenuStripSubRoutines.Items.Remove(MenuStripSubDeleteItem)
         Next MenuStripSubDeleteItem
       End If
+      RemoveSubDeleteItems()
+      CreateSubDeleteItems()
     End If
 
     ' Rewrites every main grid row so that cleared and renumbered references appear.
