@@ -90,12 +90,11 @@ Public Class BlockToolsForm
     End Sub
 
     ''' <summary>
-    ''' The shown number comes from A_ReplaceWith, but the choice between number and placeholder is
-    ''' made on A_Replace. With no valid source number, the placeholder is restored whatever the
-    ''' target is.
+    ''' The shown number and the choice between number and placeholder both come from
+    ''' A_ReplaceWith. With no valid target number, the placeholder is restored.
     ''' </summary>
     Private Sub ReplaceWithTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReplaceAWithTextBox.LostFocus
-        If A_Replace > 0 Then
+        If A_ReplaceWith > 0 Then
             ReplaceAWithTextBox.Text = "A" & Str(A_ReplaceWith)
         Else
             ReplaceAWithTextBox.Text = "A -"
@@ -143,7 +142,7 @@ Public Class BlockToolsForm
 
     ''' <summary>
     ''' Returns the 1-based index of the first block with A_Par in an A-flagged slot, or 0 when
-    ''' there is none. Values of 1 or below are never searched and always give 0. The Found flag is
+    ''' there is none. Values below 1 are never searched and always give 0. The Found flag is
     ''' needed because a For loop that runs to the end leaves i at NumberOfBlocks + 1, which is not
     ''' a valid row.
     ''' </summary>
@@ -156,7 +155,7 @@ Public Class BlockToolsForm
         Tmp = 0
         mask = New Boolean(5) {}
 
-        If A_Par > 1 Then
+        If A_Par > 0 Then
             For i = 1 To RegModul.BlockLista.NumberOfBlocks
                 Bnr = RegModul.BlockLista.Block(i).Btyp
                 mask = RegModul.BlockTyp(Bnr).A_mask
@@ -397,7 +396,7 @@ Public Class BlockToolsForm
 
     ''' <summary>
     ''' B version of Search_A_Row. It returns the first 1-based block index with B_Par in a B_mask
-    ''' slot, or 0 when the number is absent or B_Par is 1 or less.
+    ''' slot, or 0 when the number is absent or B_Par is below 1.
     ''' </summary>
     Private Function Search_B_Row(ByVal B_Par As Integer) As Integer
         Dim mask(5) As Boolean
@@ -408,7 +407,7 @@ Public Class BlockToolsForm
         Tmp = 0
         mask = New Boolean(5) {}
 
-        If B_Par > 1 Then
+        If B_Par > 0 Then
             For i = 1 To RegModul.BlockLista.NumberOfBlocks
                 Bnr = RegModul.BlockLista.Block(i).Btyp
                 mask = RegModul.BlockTyp(Bnr).B_mask
