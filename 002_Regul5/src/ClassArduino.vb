@@ -224,8 +224,8 @@ Public Class ClassArduino
         Next i
         ' Nu SUBDIAGRAMS
         For k = 1 To BlockLista.NumberOfSubs
-            For i = 1 To BlockLista.NumberOfBlocks
-                j = BlockLista.Block(i).Btyp
+            For i = 1 To BlockListaSubs(k).SubRoutineBlockList.NumberOfBlocks
+                SubBlockType = BlockListaSubs(k).SubRoutineBlockList.Block(i).Btyp
                 Select Case SubBlockType
                     Case Is = 77 ' ADMuxIn
                         n = BlockListaSubs(k).SubRoutineBlockList.Block(i).Ipar1
@@ -288,8 +288,8 @@ Public Class ClassArduino
         Next i
         ' Nu SUBDIAGRAMS
         For k = 1 To BlockLista.NumberOfSubs
-            For i = 1 To BlockLista.NumberOfBlocks
-                j = BlockLista.Block(i).Btyp
+            For i = 1 To BlockListaSubs(k).SubRoutineBlockList.NumberOfBlocks
+                SubBlockType = BlockListaSubs(k).SubRoutineBlockList.Block(i).Btyp
                 Select Case SubBlockType
                     Case Is = 77 ' ADMuxIn
                         n = BlockListaSubs(k).SubRoutineBlockList.Block(i).Ipar1
@@ -333,6 +333,9 @@ Public Class ClassArduino
                 index += 1
             End If
         Next
+        ReDim Preserve PortDescriptionArray(index - 1)
+        mcCol.Dispose()
+        Mc.Dispose()
     End Sub
     ''' <summary>
     ''' Dispatches each StartTimer tick by IO_Korttyp: 4 runs the standard sequence, 5 the special

@@ -1,5 +1,5 @@
 ' Stand-in for the WMI classes of System.Management (Windows Management Instrumentation), which
-' Mono does not implement. Only what Regul5 calls: ManagementClass("Win32_SerialPort").GetInstances,
+' Mono does not implement. Only what Regul5 calls: ManagementClass("Win32_SerialPort").GetInstances and Dispose,
 ' one ManagementObject per serial port of the machine (in SerialPort.GetPortNames order) with the
 ' properties DeviceID, Status ("OK") and Description. The description is taken, in this order,
 ' from the setting SERIALPORT_DESCRIPTIONS (environment variable "port=description;..."; the
@@ -8,6 +8,7 @@
 Namespace System.Management
 
     Public Class ManagementClass
+        Inherits ComponentModel.Component
         Private ReadOnly ClassName As String
 
         Public Sub New(ByVal path As String)
@@ -53,7 +54,7 @@ Namespace System.Management
     End Class
 
     Public Class ManagementObjectCollection
-        Implements IEnumerable(Of ManagementObject)
+        Implements IEnumerable(Of ManagementObject), IDisposable
         Private ReadOnly Items As List(Of ManagementObject)
 
         Friend Sub New(ByVal Objects As List(Of ManagementObject))
@@ -69,6 +70,9 @@ Namespace System.Management
         Public Function GetEnumerator() As IEnumerator(Of ManagementObject) Implements IEnumerable(Of ManagementObject).GetEnumerator
             Return Items.GetEnumerator()
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
         Private Function GetEnumerator1() As Collections.IEnumerator Implements Collections.IEnumerable.GetEnumerator
             Return Items.GetEnumerator()
