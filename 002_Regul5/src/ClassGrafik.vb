@@ -125,6 +125,8 @@ Partial Public Class ClassGrafik
                             RegModul.Grafik.Grafiklista(BildNr)(i).AnimatePanel.dispose()
                         Case "bildvinkel"
                             RegModul.Grafik.Grafiklista(BildNr)(i).BildVinkelPanel.dispose()
+                        Case "bildvisning"
+                            RegModul.Grafik.Grafiklista(BildNr)(i).BildVisningPanel.dispose()
                         Case Else
 
                     End Select
@@ -133,7 +135,7 @@ Partial Public Class ClassGrafik
                     ' down one place, so continuing the same loop would skip one entry and read
                     ' past the new end.
                     RegModul.Grafik.Grafiklista(BildNr).RemoveAt(i)
-                    RegModul.Grafik.AntalObjekt(BasicInfo.VBild) = RegModul.Grafik.Grafiklista(BildNr).Count
+                    RegModul.Grafik.AntalObjekt(BildNr) = RegModul.Grafik.Grafiklista(BildNr).Count
                     Exit For
                 End If
             Next i
@@ -172,8 +174,10 @@ Partial Public Class ClassGrafik
                     RegModul.Grafik.Grafiklista(BildNr)(Index).ScrollBarPanel.hide()
                 Case "animering"
                     RegModul.Grafik.Grafiklista(BildNr)(Index).AnimatePanel.hide()
-                Case "BildVinkel"
+                Case "bildvinkel"
                     RegModul.Grafik.Grafiklista(BildNr)(Index).BildVinkelPanel.Hide()
+                Case "bildvisning"
+                    RegModul.Grafik.Grafiklista(BildNr)(Index).BildVisningPanel.Hide()
                 Case Else
 
             End Select
@@ -226,9 +230,12 @@ Partial Public Class ClassGrafik
                 Case "animering"
                     RegModul.Grafik.Grafiklista(BildNr)(Index).AnimatePanel.show()
                     RegModul.Grafik.Grafiklista(BildNr)(Index).AnimatePanel.bringtofront()
-                Case "BildVinkel"
+                Case "bildvinkel"
                     RegModul.Grafik.Grafiklista(BildNr)(Index).BildVinkelPanel.Show()
                     RegModul.Grafik.Grafiklista(BildNr)(Index).BildVinkelPanel.BringToFront()
+                Case "bildvisning"
+                    RegModul.Grafik.Grafiklista(BildNr)(Index).BildVisningPanel.Show()
+                    RegModul.Grafik.Grafiklista(BildNr)(Index).BildVisningPanel.BringToFront()
                 Case Else
 
             End Select
@@ -498,9 +505,9 @@ Partial Public Class ClassGrafik
                 ' Aspect ratio is not kept: the image is stretched to exactly PanelBreddP x
                 ' PanelHöjdP. A zero panel side makes ResizeImage return Nothing.
                 MyRotameterObject.StretchedImage = ResizeImage(MyRotameterObject.OriginalImage, newSize, False)
-                OrgRotBredd = Image.FromFile(imageName).Width
-                OrgRotHöjd = Image.FromFile(imageName).Height
-                MyRotameterObject.RotameterPanel.BackgroundImage = Image.FromFile(imageName)
+                OrgRotBredd = MyRotameterObject.OriginalImage.Width
+                OrgRotHöjd = MyRotameterObject.OriginalImage.Height
+                MyRotameterObject.RotameterPanel.BackgroundImage = New Bitmap(MyRotameterObject.OriginalImage)
                 imageExists = True
             Catch ex As Exception
                 MsgBox("Kan inte ladda bakgrundsbilden " & Path.GetFileName(imageName))
@@ -1394,6 +1401,7 @@ Partial Public Class ClassGrafik
         ' The text is written back to the real label after the font is set, so the label is laid
         ' out once more with the new size.
         Grafiklista(BasicInfo.VBild)(FrmObjectNr).BinRutaLabel.Text = TestText
+        BinRutaLabel.Dispose()
     End Sub
 
     ''' <summary>
