@@ -295,6 +295,7 @@ Public Class ClassGrafikBildVinkel
         End If
         If ErrValue = 0 Then
             ImageNameValidated = FullImageFilePath
+            If Not MyImage Is Nothing Then MyImage.Dispose()
             MyImage = System.Drawing.Image.FromFile(FullImageFilePath)
             ImageValid = True
         End If
@@ -323,14 +324,20 @@ Public Class ClassGrafikBildVinkel
         'Kolla att bildfilen existerar och hämta ev. bredd och längd
         'Kolla att bildobjektet har antagit giltig relation efter laddning
         If File.Exists(ImageName) Then
-            ImageWidth = System.Drawing.Image.FromFile(ImageName).Width
-            ImageHeigth = System.Drawing.Image.FromFile(ImageName).Height
-            BildVinkelPictureBox.Image = System.Drawing.Image.FromFile(ImageName)
+            Try
+                Using TempImage As Image = System.Drawing.Image.FromFile(ImageName)
+                    ImageWidth = TempImage.Width
+                    ImageHeigth = TempImage.Height
+                    BildVinkelPictureBox.Image = New Bitmap(TempImage)
+                End Using
+            Catch ex As OutOfMemoryException
+                Return 3
+            End Try
         Else
             Return 2
         End If
 
-        ' Code 3 is returned only when the picture box still has no image after the assignment.
+        ' Code 3 is also returned when the picture box still has no image after the assignment.
         If BildVinkelPictureBox.Image Is Nothing Then Return 3
 
         If ImageWidth > 0 Then
@@ -468,7 +475,7 @@ Public Class ClassGrafikBildVinkel
         ' Distance from the panel's bottom-right corner to the mouse; the Y term also adds the
         ' menu strip height and the main form's Top, and being within 15 pixels on both axes
         ' switches to sizing with a cross cursor.
-        x = Math.Abs(BottomRight.X - System.Windows.Forms.Control.MousePosition.X)
+        x = Math.Abs(BottomRight.X - HuvudFormulär.PointToClient(System.Windows.Forms.Control.MousePosition).X)
         y = Math.Abs(BottomRight.Y - System.Windows.Forms.Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
         'Change cursor type if close to the rightlimit
         If x < 15 And y < 15 Then
@@ -604,6 +611,8 @@ Public Class ClassGrafikBildVinkel
 #Region "Sektion, uppdatera bildrutan"
         ' The bitmap was changed in place, so Refresh is needed to show it.
         MyPictureBox.Refresh()
+        g.Dispose()
+        e = Nothing
         g = Nothing
 #End Region
     End Sub
