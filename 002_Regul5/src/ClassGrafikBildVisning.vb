@@ -262,9 +262,14 @@ Public Class ClassGrafikBildVisning
         Me.BildVisningPictureBox.BackgroundImageLayout = ImageLayout.Stretch
 
         If System.IO.File.Exists(MyImagePath) Then
-            MyImageWidth = System.Drawing.Image.FromFile(MyImagePath).Width
-            MyImageHeight = System.Drawing.Image.FromFile(MyImagePath).Height
-            Me.BildVisningPictureBox.Image = System.Drawing.Image.FromFile(MyImagePath)
+            Try
+                Me.BildVisningPictureBox.Image = System.Drawing.Image.FromFile(MyImagePath)
+            Catch ex As Exception
+                LoadImageToPictureBox = 3 ' Bilden kunde inte laddas
+                Exit Function
+            End Try
+            MyImageWidth = Me.BildVisningPictureBox.Image.Width
+            MyImageHeight = Me.BildVisningPictureBox.Image.Height
         Else
             ' Bildfilen finns inte
             LoadImageToPictureBox = 2
@@ -332,6 +337,7 @@ Public Class ClassGrafikBildVisning
         Else
             ' Index output value is zero, hide the image
             Me.BildVisningPictureBox.Visible = False
+            PrevImageNumber = 0
         End If
 
 
@@ -437,10 +443,10 @@ Public Class ClassGrafikBildVisning
         max.X = sender.parent.right
         max.Y = sender.parent.bottom
 
-        DistX = Math.Abs(max.X - Control.MousePosition.X)
+        DistX = Math.Abs(max.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         ' The vertical distance is taken after subtracting the menu strip height and the form's
-        ' Top from the mouse Y. The horizontal distance compares screen X directly with the
-        ' panel's Right.
+        ' Top from the mouse Y. The horizontal distance converts the mouse X to the form's client
+        ' coordinates before comparing it with the panel's Right.
         DistY = Math.Abs(max.Y - (Control.MousePosition.Y - HuvudFormulär.MenuStrip1.Height - HuvudFormulär.Top))
 
         If DistX < 15 And DistY < 15 Then
