@@ -317,7 +317,7 @@ Public Class ClassGrafikFärgRuta
         right.X = sender.right
         bottom.Y = sender.bottom
 
-        xMouseDist = Math.Abs(right.X - Control.MousePosition.X)
+        xMouseDist = Math.Abs(right.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         ' The screen-space mouse Y is shifted by the main form's top and menu strip height before
         ' it is compared with the label's bottom edge in parent coordinates.
         yMouseDist = Math.Abs(bottom.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
