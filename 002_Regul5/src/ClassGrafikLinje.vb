@@ -388,7 +388,7 @@ Imports System.Linq
         Dim diffX, diffY As Int32
         ZCoord.X = sender.right
         ZCoord.Y = sender.bottom
-        diffX = Math.Abs(ZCoord.X - Control.MousePosition.X)
+        diffX = Math.Abs(ZCoord.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         ' Measures how far the cursor is from the label's bottom-right corner. The vertical term
         ' adds the menu strip height and the form's Top to the difference between Bottom and the
         ' screen cursor Y.
