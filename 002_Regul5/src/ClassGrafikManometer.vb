@@ -186,6 +186,7 @@ Public Class ClassGrafikManometer
         ManometerPanel.Width = BreddP
         ManometerPanel.Height = LängdP
         ' Clearing the panel lets the method run again without stacking chart controls in it.
+        If Not IsNothing(UserChartcontrol11) Then UserChartcontrol11.Dispose()
         ManometerPanel.Controls.Clear()
         If Me.Border = True Then
             ManometerPanel.BorderStyle = BorderStyle.FixedSingle
@@ -556,7 +557,7 @@ Public Class ClassGrafikManometer
         ' 24, form Top 100 and pointer Y 320 the difference is 4, which counts as inside.
         Dim inrad As Boolean
         ' Change cursor when inside bottom right corner
-        If Math.Abs(r.X - System.Windows.Forms.Control.MousePosition.X) < 15 And Math.Abs(r.Y - System.Windows.Forms.Control.MousePosition.Y + Huvudformulär.MenuStrip1.Height + Huvudformulär.Top) < 15 Then
+        If Math.Abs(r.X - System.Windows.Forms.Control.MousePosition.X + Huvudformulär.Left) < 15 And Math.Abs(r.Y - System.Windows.Forms.Control.MousePosition.Y + Huvudformulär.MenuStrip1.Height + Huvudformulär.Top) < 15 Then
             sender.Cursor = System.Windows.Forms.Cursors.Cross
             inrad = True
         Else
