@@ -559,7 +559,9 @@ Public Class ClassGrafikRotameter
             ' The old circle is erased before moving; this is skipped on the first draw because no
             ' circle exists yet.
             If Grafik.Grafiklista(BildNr)(ItemNr).CircleFirstDraw = False Then
-                RotameterPanel.CreateGraphics.FillEllipse(RotameterEraseCircleBrusch, RotameterCircle)     'Rita bort förra värdet
+                Using EraseGraphics As Graphics = RotameterPanel.CreateGraphics
+                    EraseGraphics.FillEllipse(RotameterEraseCircleBrusch, RotameterCircle)     'Rita bort förra värdet
+                End Using
             End If
             Grafik.Grafiklista(BildNr)(ItemNr).CircleFirstDraw = False   'Flaggen som talar om att bilden ritas första gången nollas nu
             Select Case Grafik.Grafiklista(BildNr)(ItemNr).Riktning
@@ -574,7 +576,9 @@ Public Class ClassGrafikRotameter
                     RotameterCircle.X = Grafik.Grafiklista(BildNr)(ItemNr).RotameterRectangle.x + NewPos
             End Select
 
-            RotameterPanel.CreateGraphics.FillEllipse(RotameterCircleBrusch, RotameterCircle)         'Rita ut ny indikatorcirkel
+            Using DrawGraphics As Graphics = RotameterPanel.CreateGraphics
+                DrawGraphics.FillEllipse(RotameterCircleBrusch, RotameterCircle)         'Rita ut ny indikatorcirkel
+            End Using
             ' Storing the drawn position lets the next unforced call skip an identical position.
             Grafik.Grafiklista(BildNr)(ItemNr).PrevPos = NewPos   'Uppdatera senast ritade position
         End If
@@ -797,9 +801,9 @@ Public Class ClassGrafikRotameter
                     Case 2 'Skall riktning vara höger eller vänster?
                         RotameterCircle.Width = RotameterRectangle.Height
                         RotameterCircle.Height = RotameterRectangle.Height
-                        ' Rightward with a background, the circle at rest sits at the right end of
+                        ' Rightward with a background, the circle at rest sits at the left end of
                         ' the tube.
-                        RotameterCircle.X = RotameterRectangle.X + RotameterRectangle.Width - RotameterRectangle.Height
+                        RotameterCircle.X = RotameterRectangle.X
                         RotameterCircle.Y = RotameterRectangle.Y
                 End Select
 
