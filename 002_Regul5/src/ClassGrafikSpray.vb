@@ -99,6 +99,10 @@ Partial Public Class ClassGrafikSpray
 
         ' The panel's mouse handlers write position and size back into XPosP, YPosP,
         ' BottomWidthP and HeightP, so later conversions use the edited pixel values.
+        RemoveHandler SprayPanel.MouseDown, AddressOf HandleDynamicSprayPanelMouseDown
+        RemoveHandler SprayPanel.MouseMove, AddressOf HandleDynamicSprayPanelMouseMove
+        RemoveHandler SprayPanel.MouseUp, AddressOf HandleDynamicSprayPanelMouseUp
+        RemoveHandler SprayPanel.Paint, AddressOf HandleDynamicSprayPanelPaint
         AddHandler SprayPanel.MouseDown, AddressOf HandleDynamicSprayPanelMouseDown
         AddHandler SprayPanel.MouseMove, AddressOf HandleDynamicSprayPanelMouseMove
         AddHandler SprayPanel.MouseUp, AddressOf HandleDynamicSprayPanelMouseUp
@@ -263,21 +267,23 @@ Partial Public Class ClassGrafikSpray
             ' DropType 1 gives rectangular drops, any other value ellipses. Erasing paints in
             ' the background colour, so undrawn ticks wear old drops away. None of this
             ' drawing is kept when the panel repaints.
+            Using g As Graphics = SprayPanel.CreateGraphics()
             If DropType = 1 Then
 
                 If DropStatus = True Then
-                    SprayPanel.CreateGraphics().FillRectangle(SprayDrawDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
+                    g.FillRectangle(SprayDrawDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
                 Else
-                    SprayPanel.CreateGraphics().FillRectangle(SprayEraseDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
+                    g.FillRectangle(SprayEraseDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
                 End If
             Else
 
                 If DropStatus = True Then
-                    SprayPanel.CreateGraphics().FillEllipse(SprayDrawDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
+                    g.FillEllipse(SprayDrawDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
                 Else
-                    SprayPanel.CreateGraphics().FillEllipse(SprayEraseDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
+                    g.FillEllipse(SprayEraseDropBrush, XPosRandom, YPosRandom, DroppBredd, DroppHöjd)
                 End If
             End If
+            End Using
 
         Next
 
@@ -354,12 +360,12 @@ Partial Public Class ClassGrafikSpray
 
         Dim Position As Point
         ' Late-bound access to the panel's right and bottom edge. The cursor is compared with
-        ' that corner in screen coordinates, correcting by the form's top and the menu height.
+        ' that corner in screen coordinates, correcting by the form's left, top and the menu height.
         ' Being within 20 pixels on both axes selects resizing instead of moving. The
         ' distanceY name actually holds the horizontal distance.
         Position.X = CInt(sender.right)
         Position.Y = CInt(sender.bottom)
-        Dim distanceY As Integer = System.Math.Abs((Position.X - Control.MousePosition.X))
+        Dim distanceY As Integer = System.Math.Abs((Position.X - Control.MousePosition.X) + HuvudFormulär.Left)
         Dim distanceX As Integer = System.Math.Abs((Position.Y - Control.MousePosition.Y) + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
         Dim resizing As Boolean
 
@@ -422,9 +428,9 @@ Partial Public Class ClassGrafikSpray
         ' the bottom; HeightP 90 and MaxlevelP 80 put it at y = 10.
         If BasicInfo.PMode = 2 Then
 
-            SprayPanel.CreateGraphics().DrawPolygon(SprayPolygonPen, SprayPolygon)
+            e.Graphics.DrawPolygon(SprayPolygonPen, SprayPolygon)
             If AIndex > 0 Then
-                SprayPanel.CreateGraphics().DrawLine(SprayPolygonPen, 1, HeightP - MaxlevelP, BottomWidthP - 1, HeightP - MaxlevelP)
+                e.Graphics.DrawLine(SprayPolygonPen, 1, HeightP - MaxlevelP, BottomWidthP - 1, HeightP - MaxlevelP)
 
             End If
         End If
