@@ -169,20 +169,22 @@ Public Class ClassGrafikStapel
 
     End Sub
     ''' <summary>
-    ''' Copies the label's current geometry back into the stored fields, swapping width and
-    ''' height for horizontal bars, so that saved values follow what the operator dragged.
+    ''' Copies the label's current position and thickness back into the stored fields, swapping
+    ''' width and height for horizontal bars, so that saved values follow what the operator dragged.
     ''' </summary>
     Public Sub ShowNewLabelPositionAndSize()
         Select Case Riktning
             Case 1, 3
                 BreddP = StapelLabel.Width
-                LängdP = StapelLabel.Height
             Case 2, 4
-                LängdP = StapelLabel.Width
                 BreddP = StapelLabel.Height
         End Select
         XposP = StapelLabel.Left
         YposP = StapelLabel.Top
+        ' The label may show only part of the bar, so the full length LängdP is kept and the
+        ' stored position is taken from the edge that stays fixed.
+        If Riktning = 1 Then YposP = StapelLabel.Top + StapelLabel.Height - LängdP
+        If Riktning = 4 Then XposP = StapelLabel.Left + StapelLabel.Width - LängdP
         ' Finds an open settings form by comparing type names, and refreshes its position
         ' boxes only if one is open.
         Dim frm = Application.OpenForms.Cast(Of Object).Where(Function(w) DirectCast(w, Form).GetType().Name = GetType(GrafikStapelFormulär).Name).FirstOrDefault()
@@ -263,7 +265,7 @@ Public Class ClassGrafikStapel
         abrpunkt.X = sender.right
         abrpunkt.Y = sender.bottom
         Dim botdifx, botdify As Integer
-        botdifx = Math.Abs(abrpunkt.X - Control.MousePosition.X)
+        botdifx = Math.Abs(abrpunkt.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         ' The vertical distance to the bottom right corner is corrected by the menu strip
         ' height and the form's Top before it is compared.
         botdify = Math.Abs((abrpunkt.Y - Control.MousePosition.Y) + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
@@ -284,6 +286,7 @@ Public Class ClassGrafikStapel
             Else
                 ' e.X and e.Y are relative to the label, so the new size is the pointer's
                 ' position inside the label.
+                If Riktning = 1 Or Riktning = 3 Then LängdP += e.Y - StapelLabel.Height Else LängdP += e.X - StapelLabel.Width
                 sender.width = e.X
                 sender.height = e.Y
             End If
