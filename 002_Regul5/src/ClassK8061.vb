@@ -198,7 +198,7 @@ Option Strict On
         ' 250, 2 s elapsed and ADCounter 400 give CounterresetValue 500, CountsPerSecondActual 200
         ' and TickRatio 0.8. Single division does not throw, so a SetPoint of 0 or a zero elapsed
         ' time yields infinity.
-        TickDiff = CSng((GetTickCount() - TickStart) / 1000) 'Gives seconds of passed time
+        TickDiff = CSng(((GetTickCount() - TickStart + &H100000000L) And &HFFFFFFFFL) / 1000) 'Gives seconds of passed time
         CounterresetValue = SetPoint * TickDiff
         CountsPerSecondActual = ADCounter / TickDiff
         TickRatio = ADCounter / CounterresetValue ' Result between 0.0 and 1.0
@@ -228,6 +228,7 @@ Option Strict On
         For i = 1 To 8
             IOCommand.ADDAChannelInfo(i).ADUsed = False
         Next
+        IOCommand.NumberOfADChannelsUsed = NumberOfADChannelsUsed
         For b = 1 To 500
             If BlockLista.Block(b).Btyp = 24 Then
                 If BlockLista.Block(b).Ipar1 > 0 And BlockLista.Block(b).Ipar1 < 9 Then
