@@ -244,8 +244,8 @@ Public Class ClassLarmHantering
         If Reg.Regulator(RegNr).LåglarmStatus = 2 AndAlso _
             Reg.Regulator(RegNr).Ärvärde > Reg.Regulator(RegNr).LågLarm Then
             Reg.Regulator(RegNr).LåglarmStatus = 0
-            ' Marks every list entry for this regulator as inactive (3), whether the entry came
-            ' from a low or a high alarm.
+            ' Marks the list entries for this regulator as inactive (3) whose low or high alarm
+            ' has been taken down.
             AvMarkeraLarmILista(RegNr)
             Reg.Regulator(RegNr).LåglarmStatus = 0
             ' Resetting the flank memory lets DetekteraLågLarmFlank raise a new alarm the next
@@ -297,7 +297,9 @@ Public Class ClassLarmHantering
         Dim n As Integer
         Dim LarmStatusÄndrat As Boolean = False
         For n = 1 To LarmHantering.NumberOfGridRows
-            If Larmlista(n).Regnummer = RegNr Then
+            If Larmlista(n).Regnummer = RegNr AndAlso _
+                ((Larmlista(n).LarmTyp = 1 AndAlso Reg.Regulator(RegNr).LåglarmStatus = 0) OrElse _
+                 (Larmlista(n).LarmTyp = 2 AndAlso Reg.Regulator(RegNr).HöglarmStatus = 0)) Then
                 Larmlista(n).LarmStatus = 3
                 LarmStatusÄndrat = True
             End If
@@ -317,6 +319,9 @@ Public Class ClassLarmHantering
         If Reg.Regulator(Regnr).RegTyp = 0 Or Regnr = 0 Then Exit Sub
         ' Runs from the bottom up so that no entry is overwritten before it has been copied; with
         ' 10 rows, slot 9 goes to slot 10 first and slot 1 goes to slot 2 last.
+        If Larmlista(LarmHantering.NumberOfGridRows).LarmTyp = 4 Then
+            LarmHantering.BinLarm(Larmlista(LarmHantering.NumberOfGridRows).Regnummer - 10).Status = 10
+        End If
         For n = LarmHantering.NumberOfGridRows - 1 To 1 Step -1
             Larmlista(n + 1).Tid = Larmlista(n).Tid
             Larmlista(n + 1).Regnummer = Larmlista(n).Regnummer
@@ -344,6 +349,9 @@ Public Class ClassLarmHantering
     Public Sub NyttBinLarm(ByVal Index As Integer)
         'Skriver ett nytt Binlarm överst i listan, index=bin index
         Dim n As Integer
+        If Larmlista(LarmHantering.NumberOfGridRows).LarmTyp = 4 Then
+            LarmHantering.BinLarm(Larmlista(LarmHantering.NumberOfGridRows).Regnummer - 10).Status = 10
+        End If
         For n = LarmHantering.NumberOfGridRows - 1 To 1 Step -1
             Larmlista(n + 1).Tid = Larmlista(n).Tid
             Larmlista(n + 1).Regnummer = Larmlista(n).Regnummer
