@@ -354,7 +354,7 @@
         ' Time comes from Environment.TickCount, in milliseconds, and the step is taken from the
         ' time since the previous call. The frequency therefore does not depend on how often the
         ' method is called.
-        Dim TickNow As UInt64 = Environment.TickCount
+        Dim TickNow As UInt64 = CULng(CLng(Environment.TickCount) And &HFFFFFFFFL)
         Dim ElapsedSecs As UInt64
         Dim AngleNow As Single
         ' The first call only records the tick and outputs the offset. The wave starts at its
@@ -364,7 +364,7 @@
             PIDtest.SinusValue = PIDtest.SinusOffset
             Exit Sub
         End If
-        ElapsedSecs = TickNow - PIDtest.SinusLastTick
+        ElapsedSecs = (TickNow + &H100000000UL - PIDtest.SinusLastTick) And &HFFFFFFFFUL
         PIDtest.SinusLastTick = TickNow
         AngleNow = PIDtest.SinusAngle
         ' The angle step equals elapsed seconds divided by the wavelength, times 2π. For example,
