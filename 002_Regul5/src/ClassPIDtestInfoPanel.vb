@@ -137,7 +137,7 @@ Public Class ClassPIDtestInfoPanel
 
     ''' <summary>
     ''' Sets the background image for the mode and then places the shared labels. I_Label is shown
-    ''' in every known mode. D_Label is only placed and shown in mode 4, and other modes leave its
+    ''' in every known mode. D_Label is placed and shown in modes 2 and 4, and other modes leave its
     ''' visibility as it was.
     ''' </summary>
     Public Sub SetBackground(ByVal Mode As Integer)
@@ -153,6 +153,7 @@ Public Class ClassPIDtestInfoPanel
                     'PD-reg
                     .BackgroundImage = My.Resources.PD_bild
                     PlaceI_Label()
+                    PlaceD_Label()
                 Case 3
                     'PI-reg
                     .BackgroundImage = My.Resources.PI_bild
@@ -189,7 +190,7 @@ Public Class ClassPIDtestInfoPanel
         With PidTestForm
             .BorTextLabel.Left = Bor_Text_X
             .BorTextLabel.Top = Bor_Text_Y
-            .BorLabel.Visible = True
+            .BorTextLabel.Visible = True
         End With
     End Sub
 
