@@ -217,10 +217,10 @@
             LastInfo.Last(LastNr).Created = True
         End If
 
-        ' If the top lands above 25 pixels, 25 is stored as a percentage, not as pixels; with a
-        ' height of 1000, TopProc 1 (10 px) becomes 25, so the label top moves to 250 px.
+        ' If the top lands above 25 pixels, it is set to 25 pixels, stored as a percentage; with a
+        ' height of 1000, TopProc 1 (10 px) becomes 2.5, so the label top moves to 25 px.
         If LastInfo.Last(LastNr).LastLabelArea.TopProc(Bild) * BasicInfo.WorkArea.Height / 100 < 25 Then
-            LastInfo.Last(LastNr).LastLabelArea.TopProc(Bild) = 25
+            LastInfo.Last(LastNr).LastLabelArea.TopProc(Bild) = CSng(25 / BasicInfo.WorkArea.Height * 100)
         End If
         ' These getters read LastInfo.Last(Me.Tag) of the label's own area, so that area's Tag
         ' must equal LastNr for the label to get its own values.
