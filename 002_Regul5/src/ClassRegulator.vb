@@ -464,13 +464,13 @@
         Dim sumXY As Double
         ' Set the values
 
-        N1 = RegModul.Reg.Regulator(RegNr).DBufferSize
+        N1 = RegModul.Reg.Regulator(RegNr).DBufferSize + 1
         sumX = 0
         sumY = 0
         sumX2 = 0
         sumXY = 0
-        ' The loop covers indices 0 to DBufferSize - 1, so it fits DBufferSize points, and slot
-        ' DBufferSize is not included.
+        ' The loop covers indices 0 to DBufferSize, so it fits DBufferSize + 1 points, and slot
+        ' DBufferSize is included.
         For n = 0 To CInt(N1 - 1)
             ' Integer divided by Integer with / gives a Double, so the division by 1000 keeps its
             ' fraction.
@@ -485,9 +485,9 @@
         ' Calculate the slope and intercept
 
         a = (sumXY * N1 - sumX * sumY) / (sumX2 * N1 - sumX * sumX)
-        ' The denominator is zero when all x values are equal. Any infinite result is mapped to a
-        ' slope of 0 instead of being stored.
-        If Double.IsInfinity(a) Then
+        ' The denominator is zero when all x values are equal. Any infinite or NaN result is mapped
+        ' to a slope of 0 instead of being stored.
+        If Double.IsInfinity(a) OrElse Double.IsNaN(a) Then
             a = 0
         End If
 
