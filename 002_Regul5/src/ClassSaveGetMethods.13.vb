@@ -56,7 +56,7 @@ Partial Public Class ClassSaveGetMethods
         Grafik.Grafiklista(BildNr).Item(ItemNr).OwntimerUsed = Convert.ToBoolean(mystring)
         Pos = Pos + 1
         mystring = BasicInfo.Mystrings(Pos)
-        Grafik.Grafiklista(BildNr).Item(ItemNr).UpdateRate = CSng(mystring)
+        Grafik.Grafiklista(BildNr).Item(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(mystring))
 
         Pos = Pos + 1
         mystring = BasicInfo.Mystrings(Pos)
@@ -215,16 +215,16 @@ Partial Public Class ClassSaveGetMethods
 
         Pos = Pos + 1
         mystring = BasicInfo.Mystrings(Pos)
-        ' Here the Y position, width and length go straight to CInt, without the separator
-        ' conversion that the X position gets.
-        Grafik.Grafiklista(BildNr).Item(ItemNr).YposP = CInt(mystring)
+        ' The Y position, width and length get the same separator conversion as the X
+        ' position.
+        Grafik.Grafiklista(BildNr).Item(ItemNr).YposP = CInt(BasicMethod.ConvertToCorrectDecimalSeparator(mystring))
 
         Pos = Pos + 1 'same position for all
         mystring = BasicInfo.Mystrings(Pos)
-        Grafik.Grafiklista(BildNr).Item(ItemNr).BreddP = CInt(mystring)
+        Grafik.Grafiklista(BildNr).Item(ItemNr).BreddP = CInt(BasicMethod.ConvertToCorrectDecimalSeparator(mystring))
         Pos = Pos + 1
         mystring = BasicInfo.Mystrings(Pos)
-        Grafik.Grafiklista(BildNr).Item(ItemNr).LängdP = CInt(mystring)
+        Grafik.Grafiklista(BildNr).Item(ItemNr).LängdP = CInt(BasicMethod.ConvertToCorrectDecimalSeparator(mystring))
 
         Pos = Pos + 1
         ' The border flag is passed through BrädgårdKoll before being read into mystring, so its
@@ -237,7 +237,7 @@ Partial Public Class ClassSaveGetMethods
         Grafik.Grafiklista(BildNr).Item(ItemNr).OwntimerUsed = Convert.ToBoolean(mystring)
         Pos = Pos + 1
         mystring = BasicInfo.Mystrings(Pos)
-        Grafik.Grafiklista(BildNr).Item(ItemNr).UpdateRate = CSng(mystring)
+        Grafik.Grafiklista(BildNr).Item(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(mystring))
 
         ' NumberOfColors sets how many colour and time pairs follow. With 3, the loop reads six
         ' values: colour 1, time 1, colour 2, time 2, colour 3, time 3.
