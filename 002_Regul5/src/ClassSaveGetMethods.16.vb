@@ -59,7 +59,7 @@ Partial Public Class ClassSaveGetMethods
             RegModul.Grafik.Grafiklista(BildNr)(ItemNr).OwntimerUsed = Convert.ToBoolean(MyString)
             Pos = Pos + 1
             MyString = RegModul.BasicInfo.Mystrings(Pos)
-            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(MyString)
+            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(MyString))
         End If
 
         ' Start and stop indexes are parsed with CInt, which also accepts and rounds decimal text.
@@ -216,6 +216,7 @@ Partial Public Class ClassSaveGetMethods
         End If
         ' ShowDialog blocks the caller until the dialog closes.
         MyForm.ShowDialog()
+        MyForm.Dispose()
     End Sub
 
     '*******************************************************************************************************************
