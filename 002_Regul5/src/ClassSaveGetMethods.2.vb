@@ -94,8 +94,8 @@ Partial Public Class ClassSaveGetMethods
             objWriter.WriteLine(RegModul.BinKnapp(e).Typ)                'En string
             objWriter.WriteLine(RegModul.BinKnapp(e).Stil)               'En string
             objWriter.WriteLine(RegModul.BinKnapp(e).Status)             'En integer
-            objWriter.WriteLine(RegModul.BinKnapp(e).TextOn, Encoding.Default)           'En string
-            objWriter.WriteLine(RegModul.BinKnapp(e).TextOff, Encoding.Default)
+            objWriter.WriteLine(RegModul.BinKnapp(e).TextOn)           'En string
+            objWriter.WriteLine(RegModul.BinKnapp(e).TextOff)
             objWriter.WriteLine(RegModul.BinKnapp(e).B_signal)           'En integer
             objWriter.WriteLine(RegModul.BinKnapp(e).B_signal_2)           'En integer
             objWriter.WriteLine(RegModul.BinKnapp(e).Osynlig)            'En boolean
@@ -134,8 +134,8 @@ Partial Public Class ClassSaveGetMethods
             objWriter.WriteLine(RegModul.BinärRutaInfo(e).Överskrift)      'En string
             objWriter.WriteLine(RegModul.BinärRutaInfo(e).Typ)             'En string
             objWriter.WriteLine(RegModul.BinärRutaInfo(e).Stil)            'En string
-            objWriter.WriteLine(RegModul.BinärRutaInfo(e).TextOn, Encoding.Default)          'En string
-            objWriter.WriteLine(RegModul.BinärRutaInfo(e).TextOff, Encoding.Default)
+            objWriter.WriteLine(RegModul.BinärRutaInfo(e).TextOn)          'En string
+            objWriter.WriteLine(RegModul.BinärRutaInfo(e).TextOff)
             objWriter.WriteLine(RegModul.BinärRutaInfo(e).Knapp_B_signal)  'En integer
             objWriter.WriteLine(RegModul.BinärRutaInfo(e).Knapp_used)      'En boolean
             objWriter.WriteLine(RegModul.BinärRutaInfo(e).Indikator_used)  'En boolean
@@ -181,7 +181,7 @@ Partial Public Class ClassSaveGetMethods
             objWriter.WriteLine(RegModul.BlockLista.Block(e).FPar2)
             objWriter.WriteLine(RegModul.BlockLista.Block(e).FPar3)
             objWriter.WriteLine(RegModul.BlockLista.Block(e).FPar4)
-            objWriter.WriteLine(RegModul.BlockLista.Block(e).Bkommentar, Encoding.Default)    'En string
+            objWriter.WriteLine(RegModul.BlockLista.Block(e).Bkommentar)    'En string
             objWriter.WriteLine(RegModul.BlockLista.Block(e).RowColor.ToArgb)       'En integer
             objWriter.WriteLine(Reserv)
             objWriter.WriteLine(Reserv)
@@ -210,7 +210,7 @@ Partial Public Class ClassSaveGetMethods
 
         'Lintabell
         For e = 1 To 15
-            objWriter.WriteLine(RegModul.BlockLista.LinTabell(e).Namn, Encoding.Default)                       'En string
+            objWriter.WriteLine(RegModul.BlockLista.LinTabell(e).Namn)                       'En string
             objWriter.WriteLine(RegModul.BlockLista.LinTabell(e).NumberOfBreakPoints)       'En integer
             objWriter.WriteLine(RegModul.BlockLista.LinTabell(e).Decimals)                  '30 mar 2012
             objWriter.WriteLine(RegModul.BlockLista.LinTabell(e).MinimumValueScrollBars)
@@ -251,7 +251,7 @@ Partial Public Class ClassSaveGetMethods
                 objWriter.WriteLine(RegModul.BlockListaSubs(c).SubRoutineBlockList.Block(e).FPar2)
                 objWriter.WriteLine(RegModul.BlockListaSubs(c).SubRoutineBlockList.Block(e).FPar3)
                 objWriter.WriteLine(RegModul.BlockListaSubs(c).SubRoutineBlockList.Block(e).FPar4)
-                objWriter.WriteLine(RegModul.BlockListaSubs(c).SubRoutineBlockList.Block(e).Bkommentar, Encoding.Default)    'En string
+                objWriter.WriteLine(RegModul.BlockListaSubs(c).SubRoutineBlockList.Block(e).Bkommentar)    'En string
                 objWriter.WriteLine(RegModul.BlockListaSubs(c).SubRoutineBlockList.Block(e).RowColor.ToArgb)       'En integer
                 objWriter.WriteLine(Reserv)
                 objWriter.WriteLine(Reserv)
