@@ -157,7 +157,7 @@ Partial Public Class ClassSaveGetMethods
                 ' AutoAxis is present only when the version is exactly "5".
                 If VersionMajor = "5" Then
                     Pos = Pos + 1
-                    currentrow = RegModul.BasicInfo.Mystrings(Pos)
+                    currentrow = RegModul.BasicMethod.BrädgårdKoll(RegModul.BasicInfo.Mystrings(Pos))
                     RegModul.Trend(T).AutoAxis(i) = Convert.ToBoolean(currentrow)
                 End If
 
