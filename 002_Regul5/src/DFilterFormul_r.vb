@@ -41,7 +41,7 @@ Public Class DFilterFormulär
 
         STRTemp = Me.DBufferSizeTextBox.Text
         If IsNumeric((STRTemp)) Then ' Då måste det vara ett giltigt nummer
-            DBufferSizeInteger = CInt(Me.DBufferSizeTextBox.Text)
+            DBufferSizeInteger = CInt(Math.Max(Math.Min(CDbl(Me.DBufferSizeTextBox.Text), 101), 1))
 
             ' Accepts 2 through 100; for example "150" turns red and NewDBufferSize keeps its last
             ' accepted value.
