@@ -516,6 +516,8 @@ Public Class DInfoTrendUserChartControl
                     SetDInfoCurveAttributes(i, Reg.RegInfoSettings.DCurveProperties.DduGainColor, Reg.RegInfoSettings.DCurveProperties.DduGainThickness, Drawing2D.DashStyle.Solid)
                 Case Is = 4
                     SetDInfoCurveAttributes(i, Reg.RegInfoSettings.DCurveProperties.DduUnfilteredColor, Reg.RegInfoSettings.DCurveProperties.DduUnfilteredThickness, Drawing2D.DashStyle.Solid)
+                Case Is = 5
+                    SetDInfoCurveAttributes(i, Reg.RegInfoSettings.DCurveProperties.DduFinalColor, Reg.RegInfoSettings.DCurveProperties.DduFinalThickness, Drawing2D.DashStyle.Solid)
             End Select
         Next
         ' Set the DLine curve attributes
