@@ -74,7 +74,7 @@ Public Class DebugForm
             DataGridView1.Rows(Block - 1).Cells(4).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(4) 'Par2
             DataGridView1.Rows(Block - 1).Cells(6).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(6) 'Par3
             DataGridView1.Rows(Block - 1).Cells(8).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(8) 'Par4
-            DataGridView1.Rows(Block - 1).Cells(9).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(9) 'Par5
+            DataGridView1.Rows(Block - 1).Cells(13).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(13) 'Par5
             DataGridView1.Rows(Block - 1).Cells(10).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(10) 'Par6
             DataGridView1.Rows(Block - 1).Cells(11).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(11) 'Par7
             DataGridView1.Rows(Block - 1).Cells(12).Value = RegModul.BlockLista.Block(Block).DebugTextStatic(12) 'Par8
@@ -665,6 +665,7 @@ Public Class DebugForm
             .Height = 700
             .ShowDialog()
         End With
+        MyPrintPreview.Dispose()
 
     End Sub
 
