@@ -322,18 +322,18 @@ Public Class DebugFormulärSub
 
             CreateDebugRowStaticInfo(i) 'lägger till de statisk raden
 
-            ' Only static slots are copied. Columns 3, 5 and 7 stay empty until the first timer
-            ' tick fills them, and the tick also overwrites column 9.
+            ' Only static slots are copied. Columns 3, 5, 7 and 9 stay empty until the first timer
+            ' tick fills them.
             DataGridView1.Rows(i - 1).Cells(0).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(0)
             DataGridView1.Rows(i - 1).Cells(1).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(1)
             DataGridView1.Rows(i - 1).Cells(2).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(2)
             DataGridView1.Rows(i - 1).Cells(4).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(4)
             DataGridView1.Rows(i - 1).Cells(6).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(6)
             DataGridView1.Rows(i - 1).Cells(8).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(8)
-            DataGridView1.Rows(i - 1).Cells(9).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(9)
             DataGridView1.Rows(i - 1).Cells(10).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(10)
             DataGridView1.Rows(i - 1).Cells(11).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(11)
             DataGridView1.Rows(i - 1).Cells(12).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(12)
+            DataGridView1.Rows(i - 1).Cells(13).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(13)
             DataGridView1.Rows(i - 1).Cells(14).Value = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(i).DebugTextStatic(14)
 
             ' Only the row-number cell takes the block's colour.
@@ -629,6 +629,7 @@ Public Class DebugFormulärSub
             .Height = 700 ' and 700 pixels high
             .ShowDialog()  ' Display the form modally
         End With
+        MyPrintPreviewDialog.Dispose()
 
     End Sub
 
