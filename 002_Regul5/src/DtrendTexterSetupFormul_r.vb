@@ -155,7 +155,7 @@ Public Class DtrendTexterSetupFormulär
 
     End Sub
     Private Sub TextColorLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextColorLabel.Click
-        ColorDialog1.Color = Trend(RegNr).TrendText.TextColor(TextNr)
+        ColorDialog1.Color = DInfoObject.TrendText(RegNr).TextColor(TextNr)
         ' The new colour is stored and shown on the swatch and the font caption only when the
         ' dialog returns OK.
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
