@@ -8,18 +8,14 @@ Partial Public Class FactorySettingsFormulär
     ''' value means that one screen.
     ''' </summary>
     Private Sub LarmRutaSetPos()
-        ' The guard reads OSlut before this method assigns it, so it sees the value left by the
-        ' last method that got past its own guard. For example, after TrendRutaSetPos runs with
-        ' all objects, OSlut is 10, so this beeps and leaves nothing changed. It keeps doing so
-        ' until another method leaves OSlut at 8 or less, such as any call made with a single
-        ' object selected.
-        If OSlut > 8 Then
+        ' The guard reads the current selection, so only object 9 or 10 beeps and leaves nothing
+        ' changed. All objects means regulators 1 to 8.
+        If ObjektSelected > 8 Then
             Beep()
             Exit Sub
         End If
 
         ' OStart and OSlut are shared form fields, and every apply method reassigns them here.
-        ' Their values outlive the call and feed the next method's guard.
         If ObjektSelected = 0 Then
             OStart = 1 : OSlut = 8
         Else
@@ -52,9 +48,9 @@ Partial Public Class FactorySettingsFormulär
     ''' </summary>
     Private Sub PIDRutaSetSize()
 
-        ' This limit of 8 matches the regulator count used in the loop below. An OSlut of 9 or 10
-        ' left by a trend, binary or button method blocks this call.
-        If OSlut > 8 Then
+        ' This limit of 8 matches the regulator count used in the loop below. Selecting object 9
+        ' or 10 blocks this call.
+        If ObjektSelected > 8 Then
             Beep()
             Exit Sub
         End If
@@ -91,9 +87,8 @@ Partial Public Class FactorySettingsFormulär
     ''' </summary>
     Private Sub PIDRutaSetPos()
 
-        ' The check uses the previous call's OSlut, so it depends on which apply button was
-        ' pressed last and with what selection.
-        If OSlut > 8 Then
+        ' The check uses the current selection, so object 9 or 10 is blocked.
+        If ObjektSelected > 8 Then
             Beep()
             Exit Sub
         End If
@@ -130,16 +125,15 @@ Partial Public Class FactorySettingsFormulär
     ''' </summary>
     Private Sub TrendRutaSetSize()
 
-        ' With a limit of 10, an OSlut of 8 left by a regulator method passes as well as 10. So
-        ' these methods are not blocked after the PID or alarm-area methods.
-        If OSlut > 10 Then
+        ' The guard reads the current selection, so object 11 to 20 beeps and leaves nothing
+        ' changed.
+        If ObjektSelected > 10 Then
             Beep()
             Exit Sub
         End If
 
         ' All objects here means Trend(1) through Trend(10). Selecting object 9 or 10 and then
-        ' pressing a regulator button makes OSlut 9 or 10, which later makes the regulator methods
-        ' beep.
+        ' pressing a regulator button beeps.
         If ObjektSelected = 0 Then
             OStart = 1 : OSlut = 10
         Else
@@ -170,7 +164,7 @@ Partial Public Class FactorySettingsFormulär
     ''' </summary>
     Private Sub TrendRutaSetPos()
 
-        If OSlut > 10 Then
+        If ObjektSelected > 10 Then
             Beep()
             Exit Sub
         End If
@@ -206,14 +200,12 @@ Partial Public Class FactorySettingsFormulär
     ''' </summary>
     Private Sub BinRutaSetSize()
 
-        If OSlut > 10 Then
+        If ObjektSelected > 10 Then
             Beep()
             Exit Sub
         End If
 
-        ' When ObjektSelected is nonzero, the loop runs once, with O equal to that object. The
-        ' selection is not range-checked here, so its bounds come from whatever set
-        ' ObjektSelected.
+        ' When ObjektSelected is nonzero, the loop runs once, with O equal to that object.
         If ObjektSelected = 0 Then
             OStart = 1 : OSlut = 10
         Else
@@ -245,7 +237,7 @@ Partial Public Class FactorySettingsFormulär
     Private Sub BinRutaSetPos()
 
         ' Shares the limit of 10 with the trend and button methods.
-        If OSlut > 10 Then
+        If ObjektSelected > 10 Then
             Beep()
             Exit Sub
         End If
@@ -279,13 +271,12 @@ Partial Public Class FactorySettingsFormulär
     ''' </summary>
     Private Sub KnappSetSize()
 
-        If OSlut > 10 Then
+        If ObjektSelected > 10 Then
             Beep()
             Exit Sub
         End If
 
-        ' Zero selects every button object. With a nonzero ObjektSelected, OSlut ends up equal to
-        ' that number, which is what the next method's guard will see.
+        ' Zero selects every button object; any other number selects that one.
         If ObjektSelected = 0 Then
             OStart = 1 : OSlut = 10
         Else
@@ -317,7 +308,7 @@ Partial Public Class FactorySettingsFormulär
     ''' </summary>
     Private Sub KnappSetPos()
 
-        If OSlut > 10 Then
+        If ObjektSelected > 10 Then
             Beep()
             Exit Sub
         End If
@@ -349,7 +340,7 @@ Partial Public Class FactorySettingsFormulär
 
     ''' <summary>
     ''' The alarm window has one size record, so only index 0 of LarmHantering.LarmRutaArea is
-    ''' written. There is no object or screen selection and no OSlut guard, so this always runs
+    ''' written. There is no object or screen selection and no guard, so this always runs
     ''' regardless of earlier calls.
     ''' </summary>
     Private Sub LarmSetSize()
@@ -662,7 +653,7 @@ Partial Public Class FactorySettingsFormulär
     End Sub
     ''' <summary>
     ''' Runs LarmRutaSetPos, which writes this panel's left and top into every selected regulator.
-    ''' Its OSlut guard can turn the click into a beep, depending on the previous apply call.
+    ''' Its guard turns the click into a beep when object 9 or 10 is selected.
     ''' </summary>
     Private Sub LarmRutaPosButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LarmRutaPosButton.Click
         LarmRutaSetPos()
@@ -729,7 +720,7 @@ Partial Public Class FactorySettingsFormulär
     End Sub
 
     ''' <summary>
-    ''' Runs PIDRutaSetPos. The guard there blocks the click if the last apply call left OSlut above
+    ''' Runs PIDRutaSetPos. The guard there blocks the click if the selected object is above
     ''' 8.
     ''' </summary>
     Private Sub PIDRutaPosButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PIDRutaPosButton.Click
