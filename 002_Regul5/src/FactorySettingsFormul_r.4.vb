@@ -20,7 +20,7 @@ Partial Public Class FactorySettingsFormulär
         Dim tempStr As String
         Dim tempInteger As Int32
         tempStr = ObjektNrTextbox.Text
-        If IsNumeric(tempStr) Then
+        If IsNumeric(tempStr) AndAlso Math.Abs(CDbl(tempStr)) <= 20 Then
             ' Going through Single lets decimal text through, and CInt rounds half to even, so
             ' "2.5" selects 2 and "3.5" selects 4.
             tempInteger = CInt(CSng(tempStr))
@@ -36,7 +36,7 @@ Partial Public Class FactorySettingsFormulär
         Dim tempStr As String
         Dim tempInteger As Int32
         tempStr = BildNrTextbox.Text
-        If IsNumeric(tempStr) Then
+        If IsNumeric(tempStr) AndAlso Math.Abs(CDbl(tempStr)) <= 20 Then
             tempInteger = CInt(CSng(tempStr))
             ' Same 0 to 20 rule and the same rounding as the object number.
             If (tempInteger >= 0) And (tempStr <= 20) Then
@@ -48,10 +48,9 @@ Partial Public Class FactorySettingsFormulär
 
     Private Sub RutaInitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RutaInitButton.Click
         Dim j As Integer
-        ' OSlut still holds the end of the range set by the previous init click, so after a load,
-        ' trend or button reset over all 20 entries this beeps and returns without rebuilding any
-        ' regulator.
-        If OSlut > 8 Then
+        ' A selected number above 8 has no regulator, so this beeps and returns without rebuilding
+        ' any regulator.
+        If ObjektSelected > 8 Then
             Beep()
             Return
         End If
