@@ -95,8 +95,9 @@ Public Class DInfoTrendSetupFormulär
         Me.Y_min_text.Text = Me.DInfoSettingsTemp.Ymin(RegNr)
         Me.Y_max_text.Text = Me.DInfoSettingsTemp.Ymax(RegNr)
 
-        ' This only enables or disables the tick fields; the checkbox itself is not set here.
+        ' This enables or disables the tick fields, and the checkbox is then set to match.
         Me.SetAutoAxisControlStatus(Me.DInfoSettingsTemp.AutoAxis(RegNr))
+        Me.SetScalePropertiesOnOff(Me.DInfoSettingsTemp.AutoAxis(RegNr))
 
         Me.MinorTicksPerMajor_X_text.Text = Me.DInfoSettingsTemp.MinorTicksPerMajor_x(RegNr)
         Me.Tickspace_X_text.Text = Me.DInfoSettingsTemp.tickspace_x(RegNr)
@@ -125,10 +126,10 @@ Public Class DInfoTrendSetupFormulär
         ' clone in Load both hold the same value.
         Me.kurva_D_Line_LengthTextBox.Text = RegModul.Reg.RegInfoSettings.DCurveProperties.DLineLength(RegNr)
 
-        ' FormatNumber keeps one decimal, and the TextChanged handler parses that text back into
-        ' DMax, so a stored 12.34 becomes 12.3 and would be written on Apply.
+        ' CStr keeps all decimals, and the TextChanged handler parses that text back into
+        ' DMax, so a stored 12.34 stays 12.34 on Apply.
         Me.DMax = Reg.DMax
-        Me.DMaxTextBox.Text = FormatNumber(DMax, 1)
+        Me.DMaxTextBox.Text = CStr(DMax)
 
     End Sub
 
@@ -650,7 +651,7 @@ Public Class DInfoTrendSetupFormulär
 
     Private Sub ScrollRescaleMargin_text_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScrollRescaleMargin_text.TextChanged
 
-        If (IsNumeric(Me.ScrollRescaleMargin_text.Text) = True) Then
+        If (IsNumeric(BasicMethod.ConvertToCorrectDecimalSeparator(Me.ScrollRescaleMargin_text.Text)) = True) Then
 
             Dim Dummy As Double
             Dim tempstring As String
