@@ -60,8 +60,9 @@ Public Class BinärRutaFormulär
     Private Sub BinRutaFormulär_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If BasicInfo.PMode = 2 Then
             If e.Button = System.Windows.Forms.MouseButtons.Right Then
-                Dim BinRutaSetFom As New BinärRutaSetFormulär(BinärRutaNr, BasicInfo.VBild)
-                BinRutaSetFom.ShowDialog()
+                Using BinRutaSetFom As New BinärRutaSetFormulär(BinärRutaNr, BasicInfo.VBild)
+                    BinRutaSetFom.ShowDialog()
+                End Using
 
             End If
             ' ShowDialog blocks, so on a right-click the panel is selected only after the dialog
