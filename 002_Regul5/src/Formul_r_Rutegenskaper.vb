@@ -21,9 +21,13 @@ Public Class RutEgenskaperFormulär
     Private TempRegulator As New ClassRegulator(0)
     ''' <summary>
     ''' Set by ValueTextB_LostFocus whenever a typed value fails its check. While it is True, OK and
-    ''' Apply return without doing anything. It is cleared only in ValueTextB_Click.
+    ''' Apply return without doing anything. It is recomputed on every focus loss from FelRad.
     ''' </summary>
     Private Fel As Boolean = False
+    ''' <summary>
+    ''' One flag per row, indexed like ValueTextB, telling whether that row's last check failed.
+    ''' </summary>
+    Private FelRad(17) As Boolean
     ''' <summary>
     ''' Builds the form at run time in a fixed order. The working copy is loaded first, then the
     ''' controls are created, then positioned, then filled. FillValues reads TempRegulator and the
@@ -86,14 +90,12 @@ Public Class RutEgenskaperFormulär
     End Sub
     ''' <summary>
     ''' Rows 2, 3, 12, 13 and 17 are not typed into; each click steps or toggles a setting in
-    ''' TempRegulator. Clicking any box, including a typed one, clears Fel, which re-enables OK and
-    ''' Apply until the next failed check on focus loss. FillValues then rewrites every box from
+    ''' TempRegulator. Clicking a box does not change Fel. FillValues then rewrites every box from
     ''' TempRegulator.
     ''' </summary>
     Private Sub ValueTextB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Label As TextBox = CType(sender, Windows.Forms.TextBox)
         Dim QuestionNr As Integer = Label.Tag
-        Fel = False
         Select Case QuestionNr
             Case 2 'Regulatortyp 
                 ' Cycles through 0 to 4 and wraps back to 0. These are the five types FillValues
@@ -123,21 +125,22 @@ Public Class RutEgenskaperFormulär
         Dim CurrentValue As String
         QuestionNr = Label.Tag
         CurrentValue = ValueTextB(QuestionNr).Text
+        Fel = False
         Select Case QuestionNr
             Case 1 'Namn
                 TempRegulator.KretsNamn = CurrentValue
             Case 4
                 If IsNumeric(CurrentValue) Then
-                    ' Val parses with a period as the decimal point, whatever the culture. No
+                    ' CDbl parses with the current culture's decimal separator. No
                     ' range is checked for the measuring limits.
-                    TempRegulator.Mmin = Val(CurrentValue)
+                    TempRegulator.Mmin = CDbl(CurrentValue)
                 Else
                     ValueTextB(QuestionNr).BackColor = Color.Red
                     Fel = True
                 End If
             Case 5
                 If IsNumeric(CurrentValue) Then
-                    TempRegulator.Mmax = (Val(CurrentValue))
+                    TempRegulator.Mmax = (CDbl(CurrentValue))
                 Else
                     ValueTextB(QuestionNr).BackColor = Color.Red
                     Fel = True
@@ -147,7 +150,7 @@ Public Class RutEgenskaperFormulär
                     ' The value is stored before the range check, so a negative entry stays in
                     ' TempRegulator. Only Fel and the red colour keep it from being applied.
                     ' Whether it is below UtMax is checked later, in OK and Apply.
-                    TempRegulator.UtMin = Val(CurrentValue)
+                    TempRegulator.UtMin = CDbl(CurrentValue)
                     If TempRegulator.UtMin < 0 Then
                         ValueTextB(QuestionNr).BackColor = Color.Red
                         Fel = True
@@ -158,7 +161,7 @@ Public Class RutEgenskaperFormulär
                 End If
             Case 7
                 If IsNumeric(CurrentValue) Then
-                    TempRegulator.UtMax = Val(CurrentValue)
+                    TempRegulator.UtMax = CDbl(CurrentValue)
                     ' The output maximum may not exceed 100. Any value from 0 up, including values
                     ' below UtMin, passes here.
                     If TempRegulator.UtMax > 100 Then
@@ -246,6 +249,8 @@ Public Class RutEgenskaperFormulär
                     Fel = True
                 End If
         End Select
+        FelRad(QuestionNr) = Fel
+        Fel = Array.IndexOf(FelRad, True) >= 0
     End Sub
     ''' <summary>
     ''' Clears the red error colour when a box is entered again. Fel is not reset here.
@@ -451,8 +456,7 @@ Public Class RutEgenskaperFormulär
         ValueTextB(5).Text = TempRegulator.Mmax
         ValueTextB(6).Text = TempRegulator.UtMin
         ValueTextB(7).Text = TempRegulator.UtMax
-        ' This row reads the unit from Reg.Regulator(RegNr), not from TempRegulator.
-        ValueTextB(8).Text = Reg.Regulator(RegNr).Met
+        ValueTextB(8).Text = TempRegulator.Met
         ValueTextB(9).Text = TempRegulator.Bördec
         ValueTextB(10).Text = TempRegulator.Ärvdec
         ValueTextB(11).Text = TempRegulator.Utdec
