@@ -317,7 +317,10 @@ Partial Public Class ClassblockListor
         Else
             SubRoutineNumber = BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar4
             If SubRoutineNumber > 0 Then
-                rb(SubRoutineNumber).Checked = True
+                Try
+                    rb(SubRoutineNumber).Checked = True
+                Catch ex As IndexOutOfRangeException
+                End Try
             End If
         End If
         Dim OKButton As New Button
@@ -342,6 +345,8 @@ Partial Public Class ClassblockListor
         End If
         ' Blocks until the OK or Cancel handler closes or disposes the form.
         F.ShowDialog()
+        F.Dispose()
+        font.Dispose()
     End Sub
     ''' <summary>
     ''' Returns the smallest positive integer not yet in the list's JumpAliasList and adds it there,
@@ -408,14 +413,13 @@ Partial Public Class ClassblockListor
                     ' FPar1 is a Single, and Option Strict Off converts it to the integer row
                     ' index.
                     DestinationRow = BlockLista.Block(Row).FPar1
-                    ' Only the first jump seen for a destination gets a fresh alias and its
-                    ' RowAlias written; a later jump to the same row keeps whatever RowAlias it
-                    ' already had.
+                    ' Only the first jump seen for a destination gets a fresh alias; every jump
+                    ' to that row then copies the alias into its RowAlias.
                     If BlockLista.Block(DestinationRow).JumpAlias = 0 Then
                         ' Find a free alias and set it for destination row and JumpFromAlias for the HOPPA
                         BlockLista.Block(DestinationRow).JumpAlias = GetFreeJumpAlias(SubIndex)
-                        BlockLista.Block(Row).RowAlias = BlockLista.Block(DestinationRow).JumpAlias
                     End If
+                    BlockLista.Block(Row).RowAlias = BlockLista.Block(DestinationRow).JumpAlias
                 End If
             Next
         Else    ' Loop through all the rows in the subroutine instead
@@ -432,8 +436,8 @@ Partial Public Class ClassblockListor
                     If BlockListaSubs(SubIndex).SubRoutineBlockList.Block(DestinationRow).JumpAlias = 0 Then
                         ' Find a free alias and set it for destination row and JumpFromAlias for the HOPPA
                         BlockListaSubs(SubIndex).SubRoutineBlockList.Block(DestinationRow).JumpAlias = GetFreeJumpAlias(SubIndex)
-                        BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).RowAlias = BlockListaSubs(SubIndex).SubRoutineBlockList.Block(DestinationRow).JumpAlias
                     End If
+                    BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).RowAlias = BlockListaSubs(SubIndex).SubRoutineBlockList.Block(DestinationRow).JumpAlias
                 End If
             Next
         End If
@@ -548,7 +552,7 @@ Partial Public Class ClassblockListor
         Go_Ahead = True
         ' Answer keeps its default value when no question is asked, and that value is not No, so
         ' the write goes ahead.
-        If TempInteger1 = TempInteger2 Then ' Same sub trying to call itself
+        If TempInteger2 <> 0 AndAlso TempInteger1 = TempInteger2 Then ' Same sub trying to call itself
             Answer = MsgBox("Det kan bli problem att låta subrutinen " & BlockListaSubs(TempInteger2).Name & " anropa sig själv. Vill du göra det ?", MsgBoxStyle.YesNo, "Subrutinen anropar sig själv !")
         End If
         If TempInteger2 = 0 Then
