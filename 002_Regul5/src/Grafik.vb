@@ -220,9 +220,13 @@ Imports System.Drawing.Imaging
         AnimatePictureBox.BackgroundImageLayout = ImageLayout.Stretch
         ' Задананый путь к фаилу
         If System.IO.File.Exists(PictureFileName) Then
-            ImageWidth = Image.FromFile(PictureFileName).Width
-            ImageHeight = Image.FromFile(PictureFileName).Height
-            AnimatePictureBox.Image = Image.FromFile(PictureFileName)
+            Try
+                AnimatePictureBox.Image = Image.FromFile(PictureFileName)
+            Catch ex As Exception
+                Return 3
+            End Try
+            ImageWidth = AnimatePictureBox.Image.Width
+            ImageHeight = AnimatePictureBox.Image.Height
         Else
             Return 2
         End If
@@ -300,7 +304,7 @@ Imports System.Drawing.Imaging
         ' Measures the distance from the panel's bottom-right corner. Within 15 pixels both ways
         ' the cursor becomes a cross and a drag resizes instead of moving. For example, a right
         ' edge at 300 and a cursor X of 290 give 10, inside the zone.
-        XresizeCheck = System.Math.Abs(ptSizingRect.X - Control.MousePosition.X)
+        XresizeCheck = System.Math.Abs(ptSizingRect.X - My.Forms.HuvudFormulär.PointToClient(Control.MousePosition).X)
         YresizeCheck = System.Math.Abs(ptSizingRect.Y - Control.MousePosition.Y + My.Forms.HuvudFormulär.MenuStrip1.Height + My.Forms.HuvudFormulär.Top)
         '  Check if the MousePosition is at same place as objectes Handle position
         If XresizeCheck < 15 And YresizeCheck < 15 Then
@@ -378,7 +382,7 @@ Imports System.Drawing.Imaging
     Public Sub CheckTimer()
         ' Always keeps the clip running with no time limit.
         If Not TimerOn Or Always Then Exit Sub
-        If GetTickCount() > TickEnd Then    '   Check if time is over
+        If ((GetTickCount() - TickStart + &H100000000L) And &HFFFFFFFFL) > TickEnd - TickStart Then    '   Check if time is over
             If Invisible Then
                 AnimatePanel.Visible = False   '    invisible
             End If
@@ -448,6 +452,7 @@ Imports System.Drawing.Imaging
         ' opened.
         Dim animation As Image = New Bitmap(1, 1, PixelFormat.Format32bppPArgb)
         dimension = New FrameDimension(animation.FrameDimensionsList(0))
+        animation.Dispose()
 
         ' Av någon anledning strul när BasicInfo-klassen avserialiserats
         If Not File.Exists(FileName) Then
@@ -480,12 +485,13 @@ Imports System.Drawing.Imaging
             CrashFlag = True
         End Try
         If CrashFlag Then
+            animation.Dispose()
             Exit Function
         End If
 
         FrameCount = animation.GetFrameCount(dimension)
         ClipAnimateTime = 0
-        ReDim SeparateGif(CInt(FrameCount))
+        ReDim SeparateGif(CInt(FrameCount) - 1)
 
         ' A single-frame image adds no frames, so ClipAnimateTime stays 0.
         If FrameCount > 1 Then
@@ -506,6 +512,7 @@ Imports System.Drawing.Imaging
                 ClipAnimateTime = ClipAnimateTime + timeInMilliseconds
             Next
         End If
+        animation.Dispose()
 
     End Function
 
