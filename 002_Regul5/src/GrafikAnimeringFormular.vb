@@ -59,7 +59,7 @@ Public Class GrafikAnimeringFormular
     ''' Millisecond tick count since system start; StartTime and the play-time checks in
     ''' FrameTimer_Tick are all measured with it.
     ''' </summary>
-    Private Declare Function GetTickCount Lib "kernel32" () As Long
+    Private Declare Function GetTickCount Lib "kernel32" () As UInteger
 
     ''' <summary>
     ''' InitializeComponent runs before MyGrafikAnimateObjekt is set, so any handler fired by
@@ -240,11 +240,19 @@ Public Class GrafikAnimeringFormular
         PictureBox1.BackgroundImageLayout = ImageLayout.Stretch
 
         If System.IO.File.Exists(ActualName) Then
-            ImageBredd = System.Drawing.Image.FromFile(ActualName).Width
-            AddImageHöjd = System.Drawing.Image.FromFile(ActualName).Height
+            Dim NewImage As System.Drawing.Image
+            Try
+                NewImage = System.Drawing.Image.FromFile(ActualName)
+            Catch ex As OutOfMemoryException
+                Return (3)
+            End Try
+            ImageBredd = NewImage.Width
+            AddImageHöjd = NewImage.Height
             ' Image.FromFile keeps the file open for as long as the returned image lives, so the
             ' file shown in PictureBox1 stays locked until the image is replaced or disposed.
-            PictureBox1.Image = System.Drawing.Image.FromFile(ActualName)
+            Dim OldImage As System.Drawing.Image = PictureBox1.Image
+            PictureBox1.Image = NewImage
+            If Not IsNothing(OldImage) Then OldImage.Dispose()
         Else
             Return (2)
         End If
@@ -368,9 +376,9 @@ Public Class GrafikAnimeringFormular
         ValidationCheck()
         ToolTipTextBox.Text = MyGrafikAnimateObjekt.ToolTipText
         OwnTimerUsedCheckBox.Checked = MyGrafikAnimateObjekt.OwnTimerUsed
-        ' Rounded to 2 decimals and then passed through Str; for example, 1.256 shows as " 1.26"
-        ' with a leading space.
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafikAnimateObjekt.UpdateRate, 2))
+        ' Rounded to 2 decimals and then passed through CStr in the current culture's format; for
+        ' example, 1.256 shows as "1.26".
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikAnimateObjekt.UpdateRate, 2))
         If MyGrafikAnimateObjekt.OwnTimerUsed Then
             OwnTimerUsedCheckBox.Checked = True
             UpdateRateTextBox.Enabled = True
@@ -540,16 +548,16 @@ Public Class GrafikAnimeringFormular
 
     ''' <summary>
     ''' Draws the group frame by hand, leaving a gap in the top line from x 10 to 50 for the
-    ''' caption. Coordinates come from the paint clip rectangle.
+    ''' caption. Coordinates come from the group box's client rectangle.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
         Dim g As Graphics = e.Graphics
         Dim Rita As New Pen(Color.Black, 1)
-        g.DrawLine(Rita, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(Rita, 0, 5, 0, GroupBox1.ClientRectangle.Height - 2)
         g.DrawLine(Rita, 0, 5, 10, 5)
-        g.DrawLine(Rita, 50, 5, e.ClipRectangle.Width - 2, 5)
-        g.DrawLine(Rita, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(Rita, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(Rita, 50, 5, GroupBox1.ClientRectangle.Width - 2, 5)
+        g.DrawLine(Rita, GroupBox1.ClientRectangle.Width - 2, 5, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2)
+        g.DrawLine(Rita, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2, 0, GroupBox1.ClientRectangle.Height - 2)
     End Sub
 
 
@@ -595,11 +603,11 @@ Public Class GrafikAnimeringFormular
     Private Sub GroupBox2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox2.Paint
         Dim g As Graphics = e.Graphics
         Dim Rita As New Pen(Color.Black, 1)
-        g.DrawLine(Rita, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(Rita, 0, 5, 0, GroupBox2.ClientRectangle.Height - 2)
         g.DrawLine(Rita, 0, 5, 10, 5)
-        g.DrawLine(Rita, 102, 5, e.ClipRectangle.Width - 2, 5)
-        g.DrawLine(Rita, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(Rita, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(Rita, 102, 5, GroupBox2.ClientRectangle.Width - 2, 5)
+        g.DrawLine(Rita, GroupBox2.ClientRectangle.Width - 2, 5, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2)
+        g.DrawLine(Rita, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2)
 
     End Sub
     Private Sub GroupBox3_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -886,13 +894,15 @@ Public Class GrafikAnimeringFormular
         End If
     End Sub
     ''' <summary>
-    ''' Shrinks the height by one on each click and resizes the preview.
+    ''' Shrinks the height by one on each click while it is above 1 and resizes the preview.
     ''' </summary>
     Private Sub DownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownButton.Click
+        If MyGrafikAnimateObjekt.LängdP > 1 Then
         MyGrafikAnimateObjekt.LängdP = MyGrafikAnimateObjekt.LängdP - 1
         MyGrafikAnimateObjekt.SizeAnimatePanel(MyGrafikAnimateObjekt)
 
         PopulatePosTextBoxes()
+        End If
     End Sub
     ''' <summary>
     ''' Stored at once; there is no PopulateForm call because no other control depends on it.
@@ -985,13 +995,13 @@ Public Class GrafikAnimeringFormular
         End If
         TimeNow = GetTickCount
         If MyGrafikAnimateObjekt.UseChoosenTime Then
-            If TimeNow > MyGrafikAnimateObjekt.StartTime + MyGrafikAnimateObjekt.ChoosenAnimateTime * 1000 Then
+            If ((TimeNow - MyGrafikAnimateObjekt.StartTime + &H100000000L) And &HFFFFFFFFL) > MyGrafikAnimateObjekt.ChoosenAnimateTime * 1000 Then
                 PictureBox1.Enabled = False
                 FrameTimer.Stop()
 
             End If
         Else
-            If TimeNow > MyGrafikAnimateObjekt.StartTime + MyGrafikAnimateObjekt.ClipAnimateTime Then
+            If ((TimeNow - MyGrafikAnimateObjekt.StartTime + &H100000000L) And &HFFFFFFFFL) > MyGrafikAnimateObjekt.ClipAnimateTime Then
                 PictureBox1.Enabled = False
                 FrameTimer.Stop()
             End If
@@ -1185,7 +1195,7 @@ Public Class GrafikAnimeringFormular
         End If
     End Sub
     ''' <summary>
-    ''' Accepts any positive rate; for example, 2.5 is rewritten as " 2.5" by Str.
+    ''' Accepts any positive rate; for example, 2.5 is rewritten as "2.5" by CStr.
     ''' </summary>
     Private Sub UpdateRateTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateRateTextBox.LostFocus
         Dim CurrentLine As String
@@ -1194,7 +1204,7 @@ Public Class GrafikAnimeringFormular
         If IsNumeric(CurrentLine) Then
             H = CSng(CurrentLine)
             If H > 0 Then
-                UpdateRateTextBox.Text = Str(H)
+                UpdateRateTextBox.Text = CStr(H)
                 MyGrafikAnimateObjekt.UpdateRate = H
             Else
                 UpdateRateTextBox.BackColor = Color.Red
