@@ -133,9 +133,15 @@ Public Class GrafikBildVinkelFormulär
     If ImageName = "" Then Return 1
 
     If File.Exists(ImageName) Then
-      ImageWidth = Image.FromFile(ImageName).Width
-      ImageHeight = Image.FromFile(ImageName).Height
-      PictureBox1.Image = Image.FromFile(ImageName)
+      Try
+        Using Loaded As Image = Image.FromFile(ImageName)
+          PictureBox1.Image = New Bitmap(Loaded)
+        End Using
+      Catch ex As Exception
+        Return 3
+      End Try
+      ImageWidth = PictureBox1.Image.Width
+      ImageHeight = PictureBox1.Image.Height
     Else
       Return 2
     End If
@@ -207,7 +213,7 @@ Public Class GrafikBildVinkelFormulär
     ' same value and calls PopulateForm once more; that nested run finds the box unchanged, so the
     ' recursion stops after one level.
     OwnTimerUsedCheckBox.Checked = MyGrafikBildVinkelObjekt.OwnTimerUsed
-    UpdateRateTextBox.Text = Str(Math.Round(MyGrafikBildVinkelObjekt.UpdateRate, 2))
+    UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikBildVinkelObjekt.UpdateRate, 2))
     ' The rate box is editable only when the object uses its own timer.
     If MyGrafikBildVinkelObjekt.OwnTimerUsed Then
       OwnTimerUsedCheckBox.Checked = True
@@ -387,7 +393,6 @@ Public Class GrafikBildVinkelFormulär
                 ObjectfindInList = True
               End If
             End If
-            C.Dispose()
           End If
         Next
         If ObjectfindInList = False Then
@@ -530,7 +535,6 @@ Public Class GrafikBildVinkelFormulär
                 ObjectfindInList = True
               End If
             End If
-            C.Dispose()
           End If
         Next
         If ObjectfindInList = False Then
@@ -627,7 +631,6 @@ Public Class GrafikBildVinkelFormulär
                 ObjectfindInList = True
               End If
             End If
-            C.Dispose()
           End If
         Next
         If ObjectfindInList = False Then
@@ -695,11 +698,11 @@ Public Class GrafikBildVinkelFormulär
                 ObjectfindInList = True
               End If
             End If
-            C.Dispose()
           End If
         Next
         If ObjectfindInList = False Then
           MyGrafikBildVinkelObjekt.InitiateBildVinkelPanel(MyGrafikBildVinkelObjekt.ImageNameValidated)
+          HuvudFormulär.Controls.Add(MyGrafikBildVinkelObjekt.BildVinkelPanel)
         Else
           'Det finns ett block då flyttas detta
           MyGrafikBildVinkelObjekt.BildVinkelPanel.Height = CInt(MyGrafikBildVinkelObjekt.LängdP)
@@ -1119,9 +1122,11 @@ Public Class GrafikBildVinkelFormulär
   ''' Removes one pixel of height, then resizes the panel and refreshes the boxes.
   ''' </summary>
   Private Sub DownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownButton.Click
-    MyGrafikBildVinkelObjekt.LängdP -= 1
-    MyGrafikBildVinkelObjekt.SizeBildVinkelPanel(MyGrafikBildVinkelObjekt)
-    Call PopulatePosTextBoxes()
+    If MyGrafikBildVinkelObjekt.LängdP > 1 Then
+      MyGrafikBildVinkelObjekt.LängdP -= 1
+      MyGrafikBildVinkelObjekt.SizeBildVinkelPanel(MyGrafikBildVinkelObjekt)
+      Call PopulatePosTextBoxes()
+    End If
   End Sub
 
   ''' <summary>
@@ -1280,7 +1285,7 @@ Public Class GrafikBildVinkelFormulär
     If IsNumeric(s) Then
       ThisValue = CSng(s)
       If ThisValue > 0 Then
-        UpdateRateTextBox.Text = CStr(Str((ThisValue)))
+        UpdateRateTextBox.Text = CStr(ThisValue)
         MyGrafikBildVinkelObjekt.UpdateRate = ThisValue
       Else
         UpdateRateTextBox.BackColor = Color.Red
