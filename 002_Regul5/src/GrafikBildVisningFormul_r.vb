@@ -143,6 +143,7 @@ Public Class GrafikBildVisningFormulär
             ListView1.Enabled = False
             RamCheckBox.Enabled = False
             StretchCheckBox.Enabled = False
+            CenterCheckBox.Enabled = False
             ' SetCheckBoxes returns at once for SelectedIndex -1, so the check boxes keep their
             ' previous ticks while disabled.
             SetCheckBoxes()     ' Checkboxes
@@ -290,17 +291,27 @@ Public Class GrafikBildVisningFormulär
         End If
         PictureBox1.BackgroundImageLayout = ImageLayout.Stretch
         If IO.File.Exists(MyImagePathAndName) Then
-            ' Width and height are each read from a separate load of the same file before the
+            ' Width and height are read from a temporary load of the file before the
             ' displayed image is loaded.
-            BildStorlekX = System.Drawing.Image.FromFile(MyImagePathAndName).Width   '  Bildens bredd
-            BildStorlekY = System.Drawing.Image.FromFile(MyImagePathAndName).Height    '  Bildens höjd
+            Dim OldBild As System.Drawing.Image = PictureBox1.Image
+            Try
+                Using TempBild As System.Drawing.Image = System.Drawing.Image.FromFile(MyImagePathAndName)
+                    BildStorlekX = TempBild.Width   '  Bildens bredd
+                    BildStorlekY = TempBild.Height    '  Bildens höjd
+                End Using
 
-            PictureBox1.Image = System.Drawing.Image.FromFile(MyImagePathAndName)
+                PictureBox1.Image = System.Drawing.Image.FromFile(MyImagePathAndName)
+            Catch ex As Exception
+                Return 3    ' Image could not be loaded, the file may have been corrupted
+            End Try
+            If Not IsNothing(OldBild) Then
+                OldBild.Dispose()
+            End If
         Else
             Return 2    ' The file could not be found in intended path
         End If
 
-        ' Status 3 is reached only if the load above left PictureBox1 without an image.
+        ' Status 3 is also returned if the load above left PictureBox1 without an image.
         If IsNothing(PictureBox1.Image) Then
             Return 3    ' Image could not be loaded, the file may have been corrupted
         End If
@@ -363,7 +374,7 @@ Public Class GrafikBildVisningFormulär
 
         ' Rounded to 2 decimals for display only; the stored rate keeps its full value until
         ' UpdateRateTextBox loses focus.
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafikBildVisningObjekt.UpdateRate, 2))
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikBildVisningObjekt.UpdateRate, 2))
         ' The rate box is editable only while the element uses its own timer.
         If MyGrafikBildVisningObjekt.OwnTimerUsed Then
             OwnTimerUsedCheckBox.Checked = True
@@ -509,8 +520,10 @@ Public Class GrafikBildVisningFormulär
 
         pValue = AValueTextBox.Text
         If IsNumeric(pValue) Then
-            ' Numbers too large for the conversion into nValue throw OverflowException here.
-            nValue = CLng(pValue)
+            ' Numbers too large for nValue are not converted, so nValue stays 0 and the box turns red.
+            If Math.Abs(CDbl(pValue)) < Integer.MaxValue Then
+                nValue = CLng(pValue)
+            End If
             If nValue > 0 And nValue < 500 Then
                 AValueTextBox.Text = Str(nValue)
                 MyGrafikBildVisningObjekt.AIndex = nValue
@@ -564,8 +577,8 @@ Public Class GrafikBildVisningFormulär
     ''' <summary>
     ''' Enter commits X through ApplyXpos and, when the position is valid, rebuilds the preview. It
     ''' walks the main form's Panel controls, notes whether one named "BildvisningPanel" carries
-    ''' this object's Tag, and disposes the panels it visits. Then it either builds and adds a new
-    ''' preview panel or sets the object's panel Left to XposP. The Y, width and height handlers
+    ''' this object's Tag. Then it either builds and adds a new preview panel, when none matched,
+    ''' or sets the object's panel Left to XposP. The Y, width and height handlers
     ''' follow the same pattern.
     ''' </summary>
     Private Sub XPosTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles XPosTextBox.KeyDown
@@ -591,7 +604,6 @@ Public Class GrafikBildVisningFormulär
                                 ObjektFinnsRedan = True
                             End If
                         End If
-                        ImageBox.Dispose()      ' We remove the old object or it`s replacement when the main picturebox is ploced in the arraylist
                     End If
                 Next
 
@@ -737,7 +749,6 @@ Public Class GrafikBildVisningFormulär
                             End If
 
                         End If
-                        ImageBox.Dispose()      ' We remove the old object or it`s replacement when the main picturebox is ploced in the arraylist
                     End If
                 Next
                 If Not ObjektFinnsRedan Then
@@ -836,7 +847,6 @@ Public Class GrafikBildVisningFormulär
                             End If
 
                         End If
-                        ImageBox.Dispose()      ' We remove the old object or it`s replacement when the main picturebox is ploced in the arraylist
                     End If
                 Next
                 If Not ObjektFinnsRedan Then
@@ -906,7 +916,6 @@ Public Class GrafikBildVisningFormulär
                             End If
 
                         End If
-                        ImageBox.Dispose()      ' We remove the old object or it`s replacement when the main picturebox is ploced in the arraylist
                     End If
                 Next
                 If Not ObjektFinnsRedan Then
@@ -964,13 +973,15 @@ Public Class GrafikBildVisningFormulär
         End If
     End Sub
     ''' <summary>
-    ''' Shrinks the height by one pixel, resizes the preview through SizeBildVisningPanel and
-    ''' refreshes the boxes.
+    ''' Shrinks the height by one pixel while it is above 1, resizes the preview through
+    ''' SizeBildVisningPanel and refreshes the boxes.
     ''' </summary>
     Private Sub DownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownButton.Click
-        MyGrafikBildVisningObjekt.LängdP = MyGrafikBildVisningObjekt.LängdP - 1
-        MyGrafikBildVisningObjekt.SizeBildVisningPanel(MyGrafikBildVisningObjekt)
-        PopulatePosTextBoxes()
+        If MyGrafikBildVisningObjekt.LängdP > 1 Then
+            MyGrafikBildVisningObjekt.LängdP = MyGrafikBildVisningObjekt.LängdP - 1
+            MyGrafikBildVisningObjekt.SizeBildVisningPanel(MyGrafikBildVisningObjekt)
+            PopulatePosTextBoxes()
+        End If
 
     End Sub
     ''' <summary>
@@ -1235,6 +1246,7 @@ Public Class GrafikBildVisningFormulär
         TempImage = MyGrafikBildVisningObjekt.MyImageList(SelectedIndex - 2)
         MyGrafikBildVisningObjekt.MyImageList(SelectedIndex - 2) = MyGrafikBildVisningObjekt.MyImageList(SelectedIndex - 1)
         MyGrafikBildVisningObjekt.MyImageList(SelectedIndex - 1) = TempImage
+        SwapFlags(SelectedIndex - 2, SelectedIndex - 1)
 
         SelectedIndex = SelectedIndex - 1
 
@@ -1266,6 +1278,7 @@ Public Class GrafikBildVisningFormulär
         TempImage = MyGrafikBildVisningObjekt.MyImageList(SelectedIndex)
         MyGrafikBildVisningObjekt.MyImageList(SelectedIndex) = MyGrafikBildVisningObjekt.MyImageList(SelectedIndex - 1)
         MyGrafikBildVisningObjekt.MyImageList(SelectedIndex - 1) = TempImage
+        SwapFlags(SelectedIndex, SelectedIndex - 1)
 
         SelectedIndex = SelectedIndex + 1
         PopulateListView()
@@ -1313,6 +1326,9 @@ Public Class GrafikBildVisningFormulär
 
             For Count As Integer = SelectedIndex To NumberOfImages - 1
                 MyGrafikBildVisningObjekt.MyImageList(Count - 1) = MyGrafikBildVisningObjekt.MyImageList(Count)
+                MyGrafikBildVisningObjekt.MyBorderList(Count - 1) = MyGrafikBildVisningObjekt.MyBorderList(Count)
+                MyGrafikBildVisningObjekt.MyStretchList(Count - 1) = MyGrafikBildVisningObjekt.MyStretchList(Count)
+                MyGrafikBildVisningObjekt.MyCenterList(Count - 1) = MyGrafikBildVisningObjekt.MyCenterList(Count)
             Next
             SetUpDownArrows(0, 0)
             DeleteLastImageInList(NumberOfImages)
@@ -1357,6 +1373,20 @@ Public Class GrafikBildVisningFormulär
         SetUpDownArrows(0, 0)
     End Sub
 
+
+    ' Swaps the border, stretch and center flags of two list positions so they follow their images.
+    Private Sub SwapFlags(ByVal IndexA As Integer, ByVal IndexB As Integer)
+        Dim TempFlag As Boolean
+        TempFlag = MyGrafikBildVisningObjekt.MyBorderList(IndexA)
+        MyGrafikBildVisningObjekt.MyBorderList(IndexA) = MyGrafikBildVisningObjekt.MyBorderList(IndexB)
+        MyGrafikBildVisningObjekt.MyBorderList(IndexB) = TempFlag
+        TempFlag = MyGrafikBildVisningObjekt.MyStretchList(IndexA)
+        MyGrafikBildVisningObjekt.MyStretchList(IndexA) = MyGrafikBildVisningObjekt.MyStretchList(IndexB)
+        MyGrafikBildVisningObjekt.MyStretchList(IndexB) = TempFlag
+        TempFlag = MyGrafikBildVisningObjekt.MyCenterList(IndexA)
+        MyGrafikBildVisningObjekt.MyCenterList(IndexA) = MyGrafikBildVisningObjekt.MyCenterList(IndexB)
+        MyGrafikBildVisningObjekt.MyCenterList(IndexB) = TempFlag
+    End Sub
 
     ''' <summary>
     ''' Stores the center flag of the current image and, like the border handler, needs
@@ -1405,7 +1435,7 @@ Public Class GrafikBildVisningFormulär
         If IsNumeric(pValue) Then
             fValue = CSng(pValue)
             If fValue > 0 Then
-                UpdateRateTextBox.Text = Str(fValue)
+                UpdateRateTextBox.Text = CStr(fValue)
                 MyGrafikBildVisningObjekt.UpdateRate = fValue
             Else
                 UpdateRateTextBox.BackColor = Color.Red
