@@ -68,9 +68,9 @@ Public Class GrafikBinRutaFormular
         End If
 
         OwnTimerUsedCheckBox.Checked = MyGrafikBinRutaObjekt.OwnTimerUsed
-        ' The rate is rounded to two decimals. Str puts a leading space before positive numbers,
-        ' so 2.5 shows as " 2.5".
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafikBinRutaObjekt.UpdateRate, 2))
+        ' The rate is rounded to two decimals and shown in the current culture's number format,
+        ' so it can be read back by CSng.
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikBinRutaObjekt.UpdateRate, 2))
         ' The rate box is enabled only while the object uses its own timer.
         If MyGrafikBinRutaObjekt.OwnTimerUsed Then
             OwnTimerUsedCheckBox.Checked = True
@@ -178,7 +178,7 @@ Public Class GrafikBinRutaFormular
             ApplyXPos()
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafikBinRutaObjekt.BinRutaLabel.Left = MyGrafikBinRutaObjekt.XposP
+                If Not IsNothing(MyGrafikBinRutaObjekt.BinRutaLabel) Then MyGrafikBinRutaObjekt.BinRutaLabel.Left = MyGrafikBinRutaObjekt.XposP
             End If
         End If
     End Sub
@@ -280,7 +280,7 @@ Public Class GrafikBinRutaFormular
             ApplyYPos()
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafikBinRutaObjekt.BinRutaLabel.Top = MyGrafikBinRutaObjekt.YposP
+                If Not IsNothing(MyGrafikBinRutaObjekt.BinRutaLabel) Then MyGrafikBinRutaObjekt.BinRutaLabel.Top = MyGrafikBinRutaObjekt.YposP
             End If
         End If
     End Sub
@@ -337,7 +337,7 @@ Public Class GrafikBinRutaFormular
             ApplyBredd()
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafikBinRutaObjekt.BinRutaLabel.Width = MyGrafikBinRutaObjekt.BreddP
+                If Not IsNothing(MyGrafikBinRutaObjekt.BinRutaLabel) Then MyGrafikBinRutaObjekt.BinRutaLabel.Width = MyGrafikBinRutaObjekt.BreddP
             End If
         End If
     End Sub
@@ -377,7 +377,7 @@ Public Class GrafikBinRutaFormular
             ApplyLängd()
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafikBinRutaObjekt.BinRutaLabel.Height = MyGrafikBinRutaObjekt.LängdP
+                If Not IsNothing(MyGrafikBinRutaObjekt.BinRutaLabel) Then MyGrafikBinRutaObjekt.BinRutaLabel.Height = MyGrafikBinRutaObjekt.LängdP
             End If
         End If
     End Sub
@@ -519,7 +519,7 @@ Public Class GrafikBinRutaFormular
         If IsNumeric(TempString) Then
             NyVänte = CSng(TempString)
             If NyVänte > 0 Then
-                UpdateRateTextBox.Text = Str(NyVänte)
+                UpdateRateTextBox.Text = CStr(NyVänte)
                 MyGrafikBinRutaObjekt.UpdateRate = NyVänte
             Else
                 UpdateRateTextBox.BackColor = Color.Red
