@@ -305,14 +305,14 @@ Public Class GrafikFärgRutaFormulär
 
         'Values
         If MyGrafikFärgRutaObjekt.SigTyp > 0 Then
-            ValueRadioButton(MyGrafikFärgRutaObjekt.SigTyp).Select()
+            ValueRadioButton(MyGrafikFärgRutaObjekt.SigTyp).Checked = True
         End If
         SetValueTextBoxes(MyGrafikFärgRutaObjekt.SigTyp, MyGrafikFärgRutaObjekt.SigNummer)
 
 
         'Regnummer Select Radiobutton
         If MyGrafikFärgRutaObjekt.SigTyp = 1 Or MyGrafikFärgRutaObjekt.SigTyp = 2 Or MyGrafikFärgRutaObjekt.SigTyp = 3 Then
-            If MyGrafikFärgRutaObjekt.SigNummer > 0 Then
+            If MyGrafikFärgRutaObjekt.SigNummer > 0 And MyGrafikFärgRutaObjekt.SigNummer <= 8 Then
                 RegRadioButton(MyGrafikFärgRutaObjekt.SigNummer).Select()
             End If
         End If
@@ -343,8 +343,8 @@ Public Class GrafikFärgRutaFormulär
 
         OwnTimerUsedCheckBox.Checked = MyGrafikFärgRutaObjekt.OwnTimerUsed
 
-        ' Str always uses a period and adds a leading space for positives: 2.456 becomes " 2.46".
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafikFärgRutaObjekt.UpdateRate, 2))
+        ' Shown in the current culture's number format: 2.456 becomes "2.46".
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikFärgRutaObjekt.UpdateRate, 2))
 
 
       
@@ -444,6 +444,7 @@ Public Class GrafikFärgRutaFormulär
 
             Controls.Remove(ColorSelectLabel(I))
             ColorSelectLabel(I) = Nothing
+            If ColorDelayTextbox IsNot Nothing Then Controls.Remove(ColorDelayTextbox(I))
 
         Next
 
@@ -816,17 +817,18 @@ Public Class GrafikFärgRutaFormulär
 
     ''' <summary>
     ''' Draws a black frame over the group box with a gap in the top line from x 10 to 50 for the
-    ''' caption. All lines are measured from the paint clip rectangle.
+    ''' caption. All lines are measured from the group box client rectangle.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
 
         Dim g As Graphics = e.Graphics
         Dim myPen As New System.Drawing.Pen(Color.Black, 1)
-        g.DrawLine(myPen, 0, 5, 0, e.ClipRectangle.Height - 2)         'Vänster Linje nedåt
+        g.DrawLine(myPen, 0, 5, 0, GroupBox1.ClientRectangle.Height - 2)         'Vänster Linje nedåt
         g.DrawLine(myPen, 0, 5, 10, 5)         'Top linje till textstart
-        g.DrawLine(myPen, 50, 5, e.ClipRectangle.Width - 2, 5) 'Topplinje resten lång
-        g.DrawLine(myPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2) 'Högerlinje
-        g.DrawLine(myPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2) 'Bottenlinje
+        g.DrawLine(myPen, 50, 5, GroupBox1.ClientRectangle.Width - 2, 5) 'Topplinje resten lång
+        g.DrawLine(myPen, GroupBox1.ClientRectangle.Width - 2, 5, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2) 'Högerlinje
+        g.DrawLine(myPen, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2, 0, GroupBox1.ClientRectangle.Height - 2) 'Bottenlinje
+        myPen.Dispose()
 
 
     End Sub
@@ -883,11 +885,12 @@ Public Class GrafikFärgRutaFormulär
         Dim g As Graphics = e.Graphics
         Dim myPen As New System.Drawing.Pen(Color.Black, 1)
 
-        g.DrawLine(myPen, 0, 5, 0, e.ClipRectangle.Height - 2)         'Vänster Linje nedåt
+        g.DrawLine(myPen, 0, 5, 0, GroupBox2.ClientRectangle.Height - 2)         'Vänster Linje nedåt
         g.DrawLine(myPen, 0, 5, 10, 5)         'Top linje till textstart
-        g.DrawLine(myPen, 102, 5, e.ClipRectangle.Width - 2, 5) 'Topplinje resten lång
-        g.DrawLine(myPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2) 'Högerlinje
-        g.DrawLine(myPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2) 'Bottenlinje
+        g.DrawLine(myPen, 102, 5, GroupBox2.ClientRectangle.Width - 2, 5) 'Topplinje resten lång
+        g.DrawLine(myPen, GroupBox2.ClientRectangle.Width - 2, 5, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2) 'Högerlinje
+        g.DrawLine(myPen, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2) 'Bottenlinje
+        myPen.Dispose()
 
     End Sub
 
@@ -900,11 +903,12 @@ Public Class GrafikFärgRutaFormulär
         Dim g As Graphics = e.Graphics
         Dim myPen As New System.Drawing.Pen(Color.Black, 1)
 
-        g.DrawLine(myPen, 0, 5, 0, e.ClipRectangle.Height - 2)         'Vänster Linje nedåt
+        g.DrawLine(myPen, 0, 5, 0, GroupBox3.ClientRectangle.Height - 2)         'Vänster Linje nedåt
         g.DrawLine(myPen, 0, 5, 5, 5)         'Top linje till textstart
-        g.DrawLine(myPen, 35, 5, e.ClipRectangle.Width - 2, 5) 'Topplinje resten lång
-        g.DrawLine(myPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2) 'Högerlinje
-        g.DrawLine(myPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2) 'Bottenlinje
+        g.DrawLine(myPen, 35, 5, GroupBox3.ClientRectangle.Width - 2, 5) 'Topplinje resten lång
+        g.DrawLine(myPen, GroupBox3.ClientRectangle.Width - 2, 5, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2) 'Högerlinje
+        g.DrawLine(myPen, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2, 0, GroupBox3.ClientRectangle.Height - 2) 'Bottenlinje
+        myPen.Dispose()
 
 
     End Sub
@@ -1000,9 +1004,11 @@ Public Class GrafikFärgRutaFormulär
         ' Moves InfoPlaceLabel out of GroupBox1 into HelpPanel and fills the panel with it, a 1 px
         ' offset inside the border. The panel is brought to the front so it covers the controls
         ' under it.
-        HelpPanel.Size = InfoPlaceLabel.Size
-        HelpPanel.Location = InfoPlaceLabel.Location
-        HelpPanel.Controls.Add(InfoPlaceLabel)
+        If InfoPlaceLabel.Parent IsNot HelpPanel Then
+            HelpPanel.Size = InfoPlaceLabel.Size
+            HelpPanel.Location = InfoPlaceLabel.Location
+            HelpPanel.Controls.Add(InfoPlaceLabel)
+        End If
         HelpPanel.Visible = True
         InfoPlaceLabel.Top = 1
         InfoPlaceLabel.Left = 1
@@ -1269,10 +1275,12 @@ Public Class GrafikFärgRutaFormulär
     ''' </summary>
     Private Sub DownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownButton.Click
 
-        MyGrafikFärgRutaObjekt.LängdP = MyGrafikFärgRutaObjekt.LängdP - 1
-        MyGrafikFärgRutaObjekt.SizeFärgRutalabel(MyGrafikFärgRutaObjekt)
+        If MyGrafikFärgRutaObjekt.LängdP > 1 Then
+            MyGrafikFärgRutaObjekt.LängdP = MyGrafikFärgRutaObjekt.LängdP - 1
+            MyGrafikFärgRutaObjekt.SizeFärgRutalabel(MyGrafikFärgRutaObjekt)
 
-        PopulatePosTextBoxes()
+            PopulatePosTextBoxes()
+        End If
 
         Exit Sub
 
@@ -1358,7 +1366,7 @@ Public Class GrafikFärgRutaFormulär
         VText = NumberOfColorsTextBox.Text
 
         Dim Number As Single
-        If IsNumeric(VText) = True Then
+        If IsNumeric(VText) = True AndAlso Math.Abs(Math.Round(CDbl(VText))) <= Integer.MaxValue Then
             Number = CType(VText, Integer)
 
             If Number >= 2 And Number <= 10 Then
@@ -1375,6 +1383,7 @@ Public Class GrafikFärgRutaFormulär
         ValidationCheck()
 
         CreateAndPlaceColorSelectLabelsAndTimeTextBoxes()
+        SetColorDelayTimeBoxes(MyGrafikFärgRutaObjekt.SigTyp = 7)
     End Sub
 
     ''' <summary>
@@ -1394,12 +1403,12 @@ Public Class GrafikFärgRutaFormulär
         Dim MyColor As Color
 
         ' Example with 4 colours: 1.25 gives Volume 1 and weight 191.25, blending ColorArray(2)
-        ' and ColorArray(3). 3.5 reaches the last segment and blends ColorArray(3) with
+        ' and ColorArray(3). 3.5 reaches the last segment and blends ColorArray(4) with
         ' ColorArray(1) at weight 127.5.
         If Volume < MyGrafikFärgRutaObjekt.NumberOfColors - 1 Then
             MyColor = MyGrafikFärgRutaObjekt.BlendColor(MyGrafikFärgRutaObjekt.ColorArray(Volume + 1), MyGrafikFärgRutaObjekt.ColorArray(Volume + 2), Percentage)
         Else
-            MyColor = MyGrafikFärgRutaObjekt.BlendColor(MyGrafikFärgRutaObjekt.ColorArray(Volume), MyGrafikFärgRutaObjekt.ColorArray(1), Percentage)
+            MyColor = MyGrafikFärgRutaObjekt.BlendColor(MyGrafikFärgRutaObjekt.ColorArray((Volume Mod MyGrafikFärgRutaObjekt.NumberOfColors) + 1), MyGrafikFärgRutaObjekt.ColorArray(1), Percentage)
 
         End If
 
@@ -1507,7 +1516,7 @@ Public Class GrafikFärgRutaFormulär
 
             If Value > 0 Then       'Also NonZero
 
-                UpdateRateTextBox.Text = Str(Value)
+                UpdateRateTextBox.Text = CStr(Value)
 
                 MyGrafikFärgRutaObjekt.UpdateRate = Value
             Else
