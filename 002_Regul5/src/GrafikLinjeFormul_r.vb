@@ -276,8 +276,8 @@ Public Class GrafikLinjeFormulär
         ' If this assignment changes the check box, CheckedChanged calls PopulateForm once more.
         ' That second pass assigns the same value, raises no further event and so ends the chain.
         OwnTimerUsedCheckBox.Checked = MyGrafiklinjeObjekt.OwnTimerUsed
-        ' Shown rounded to two decimals, so 2.3456 appears as " 2.35".
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafiklinjeObjekt.UpdateRate, 2))
+        ' Shown rounded to two decimals, so 2.3456 appears as "2.35".
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafiklinjeObjekt.UpdateRate, 2))
         If MyGrafiklinjeObjekt.OwnTimerUsed Then
             Me.OwnTimerUsedCheckBox.Checked = True
             UpdateRateTextBox.Enabled = True
@@ -573,7 +573,7 @@ Public Class GrafikLinjeFormulär
 
     ''' <summary>
     ''' Draws a black frame 5 pixels below the top, leaving a gap from x=10 to x=50 for the caption,
-    ''' sized from the clip rectangle. LocationChanged calls Refresh, which invalidates the whole
+    ''' sized from the client rectangle. LocationChanged calls Refresh, which invalidates the whole
     ''' box, so the clip then covers the full area.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
@@ -582,11 +582,12 @@ Public Class GrafikLinjeFormulär
         Const DownOffset As Integer = 5
 
         ' Draw line to screen.
-        gr.DrawLine(BlackPen, 0, DownOffset, 0, e.ClipRectangle.Height - 2)
+        gr.DrawLine(BlackPen, 0, DownOffset, 0, GroupBox1.ClientRectangle.Height - 2)
         gr.DrawLine(BlackPen, 0, DownOffset, 10, DownOffset)
-        gr.DrawLine(BlackPen, 50, DownOffset, e.ClipRectangle.Width - 2, DownOffset)
-        gr.DrawLine(BlackPen, e.ClipRectangle.Width - 2, DownOffset, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        gr.DrawLine(BlackPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        gr.DrawLine(BlackPen, 50, DownOffset, GroupBox1.ClientRectangle.Width - 2, DownOffset)
+        gr.DrawLine(BlackPen, GroupBox1.ClientRectangle.Width - 2, DownOffset, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2)
+        gr.DrawLine(BlackPen, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2, 0, GroupBox1.ClientRectangle.Height - 2)
+        BlackPen.Dispose()
 
 
     End Sub
@@ -642,11 +643,12 @@ Public Class GrafikLinjeFormulär
         Const DownOffset As Integer = 5
 
         ' Draw line to screen.
-        gr.DrawLine(BlackPen, 0, DownOffset, 0, e.ClipRectangle.Height - 2)
+        gr.DrawLine(BlackPen, 0, DownOffset, 0, GroupBox2.ClientRectangle.Height - 2)
         gr.DrawLine(BlackPen, 0, DownOffset, 10, DownOffset)
-        gr.DrawLine(BlackPen, 102, DownOffset, e.ClipRectangle.Width - 2, DownOffset)
-        gr.DrawLine(BlackPen, e.ClipRectangle.Width - 2, DownOffset, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        gr.DrawLine(BlackPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        gr.DrawLine(BlackPen, 102, DownOffset, GroupBox2.ClientRectangle.Width - 2, DownOffset)
+        gr.DrawLine(BlackPen, GroupBox2.ClientRectangle.Width - 2, DownOffset, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2)
+        gr.DrawLine(BlackPen, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2)
+        BlackPen.Dispose()
 
 
     End Sub
@@ -660,11 +662,12 @@ Public Class GrafikLinjeFormulär
         Const DownOffset As Integer = 5
 
         ' Draw line to screen.
-        gr.DrawLine(BlackPen, 0, DownOffset, 0, e.ClipRectangle.Height - 2)
+        gr.DrawLine(BlackPen, 0, DownOffset, 0, GroupBox3.ClientRectangle.Height - 2)
         gr.DrawLine(BlackPen, 0, DownOffset, 5, DownOffset)
-        gr.DrawLine(BlackPen, 55, DownOffset, e.ClipRectangle.Width - 2, DownOffset)
-        gr.DrawLine(BlackPen, e.ClipRectangle.Width - 2, DownOffset, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        gr.DrawLine(BlackPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        gr.DrawLine(BlackPen, 55, DownOffset, GroupBox3.ClientRectangle.Width - 2, DownOffset)
+        gr.DrawLine(BlackPen, GroupBox3.ClientRectangle.Width - 2, DownOffset, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2)
+        gr.DrawLine(BlackPen, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2, 0, GroupBox3.ClientRectangle.Height - 2)
+        BlackPen.Dispose()
     End Sub
 
 
@@ -703,7 +706,7 @@ Public Class GrafikLinjeFormulär
 
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafiklinjeObjekt.linjeLabel.Left = MyGrafiklinjeObjekt.XPosP
+                If Not IsNothing(MyGrafiklinjeObjekt.linjeLabel) Then MyGrafiklinjeObjekt.linjeLabel.Left = MyGrafiklinjeObjekt.XPosP
             End If
 
         End If
@@ -831,7 +834,7 @@ Public Class GrafikLinjeFormulär
             ApplyYPos()
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafiklinjeObjekt.linjeLabel.Top = MyGrafiklinjeObjekt.YPosP
+                If Not IsNothing(MyGrafiklinjeObjekt.linjeLabel) Then MyGrafiklinjeObjekt.linjeLabel.Top = MyGrafiklinjeObjekt.YPosP
             End If
 
         End If
@@ -899,7 +902,7 @@ Public Class GrafikLinjeFormulär
             ApplyBredd()
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafiklinjeObjekt.linjeLabel.Width = MyGrafiklinjeObjekt.BreddP
+                If Not IsNothing(MyGrafiklinjeObjekt.linjeLabel) Then MyGrafiklinjeObjekt.linjeLabel.Width = MyGrafiklinjeObjekt.BreddP
             End If
 
         End If
@@ -946,7 +949,7 @@ Public Class GrafikLinjeFormulär
             ApplyLängd()
             If Objectvalidated Then
                 PopulatePosTextBoxes()
-                MyGrafiklinjeObjekt.linjeLabel.Height = MyGrafiklinjeObjekt.LängdP
+                If Not IsNothing(MyGrafiklinjeObjekt.linjeLabel) Then MyGrafiklinjeObjekt.linjeLabel.Height = MyGrafiklinjeObjekt.LängdP
             End If
 
         End If
@@ -1010,10 +1013,11 @@ Public Class GrafikLinjeFormulär
     End Sub
 
     ''' <summary>
-    ''' The length shrinks by one, followed by the same resize, reposition and refresh.
+    ''' The length shrinks by one while it is above 1, followed by the same resize, reposition and refresh.
     ''' </summary>
     Private Sub DownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownButton.Click
         ' Minskar storleken av Linjen
+        If MyGrafiklinjeObjekt.LängdP <= 1 Then Exit Sub
         MyGrafiklinjeObjekt.LängdP = MyGrafiklinjeObjekt.LängdP - 1
         MyGrafiklinjeObjekt.Sizelinjelabel(MyGrafiklinjeObjekt)
         MyGrafiklinjeObjekt.PlaceStreckLabel(MyGrafiklinjeObjekt)
@@ -1083,12 +1087,12 @@ Public Class GrafikLinjeFormulär
     End Sub
 
     ''' <summary>
-    ''' Steps up only while the thickness is above 0 and below LängdP. With LängdP 10 and thickness
-    ''' 9, it becomes 10; at thickness 0 this button does nothing.
+    ''' Steps up only while the result stays below LängdP. With LängdP 10 and thickness 8, it
+    ''' becomes 9; at thickness 9 this button does nothing, and from 0 it steps to 1.
     ''' </summary>
     Private Sub TjockincButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TjockincButton.Click
         ' Ökar tjockleken av Linjen
-        If MyGrafiklinjeObjekt.Tjocklek > 0 And MyGrafiklinjeObjekt.Tjocklek < MyGrafiklinjeObjekt.LängdP Then
+        If MyGrafiklinjeObjekt.Tjocklek >= 0 And MyGrafiklinjeObjekt.Tjocklek + 1 < MyGrafiklinjeObjekt.LängdP Then
             MyGrafiklinjeObjekt.Tjocklek = MyGrafiklinjeObjekt.Tjocklek + 1
             MyGrafiklinjeObjekt.Sizelinjelabel(MyGrafiklinjeObjekt)
             MyGrafiklinjeObjekt.PlaceStreckLabel(MyGrafiklinjeObjekt)
@@ -1158,7 +1162,7 @@ Public Class GrafikLinjeFormulär
     End Sub
 
     ''' <summary>
-    ''' Accepts any positive Single, such as "0.5", and writes it back through Str. Zero, a negative
+    ''' Accepts any positive Single, such as "0.5", and writes it back through CStr. Zero, a negative
     ''' number or text turns the box red and keeps the old rate.
     ''' </summary>
     Private Sub UpdateRateTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateRateTextBox.LostFocus
@@ -1168,7 +1172,7 @@ Public Class GrafikLinjeFormulär
         If IsNumeric(InputText) Then
             s = CSng(InputText)
             If s > 0 Then
-                UpdateRateTextBox.Text = Str(s)
+                UpdateRateTextBox.Text = CStr(s)
                 MyGrafiklinjeObjekt.UpdateRate = s
             Else
                 UpdateRateTextBox.BackColor = Color.Red
