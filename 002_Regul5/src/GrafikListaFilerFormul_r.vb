@@ -133,6 +133,7 @@ Public Class GrafikListaFilerFormulär
         Try
             Dim test As System.Drawing.Image
             test = System.Drawing.Image.FromFile(filename)
+            test.Dispose()
         Catch err As System.OutOfMemoryException
             Return False
         End Try
@@ -155,7 +156,9 @@ Public Class GrafikListaFilerFormulär
             PictureBox1.Visible = True
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
             Me.Width = SmallWidth + PictureBox1.Width + 10
+            Dim OldImage As System.Drawing.Image = PictureBox1.Image
             PictureBox1.Image = System.Drawing.Image.FromFile(FileList(Row))
+            If OldImage IsNot Nothing Then OldImage.Dispose()
         ElseIf Row >= 0 AndAlso FileType = False Then
             'Play Sound
             StopButton.Visible = True
