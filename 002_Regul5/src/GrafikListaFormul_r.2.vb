@@ -109,7 +109,7 @@ Partial Public Class GrafikListaFormulär
 
         ' With AntalObjekt = 4, Index gets slots 0 to 4. The loop reads list slots 1 to 3 into
         ' rows 0 to 2, so list slot 0 and the last counted slot are not shown. Rows.Add appends a
-        ' row, and Rows(x - 1) is that new row only while every earlier slot was non-empty.
+        ' row, and an empty slot gets an empty row so that Rows(x - 1) is always that new row.
         AntalObjekt = RegModul.Grafik.AntalObjekt(RegModul.BasicInfo.VBild)
         ReDim Index(AntalObjekt)
         For x = 1 To AntalObjekt - 1
@@ -141,6 +141,8 @@ Partial Public Class GrafikListaFormulär
                 ' SetRowEnable greys the row text and also hides or shows the object itself, so
                 ' filling the grid has a visible effect on the page.
                 SetRowEnable(x - 1, RegModul.Grafik.Grafiklista(RegModul.BasicInfo.VBild)(x).Used)
+            Else
+                DataGridView1.Rows.Add()
             End If
         Next x
 
@@ -303,17 +305,13 @@ Partial Public Class GrafikListaFormulär
                     SigNummerText = Str(MyObject.Bstartindex)
                 End If
 
-            Case "bildvisning"
+            Case "Bildvisning"
 
-                FileNameText = MyObject.PictureFileName
-
-                If MyObject.Repeat = True Then
-                    SigTypText = "-"
-                    SigNummerText = "-"
-                Else
-                    SigTypText = "B()"
-                    SigNummerText = Str(MyObject.BStartindex)
-                End If
+                ' A picture display shows image number A(AIndex) and has one file per image, so
+                ' the file cell stays empty.
+                FileNameText = ""
+                SigTypText = "A()"
+                SigNummerText = "A " & Str(MyObject.AIndex)
 
 
             Case Else
