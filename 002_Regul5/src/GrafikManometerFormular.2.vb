@@ -252,8 +252,8 @@ Partial Public Class GrafikManometerFormular
         SkalColorLabel.Text = ""
         UnitColorLabel.BackColor = MyGrafikManometerObjekt.UnitColor
 
-        If MyGrafikManometerObjekt.Border = True Then RamCheckBox.Visible = True _
-        Else RamCheckBox.Visible = False
+        If MyGrafikManometerObjekt.Border = True Then RamCheckBox.Checked = True _
+        Else RamCheckBox.Checked = False
 
         PopulatePosTextBoxes()
 
@@ -298,7 +298,7 @@ Partial Public Class GrafikManometerFormular
         Unit3TextBox.Text = MyGrafikManometerObjekt.UnitText(3)
         UnitYOffsetTextBox.Text = MyGrafikManometerObjekt.UnitYOffset
 
-        BGInvisbleCheckBox.Visible = MyGrafikManometerObjekt.BGInvisible
+        BGInvisbleCheckBox.Checked = MyGrafikManometerObjekt.BGInvisible
         If MyGrafikManometerObjekt.BGInvisible = True Then
             ManometerBackColorLabel.Enabled = False
         Else
@@ -308,7 +308,7 @@ Partial Public Class GrafikManometerFormular
         OwnTimerUsedCheckBox.Checked = MyGrafikManometerObjekt.OwnTimerUsed
         ' Str of the rounded value gives, for example, " 0.25" for 0.2468. It has a leading space
         ' and always uses a period as the separator, whatever the locale.
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafikManometerObjekt.UpdateRate, 2))
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikManometerObjekt.UpdateRate, 2))
 
         ' The checkbox is set again here, together with enabling the rate box only when the
         ' object's own timer is used.
