@@ -167,7 +167,7 @@ Partial Public Class GrafikManometerFormular
         End If
     End Sub
     ''' <summary>
-    ''' Accepts 1 to 10 as SigNummer; anything else turns the box red and the old number stays.
+    ''' Accepts 1 to 500 as SigNummer; anything else turns the box red and the old number stays.
     ''' ValidationCheck then applies the narrower per-type range, so with SigTyp 1 the entry 9 is
     ''' stored but disables Apply.
     ''' </summary>
@@ -178,7 +178,7 @@ Partial Public Class GrafikManometerFormular
         If IsNumeric(SignalValw) Then
             ' Numeric text with decimals is rounded, so "3.7" becomes 4.
             SignalVal = CLng(SignalValw)
-            If (SignalVal > 0) And (SignalVal < 11) Then
+            If (SignalVal > 0) And (SignalVal < 501) Then
                 LValueTextBox.Text = Str(SignalVal)
                 MyGrafikManometerObjekt.SigNummer = SignalVal
             Else
@@ -197,7 +197,7 @@ Partial Public Class GrafikManometerFormular
     End Sub
     ''' <summary>
     ''' Draws the frame by hand with its top edge 5 px down, leaving the span from x 10 to 50 open
-    ''' for the caption; the sizes come from the clip rectangle of this paint.
+    ''' for the caption; the sizes come from the client rectangle of the box.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
         Dim graphics As System.Drawing.Graphics
@@ -208,20 +208,21 @@ Partial Public Class GrafikManometerFormular
 
         ' ------------------ draw the left side lines --------------
 
-        graphics.DrawLine(editpen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, 0, 5, 0, GroupBox1.ClientRectangle.Height - 2)
         graphics.DrawLine(editpen, 0, 5, 10, 5)
 
         ' ------------------ draw the top side line right of label ----
 
-        graphics.DrawLine(editpen, 50, 5, e.ClipRectangle.Width - 2, 5)
+        graphics.DrawLine(editpen, 50, 5, GroupBox1.ClientRectangle.Width - 2, 5)
 
         ' ------------------ draw the right side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox1.ClientRectangle.Width - 2, 5, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2)
 
         ' ------------------ draw the bottom side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2, 0, GroupBox1.ClientRectangle.Height - 2)
+        editpen.Dispose()
     End Sub
     ''' <summary>
     ''' Handled and SuppressKeyPress keep Enter from reaching the text box; only validation runs.
@@ -270,20 +271,21 @@ Partial Public Class GrafikManometerFormular
 
         ' ------------------ draw the left side lines --------------
 
-        graphics.DrawLine(editpen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, 0, 5, 0, GroupBox2.ClientRectangle.Height - 2)
         graphics.DrawLine(editpen, 0, 5, 10, 5)
 
         ' ------------------ draw the top side line right of label ----
 
-        graphics.DrawLine(editpen, 102, 5, e.ClipRectangle.Width - 2, 5)
+        graphics.DrawLine(editpen, 102, 5, GroupBox2.ClientRectangle.Width - 2, 5)
 
         ' ------------------ draw the right side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox2.ClientRectangle.Width - 2, 5, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2)
 
         ' ------------------ draw the bottom side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2)
+        editpen.Dispose()
 
     End Sub
 
@@ -299,20 +301,21 @@ Partial Public Class GrafikManometerFormular
 
         ' ------------------ draw the left side lines --------------
 
-        graphics.DrawLine(editpen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, 0, 5, 0, GroupBox3.ClientRectangle.Height - 2)
         graphics.DrawLine(editpen, 0, 5, 5, 5)
 
         ' ------------------ draw the top side line right of label ----
 
-        graphics.DrawLine(editpen, 85, 5, e.ClipRectangle.Width - 2, 5)
+        graphics.DrawLine(editpen, 85, 5, GroupBox3.ClientRectangle.Width - 2, 5)
 
         ' ------------------ draw the right side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox3.ClientRectangle.Width - 2, 5, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2)
 
         ' ------------------ draw the bottom side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2, 0, GroupBox3.ClientRectangle.Height - 2)
+        editpen.Dispose()
 
     End Sub
 
@@ -328,20 +331,21 @@ Partial Public Class GrafikManometerFormular
 
         ' ------------------ draw the left side lines --------------
 
-        graphics.DrawLine(editpen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, 0, 5, 0, GroupBox4.ClientRectangle.Height - 2)
         graphics.DrawLine(editpen, 0, 5, 5, 5)
 
         ' ------------------ draw the top side line right of label ----
 
-        graphics.DrawLine(editpen, 80, 5, e.ClipRectangle.Width - 2, 5)
+        graphics.DrawLine(editpen, 80, 5, GroupBox4.ClientRectangle.Width - 2, 5)
 
         ' ------------------ draw the right side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox4.ClientRectangle.Width - 2, 5, GroupBox4.ClientRectangle.Width - 2, GroupBox4.ClientRectangle.Height - 2)
 
         ' ------------------ draw the bottom side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox4.ClientRectangle.Width - 2, GroupBox4.ClientRectangle.Height - 2, 0, GroupBox4.ClientRectangle.Height - 2)
+        editpen.Dispose()
     End Sub
 
     ''' <summary>
@@ -356,20 +360,21 @@ Partial Public Class GrafikManometerFormular
 
         ' ------------------ draw the left side lines --------------
 
-        graphics.DrawLine(editpen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, 0, 5, 0, GroupBox5.ClientRectangle.Height - 2)
         graphics.DrawLine(editpen, 0, 5, 5, 5)
 
         ' ------------------ draw the top side line right of label ----
 
-        graphics.DrawLine(editpen, 50, 5, e.ClipRectangle.Width - 2, 5)
+        graphics.DrawLine(editpen, 50, 5, GroupBox5.ClientRectangle.Width - 2, 5)
 
         ' ------------------ draw the right side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox5.ClientRectangle.Width - 2, 5, GroupBox5.ClientRectangle.Width - 2, GroupBox5.ClientRectangle.Height - 2)
 
         ' ------------------ draw the bottom side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox5.ClientRectangle.Width - 2, GroupBox5.ClientRectangle.Height - 2, 0, GroupBox5.ClientRectangle.Height - 2)
+        editpen.Dispose()
     End Sub
 
     ''' <summary>
@@ -384,20 +389,21 @@ Partial Public Class GrafikManometerFormular
 
         ' ------------------ draw the left side lines --------------
 
-        graphics.DrawLine(editpen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, 0, 5, 0, GroupBox6.ClientRectangle.Height - 2)
         graphics.DrawLine(editpen, 0, 5, 5, 5)
 
         ' ------------------ draw the top side line right of label ----
 
-        graphics.DrawLine(editpen, 45, 5, e.ClipRectangle.Width - 2, 5)
+        graphics.DrawLine(editpen, 45, 5, GroupBox6.ClientRectangle.Width - 2, 5)
 
         ' ------------------ draw the right side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox6.ClientRectangle.Width - 2, 5, GroupBox6.ClientRectangle.Width - 2, GroupBox6.ClientRectangle.Height - 2)
 
         ' ------------------ draw the bottom side line ----
 
-        graphics.DrawLine(editpen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        graphics.DrawLine(editpen, GroupBox6.ClientRectangle.Width - 2, GroupBox6.ClientRectangle.Height - 2, 0, GroupBox6.ClientRectangle.Height - 2)
+        editpen.Dispose()
     End Sub
     ''' <summary>
     ''' The dialog opens on the current needle colour; Cancel changes nothing, OK stores the colour,
@@ -684,11 +690,12 @@ Partial Public Class GrafikManometerFormular
         End If
     End Sub
     Private Sub DownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownButton.Click
-        ' No range check here, so repeated clicks take LängdP to 0; from then on UpButton no
-        ' longer grows it, while the height box accepts values from 1 upward.
-        MyGrafikManometerObjekt.LängdP = MyGrafikManometerObjekt.LängdP - 1
-        MyGrafikManometerObjekt.SizeManometerlabel(MyGrafikManometerObjekt)
-        PopulatePosTextBoxes()
+        ' Stops at 1, the lowest value the height box accepts, so UpButton can always grow it.
+        If MyGrafikManometerObjekt.LängdP > 1 Then
+            MyGrafikManometerObjekt.LängdP = MyGrafikManometerObjekt.LängdP - 1
+            MyGrafikManometerObjekt.SizeManometerlabel(MyGrafikManometerObjekt)
+            PopulatePosTextBoxes()
+        End If
     End Sub
     ''' <summary>
     ''' Only the object's Border flag changes; nothing is redrawn here.
