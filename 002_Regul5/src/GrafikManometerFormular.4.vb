@@ -338,8 +338,12 @@ Partial Public Class GrafikManometerFormular
             ' The scale font label is drawn in the scale colour, so it previews how the labels
             ' will look.
             SkalFontLabel.ForeColor = ColorDialog1.Color
-            meteraxislabels1.SetColor(MyGrafikManometerObjekt.ManometerScaleColor)
-            meteraxis1.SetColor(MyGrafikManometerObjekt.ManometerScaleColor)
+            If Not IsNothing(meteraxislabels1) Then
+                meteraxislabels1.SetColor(MyGrafikManometerObjekt.ManometerScaleColor)
+            End If
+            If Not IsNothing(meteraxis1) Then
+                meteraxis1.SetColor(MyGrafikManometerObjekt.ManometerScaleColor)
+            End If
             ' The rebuild recreates the axis and labels with ManometerScaleColor, so the colours
             ' set just above are applied to the new objects as well.
             ApplyNewManometerConfiguration()
