@@ -244,11 +244,14 @@ Public Class GrafikRotameterFormulär
         Dim ImageLoadedOK As Boolean = False
         PictureBox1.BackgroundImageLayout = ImageLayout.Stretch
         If System.IO.File.Exists(PictureFullFileName) Then
-            ' The file is opened once each for width, height and display, and the three Image
-            ' objects are distinct.
-            PictureWidth = Image.FromFile(PictureFullFileName).Width
-            PictureHeight = Image.FromFile(PictureFullFileName).Height
-            PictureBox1.BackgroundImage = Image.FromFile(PictureFullFileName)
+            ' The file is opened once. The same Image gives width and height and is displayed,
+            ' and the image it replaces is disposed.
+            Dim LoadedImage As Image = Image.FromFile(PictureFullFileName)
+            Dim OldImage As Image = PictureBox1.BackgroundImage
+            PictureWidth = LoadedImage.Width
+            PictureHeight = LoadedImage.Height
+            PictureBox1.BackgroundImage = LoadedImage
+            If OldImage IsNot Nothing Then OldImage.Dispose()
         Else
             MsgBox("Kan inte hitta bakgrundsbilden " _
                     & System.IO.Path.GetFileName(PictureFullFileName), , _
@@ -416,7 +419,7 @@ Public Class GrafikRotameterFormulär
         ' and comes back here. Because the value already matches the object on the second pass,
         ' the chain stops.
         OwnTimerUsedCheckBox.Checked = MyGrafikRotameterObjekt.OwnTimerUsed
-        UpdateRateTextBox.Text = Str(Math.Round(CDbl( MyGrafikRotameterObjekt.UpdateRate),2))
+        UpdateRateTextBox.Text = CStr(Math.Round(CDbl( MyGrafikRotameterObjekt.UpdateRate),2))
         If MyGrafikRotameterObjekt.OwnTimerUsed Then
             OwnTimerUsedCheckBox.Checked = True
             UpdateRateTextBox.Enabled = True
@@ -600,13 +603,14 @@ Public Class GrafikRotameterFormulär
         If Not InfoPlaceLabel.Visible = True Then
             Dim g As Graphics = e.Graphics
             Dim pen As New Pen(Color.Black, 1)
-            g.DrawLine(pen, 0, 5, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 0, 5, 0, GroupBox1.Height - 2)
             g.DrawLine(pen, 0, 5, 10, 5)
-            g.DrawLine(pen, 50, 5, e.ClipRectangle.Width - 2, 5)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, 5, _
-                                e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, _
-                            e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 50, 5, GroupBox1.Width - 2, 5)
+            g.DrawLine(pen, GroupBox1.Width - 2, 5, _
+                                GroupBox1.Width - 2, GroupBox1.Height - 2)
+            g.DrawLine(pen, GroupBox1.Width - 2, _
+                            GroupBox1.Height - 2, 0, GroupBox1.Height - 2)
+            pen.Dispose()
         End If
     End Sub
 
@@ -655,13 +659,14 @@ Public Class GrafikRotameterFormulär
         If Not InfoPlaceLabel.Visible = True Then
             Dim g As Graphics = e.Graphics
             Dim pen As New Pen(Color.Black, 1)
-            g.DrawLine(pen, 0, 5, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 0, 5, 0, GroupBox2.Height - 2)
             g.DrawLine(pen, 0, 5, 10, 5)
-            g.DrawLine(pen, 102, 5, e.ClipRectangle.Width - 2, 5)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, 5, _
-                                e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, _
-                            e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 102, 5, GroupBox2.Width - 2, 5)
+            g.DrawLine(pen, GroupBox2.Width - 2, 5, _
+                                GroupBox2.Width - 2, GroupBox2.Height - 2)
+            g.DrawLine(pen, GroupBox2.Width - 2, _
+                            GroupBox2.Height - 2, 0, GroupBox2.Height - 2)
+            pen.Dispose()
         End If
     End Sub
 
@@ -672,13 +677,14 @@ Public Class GrafikRotameterFormulär
         if not MyGrafikRotameterObjekt.BGUsed = True Then Exit Sub
             Dim g As Graphics = e.Graphics
             Dim pen As New Pen(Color.Black, 1)
-            g.DrawLine(pen, 0, 5, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 0, 5, 0, GroupBox3.Height - 2)
             g.DrawLine(pen, 0, 5, 5, 5)
-            g.DrawLine(pen, 85, 5, e.ClipRectangle.Width - 2, 5)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, 5, _
-                                e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, _
-                            e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 85, 5, GroupBox3.Width - 2, 5)
+            g.DrawLine(pen, GroupBox3.Width - 2, 5, _
+                                GroupBox3.Width - 2, GroupBox3.Height - 2)
+            g.DrawLine(pen, GroupBox3.Width - 2, _
+                            GroupBox3.Height - 2, 0, GroupBox3.Height - 2)
+            pen.Dispose()
     End Sub
 
     ''' <summary>
@@ -687,13 +693,14 @@ Public Class GrafikRotameterFormulär
     Private Sub GroupBox4_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox4.Paint
             Dim g As Graphics = e.Graphics
             Dim pen As New Pen(Color.Black, 1)
-            g.DrawLine(pen, 0, 5, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 0, 5, 0, GroupBox4.Height - 2)
             g.DrawLine(pen, 0, 5, 5, 5)
-            g.DrawLine(pen, 95, 5, e.ClipRectangle.Width - 2, 5)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, 5, _
-                                e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-            g.DrawLine(pen, e.ClipRectangle.Width - 2, _
-                            e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+            g.DrawLine(pen, 95, 5, GroupBox4.Width - 2, 5)
+            g.DrawLine(pen, GroupBox4.Width - 2, 5, _
+                                GroupBox4.Width - 2, GroupBox4.Height - 2)
+            g.DrawLine(pen, GroupBox4.Width - 2, _
+                            GroupBox4.Height - 2, 0, GroupBox4.Height - 2)
+            pen.Dispose()
     End Sub
     ''' <summary>
     ''' Repaints the hand-drawn frames after the dialog moves and keeps the dialog above the main
@@ -845,6 +852,7 @@ Public Class GrafikRotameterFormulär
                 e.Handled = True
         End Select
         PopulatePosTextBoxes()
+        ValidationCheck()
         TextBox1.Select()
     End Sub
 
@@ -899,6 +907,8 @@ Public Class GrafikRotameterFormulär
         Dim ImageObjectCount As Integer
         Dim HÖjd As Integer  
         Dim Bredd As Integer
+        ValidationCheck()
+        If Objectvalidated = False Then Exit Sub
         blinkTimer.Enabled = False
         If ObjectTag >= 0 Then Grafik.DeleteGraphicObject(BasicInfo.VBild, ObjectTag)
         Bredd = MyGrafikRotameterObjekt.PanelBreddP
@@ -1266,21 +1276,23 @@ Public Class GrafikRotameterFormulär
     Private Sub GroupBox5_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox5.Paint
         Dim g As Graphics = e.Graphics
         Dim pen As New Pen(Color.Black, 1)
-        g.DrawLine(pen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(pen, 0, 5, 0, GroupBox5.Height - 2)
         g.DrawLine(pen, 0, 5, 5, 5)
-        g.DrawLine(pen, 55, 5, e.ClipRectangle.Width - 2, 5)
-        g.DrawLine(pen, e.ClipRectangle.Width - 2, 5, _
-                            e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(pen, e.ClipRectangle.Width - 2, _
-                        e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(pen, 55, 5, GroupBox5.Width - 2, 5)
+        g.DrawLine(pen, GroupBox5.Width - 2, 5, _
+                            GroupBox5.Width - 2, GroupBox5.Height - 2)
+        g.DrawLine(pen, GroupBox5.Width - 2, _
+                        GroupBox5.Height - 2, 0, GroupBox5.Height - 2)
+        pen.Dispose()
     End Sub
 
     ''' <summary>
-    ''' Stores the flag, then lets PopulateForm, through SetValueTextBoxes, enable or disable the
-    ''' rate box to match.
+    ''' Stores the flag, then, once the button groups exist, lets PopulateForm, through
+    ''' SetValueTextBoxes, enable or disable the rate box to match.
     ''' </summary>
     Private Sub OwnTimerUsedCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OwnTimerUsedCheckBox.CheckedChanged
         MyGrafikRotameterObjekt.OwnTimerUsed = OwnTimerUsedCheckBox.Checked
+        If IsNothing(RiktningRadioButton) Then Exit Sub
         PopulateForm()
     End Sub
 
@@ -1295,7 +1307,7 @@ Public Class GrafikRotameterFormulär
         If IsNumeric(TempString) Then
             TextBox1Value = CSng(TempString)
             If TextBox1Value > 0 Then
-                UpdateRateTextBox.Text = Str(TextBox1Value)
+                UpdateRateTextBox.Text = CStr(TextBox1Value)
                 MyGrafikRotameterObjekt.UpdateRate = TextBox1Value
             Else
                 UpdateRateTextBox.BackColor = Color.Red
