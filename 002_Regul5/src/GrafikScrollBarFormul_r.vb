@@ -380,7 +380,7 @@ Public Class GrafikScrollBarFormulär
 
         ' Rounded to two decimals and written by Str, which always uses a period: 0.3333 becomes "
         ' 0.33".
-        UpdateRateTextBox.Text = Str(System.Math.Round(MyGrafikScrollBarObjekt.UpdateRate, 2))
+        UpdateRateTextBox.Text = CStr(System.Math.Round(MyGrafikScrollBarObjekt.UpdateRate, 2))
         ' Setting Checked to its current value raises no CheckedChanged, so calling PopulateForm
         ' from that handler doesn't loop. The rate box is editable only with an own timer.
         If MyGrafikScrollBarObjekt.OwnTimerUsed = True Then
@@ -653,18 +653,17 @@ Public Class GrafikScrollBarFormulär
 
     ''' <summary>
     ''' Draws GroupBox1's frame by hand, leaving a gap from x 10 to 50 for the title. The right and
-    ''' bottom edges use e.ClipRectangle, which matches the box only on a full repaint; the Refresh
-    ''' calls in LocationChanged produce one.
+    ''' bottom edges follow the box's client rectangle.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
         ' Get graphics form the event handler 
         Dim g As Graphics = e.Graphics
-        Dim myPen As New Pen(Color.Black, 1)
-        g.DrawLine(myPen, 0, 5, 0, CInt(e.ClipRectangle.Height - 2))
+        Dim myPen As Pen = Pens.Black
+        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox1.ClientRectangle.Height - 2))
         g.DrawLine(myPen, 0, 5, 10, 5)
-        g.DrawLine(myPen, 50, 5, CInt(e.ClipRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), 5, CInt(e.ClipRectangle.Width - 2), (e.ClipRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), (e.ClipRectangle.Height - 2), 0, CInt(e.ClipRectangle.Height - 2))
+        g.DrawLine(myPen, 50, 5, CInt(GroupBox1.ClientRectangle.Width - 2), 5)
+        g.DrawLine(myPen, CInt(GroupBox1.ClientRectangle.Width - 2), 5, CInt(GroupBox1.ClientRectangle.Width - 2), (GroupBox1.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, CInt(GroupBox1.ClientRectangle.Width - 2), (GroupBox1.ClientRectangle.Height - 2), 0, CInt(GroupBox1.ClientRectangle.Height - 2))
     End Sub
 
     ''' <summary>
@@ -710,12 +709,12 @@ Public Class GrafikScrollBarFormulär
     ''' </summary>
     Private Sub GroupBox2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox2.Paint
         Dim g As Graphics = e.Graphics
-        Dim myPen As New Pen(Color.Black, 1)
-        g.DrawLine(myPen, 0, 5, 0, CInt(e.ClipRectangle.Height - 2))
+        Dim myPen As Pen = Pens.Black
+        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox2.ClientRectangle.Height - 2))
         g.DrawLine(myPen, 0, 5, 10, 5)
-        g.DrawLine(myPen, 102, 5, CInt(e.ClipRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), 5, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2), 0, CInt(e.ClipRectangle.Height - 2))
+        g.DrawLine(myPen, 102, 5, CInt(GroupBox2.ClientRectangle.Width - 2), 5)
+        g.DrawLine(myPen, CInt(GroupBox2.ClientRectangle.Width - 2), 5, CInt(GroupBox2.ClientRectangle.Width - 2), CInt(GroupBox2.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, CInt(GroupBox2.ClientRectangle.Width - 2), CInt(GroupBox2.ClientRectangle.Height - 2), 0, CInt(GroupBox2.ClientRectangle.Height - 2))
     End Sub
 
     ''' <summary>
@@ -723,12 +722,12 @@ Public Class GrafikScrollBarFormulär
     ''' </summary>
     Private Sub GroupBox3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox3.Paint
         Dim g As Graphics = e.Graphics
-        Dim myPen As New Pen(Color.Black, 1)
-        g.DrawLine(myPen, 0, 5, 0, CInt(e.ClipRectangle.Height - 2))
+        Dim myPen As Pen = Pens.Black
+        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox3.ClientRectangle.Height - 2))
         g.DrawLine(myPen, 0, 5, 5, 5)
-        g.DrawLine(myPen, 55, 5, CInt(e.ClipRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), 5, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2), 0, CInt(e.ClipRectangle.Height - 2))
+        g.DrawLine(myPen, 55, 5, CInt(GroupBox3.ClientRectangle.Width - 2), 5)
+        g.DrawLine(myPen, CInt(GroupBox3.ClientRectangle.Width - 2), 5, CInt(GroupBox3.ClientRectangle.Width - 2), CInt(GroupBox3.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, CInt(GroupBox3.ClientRectangle.Width - 2), CInt(GroupBox3.ClientRectangle.Height - 2), 0, CInt(GroupBox3.ClientRectangle.Height - 2))
     End Sub
 
     ''' <summary>
@@ -736,12 +735,12 @@ Public Class GrafikScrollBarFormulär
     ''' </summary>
     Private Sub GroupBox4_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox4.Paint
         Dim g As Graphics = e.Graphics
-        Dim myPen As New Pen(Color.Black, 1)
-        g.DrawLine(myPen, 0, 5, 0, CInt(e.ClipRectangle.Height - 2))
+        Dim myPen As Pen = Pens.Black
+        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox4.ClientRectangle.Height - 2))
         g.DrawLine(myPen, 0, 5, 5, 5)
-        g.DrawLine(myPen, 35, 5, CInt(e.ClipRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), 5, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2), 0, CInt(e.ClipRectangle.Height - 2))
+        g.DrawLine(myPen, 35, 5, CInt(GroupBox4.ClientRectangle.Width - 2), 5)
+        g.DrawLine(myPen, CInt(GroupBox4.ClientRectangle.Width - 2), 5, CInt(GroupBox4.ClientRectangle.Width - 2), CInt(GroupBox4.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, CInt(GroupBox4.ClientRectangle.Width - 2), CInt(GroupBox4.ClientRectangle.Height - 2), 0, CInt(GroupBox4.ClientRectangle.Height - 2))
     End Sub
 
     ''' <summary>
@@ -749,12 +748,12 @@ Public Class GrafikScrollBarFormulär
     ''' </summary>
     Private Sub GroupBox5_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox5.Paint
         Dim g As Graphics = e.Graphics
-        Dim myPen As New Pen(Color.Black, 1)
-        g.DrawLine(myPen, 0, 5, 0, CInt(e.ClipRectangle.Height - 2))
+        Dim myPen As Pen = Pens.Black
+        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox5.ClientRectangle.Height - 2))
         g.DrawLine(myPen, 0, 5, 5, 5)
-        g.DrawLine(myPen, 55, 5, CInt(e.ClipRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), 5, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(e.ClipRectangle.Width - 2), CInt(e.ClipRectangle.Height - 2), 0, CInt(e.ClipRectangle.Height - 2))
+        g.DrawLine(myPen, 55, 5, CInt(GroupBox5.ClientRectangle.Width - 2), 5)
+        g.DrawLine(myPen, CInt(GroupBox5.ClientRectangle.Width - 2), 5, CInt(GroupBox5.ClientRectangle.Width - 2), CInt(GroupBox5.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, CInt(GroupBox5.ClientRectangle.Width - 2), CInt(GroupBox5.ClientRectangle.Height - 2), 0, CInt(GroupBox5.ClientRectangle.Height - 2))
     End Sub
 
     ''' <summary>
@@ -1064,12 +1063,15 @@ Public Class GrafikScrollBarFormulär
 
 
     ''' <summary>
-    ''' Shrinks the length by one pixel; unlike UpButton, no LängdP test comes before the step.
+    ''' Shrinks the length by one pixel only while it is above 1, so it stops at the lowest value
+    ''' ApplyLängd accepts.
     ''' </summary>
     Private Sub DownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownButton.Click
-        MyGrafikScrollBarObjekt.LängdP -= 1
-        MyGrafikScrollBarObjekt.SizeScrollBarPanel(MyGrafikScrollBarObjekt)
-        PopulatePosTextBoxes()
+        If MyGrafikScrollBarObjekt.LängdP > 1 Then
+            MyGrafikScrollBarObjekt.LängdP -= 1
+            MyGrafikScrollBarObjekt.SizeScrollBarPanel(MyGrafikScrollBarObjekt)
+            PopulatePosTextBoxes()
+        End If
 
     End Sub
 
@@ -1272,7 +1274,7 @@ Public Class GrafikScrollBarFormulär
         If IsNumeric(TextStr) Then
             Rate = CType(TextStr, Single)
             If Rate > 0 Then
-                UpdateRateTextBox.Text = Str(Rate)
+                UpdateRateTextBox.Text = CStr(Rate)
                 MyGrafikScrollBarObjekt.UpdateRate = Rate
             Else
                 UpdateRateTextBox.BackColor = System.Drawing.Color.Red
