@@ -309,7 +309,7 @@ Public Class GrafikSprayFormulär
         OwnTimerUsedCheckBox.Checked = MyGrafikSprayObjekt.OwnTimerUsed
         ' The rate is shown rounded to two decimals, and Str adds a leading space: 1.5 becomes "
         ' 1.5".
-        UpdateRateTextBox.Text = Str(Math.Round(CDbl(MyGrafikSprayObjekt.UpdateRate), 2))
+        UpdateRateTextBox.Text = CStr(Math.Round(CDbl(MyGrafikSprayObjekt.UpdateRate), 2))
 
         'Kolla om egen timer används.
 
@@ -628,8 +628,7 @@ Public Class GrafikSprayFormulär
     End Sub
     ''' <summary>
     ''' Draws the group border by hand in black, leaving a gap from x=10 to x=50 in the top line for
-    ''' the title. The lines follow ClipRectangle, which spans the whole box when the box is fully
-    ''' refreshed, as LocationChanged does.
+    ''' the title. The lines follow the box's client rectangle.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
 
@@ -639,11 +638,12 @@ Public Class GrafikSprayFormulär
         If InfoPlaceLabel.Visible Then Exit Sub
         g = e.Graphics
         Dim PenKoord As New Pen(Color.Black, 1)
-        g.DrawLine(PenKoord, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 0, 5, 0, GroupBox1.ClientRectangle.Height - 2)
         g.DrawLine(PenKoord, 0, 5, 10, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, 50, 5, e.ClipRectangle.Width - 2, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 50, 5, GroupBox1.ClientRectangle.Width - 2, 5)               'Del av vänsterlinjen
+        g.DrawLine(PenKoord, GroupBox1.ClientRectangle.Width - 2, 5, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2)
+        g.DrawLine(PenKoord, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2, 0, GroupBox1.ClientRectangle.Height - 2)
+        PenKoord.Dispose()
 
     End Sub
 
@@ -699,11 +699,12 @@ Public Class GrafikSprayFormulär
 
         g = e.Graphics
         Dim PenKoord As New Pen(Color.Black, 1)
-        g.DrawLine(PenKoord, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 0, 5, 0, GroupBox2.ClientRectangle.Height - 2)
         g.DrawLine(PenKoord, 0, 5, 10, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, 102, 5, e.ClipRectangle.Width - 2, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 102, 5, GroupBox2.ClientRectangle.Width - 2, 5)               'Del av vänsterlinjen
+        g.DrawLine(PenKoord, GroupBox2.ClientRectangle.Width - 2, 5, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2)
+        g.DrawLine(PenKoord, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2)
+        PenKoord.Dispose()
     End Sub
 
     ''' <summary>
@@ -716,11 +717,12 @@ Public Class GrafikSprayFormulär
         Dim PenKoord As New Pen(Color.Black, 1)
 
         g = e.Graphics
-        g.DrawLine(PenKoord, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 0, 5, 0, GroupBox3.ClientRectangle.Height - 2)
         g.DrawLine(PenKoord, 0, 5, 5, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, 85, 5, e.ClipRectangle.Width - 2, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 85, 5, GroupBox3.ClientRectangle.Width - 2, 5)               'Del av vänsterlinjen
+        g.DrawLine(PenKoord, GroupBox3.ClientRectangle.Width - 2, 5, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2)
+        g.DrawLine(PenKoord, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2, 0, GroupBox3.ClientRectangle.Height - 2)
+        PenKoord.Dispose()
     End Sub
     ''' <summary>
     ''' Same border, with a title gap from x=5 to 70.
@@ -730,11 +732,12 @@ Public Class GrafikSprayFormulär
         Dim PenKoord As New Pen(Color.Black, 1)
 
         g = e.Graphics
-        g.DrawLine(PenKoord, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 0, 5, 0, GroupBox4.ClientRectangle.Height - 2)
         g.DrawLine(PenKoord, 0, 5, 5, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, 70, 5, e.ClipRectangle.Width - 2, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 70, 5, GroupBox4.ClientRectangle.Width - 2, 5)               'Del av vänsterlinjen
+        g.DrawLine(PenKoord, GroupBox4.ClientRectangle.Width - 2, 5, GroupBox4.ClientRectangle.Width - 2, GroupBox4.ClientRectangle.Height - 2)
+        g.DrawLine(PenKoord, GroupBox4.ClientRectangle.Width - 2, GroupBox4.ClientRectangle.Height - 2, 0, GroupBox4.ClientRectangle.Height - 2)
+        PenKoord.Dispose()
 
     End Sub
     Private Sub GroupBox5_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox5.Paint
@@ -743,11 +746,12 @@ Public Class GrafikSprayFormulär
         Dim PenKoord As New Pen(Color.Black, 1)
 
         g = e.Graphics
-        g.DrawLine(PenKoord, 0, 5, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 0, 5, 0, GroupBox5.ClientRectangle.Height - 2)
         g.DrawLine(PenKoord, 0, 5, 5, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, 70, 5, e.ClipRectangle.Width - 2, 5)               'Del av vänsterlinjen
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        g.DrawLine(PenKoord, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        g.DrawLine(PenKoord, 70, 5, GroupBox5.ClientRectangle.Width - 2, 5)               'Del av vänsterlinjen
+        g.DrawLine(PenKoord, GroupBox5.ClientRectangle.Width - 2, 5, GroupBox5.ClientRectangle.Width - 2, GroupBox5.ClientRectangle.Height - 2)
+        g.DrawLine(PenKoord, GroupBox5.ClientRectangle.Width - 2, GroupBox5.ClientRectangle.Height - 2, 0, GroupBox5.ClientRectangle.Height - 2)
+        PenKoord.Dispose()
     End Sub
 
 
@@ -897,7 +901,9 @@ Public Class GrafikSprayFormulär
         D = New Point(10, 120)
         Dim Punkte() As Point = {A, B, C, D}
 
-        Panel1.CreateGraphics.DrawPolygon(MyGrafikSprayObjekt.SprayPolygonPen, Punkte)
+        Using pg As Graphics = Panel1.CreateGraphics
+            pg.DrawPolygon(MyGrafikSprayObjekt.SprayPolygonPen, Punkte)
+        End Using
 
     End Sub
     ''' <summary>
@@ -929,17 +935,22 @@ Public Class GrafikSprayFormulär
 
         'Rita bilden
 
+        Dim OldImage As Image = DropPanel.BackgroundImage
+        DropPanel.BackgroundImage = Nothing
+        If Not IsNothing(OldImage) Then OldImage.Dispose()
         DropPanel.Refresh()
 
         ' When both sides are above 1 pixel, a filled rectangle or ellipse is drawn straight on
         ' the panel surface after Refresh has cleared the previous drawing.
         If MyGrafikSprayObjekt.DroppBredd > 1 And MyGrafikSprayObjekt.DroppHöjd > 1 Then
             DropPanel.Refresh()
-            If MyGrafikSprayObjekt.DropType = 1 Then           'Droppform rektangel
-                DropPanel.CreateGraphics.FillRectangle(MyGrafikSprayObjekt.SprayDrawDropBrush, xCenter, yCenter, MyGrafikSprayObjekt.DroppBredd, MyGrafikSprayObjekt.DroppHöjd)
-            Else                                                    'Droppform rund
-                DropPanel.CreateGraphics.FillEllipse(MyGrafikSprayObjekt.SprayDrawDropBrush, xCenter, yCenter, MyGrafikSprayObjekt.DroppBredd, MyGrafikSprayObjekt.DroppHöjd)
-            End If
+            Using pg As Graphics = DropPanel.CreateGraphics
+                If MyGrafikSprayObjekt.DropType = 1 Then           'Droppform rektangel
+                    pg.FillRectangle(MyGrafikSprayObjekt.SprayDrawDropBrush, xCenter, yCenter, MyGrafikSprayObjekt.DroppBredd, MyGrafikSprayObjekt.DroppHöjd)
+                Else                                                    'Droppform rund
+                    pg.FillEllipse(MyGrafikSprayObjekt.SprayDrawDropBrush, xCenter, yCenter, MyGrafikSprayObjekt.DroppBredd, MyGrafikSprayObjekt.DroppHöjd)
+                End If
+            End Using
         Else                                                    ' Bredd mindre än 2 pixlar
             '   Rita en linje istället
 
@@ -958,7 +969,9 @@ Public Class GrafikSprayFormulär
                 g.DrawLine(Mpen, xCenter - CInt(MyGrafikSprayObjekt.DroppBredd / 2), yCenter, xCenter + MyGrafikSprayObjekt.DroppBredd - 1, yCenter)
                 DropPanel.BackgroundImage = b
             End If
+            g.Dispose()
         End If
+        Mpen.Dispose()
     End Sub
 
     ''' <summary>
@@ -1617,7 +1630,7 @@ Public Class GrafikSprayFormulär
         If IsNumeric(TestText) Then
             Svar = CSng(TestText)
             If Svar > 0 Then
-                UpdateRateTextBox.Text = Str(Svar)          ' Sätt kontrollfältet till siffra, Tar bort ev tecken.
+                UpdateRateTextBox.Text = CStr(Svar)          ' Sätt kontrollfältet till siffra, Tar bort ev tecken.
                 MyGrafikSprayObjekt.UpdateRate = Svar     'Spara siffra i cellen
 
             Else
