@@ -247,9 +247,8 @@ Public Class GrafikStapelFormulär
 
 
         OwnTimerUsedCheckBox.Checked = MyGrafikStapelObjekt.OwnTimerUsed
-        ' Rounds to two decimals before Str. For example, 2.456 becomes " 2.46", with Str's
-        ' leading space and a period as the decimal point.
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafikStapelObjekt.UpdateRate, 2))
+        ' Rounds to two decimals, written in the current culture: 2.456 becomes "2.46" or "2,46".
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikStapelObjekt.UpdateRate, 2))
         ' Setting Checked raises CheckedChanged only when the value changes. The handler calls
         ' PopulateForm, which sets Checked to the value it already has, so the nesting stops after
         ' one level.
@@ -525,9 +524,8 @@ Public Class GrafikStapelFormulär
     End Sub
 
     ''' <summary>
-    ''' Draws a one-pixel frame inside the group box from the size of e.ClipRectangle. The top edge
-    ''' is drawn in two pieces, leaving x = 10 to 50 undrawn. A full Refresh, as done in
-    ''' LocationChanged, makes the clip rectangle the whole box.
+    ''' Draws a one-pixel frame inside the group box from the size of its client rectangle. The top
+    ''' edge is drawn in two pieces, leaving x = 10 to 50 undrawn.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
         ' Handles the Paint event.
@@ -535,12 +533,13 @@ Public Class GrafikStapelFormulär
         Dim Graf As Graphics = e.Graphics
         Dim blackPen As New Pen(Color.Black, 1)
 
-        Graf.DrawLine(blackPen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        Graf.DrawLine(blackPen, 0, 5, 0, GroupBox1.ClientRectangle.Height - 2)
         Graf.DrawLine(blackPen, 0, 5, 10, 5)
-        Graf.DrawLine(blackPen, 50, 5, e.ClipRectangle.Width - 2, 5)
+        Graf.DrawLine(blackPen, 50, 5, GroupBox1.ClientRectangle.Width - 2, 5)
 
-        Graf.DrawLine(blackPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        Graf.DrawLine(blackPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        Graf.DrawLine(blackPen, GroupBox1.ClientRectangle.Width - 2, 5, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2)
+        Graf.DrawLine(blackPen, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2, 0, GroupBox1.ClientRectangle.Height - 2)
+        blackPen.Dispose()
 
     End Sub
 
@@ -588,13 +587,14 @@ Public Class GrafikStapelFormulär
         Dim Graf As Graphics = e.Graphics
         Dim blackPen As New Pen(Color.Black, 1)
 
-        Graf.DrawLine(blackPen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        Graf.DrawLine(blackPen, 0, 5, 0, GroupBox2.ClientRectangle.Height - 2)
         Graf.DrawLine(blackPen, 0, 5, 10, 5)
         ' Same frame as GroupBox1, with the top edge broken from x = 10 to x = 102.
-        Graf.DrawLine(blackPen, 102, 5, e.ClipRectangle.Width - 2, 5)
+        Graf.DrawLine(blackPen, 102, 5, GroupBox2.ClientRectangle.Width - 2, 5)
 
-        Graf.DrawLine(blackPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        Graf.DrawLine(blackPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        Graf.DrawLine(blackPen, GroupBox2.ClientRectangle.Width - 2, 5, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2)
+        Graf.DrawLine(blackPen, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2)
+        blackPen.Dispose()
 
     End Sub
 
@@ -603,13 +603,14 @@ Public Class GrafikStapelFormulär
         Dim Graf As Graphics = e.Graphics
         Dim blackPen As New Pen(Color.Black, 1)
 
-        Graf.DrawLine(blackPen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        Graf.DrawLine(blackPen, 0, 5, 0, GroupBox3.ClientRectangle.Height - 2)
         Graf.DrawLine(blackPen, 0, 5, 5, 5)
         ' Same frame again, with the top edge broken from x = 5 to x = 55.
-        Graf.DrawLine(blackPen, 55, 5, e.ClipRectangle.Width - 2, 5)
+        Graf.DrawLine(blackPen, 55, 5, GroupBox3.ClientRectangle.Width - 2, 5)
 
-        Graf.DrawLine(blackPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
-        Graf.DrawLine(blackPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        Graf.DrawLine(blackPen, GroupBox3.ClientRectangle.Width - 2, 5, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2)
+        Graf.DrawLine(blackPen, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2, 0, GroupBox3.ClientRectangle.Height - 2)
+        blackPen.Dispose()
 
     End Sub
 
@@ -1032,7 +1033,7 @@ Public Class GrafikStapelFormulär
             TestSingle = CType(ValueTekst, Single)
             'check range
             If TestSingle > 0.0 Then
-                UpdateRateTextBox.Text = Str(TestSingle)
+                UpdateRateTextBox.Text = CStr(TestSingle)
                 MyGrafikStapelObjekt.UpdateRate = TestSingle
             Else
                 UpdateRateTextBox.BackColor = System.Drawing.Color.Red
