@@ -308,7 +308,7 @@ Public Class GrafikVärdeFormulär
 
         ' The rate is shown rounded to 2 decimals, and the box is editable only while the
         ' own-timer option is set, as the branch below makes sure.
-        UpdateRateTextBox.Text = Str(Math.Round(MyGrafikVärdeObjekt.UpdateRate, 2))
+        UpdateRateTextBox.Text = CStr(Math.Round(MyGrafikVärdeObjekt.UpdateRate, 2))
 
         If MyGrafikVärdeObjekt.OwnTimerUsed = True Then
             OwnTimerUsedCheckBox.Checked = True
@@ -637,9 +637,9 @@ Public Class GrafikVärdeFormulär
     End Sub
 
     ''' <summary>
-    ''' Draws a 1-pixel black frame by hand along the edges of the clip rectangle, with the top edge
-    ''' 5 pixels down and a gap left between x=10 and x=50. Since the size is taken from the clip
-    ''' rectangle, the frame matches the box only when the whole box is repainted.
+    ''' Draws a 1-pixel black frame by hand along the edges of the box, with the top edge
+    ''' 5 pixels down and a gap left between x=10 and x=50. Since the size is taken from the box's
+    ''' client rectangle, the frame matches the box even when only part of it is repainted.
     ''' </summary>
     Private Sub GroupBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
         'Rita ramen
@@ -648,15 +648,16 @@ Public Class GrafikVärdeFormulär
         MyGraphic = e.Graphics
         MyPen = New Pen(Color.Black, 1)
         'Vänsterlodrätt nedåt
-        MyGraphic.DrawLine(MyPen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, 0, 5, 0, GroupBox1.ClientRectangle.Height - 2)
         'Övre vänsterköna från vänsterlodrätt
         MyGraphic.DrawLine(MyPen, 0, 5, 10, 5)
         'Övre högerköna
-        MyGraphic.DrawLine(MyPen, 50, 5, e.ClipRectangle.Width - 2, 5)
+        MyGraphic.DrawLine(MyPen, 50, 5, GroupBox1.ClientRectangle.Width - 2, 5)
         'Högerlodrätt
-        MyGraphic.DrawLine(MyPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, GroupBox1.ClientRectangle.Width - 2, 5, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2)
         'Nedre vågräta
-        MyGraphic.DrawLine(MyPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, GroupBox1.ClientRectangle.Width - 2, GroupBox1.ClientRectangle.Height - 2, 0, GroupBox1.ClientRectangle.Height - 2)
+        MyPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -712,15 +713,16 @@ Public Class GrafikVärdeFormulär
         MyGraphic = e.Graphics
         MyPen = New Pen(Color.Black, 1)
         'Vänsterlodrätt nedåt
-        MyGraphic.DrawLine(MyPen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, 0, 5, 0, GroupBox2.ClientRectangle.Height - 2)
         'Övre vänsterköna från vänsterlodrätt
         MyGraphic.DrawLine(MyPen, 0, 5, 10, 5)
         'Övre högerköna
-        MyGraphic.DrawLine(MyPen, 102, 5, e.ClipRectangle.Width - 2, 5)
+        MyGraphic.DrawLine(MyPen, 102, 5, GroupBox2.ClientRectangle.Width - 2, 5)
         'Högerlodrätt
-        MyGraphic.DrawLine(MyPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, GroupBox2.ClientRectangle.Width - 2, 5, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2)
         'Nedre vågräta
-        MyGraphic.DrawLine(MyPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2)
+        MyPen.Dispose()
 
     End Sub
 
@@ -785,15 +787,16 @@ Public Class GrafikVärdeFormulär
         MyGraphic = e.Graphics
         MyPen = New Pen(Color.Black, 1)
         'Vänsterlodrätt nedåt
-        MyGraphic.DrawLine(MyPen, 0, 5, 0, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, 0, 5, 0, GroupBox3.ClientRectangle.Height - 2)
         'Övre vänsterköna från vänsterlodrätt
         MyGraphic.DrawLine(MyPen, 0, 5, 10, 5)
         'Övre högerköna
-        MyGraphic.DrawLine(MyPen, 40, 5, e.ClipRectangle.Width - 2, 5)
+        MyGraphic.DrawLine(MyPen, 40, 5, GroupBox3.ClientRectangle.Width - 2, 5)
         'Högerlodrätt
-        MyGraphic.DrawLine(MyPen, e.ClipRectangle.Width - 2, 5, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, GroupBox3.ClientRectangle.Width - 2, 5, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2)
         'Nedre vågräta
-        MyGraphic.DrawLine(MyPen, e.ClipRectangle.Width - 2, e.ClipRectangle.Height - 2, 0, e.ClipRectangle.Height - 2)
+        MyGraphic.DrawLine(MyPen, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2, 0, GroupBox3.ClientRectangle.Height - 2)
+        MyPen.Dispose()
 
     End Sub
 
@@ -883,6 +886,7 @@ Public Class GrafikVärdeFormulär
         Height = MySizeF.Height
         MyGraphics.Dispose()
         MyBitmap.Dispose()
+        MyFont.Dispose()
 
     End Sub
 
@@ -1056,7 +1060,7 @@ Public Class GrafikVärdeFormulär
     End Sub
 
     ''' <summary>
-    ''' Accepts Y from WorkArea.Top up to WorkArea.Height inclusive; anything else turns the box red
+    ''' Accepts Y from WorkArea.Top up to WorkArea.Bottom inclusive; anything else turns the box red
     ''' and keeps the old YPosP.
     ''' </summary>
     Private Sub ApplyYPos()
@@ -1066,7 +1070,7 @@ Public Class GrafikVärdeFormulär
         TextPos = YPosTextBox.Text
         If IsNumeric(TextPos) Then
             PosVar = CInt(TextPos)
-            If PosVar >= BasicInfo.WorkArea.Top And PosVar <= BasicInfo.WorkArea.Height Then
+            If PosVar >= BasicInfo.WorkArea.Top And PosVar <= BasicInfo.WorkArea.Bottom Then
                 YPosTextBox.Text = Str(PosVar)
                 MyGrafikVärdeObjekt.YPosP = PosVar
             Else
@@ -1168,7 +1172,7 @@ Public Class GrafikVärdeFormulär
             TestSingle = CType(ValueTekst, Single)
             'check range
             If TestSingle > 0.0 Then
-                UpdateRateTextBox.Text = Str(TestSingle)
+                UpdateRateTextBox.Text = CStr(TestSingle)
                 MyGrafikVärdeObjekt.UpdateRate = TestSingle
             Else
                 UpdateRateTextBox.BackColor = System.Drawing.Color.Red
