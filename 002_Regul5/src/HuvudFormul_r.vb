@@ -234,9 +234,9 @@ Public Class HuvudFormulär
                 LastInfo.Last(LocalBild).Created = False
                 Me.Controls.Remove(LastInfo.Last(LocalBild).LastLabel)
                 LastInfo.Last(LocalBild).LastLabel.Dispose()
-                LastInfo = Nothing
             End If
         Next LocalBild
+        LastInfo = Nothing
         'Init All BinKnappar:
 
         For LocalBild = 1 To 20
@@ -487,7 +487,13 @@ Public Class HuvudFormulär
         If BildEgenskaper(BasicInfo.VBild).BGBildUsed Then
             If BildEgenskaper(BasicInfo.VBild).BGBild > "" Then
                 If File.Exists(BasicInfo.ProgramDatafolder & BasicInfo.ImageSubDirectory & BildEgenskaper(BasicInfo.VBild).BGBild) Then
-                    Me.BackgroundImage = Image.FromFile(BasicInfo.ProgramDatafolder & BasicInfo.ImageSubDirectory & BildEgenskaper(BasicInfo.VBild).BGBild)
+                    Dim oldImage As Image = Me.BackgroundImage
+                    Using loadedImage As Image = Image.FromFile(BasicInfo.ProgramDatafolder & BasicInfo.ImageSubDirectory & BildEgenskaper(BasicInfo.VBild).BGBild)
+                        Me.BackgroundImage = New Bitmap(loadedImage)
+                    End Using
+                    If Not oldImage Is Nothing Then
+                        oldImage.Dispose()
+                    End If
                 Else
                     Me.BackgroundImage = Nothing
                     MsgBox("Bakgrundsbild " & BasicInfo.ProgramDatafolder & BasicInfo.ImageSubDirectory & BildEgenskaper(BasicInfo.VBild).BGBild & " Saknas", MsgBoxStyle.OkOnly, "Bildfil saknas")
@@ -927,6 +933,7 @@ Public Class HuvudFormulär
         ' Release the graphics objects' device contexts.
         me_gr.ReleaseHdc(me_dc)
         bm_gr.ReleaseHdc(bm_dc)
+        bm_gr.Dispose()
 
         ' Return the result.
         Return bm
@@ -958,6 +965,7 @@ Public Class HuvudFormulär
             Throw ex
         End Try
         e.Graphics.DrawImage(resizedimg, xmargin, ymargin)
+        resizedimg.Dispose()
         e.HasMorePages = False
 
     End Sub
