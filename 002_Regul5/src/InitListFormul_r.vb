@@ -63,6 +63,9 @@ Public Class InitListFormulär
         End If
 
         'Add Columns for Subs:
+        Do While DataGridView1.Columns.Count > 4
+            DataGridView1.Columns.RemoveAt(4)
+        Loop
         If BlockLista.NumberOfSubs > 0 Then
             For I = 1 To BlockLista.NumberOfSubs
                 DataGridColumn = New DataGridViewTextBoxColumn
@@ -169,6 +172,9 @@ Public Class InitListFormulär
         End If
 
         'Add Columns for Subs:
+        Do While DataGridView2.Columns.Count > 3
+            DataGridView2.Columns.RemoveAt(3)
+        Loop
         If BlockLista.NumberOfSubs > 0 Then
             For I = 1 To BlockLista.NumberOfSubs
                 DataGridColumn = New DataGridViewTextBoxColumn
@@ -290,9 +296,10 @@ Public Class InitListFormulär
     ''' holding 0 or a number above 500 leaves the remove button disabled.
     ''' </summary>
     Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
-        Dim RowIndex As Integer = DataGridView1(e.ColumnIndex, e.RowIndex).RowIndex
+        If e.RowIndex < 0 Then Exit Sub
+        Dim RowIndex As Integer = e.RowIndex
 
-        AIndexSelected = CInt(DataGridView1.Rows(DataGridView1(e.ColumnIndex, e.RowIndex).RowIndex).Cells(0).Value)
+        AIndexSelected = CInt(DataGridView1.Rows(RowIndex).Cells(0).Value)
 
 
         If AIndexSelected > 0 And AIndexSelected <= 500 Then
@@ -394,9 +401,10 @@ Public Class InitListFormulär
     ''' 1..500.
     ''' </summary>
     Private Sub DataGridView2_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseDown
-        Dim RowIndex As Integer = DataGridView2(e.ColumnIndex, e.RowIndex).RowIndex
+        If e.RowIndex < 0 Then Exit Sub
+        Dim RowIndex As Integer = e.RowIndex
 
-        BIndexSelected = CInt(DataGridView2.Rows(DataGridView2(e.ColumnIndex, e.RowIndex).RowIndex).Cells(0).Value)
+        BIndexSelected = CInt(DataGridView2.Rows(RowIndex).Cells(0).Value)
 
 
         If BIndexSelected > 0 And BIndexSelected <= 500 Then
