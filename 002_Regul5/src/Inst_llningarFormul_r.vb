@@ -32,9 +32,9 @@ Public Class InställningarFormulär
         BU_Label.Text = ScreenResolution()
         ShowKonfigInfoCheckBox.Checked = KonfigFileMethods.ShowLoadSaveInfo
         If KonfigFileMethods.ShowLoadSaveInfo Then
-            ' Str puts a leading space before a non-negative number, so an InfoTime of 3 shows as
-            ' " 3".
-            InfoTimeTextBox.Text = Str(BasicMethod.ConvertToCorrectDecimalSeparator(CStr(KonfigFileMethods.InfoTime)))
+            ' CStr uses the current culture's decimal separator, the same one CSng reads back in
+            ' InfoTimeTextBox_TextChanged.
+            InfoTimeTextBox.Text = CStr(KonfigFileMethods.InfoTime)
             InfoTimeTextBox.Enabled = True
             Label3.Enabled = True
         Else
@@ -100,7 +100,7 @@ Public Class InställningarFormulär
                 KonfigFileMethods.ShowKonfigFileLoadedOrSaved(True)
             End If
         Else
-            Dim PATH As String = System.IO.Path.GetDirectoryName(BasicInfo.WorkingDirectory)
+            Dim PATH As String = BasicInfo.WorkingDirectory
             MessageBox.Show("Hittar inte konfigureringsfilen 'Ny.KFG'" & vbCrLf & "Sökväg " & PATH & "\", "Ny konfigurering", MessageBoxButtons.OK)
         End If
     End Sub
@@ -158,7 +158,7 @@ Public Class InställningarFormulär
     Private Sub LinTableResolutionTextBox_TextChanged(sender As Object, e As EventArgs) Handles LinTableResolutionTextBox.TextChanged
         Dim LinTableResolutionString As String = LinTableResolutionTextBox.Text
         Dim newValue As Integer
-        If IsNumeric(LinTableResolutionString) Then
+        If IsNumeric(LinTableResolutionString) AndAlso CDbl(LinTableResolutionString) >= Integer.MinValue AndAlso CDbl(LinTableResolutionString) <= Integer.MaxValue Then
             newValue = CInt(LinTableResolutionString)
         End If
         If newValue >= 100 And newValue <= 10000 Then
