@@ -132,6 +132,7 @@ Public Class KnappSetFormulär
         If BildNr > 0 Then
             FontLabel.Font = TempKnapp.KnappFont(BildNr)
             FontLabel.Text = BasicMethod.CreateFontInfo(TempKnapp.KnappFont(BildNr))
+            myFont = TempKnapp.KnappFont(BildNr)
         End If
         CommentTextBox.Text = TempKnapp.Comment
         ExampleButton.Font = myFont
@@ -268,7 +269,12 @@ Public Class KnappSetFormulär
         ' Only values from 1 to 500 are stored. For example, "0", "501" or "abc" leave the
         ' previous B_signal in place without any message, while " 12" stores 12.
         If IsNumeric(B_TextBox.Text) Then
-            Dim TempTal As Int32 = B_TextBox.Text
+            Dim TempTal As Int32
+            Try
+                TempTal = B_TextBox.Text
+            Catch ex As OverflowException
+                Exit Sub
+            End Try
             If TempTal > 0 And TempTal <= 500 Then
                 TempKnapp.B_signal = TempTal
             End If
@@ -316,7 +322,12 @@ Public Class KnappSetFormulär
     ByVal e As System.EventArgs) Handles B_TextBox_2.TextChanged
         ' Same 1 to 500 rule as B_TextBox_TextChanged, applied to the second signal.
         If IsNumeric(B_TextBox_2.Text) Then
-            Dim TempTal As Int32 = B_TextBox_2.Text
+            Dim TempTal As Int32
+            Try
+                TempTal = B_TextBox_2.Text
+            Catch ex As OverflowException
+                Exit Sub
+            End Try
             If TempTal > 0 And TempTal <= 500 Then
                 TempKnapp.B_signal_2 = TempTal
             End If
