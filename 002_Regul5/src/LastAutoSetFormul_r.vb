@@ -138,8 +138,8 @@ Public Class LastAutoSetFormulär
 
             End If
             'Kopiera till textbox från den temporära lasten
-            SinusAmplitudTextBox(i).Text = FormatNumber(TempLast.SinusAmplitude(i), 1)
-            SinusWaveLengthTextBox(i).Text = FormatNumber(TempLast.SinusWaveLength(i), 1)
+            SinusAmplitudTextBox(i).Text = CStr(TempLast.SinusAmplitude(i))
+            SinusWaveLengthTextBox(i).Text = CStr(TempLast.SinusWaveLength(i))
 
         Next
     End Sub
@@ -263,7 +263,7 @@ Public Class LastAutoSetFormulär
 
     Private Sub MinTidTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinTidTextBox.TextChanged
         Dim NewTidsvärde As Integer
-        If IsNumeric(MinTidTextBox.Text) Then
+        If IsNumeric(MinTidTextBox.Text) AndAlso Math.Abs(Math.Round(CDbl(MinTidTextBox.Text))) <= Integer.MaxValue Then
             ' CInt rounds to the nearest integer, with halves going to the even one, so "2.5"
             ' stores 2 and "0.4" gives 0, which the test below rejects.
             NewTidsvärde = CInt(MinTidTextBox.Text)
@@ -275,7 +275,7 @@ Public Class LastAutoSetFormulär
 
     Private Sub MaxTidTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaxTidTextBox.TextChanged
         Dim NewTidsvärde As Integer
-        If IsNumeric(MaxTidTextBox.Text) Then
+        If IsNumeric(MaxTidTextBox.Text) AndAlso Math.Abs(Math.Round(CDbl(MaxTidTextBox.Text))) <= Integer.MaxValue Then
             ' Same rules as the minimum time: whole seconds, greater than zero.
             NewTidsvärde = CInt(MaxTidTextBox.Text)
             If NewTidsvärde > 0 Then
@@ -311,7 +311,7 @@ Public Class LastAutoSetFormulär
     Private Sub UppdateringstidTextbox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateRateTextbox.TextChanged
         Dim NewUppdateringstidsvärde As Integer
 
-        If IsNumeric(UpdateRateTextbox.Text) Then
+        If IsNumeric(UpdateRateTextbox.Text) AndAlso Math.Abs(Math.Round(CDbl(UpdateRateTextbox.Text))) <= Integer.MaxValue Then
             ' Whole updates per second only, rounded by CInt, and it must be above zero.
             NewUppdateringstidsvärde = CInt(UpdateRateTextbox.Text)
             If NewUppdateringstidsvärde > 0 Then
