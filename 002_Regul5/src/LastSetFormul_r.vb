@@ -108,7 +108,12 @@ Public Class LastSetFormulär
         End If
         ' Example: raw 12.345, Slope 2, Offset 1 and 1 decimal gives "25.7". The TextChanged
         ' handler then sets raw to (25.7 - 1) / 2 = 12.35 if 25.7 lies within Min..Max.
-        LastTextBox.Text = FormatNumber(LastVärdeRaw * LastInfo.Last(LastNr).Slope + LastInfo.Last(LastNr).Offset, Decimals)       'Hantera last textbox värdet
+        ' In percent mode the raw percent is shown, as on the load's label.
+        If Reg.Procent Then
+            LastTextBox.Text = FormatNumber(LastVärdeRaw, Decimals)
+        Else
+            LastTextBox.Text = FormatNumber(LastVärdeRaw * LastInfo.Last(LastNr).Slope + LastInfo.Last(LastNr).Offset, Decimals)       'Hantera last textbox värdet
+        End If
         DecimalsTextBox.Text = CStr(Decimals)               'Hantera DecimalsTextBox värdet
     End Sub
 
@@ -183,7 +188,7 @@ Public Class LastSetFormulär
     End Sub
 
     Private Sub DecimalsTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DecimalsTextBox.TextChanged
-        If IsNumeric(DecimalsTextBox.Text) Then
+        If IsNumeric(DecimalsTextBox.Text) AndAlso Math.Abs(Math.Round(CDbl(DecimalsTextBox.Text))) <= Integer.MaxValue Then
             Dim DecimalsTest As Integer = CType(DecimalsTextBox.Text, Integer)    'Read DecimalsTextBox as an Integer type
             ' Accepts only 0 to 5 decimals. Other numbers leave Decimals unchanged.
             If (DecimalsTest >= 0 And DecimalsTest <= 5) Then
@@ -193,7 +198,7 @@ Public Class LastSetFormulär
     End Sub
 
     Private Sub XTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XTextBox.TextChanged
-        If IsNumeric(XTextBox.Text) Then
+        If IsNumeric(XTextBox.Text) AndAlso Math.Abs(Math.Round(CDbl(XTextBox.Text))) <= Integer.MaxValue Then
             Dim XTest As Integer = CType(XTextBox.Text, Integer)    'Read XTextBox as an Integer type
             ' The bounds are strict. For example, 0 and 1 are rejected, and so is any value equal
             ' to or above the work-area width.
@@ -204,7 +209,7 @@ Public Class LastSetFormulär
     End Sub
 
     Private Sub YTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YTextBox.TextChanged
-        If IsNumeric(YTextBox.Text) Then
+        If IsNumeric(YTextBox.Text) AndAlso Math.Abs(Math.Round(CDbl(YTextBox.Text))) <= Integer.MaxValue Then
             Dim YTest As Integer = CType(YTextBox.Text, Integer)    'Read YTextBox as an Integer type
             ' Uses the same strict bounds as X, but against the work-area height.
             If (YTest > 1 And YTest < BasicInfo.WorkArea.Height) Then
