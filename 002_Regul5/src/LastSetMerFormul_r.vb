@@ -38,6 +38,7 @@ Public Class LastSetMerFormulär
         ' The label is captured before the entry is replaced by a fresh clone and then put back,
         ' so the clone is drawn through the label already on screen.
         TempLabel = LastInfo.Last(LastNr).LastLabel
+        Dim OldLast As ClassLaster = LastInfo.Last(LastNr)
         LastInfo.Last(LastNr) = BasicMethod.CloneViaSerialization(TempLast)
         LastInfo.Last(LastNr).LastLabel = TempLabel
         LastInfo.Last(LastNr).Font_(BasicInfo.VBild) = TempLast.Font_(BasicInfo.VBild)
@@ -53,6 +54,8 @@ Public Class LastSetMerFormulär
             LastInfo.Last(LastNr).Max = TempLast.Max
             LastInfo.Last(LastNr).Min = TempLast.Min
         Else
+            LastInfo.Last(LastNr).Max = OldLast.Max
+            LastInfo.Last(LastNr).Min = OldLast.Min
             MsgBox("Maxvärdet måste vara större än minvärdet !")
         End If
         ' Pushes the new values onto the shared label for the current VBild.
