@@ -178,9 +178,9 @@ Partial Public Class LinForm
         UtPtValue(Index - 1) = TLinTabell.Offset(Index - 1) + TLinTabell.XValueInPt(Index - 1)
         UtPtTextBox(Index).Text = FormatNumber(UtPtValue(Index - 1), TLinTabell.Decimals)
         UpdateUtEUscalelabels()
-        ' Only the first bar does this: its raw scrollbar value replaces Label1's text.
+        ' Only the first bar does this: Label1 keeps its point-count caption.
         If Index = 1 Then
-            Label1.Text = Str(Activebar.Value)
+            Label1.Text = "Antal" & vbCrLf & "punkter"
         End If
         ' Rebinds the whole series so the chart follows the dragged point at once.
         Chart1.Series("Linearisering").Points.DataBindXY(xvalPt, UtPtValue)
@@ -211,8 +211,8 @@ Partial Public Class LinForm
     End Sub
 
     ''' <summary>
-    ''' Accepts only 0 to 100 after separator normalization and stores the value straight into
-    ''' Offset. It then moves the bar to (YScaleRange - value) * 10. Setting Value in code raises no
+    ''' Accepts only 0 to 100 after separator normalization and stores the value minus the X percent
+    ''' in Offset. It then moves the bar to (YScaleRange - value + minimum) * 10. Setting Value in code raises no
     ''' Scroll event, so UtPtValue and the chart keep their earlier state.
     ''' </summary>
     Private Sub ApplyUtTextBoxValue(ByVal I As Integer)
@@ -223,10 +223,10 @@ Partial Public Class LinForm
         If IsNumeric(Tempstring) Then
             If CSng(Tempstring) >= 0 And CSng(Tempstring) <= 100 Then
                 verifiedValue = CSng(Tempstring)
-                TLinTabell.Offset(I - 1) = verifiedValue
+                TLinTabell.Offset(I - 1) = verifiedValue - TLinTabell.XValueInPt(I - 1)
                 UtPtTextBox(I).Text = Str(verifiedValue)
                 LinScroll(I).Enabled = False
-                LinScroll(I).Value = (YScaleRange - verifiedValue) * 10
+                LinScroll(I).Value = (YScaleRange - verifiedValue + TLinTabell.MinimumValueScrollBars) * 10
                 LinScroll(I).Enabled = True
             End If
 
@@ -513,21 +513,31 @@ Partial Public Class LinForm
         Dim Index As Integer
         For Index = 1 To MyNumberOfPoints
             Me.Controls.Remove(UtPtTextBox(Index))
+            UtPtTextBox(Index).Dispose()
             UtPtTextBox(Index) = Nothing
             Me.Controls.Remove(LinScroll(Index))
+            LinScroll(Index).Dispose()
             LinScroll(Index) = Nothing
 
             Me.Controls.Remove(InPtTextBox(Index))
+            InPtTextBox(Index).Dispose()
             InPtTextBox(Index) = Nothing
 
             Me.Controls.Remove(InEUScaleTextBox(Index))
+            InEUScaleTextBox(Index).Dispose()
             InEUScaleTextBox(Index) = Nothing
 
             Me.Controls.Remove(UtEUScaleLabel(Index))
+            UtEUScaleLabel(Index).Dispose()
             UtEUScaleLabel(Index) = Nothing
+
+            Me.Controls.Remove(SlopeLabel(Index))
+            SlopeLabel(Index).Dispose()
+            SlopeLabel(Index) = Nothing
         Next Index
 
 
+        ReDim SlopeLabel(0)
         ReDim UtPtTextBox(0)
         ReDim LinScroll(0)
         ReDim InPtTextBox(0)
@@ -764,9 +774,24 @@ Partial Public Class LinForm
     End Sub
 
     Private Sub LinForm_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
-        ' Resizing re-lays out the columns and, through ResizeItems, reloads the working values
-        ' from the shared table.
-        ResizeItems(NumberOfpoints)
+        ' Resizing re-lays out the columns and keeps the working values.
+        LayOutKeepingValues(TLinTabell.ShowScaleEU)
+    End Sub
+
+    Private Sub LayOutKeepingValues(ByVal ShowScale As Boolean)
+        Dim SavedOffset As Object = TLinTabell.Offset.Clone()
+        Dim SavedXValueInPt As Object = TLinTabell.XValueInPt.Clone()
+        Dim SavedXValueInEU As Object = TLinTabell.XValueInEU.Clone()
+        ShowScaleControls(ShowScale)
+        TLinTabell.Offset = SavedOffset
+        TLinTabell.XValueInPt = SavedXValueInPt
+        TLinTabell.XValueInEU = SavedXValueInEU
+        UpdateInTextBoxes()
+        UpdateInEUTextBoxes()
+        CalcPtUtValues()
+        UpdateScrollBars()
+        UpdateUtEUscalelabels()
+        Chart1.Series("Linearisering").Points.DataBindXY(xvalPt, UtPtValue)
     End Sub
 
     Private Sub PointsCountTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PointsCountTextBox.KeyDown
@@ -906,11 +931,12 @@ Partial Public Class LinForm
             TLinTabell.XValueInPt(Index) = ((TLinTabell.XValueInEU(Index) - TLinTabell.XValueInEU(0)) / XRangeInEU) * 100
             InPtTextBox(Index).Text = FormatNumber(TLinTabell.XValueInPt(Index - 1), TLinTabell.Decimals)
         Next Index
+        UpdateInTextBoxes()
     End Sub
 
     Private Sub ScaleEUCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScaleEUCheckBox.CheckedChanged
         TLinTabell.ShowScaleEU = ScaleEUCheckBox.Checked
-        ShowScaleControls(TLinTabell.ShowScaleEU)
+        LayOutKeepingValues(TLinTabell.ShowScaleEU)
     End Sub
 
     Private Sub CalcPtUtValues()
@@ -954,11 +980,11 @@ Partial Public Class LinForm
     Private Sub SetMininimumScrollBarScale()
         Dim Index As Integer = 0
 
-        ' The bars take YScaleRange as it stands on entry to this method; the new range from
-        ' MinimumValueScrollBars is assigned after the loop.
+        ' The bars take the new range from MinimumValueScrollBars; YScaleRange is assigned
+        ' after the loop.
         For Index = 1 To NumberOfpoints
             LinScroll(Index).Minimum = 0
-            LinScroll(Index).Maximum = YScaleRange * 10
+            LinScroll(Index).Maximum = (100 - TLinTabell.MinimumValueScrollBars) * 10
             LinScroll(Index).Refresh()
         Next Index
 
@@ -967,6 +993,7 @@ Partial Public Class LinForm
         Label2.Text = Str(YScaleRange)
         Chart1.ChartAreas("ChartArea1").AxisY.Minimum = TLinTabell.MinimumValueScrollBars
         Chart1.ChartAreas("ChartArea1").AxisY2.Minimum = TLinTabell.MinimumValueScrollBars
+        UpdateScrollBars()
     End Sub
     Private Sub MinimumOffsetTextBox_HideSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinimumOffsetTextBox.HideSelectionChanged
 
