@@ -222,7 +222,7 @@
         right_edge.X = sender.right
         right_edge.Y = sender.bottom
 
-        dx1 = Math.Abs(right_edge.X - Control.MousePosition.X)
+        dx1 = Math.Abs(right_edge.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         ' The vertical gap is adjusted by the menu-strip height and the main form's Top before
         ' it is tested against the 15 px limit.
         dy1 = Math.Abs(right_edge.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + Regul5.HuvudFormulär.Top)
