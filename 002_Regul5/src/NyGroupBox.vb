@@ -50,10 +50,14 @@ Public Class NyGroupBox
         tBounds.Height = tSize.Height
 
         'clear text background
-        e.Graphics.FillRectangle(New SolidBrush(BackColor), tBounds)
+        Using backBrush As New SolidBrush(BackColor)
+            e.Graphics.FillRectangle(backBrush, tBounds)
+        End Using
 
         'paint your text 
-        e.Graphics.DrawString(Text, Font, New SolidBrush(ForeColor), tBounds)
+        Using textBrush As New SolidBrush(ForeColor)
+            e.Graphics.DrawString(Text, Font, textBrush, tBounds)
+        End Using
 
 
     End Sub
