@@ -85,9 +85,8 @@ Public Class OutLimitsFormulär
         UpdateUtForm()
 
         If Arduino.ArduinoBGForm IsNot Nothing Then
-            ' Sends whenever the board form exists, without checking SendPIDToCard as
-            ' ApplyButton_Click does.
-            Arduino.ArduinoBGForm.SendPIDValues(RegNr, True, False, False)
+            ' Sends only when SendPIDToCard is set, as ApplyButton_Click does.
+            If Arduino.SendPIDToCard Then Arduino.ArduinoBGForm.SendPIDValues(RegNr, True, False, False)
         End If
 
         ' The limit label shows only for RegTyp 2 and when the range is narrower than 0–100. Str
