@@ -81,7 +81,7 @@ Public Class PIDGlobaltForm
     Private Sub DMaxText_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DMaxText.LostFocus
         Dim T As String = RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(DMaxText.Text)
         If IsNumeric(T) Then
-            T_DMax = CSng(Val(DMaxText.Text))
+            T_DMax = CSng(T)
         Else
             DMaxText.BackColor = Color.Red
         End If
@@ -105,8 +105,8 @@ Public Class PIDGlobaltForm
         If IsNumeric(T) Then
             ' An out-of-range number is still stored in T_DBufferSize; only the red colour marks
             ' it, and the range check in OKButton_Click keeps it from being saved.
-            T_DBufferSize = CInt(DBufferTextBox.Text)
-            If T_DBufferSize < 2 Or T_DBufferSize > 101 Then
+            T_DBufferSize = CInt(Math.Max(Math.Min(CDbl(DBufferTextBox.Text), 101), 1))
+            If T_DBufferSize < 2 Or T_DBufferSize > 100 Then
                 DBufferTextBox.BackColor = Color.Red
             End If
         Else
