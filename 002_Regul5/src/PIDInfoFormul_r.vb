@@ -120,6 +120,7 @@ Public Class PIDInfoFormulär
             Case 2
                 Me.Panel1.BackgroundImage = My.Resources.PD_bild
                 PlaceBias_Label()
+                PlaceD_Label()
             Case 3
                 Me.Panel1.BackgroundImage = My.Resources.PI_bild
                 PlaceI_Label()
@@ -149,7 +150,7 @@ Public Class PIDInfoFormulär
     Private Sub PlaceBorTextLabel()
         Me.BorTextLabel.Left = Bor_Text_X
         Me.BorTextLabel.Top = Bor_Text_Y
-        Me.BorLabel.Visible = True
+        Me.BorTextLabel.Visible = True
     End Sub
 
 
@@ -271,7 +272,7 @@ Public Class PIDInfoFormulär
 
         Me.BorLabel.Text = FormatNumber(Reg.Regulator(RegNr).Abörvärde, 1)
         Me.ArvLabel.Text = FormatNumber(Reg.Regulator(RegNr).Ärvärde, 1)
-        Me.UtLabel.Text = Str(FormatNumber(Summa, 1))
+        Me.UtLabel.Text = FormatNumber(Summa, 1)
     End Sub
 
     ''' <summary>
