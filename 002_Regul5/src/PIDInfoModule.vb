@@ -121,7 +121,7 @@ Module PIDInfoModule
     Private Sub PlaceBorTextLabel()
         PidTestForm.BorTextLabel.Left = Bor_Text_X
         PidTestForm.BorTextLabel.Top = Bor_Text_Y
-        PidTestForm.BorLabel.Visible = True
+        PidTestForm.BorTextLabel.Visible = True
     End Sub
     Private Sub PlaceArvTextLabel()
         PidTestForm.ArvTextLabel.Left = Arv_Text_X
@@ -222,7 +222,7 @@ Module PIDInfoModule
             PidTestForm.BorLabel.Text = FormatNumber(Reg.Regulator(0).Abörvärde, 1)
             PidTestForm.ArvLabel.Text = FormatNumber(Reg.Regulator(0).Ärvärde, 1)
             ' The sum is formatted to one decimal, as the other labels are.
-            PidTestForm.UtLabel.Text = Str(FormatNumber(Summa, 1))
+            PidTestForm.UtLabel.Text = FormatNumber(Summa, 1)
 
         Else
 
@@ -242,7 +242,7 @@ Module PIDInfoModule
 
             PidTestForm.BorLabel.Text = FormatNumber(TempRegulator.Abörvärde, 1)
             PidTestForm.ArvLabel.Text = FormatNumber(TempRegulator.Ärvärde, 1)
-            PidTestForm.UtLabel.Text = Str(FormatNumber(Summa, 1))
+            PidTestForm.UtLabel.Text = FormatNumber(Summa, 1)
 
         End If
     End Sub
