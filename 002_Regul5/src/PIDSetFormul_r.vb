@@ -646,16 +646,20 @@ Public Class PIDSetFormulär
         D_Text.SelectAll()
     End Sub
     ''' <summary>
-    ''' Runs on every key, not only Enter, and copies the Dtid last stored by DValidate rather than
-    ''' the text being typed. Because DValidate runs only on LostFocus, a new value reaches the live
-    ''' regulator only at a key press after focus has left and returned.
+    ''' Enter is suppressed so that it does not reach the text box. The typed value is validated
+    ''' into TempRegulator by DValidate, and Dtid is then written to the live regulator at once,
+    ''' before Apply.
     ''' </summary>
     Private Sub D_Text_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles D_Text.KeyDown
-        RegModul.Reg.Regulator(RegNr).Dtid = TempRegulator.Dtid
-        If TempRegulator.UseOwnDfilter And TempRegulator.Dtid > 0 Then
-            MoreButton.Visible = True
-        Else
-            MoreButton.Visible = False
+        If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True
+            DValidate()
+            RegModul.Reg.Regulator(RegNr).Dtid = TempRegulator.Dtid
+            If TempRegulator.UseOwnDfilter And TempRegulator.Dtid > 0 Then
+                MoreButton.Visible = True
+            Else
+                MoreButton.Visible = False
+            End If
         End If
     End Sub
     Private Sub D_Text_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles D_Text.LostFocus
@@ -702,8 +706,8 @@ Public Class PIDSetFormulär
     End Sub
     ''' <summary>
     ''' Stores position and size, applies the working copy and increases the demo counter without
-    ''' checking it. The D buffer is rebuilt when DBufferSize differs from its value at load; unlike
-    ''' Apply, this path does not move NewDBufferSize into DBufferSize. Close then runs FormClosing,
+    ''' checking it. The D buffer is rebuilt when DBufferSize, which the D-filter dialog sets
+    ''' together with NewDBufferSize, differs from its value at load. Close then runs FormClosing,
     ''' which saves the position again and disposes the form.
     ''' </summary>
     Private Sub OKKnapp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKKnapp.Click
@@ -728,12 +732,16 @@ Public Class PIDSetFormulär
         FF_Text.SelectAll()
     End Sub
     ''' <summary>
-    ''' Runs on every key and copies the last validated FFGain, together with the FF on/off state of
+    ''' Enter validates the typed value and copies FFGain, together with the FF on/off state of
     ''' the working copy, to the live regulator.
     ''' </summary>
     Private Sub FF_Text_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FF_Text.KeyDown
-        RegModul.Reg.Regulator(RegNr).FFGain = TempRegulator.FFGain
-        RegModul.Reg.Regulator(RegNr).FF_on = TempRegulator.FF_on
+        If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True
+            FFValidate()
+            RegModul.Reg.Regulator(RegNr).FFGain = TempRegulator.FFGain
+            RegModul.Reg.Regulator(RegNr).FF_on = TempRegulator.FF_on
+        End If
     End Sub
     Private Sub FF_Text_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FF_Text.LostFocus
         FFValidate()
@@ -798,6 +806,7 @@ Public Class PIDSetFormulär
     Private Sub MoreButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoreButton.Click
         Dim DFilterForm As New DFilterFormulär(TempRegulator)
         DFilterForm.ShowDialog()
+        DFilterForm.Dispose()
     End Sub
 
 End Class
