@@ -591,20 +591,21 @@ Partial Public Class PIDTestFormulär
     ''' Opens the setup dialog modally; this handler re-applies nothing after the dialog closes.
     ''' </summary>
     Private Sub SetupButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetupButton.Click
-        Dim PIDtestSetupForm As New PIDTrendSetupFormulär
+        Using PIDtestSetupForm As New PIDTrendSetupFormulär
 
-        PIDtestSetupForm.ShowDialog()
+            PIDtestSetupForm.ShowDialog()
+        End Using
 
     End Sub
 
     ''' <summary>
-    ''' e.X and e.Y are relative to the chart control, while Show receives them as a position
-    ''' relative to the form.
+    ''' e.X and e.Y are relative to the chart control, and Show receives them as a position
+    ''' relative to the chart control.
     ''' </summary>
     Private Sub PidUserChartControl11_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PidUserChartControl11.MouseDown
         ' Show menu only if the right mouse button is clicked.
         If e.Button = MouseButtons.Right Then
-            ContextMenuStrip1.Show(Me, New Point(e.X, e.Y))
+            ContextMenuStrip1.Show(Me.PidUserChartControl11, New Point(e.X, e.Y))
         End If
     End Sub
     Sub SetupRegInfoPanel()
