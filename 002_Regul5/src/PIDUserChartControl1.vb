@@ -148,7 +148,7 @@ Public Class PIDUserChartControl1
         Scooter.AxisTickDir = 1
         ' The cursor axis starts halfway along xaxis1 and lives in pTransform1, so its intercept
         ' is elapsed time. GetScooterValue reads that intercept as the cursor position.
-        Scooter.AxisIntercept = xaxis1.AxisMax / 2
+        Scooter.AxisIntercept = (xaxis1.AxisMax - xaxis1.AxisMin) / 2
 
         chartVu.AddChartObject(Scooter)
 
@@ -186,7 +186,7 @@ Public Class PIDUserChartControl1
         chartVu.AddChartObject(xaxis3)
 
         ' Setup Y3 AxisLabels
-        yAxisLab3 = New com.quinncurtis.chart2dnet.NumericAxisLabels(yaxis2)
+        yAxisLab3 = New com.quinncurtis.chart2dnet.NumericAxisLabels(yaxis3)
         yAxisLab3.SetColor(PIDtest.Yaxis3SkalColor)
         chartVu.AddChartObject(yAxisLab3)
         ' Setup YAxis Grid
@@ -527,8 +527,10 @@ Public Class PIDUserChartControl1
             Lutning = Lutning * 60  ' Konvertera till minutlutning
             DLineLengthRaw = Math.Sqrt(Lutning * Lutning + 1)           ' Rätta till y-värdes längd på Dline
             ' Minutes mode. Example: 0.05 per second becomes 3 per minute, so Raw ≈ 3.162. With a
-            ' setup length of 4, DeltaX ≈ 1.265 × 1.3 / 60 ≈ 0.0274, and DeltaY ≈ 0.082.
+            ' setup length of 4, DeltaX ≈ 1.265 × 1.3 / 60 ≈ 0.0274, and DeltaY ≈ 0.00137 because
+            ' the line is drawn against the seconds x axis.
             DeltaX = (DLineLengthSetup / DLineLengthRaw) * (1 + Math.Abs(Lutning) * 0.1) / 60  ' Dessa tre rader kontrollerar längd och lutningsvinkel
+            Lutning = Lutning / 60  ' Tillbaka till sekundlutning för ritning
         End If
 
         DeltaY = DeltaX * Lutning
