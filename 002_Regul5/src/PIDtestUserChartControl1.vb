@@ -405,7 +405,7 @@ Inherits ChartView
         '
         '    Create X Axis Title
         '
-        xAxTitle1 = New ChartText(pTransform2, font12, "Sekunder", _
+        xAxTitle1 = New ChartText(pTransform2, font12, If(RegModul.Trend(t).X_enhet, "Minuter", "Sekunder"), _
         xaxis1.AxisMax, _
         xaxis1.AxisIntercept, 1, 1, 2, 0)
         xAxTitle1.TextNudge.Y = 10
@@ -536,7 +536,7 @@ Inherits ChartView
             Timer2.Enabled = DataAccessOK And RegModul.BasicMethod.GetTrendIsUsedSomewhere(TrendNr)
 
             ' The start time in milliseconds is stored as a Single.
-            TimeStart = GetTickCount()
+            TimeStart = GetTickCount() And &HFFFFFFFFL
         Else
             Timer2.Enabled = False
         End If
