@@ -189,6 +189,27 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
+    ' Row 3 copied in before row 1 of the same list arrives as itself, though the insert moves it down first.
+    <Fact>
+    Public Sub CopyDialogInsertsTheSelectedRowAboveItself()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 12, 1, 2, 3)
+        Rad(RegModul.BlockLista, 2, 9, 1, 2, 3)
+        Rad(RegModul.BlockLista, 3, 1, 1, 2, 0)
+        Dim f As BlockForm = Global.Regul5.My.MyProject.Forms.BlockForm
+        f.Show()
+        Application.DoEvents()
+        StartMenuTests.Dialogs(Sub() f.KopieraRaderToolStripMenuItem.PerformClick(),
+                               Sub(c)
+                                   Dim k As BlockListCopyFormulär = CType(c, BlockListCopyFormulär)
+                                   k.DataGridViewBlockLista.ClearSelection()
+                                   k.DataGridViewBlockLista.Rows(2).Selected = True
+                                   k.ApplyButton.PerformClick()
+                               End Sub)
+        Assert.Equal({1, 12, 9, 1}, {RegModul.BlockLista.Block(1).Btyp, RegModul.BlockLista.Block(2).Btyp, RegModul.BlockLista.Block(3).Btyp, RegModul.BlockLista.Block(4).Btyp})
+        f.Close()
+    End Sub
+
     ' Closing the copy dialog without a copy leaves both editors at their 10 rows and the free row.
     <Fact>
     Public Sub CopyDialogClosedKeepsTheEditorsSize()
