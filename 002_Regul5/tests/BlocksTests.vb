@@ -303,6 +303,8 @@ Public Class BlocksTests
         StartMenuTests.Dialogs(Sub() f.MenustripSubFolders(1).PerformClick())
         f.SubDeleteItem(1).PerformClick()
         Assert.Null(BlockListaSubrutiner.MySubForm)
+        ' The deleted subroutine is gone from the delete menu as well
+        Assert.Equal(0, f.SubDeleteMenuItem.DropDownItems.Count)
         f.Close()
     End Sub
 
