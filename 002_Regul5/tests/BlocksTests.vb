@@ -368,6 +368,8 @@ Public Class BlocksTests
                                    i.DataGridView1.CurrentCell = i.DataGridView1.Rows(1).Cells(2)
                                    Assert.Equal(2, RegModul.BlockLista.AInitList.Count)
                                    Assert.Equal(0.0F, CSng(i.DataGridView1.Rows(0).Cells(1).Value))
+                                   ' A press on a column header leaves the dialog working
+                                   Anropa(i, "DataGridView1_CellMouseDown", New DataGridViewCellMouseEventArgs(1, -1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                                End Sub)
         f.Close()
     End Sub
