@@ -1201,7 +1201,7 @@ Module MenuModule
         Dim tl As Point
         tl.X = HuvudFormulär.DebugPanel.Right
         tl.Y = HuvudFormulär.DebugPanel.Bottom
-        Dim DxBR As Integer = Math.Abs(tl.X - Control.MousePosition.X)
+        Dim DxBR As Integer = Math.Abs(tl.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         ' The vertical test subtracts the form's Top and the menu strip height from the screen Y
         ' before comparing it with Bottom. With Bottom 600, Top 20, a menu 24 high and the mouse
         ' at Y 640, the distance is |600 − 596| = 4, so the bottom edge is hit.
@@ -1408,7 +1408,7 @@ Module MenuModule
         Dim tl As Point
         tl.X = HuvudFormulär.LinPanel.Right
         tl.Y = HuvudFormulär.LinPanel.Bottom
-        Dim DxBR As Integer = Math.Abs(tl.X - Control.MousePosition.X)
+        Dim DxBR As Integer = Math.Abs(tl.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         Dim DyBR As Integer = Math.Abs(tl.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
         Dim right_bottom_corner As Boolean
         Dim bottom_line As Boolean
