@@ -84,7 +84,7 @@ Module RegSignalInfoModule
     cornerPoint.Y = HuvudFormulär.RegSignalInfoPanel.Bottom
 
     ' Determine the distance from the cursor to the corner
-    Dim deltaX As Integer = Math.Abs(cornerPoint.X - Control.MousePosition.X)
+    Dim deltaX As Integer = Math.Abs(cornerPoint.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
     ' For example, Bottom 500, menu height 24, form Top 0 and mouse Y 510 give |500 - 510 + 24| =
     ' 14, which is inside the 25-pixel bottom zone.
     Dim deltaY As Integer = Math.Abs(cornerPoint.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
