@@ -106,6 +106,23 @@ Public Class GrafikTests
         Assert.Equal(1, s.ThisItemNr)
     End Sub
 
+    ' Run mode: a bar at 50 % that is dragged keeps its full length and its foot.
+    <Fact>
+    Public Sub BarDraggedInRunModeKeepsItsLengthAndFoot()
+        Prepare(1, 14)
+        RegModul.A(9) = 50.0F
+        Dim s As New ClassGrafikStapel(0) With {.SigTyp = 5, .SigNummer = 9}
+        RegModul.Grafik.AddStapelObjectToList(s, 14)
+        RegModul.Grafik.CreateAndDrawAllObjects(14)
+        RegModul.Grafik.StopGrafikTimers(14)
+        Dim Foot As Integer = s.YposP + s.LängdP
+        s.Updatestapellabel(14, 1, True)
+        s.ShowNewLabelPositionAndSize()     ' as each drag step does
+        s.Updatestapellabel(14, 1, True)
+        Assert.Equal(110, s.LängdP)
+        Assert.Equal(Foot, s.StapelLabel.Bottom)
+    End Sub
+
     ' The program joins the image path with backslashes; libgdiplus opens it (libwinpath.so).
     <Fact>
     Public Sub RotameterEditorShowsTheShippedBackgroundPicture()
