@@ -137,6 +137,21 @@ Public Class GrafikTests
         End Try
     End Sub
 
+    ' A rotating picture from an indexed (GIF) file is loaded and drawn turned.
+    <Fact>
+    Public Sub RotatingPictureFromAGifFileIsDrawn()
+        Prepare(2, 11)
+        Dim Gif As String = IO.Path.Combine(IO.Path.GetTempPath(), "r5-bildvinkel.gif")
+        Using b As New Bitmap(20, 10)
+            b.Save(Gif, System.Drawing.Imaging.ImageFormat.Gif)
+        End Using
+        Dim r As New ClassGrafikBildVinkel With {.NewImageFileName = Gif}
+        RegModul.Grafik.AddBildVinkelObjectToList(r, 11)
+        RegModul.Grafik.CreateAndPlaceBildVinkelPanel(r)
+        r.DrawImage(r.MyImage, r.BildVinkelPictureBox, 45, 1, True, True)
+        Assert.Equal(Gif, r.ImageNameValidated)
+    End Sub
+
     ' A new gauge from the list (no object, the list's tag) is added after the page's objects.
     <Fact>
     Public Sub GaugeMadeInItsEditorKeepsThePageObjects()
