@@ -317,6 +317,18 @@ Public Class GrafikTests
         End Try
     End Sub
 
+    ' Ta bort: a picture display's panel leaves the page with its object.
+    <Fact>
+    Public Sub DeletedPictureDisplayLeavesThePage()
+        Prepare(2, 11)
+        Dim v As New ClassGrafikBildVisning(0)
+        RegModul.Grafik.AddBildVisningObjectToList(v, 11)
+        RegModul.Grafik.CreateAndDrawAllObjects(11)
+        Dim Panel As Panel = v.BildVisningPanel
+        RegModul.Grafik.DeleteGraphicObject(11, v.Tag)
+        Assert.True(Panel.IsDisposed)
+    End Sub
+
     ' Lägg till objekt: the type chooser disposes itself inside its modal loop before the chosen
     ' editor opens (closed only, Mono hands the editor's activation and keyboard back to the main
     ' window under openbox).
