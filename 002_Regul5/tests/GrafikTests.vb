@@ -287,6 +287,23 @@ Public Class GrafikTests
         End Try
     End Sub
 
+    ' A picture display (bildvisning) has one file per image, no single file name.
+    <Fact>
+    Public Sub GraphicsListShowsAPictureDisplay()
+        Prepare(2, 6)
+        RegModul.Grafik.AddBildVisningObjectToList(New ClassGrafikBildVisning(1) With {.AIndex = 4}, 6)
+        Dim f As New GrafikListaFormulär
+        f.Show()
+        Application.DoEvents()
+        Try
+            Assert.Equal("Bildvisning", f.DataGridView1.Rows(0).Cells(0).Value)
+            Assert.Equal("A()", f.DataGridView1.Rows(0).Cells(3).Value)
+            Assert.Equal("A  4", f.DataGridView1.Rows(0).Cells(4).Value)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     ' Deleting the last row (the list owns its question, so the box stays above the TopMost list),
     ' then clicking a remaining one, chooses that row's object.
     <Fact>
