@@ -144,7 +144,7 @@ Partial Public Class GrafikManometerFormular
         If IsNumeric(myStringValue) Then
             myUpdateRate = CSng(myStringValue)
             If myUpdateRate > 0 Then
-                UpdateRateTextBox.Text = Str(myUpdateRate)
+                UpdateRateTextBox.Text = CStr(myUpdateRate)
                 MyGrafikManometerObjekt.UpdateRate = myUpdateRate
             Else
                 UpdateRateTextBox.BackColor = Color.Red
