@@ -618,7 +618,7 @@ Public Class ClassLaster
 	''' the sine, so the amplitude is peak to peak.
 	''' </summary>
 	Private Function GetSinusValue(ByVal SinusIndex As Integer, ByVal FirstWave As Boolean) As Single
-		Dim CurrentTick As ULong = CULng(Environment.TickCount)
+		Dim CurrentTick As ULong = CULng(CLng(Environment.TickCount) And &HFFFFFFFFL)
 		' Static keeps the elapsed time between calls, so waves after the first in one tick reuse
 		' the interval measured by the first wave.
 		Static TickDiff As ULong
@@ -632,9 +632,8 @@ Public Class ClassLaster
 				Return 0
 			End If
 
-			' The tick count is converted to ULong, so a negative TickCount makes this conversion
-			' throw.
-			TickDiff = CurrentTick - Me.SinusLastTick
+			' The 32-bit tick count is masked, so the difference stays right when it wraps.
+			TickDiff = (CurrentTick + &H100000000UL - Me.SinusLastTick) And &HFFFFFFFFUL
 			Me.SinusLastTick = CurrentTick
 		End If
 
