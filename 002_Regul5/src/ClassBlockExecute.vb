@@ -2104,13 +2104,13 @@ Partial Public Class ClassBlockExecute
         Dim TickVal As ULong
         Dim DeltaTickVal As ULong
 
-        TickVal = CULng(System.Environment.TickCount)
+        TickVal = CULng(CLng(System.Environment.TickCount) And &HFFFFFFFFL)
         If Reg.RegInfoSettings.DSinusLastTick = 0 Then
             Reg.RegInfoSettings.DSinusLastTick = TickVal
             Exit Sub
         End If
 
-        DeltaTickVal = TickVal - Reg.RegInfoSettings.DSinusLastTick
+        DeltaTickVal = (TickVal + &H100000000UL - Reg.RegInfoSettings.DSinusLastTick) And &HFFFFFFFFUL
         Reg.RegInfoSettings.DSinusLastTick = TickVal
         TempAngle = Reg.RegInfoSettings.DSinusAngle
         ' W-length in seconds
