@@ -277,6 +277,20 @@ Public Class PIDTests
     End Sub
 
     <Fact>
+    Public Sub DFilterBufferSizeTooLargeTurnsRedAndKeepsTheSize()
+        LoadDefaultKfg()
+        Dim r As New ClassRegulator(1)
+        r.DBufferSize = 10
+        Dim f As New DFilterFormulär(r)
+        f.Show()
+        f.DBufferSizeTextBox.Text = "99999999999"
+        StartMenuTests.Raise(f.DBufferSizeTextBox, "OnLostFocus", EventArgs.Empty)
+        Assert.Equal(Color.Red, f.DBufferSizeTextBox.BackColor)
+        f.OKKnapp.PerformClick()
+        Assert.Equal(10, r.DBufferSize)
+    End Sub
+
+    <Fact>
     Public Sub RegulatorPanelSetpointAndManualOutputChangeTheRegulator()
         LoadDefaultKfg()
         Const n As Integer = 1
