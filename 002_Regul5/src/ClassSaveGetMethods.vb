@@ -149,7 +149,7 @@ Partial Public Class ClassSaveGetMethods
         Dim nam As Integer
         For nam = 0 To 12
             objWriter.WriteLine(Reg.Regulator(nam).RegTyp)
-            objWriter.WriteLine(Reg.Regulator(nam).KretsNamn, Encoding.UTF8)
+            objWriter.WriteLine(Reg.Regulator(nam).KretsNamn)
             objWriter.WriteLine(Reg.Regulator(nam).MA_STATUS)
             objWriter.WriteLine(Reg.Regulator(nam).LE_Status)
             objWriter.WriteLine(Reg.Regulator(nam).Lext)
@@ -365,8 +365,8 @@ Partial Public Class ClassSaveGetMethods
             ' blocks and before the titles, so its output is part of the trend record.
             SaveTrendTexter(objWriter, Trend(n))
 
-            objWriter.WriteLine(Trend(n).Överskrift, Encoding.Default)
-            objWriter.WriteLine(Trend(n).GTitel, Encoding.Default)
+            objWriter.WriteLine(Trend(n).Överskrift)
+            objWriter.WriteLine(Trend(n).GTitel)
 
             objWriter.WriteLine(Trend(n).YMin)
             objWriter.WriteLine(Trend(n).YMax)
@@ -376,7 +376,7 @@ Partial Public Class ClassSaveGetMethods
             objWriter.WriteLine(Trend(n).XDecimaler)
             objWriter.WriteLine(Trend(n).UpdRate)
             objWriter.WriteLine(Trend(n).ScrollRescaleMargin)
-            objWriter.WriteLine(Trend(n).Xtext, Encoding.Default)
+            objWriter.WriteLine(Trend(n).Xtext)
             objWriter.WriteLine(Trend(n).X_enhet)
             objWriter.WriteLine(Trend(n).Ytext)
             ' AntalKurvor is stored, but all eight curve slots are written regardless. Each slot
@@ -391,9 +391,9 @@ Partial Public Class ClassSaveGetMethods
                 objWriter.WriteLine(Trend(n).Kurva(kx).DashStyle)
                 objWriter.WriteLine(Trend(n).Kurva(kx).Signummer)
 
-                objWriter.WriteLine(Trend(n).Kurva(kx).Kolumn1_EgenText, Encoding.Default)
-                objWriter.WriteLine(Trend(n).Kurva(kx).Kolumn2_EgenText, Encoding.Default)
-                objWriter.WriteLine(Trend(n).Kurva(kx).Kolumn3_UsedText, Encoding.Default)
+                objWriter.WriteLine(Trend(n).Kurva(kx).Kolumn1_EgenText)
+                objWriter.WriteLine(Trend(n).Kurva(kx).Kolumn2_EgenText)
+                objWriter.WriteLine(Trend(n).Kurva(kx).Kolumn3_UsedText)
                 objWriter.WriteLine(Trend(n).Kurva(kx).AntDec)
                 objWriter.WriteLine(Trend(n).Kurva(kx).CVisible)
                 objWriter.WriteLine(Reserv)
