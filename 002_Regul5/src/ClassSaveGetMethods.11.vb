@@ -50,11 +50,11 @@ Partial Public Class ClassSaveGetMethods
             Pos += 1 : Bönsträng = Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).comment = Bönsträng
             ' Timer settings are present only when GammalGrafikOwnTimer is False. The first is a
             ' boolean that Convert.ToBoolean accepts as True or False in any letter case, and it
-            ' throws on anything else. The second is an update rate parsed by CSng in the current
-            ' culture.
+            ' throws on anything else. The second is an update rate parsed by CSng after the
+            ' separator conversion.
             If Not GammalGrafikOwnTimer Then
                 Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).OwntimerUsed = Convert.ToBoolean(Bönsträng)
-                Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(Bönsträng)
+                Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(Bönsträng))
             End If
             ' One more token is consumed without being stored, which leaves Pos on it for the
             ' caller.
@@ -87,7 +87,7 @@ Partial Public Class ClassSaveGetMethods
             ' but here it comes before the colours.
             If Not GammalGrafikOwnTimer Then
                 Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).OwntimerUsed = Convert.ToBoolean(Bönsträng)
-                Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(Bönsträng)
+                Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(Bönsträng))
             End If
             ' The main colour, alternative colour, BIndex and border flag follow the timer block
             ' in that order.
@@ -133,7 +133,7 @@ Partial Public Class ClassSaveGetMethods
             ' Unlike the other two decoders, this one always reads the timer pair, whatever
             ' GammalGrafikOwnTimer holds.
             Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).OwntimerUsed = Convert.ToBoolean(Bönsträng)
-            Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(Bönsträng)
+            Pos += 1 : Bönsträng = RegModul.BasicInfo.Mystrings(Pos) : .Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(Bönsträng))
             ' As in the other decoders, one trailing token is consumed and not stored.
             Pos += 1 : Bönsträng = Mystrings(Pos)
 
