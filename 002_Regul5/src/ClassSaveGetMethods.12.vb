@@ -55,7 +55,7 @@ Partial Public Class ClassSaveGetMethods
 
             Pos = Pos + 1
             MyString = RegModul.BasicInfo.Mystrings(Pos)
-            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(MyString)
+            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(MyString))
 
         End If
 
@@ -177,7 +177,7 @@ Partial Public Class ClassSaveGetMethods
 
             Pos = Pos + 1
             MyString = RegModul.BasicInfo.Mystrings(Pos)
-            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(MyString)
+            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(MyString))
 
         End If
         ' This is the trailing read: it advances Pos by one token whose value is not used.
@@ -218,7 +218,7 @@ Partial Public Class ClassSaveGetMethods
 
             Pos = Pos + 1
             MyString = RegModul.BasicInfo.Mystrings(Pos)
-            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(MyString)
+            RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(MyString))
 
         End If
         Pos = Pos + 1
