@@ -57,7 +57,7 @@ Partial Public Class ClassSaveGetMethods
         Temp = BasicInfo.Mystrings(Pos)
         ' CSng parses with the current culture, and unlike the position fields this value does not
         ' go through the decimal-separator conversion first.
-        Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(Temp)
+        Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(Temp))
         Pos += 1
         Temp = BasicInfo.Mystrings(Pos)
         ' The saved colour is one packed ARGB integer, so -16777216 (0xFF000000) gives opaque
@@ -122,7 +122,7 @@ Partial Public Class ClassSaveGetMethods
         Grafik.Grafiklista(BildNr)(ItemNr).OwntimerUsed = Convert.ToBoolean(Temp)
         Pos += 1
         Temp = BasicInfo.Mystrings(Pos)
-        Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(Temp)
+        Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(Temp))
         Pos += 1
         Temp = BasicInfo.Mystrings(Pos)
         ' Surrounding spaces are trimmed from the file name. A backslash in it sets
