@@ -63,7 +63,7 @@ Partial Public Class ClassSaveGetMethods
         Mystr = RegModul.BasicInfo.Mystrings(Pos)
         ' Unlike the position fields, the update rate goes straight to CSng without separator
         ' conversion, so it is parsed with the current culture.
-        RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(Mystr)
+        RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(Mystr))
         '
 
         'New format (2015 05 14)
@@ -214,7 +214,7 @@ Partial Public Class ClassSaveGetMethods
         '
         Pos = Pos + 1
         Mystr = RegModul.BasicInfo.Mystrings(Pos)
-        RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(Mystr)
+        RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(Mystr))
         '
         Pos = Pos + 1
         ' This field and the file path below are read but not stored; the next three increments
