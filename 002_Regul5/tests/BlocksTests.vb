@@ -405,6 +405,23 @@ Public Class BlocksTests
         Assert.All(Centres, Sub(c) Assert.True(Math.Abs(c.X - Area.X - Area.Width \ 2) <= 1 And Math.Abs(c.Y - Area.Y - Area.Height \ 2) <= 1, c.ToString()))
     End Sub
 
+    ' Grund-Inställningar: after the loads' position (all objects) the PID boxes' and the buttons'
+    ' position buttons still apply theirs (no mere beep).
+    <Fact>
+    Public Sub FactorySettingsApplyAfterTheLoadsPosition()
+        ConfigTests.LoadShipped()
+        Dim f As New FactorySettingsFormulär
+        f.Show()
+        Assert.Equal({"MessageBoxForm:Lastrutor Position ändrad.", "MessageBoxForm:PID-rutor Position ändrad.", "MessageBoxForm:Knappar Position ändrad."},
+                     StartMenuTests.Dialogs(Sub()
+                                                StartMenuTests.Raise(f.LastPosButton, "OnClick", EventArgs.Empty)
+                                                StartMenuTests.Raise(f.PIDRutaPosButton, "OnClick", EventArgs.Empty)
+                                                StartMenuTests.Raise(f.KnappPosButton, "OnClick", EventArgs.Empty)
+                                            End Sub))
+        f.Close()
+        ConfigTests.LoadShipped()
+    End Sub
+
     ' Inställningar → Tider: the table shows regulator 2's rate; a rate typed there reaches it on OK;
     ' "abc" typed in a rate cell ends its edit and the cell shows its number again.
     <Fact>
