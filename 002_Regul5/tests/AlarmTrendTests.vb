@@ -118,6 +118,12 @@ Public Class AlarmTrendTests
         Reg.Regulator(1).Ärvärde = 10
         LarmHantering.Alarmhandler(1)
         Assert.Equal(1, Larmlista(1).LarmStatus)
+
+        ' A jump past the high limit clears the acknowledged low alarm but keeps the new high one.
+        LarmHantering.KvitteraLarm()
+        Reg.Regulator(1).Ärvärde = 90
+        LarmHantering.Alarmhandler(1)
+        Assert.Equal(1, Larmlista(1).LarmStatus)
     End Sub
 
     <Fact>
@@ -156,6 +162,12 @@ Public Class AlarmTrendTests
         LarmHantering.RensaLarmLista()
         Assert.Equal(10, LarmHantering.BinLarm(1).Status)
         Assert.Equal(0, Larmlista(1).LarmStatus)
+
+        ' An entry pushed off the full list frees its input for a new alarm.
+        B(300) = True
+        LarmHantering.BinLarmHandler()
+        For n As Integer = 1 To LarmHantering.NumberOfGridRows : LarmHantering.NyttLarm(1, 2) : Next
+        Assert.Equal(10, LarmHantering.BinLarm(1).Status)
     End Sub
 
     ' Trend 1 with two curves on page 1, built as InitiateMainPage builds a trend window.
