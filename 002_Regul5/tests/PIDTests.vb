@@ -377,6 +377,12 @@ Public Class PIDTests
                 RegModul.Blocks.Reglera(8)
                 Assert.Equal(80.0F, r.Utsignal)          ' clamped to UtMax
                 Assert.Equal(40.0F, r.idu)               ' I reset so P + I sits on the limit
+                r.UseOwnDfilter = True : r.NewDBufferSize = 2 : r.CreateDBuffer(True)
+                For Each t In {1000, 1000, 1000} : r.SaveToDBuffer(8, 5, t) : Next
+                Assert.Equal(0.0F, r.Lutning)            ' samples at one time give no slope
+                For Each t In {2000, 3000} : r.SaveToDBuffer(8, 5, t) : Next
+                r.SaveToDBuffer(8, 8, 4000)
+                Assert.Equal(1.5F, r.Lutning)            ' fitted over all three slots
             End Sub)
     End Sub
 
