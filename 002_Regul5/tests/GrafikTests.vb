@@ -258,15 +258,22 @@ Public Class GrafikTests
         If RegModul.BlockLista.LinTabell.Length < 4 Then RegModul.BlockLista.CreateLinTabeller()
         RegModul.BlockLista.SelectedLinTable = 3
         Dim OldName As String = RegModul.BlockLista.LinTabell(3).Namn
+        Dim OldOffset As Single = RegModul.BlockLista.LinTabell(3).Offset(1)
         Dim f As New LinForm(False)
         f.Show()
         Application.DoEvents()
         Try
             f.LinTextBox.Text = "Nivå"
+            f.UtPtTextBox(2).Text = "70"
+            StartMenuTests.Raise(f.UtPtTextBox(2), "OnKeyDown", New KeyEventArgs(Keys.Enter))
             f.OKButton.PerformClick()
             Assert.Equal("Nivå", RegModul.BlockLista.LinTabell(3).Namn)
+            With RegModul.BlockLista.LinTabell(3)
+                Assert.Equal(70.0F, .XValueInPt(1) + .Offset(1), 3)  ' the typed output is X + offset
+            End With
         Finally
             RegModul.BlockLista.LinTabell(3).Namn = OldName
+            RegModul.BlockLista.LinTabell(3).Offset(1) = OldOffset
             f.Dispose()
         End Try
     End Sub
