@@ -1007,7 +1007,7 @@ Partial Public Class ClassBlockExecute
                     B(IPar2) = False
                     Itemp1 = 0
                 Else
-                    Ltemp1 = GetTickCount() + FPar1 * 1000
+                    Ltemp1 = ((GetTickCount() And &HFFFFFFFFL) + CLng(FPar1 * 1000)) And &HFFFFFFFFL
                     Itemp1 = 1
                 End If
             Case 1
@@ -1015,7 +1015,7 @@ Partial Public Class ClassBlockExecute
                     B(IPar2) = False
                     Itemp1 = 0
                 Else
-                    If GetTickCount() > Ltemp1 Then
+                    If (((GetTickCount() And &HFFFFFFFFL) - Ltemp1 + CLng(FPar1 * 1000) + &H100000000L) And &HFFFFFFFFL) > FPar1 * 1000 Then
                         B(IPar2) = True
                     End If
                 End If
@@ -1032,12 +1032,12 @@ Partial Public Class ClassBlockExecute
         Select Case Itemp1
             Case 0
                 If Inn Then
-                    Ltemp1 = GetTickCount() + FPar1 * 1000
+                    Ltemp1 = ((GetTickCount() And &HFFFFFFFFL) + CLng(FPar1 * 1000)) And &HFFFFFFFFL
                     Itemp1 = 1
                     B(IPar2) = True
                 End If
             Case 1
-                If GetTickCount() > Ltemp1 Then
+                If (((GetTickCount() And &HFFFFFFFFL) - Ltemp1 + CLng(FPar1 * 1000) + &H100000000L) And &HFFFFFFFFL) > FPar1 * 1000 Then
                     B(IPar2) = False
                     Itemp1 = 2
                 End If
