@@ -1005,7 +1005,7 @@ Public Class ClassBlockSubExecute
                     B(IPar2) = False
                     Itemp1 = 0
                 Else
-                    Ltemp1 = CLng(GetTickCount() + (FPar1 * 1000))
+                    Ltemp1 = ((GetTickCount() And &HFFFFFFFFL) + CLng(FPar1 * 1000)) And &HFFFFFFFFL
                     Itemp1 = 1
                 End If
 
@@ -1014,7 +1014,7 @@ Public Class ClassBlockSubExecute
                     B(IPar2) = False
                     Itemp1 = 0
                 Else
-                    If GetTickCount() > Ltemp1 Then
+                    If (((GetTickCount() And &HFFFFFFFFL) - Ltemp1 + CLng(FPar1 * 1000) + &H100000000L) And &HFFFFFFFFL) > FPar1 * 1000 Then
                         B(IPar2) = True
                     End If
                 End If
@@ -1042,13 +1042,13 @@ Public Class ClassBlockSubExecute
             ' In state 0 the output is not touched until the input turns on.
             Case 0
                 If Not Inn = 0 Then
-                    Ltemp1 = CLng(GetTickCount() + (FPar1 * 1000))
+                    Ltemp1 = ((GetTickCount() And &HFFFFFFFFL) + CLng(FPar1 * 1000)) And &HFFFFFFFFL
                     Itemp1 = 1
                     B(IPar2) = True
                 End If
 
             Case 1
-                If GetTickCount() > Ltemp1 Then
+                If (((GetTickCount() And &HFFFFFFFFL) - Ltemp1 + CLng(FPar1 * 1000) + &H100000000L) And &HFFFFFFFFL) > FPar1 * 1000 Then
                     B(IPar2) = False
                     Itemp1 = 2
                 End If
