@@ -230,6 +230,18 @@ Public Class BlocksTests
         f.Close()
     End Sub
 
+    ' Two jumps to one row both keep that row through the copy's alias pass and back.
+    <Fact>
+    Public Sub CopyKeepsTheDestinationOfTwoJumpsToOneRow()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 49, 0, 0, 0, 4)
+        Rad(RegModul.BlockLista, 2, 49, 0, 0, 0, 4)
+        Rad(RegModul.BlockLista, 4, 9, 1, 2, 3)
+        RegModul.BlockLista.CreateJumpAliasForList(0)
+        RegModul.BlockLista.CreateJumpRowsForList(0)
+        Assert.Equal(4.0F, RegModul.BlockLista.Block(2).FPar1)
+    End Sub
+
     ' The A/B tools open as a dialog of the editor, like the copy dialog (a window shown beside the
     ' modal editor gets no keyboard under Mono and openbox once a dialog has been used there);
     ' Stäng gives the editor back.
