@@ -271,6 +271,24 @@ Public Class IOCardTests
         End Try
     End Sub
 
+    ' The setup takes an analog input of a subroutine, with its filter time, like one of the main list.
+    <Fact>
+    Public Sub IOSetupTakesTheAnalogInputOfASubroutine()
+        LoadConfiguration()
+        For n As Integer = 1 To 500
+            BlockLista.Block(n).Btyp = 0
+        Next
+        BlockLista.NumberOfSubs = 1
+        ReDim BlockListaSubs(1)
+        BlockListaSubs(1) = New ClassBlocklistaSubroutines(1, "Sub1")
+        BlockListaSubs(1).SubRoutineBlockList.NumberOfBlocks = 1
+        With BlockListaSubs(1).SubRoutineBlockList.Block(1) : .Btyp = 77 : .Ipar1 = 3 : .Ipar2 = 2 : .FPar1 = 0.5 : End With
+        Arduino = New ClassArduino
+        Arduino.SearchBlockListForUsedShannelsAndADFilter()
+        Assert.Equal(3, Arduino.ADUsed(3))
+        Assert.Equal(0.5F, Arduino.ADFilterTime(3))
+    End Sub
+
     <Fact>
     Public Sub IOSetupDetectsAndConnectsAPropellerFromAFreshStart()
         Dim Setting As String = ""
