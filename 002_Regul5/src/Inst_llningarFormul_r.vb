@@ -158,7 +158,7 @@ Public Class InställningarFormulär
     Private Sub LinTableResolutionTextBox_TextChanged(sender As Object, e As EventArgs) Handles LinTableResolutionTextBox.TextChanged
         Dim LinTableResolutionString As String = LinTableResolutionTextBox.Text
         Dim newValue As Integer
-        If IsNumeric(LinTableResolutionString) AndAlso CDbl(LinTableResolutionString) >= Integer.MinValue AndAlso CDbl(LinTableResolutionString) <= Integer.MaxValue Then
+        If IsNumeric(LinTableResolutionString) AndAlso Math.Abs(Math.Round(CDbl(LinTableResolutionString))) <= Integer.MaxValue Then
             newValue = CInt(LinTableResolutionString)
         End If
         If newValue >= 100 And newValue <= 10000 Then

@@ -268,13 +268,8 @@ Public Class KnappSetFormulär
     ByVal e As System.EventArgs) Handles B_TextBox.TextChanged
         ' Only values from 1 to 500 are stored. For example, "0", "501" or "abc" leave the
         ' previous B_signal in place without any message, while " 12" stores 12.
-        If IsNumeric(B_TextBox.Text) Then
-            Dim TempTal As Int32
-            Try
-                TempTal = B_TextBox.Text
-            Catch ex As OverflowException
-                Exit Sub
-            End Try
+        If IsNumeric(B_TextBox.Text) AndAlso Math.Abs(Math.Round(CDbl(B_TextBox.Text))) <= Integer.MaxValue Then
+            Dim TempTal As Int32 = B_TextBox.Text
             If TempTal > 0 And TempTal <= 500 Then
                 TempKnapp.B_signal = TempTal
             End If
@@ -321,13 +316,8 @@ Public Class KnappSetFormulär
     Private Sub B_TextBox_2_TextChanged(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles B_TextBox_2.TextChanged
         ' Same 1 to 500 rule as B_TextBox_TextChanged, applied to the second signal.
-        If IsNumeric(B_TextBox_2.Text) Then
-            Dim TempTal As Int32
-            Try
-                TempTal = B_TextBox_2.Text
-            Catch ex As OverflowException
-                Exit Sub
-            End Try
+        If IsNumeric(B_TextBox_2.Text) AndAlso Math.Abs(Math.Round(CDbl(B_TextBox_2.Text))) <= Integer.MaxValue Then
+            Dim TempTal As Int32 = B_TextBox_2.Text
             If TempTal > 0 And TempTal <= 500 Then
                 TempKnapp.B_signal_2 = TempTal
             End If
