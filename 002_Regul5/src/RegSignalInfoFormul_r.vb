@@ -63,7 +63,7 @@ Public Class RegSignalInfoFormulär
         'Visa start inställningsvärden
         DecTextBox.Text = RegModul.Reg.RegInfoSettings.Decimaler
 
-        ' Min/Max are shown in the text boxes, but the scale end labels below get their text only
+        ' Min/Max are shown in the text boxes, and the scale end labels below also get their text
         ' here at load.
         MaxTextBox.Text = RegModul.Reg.RegInfoSettings.MaxLimit
         MinTextBox.Text = RegModul.Reg.RegInfoSettings.MinLimit
@@ -73,6 +73,7 @@ Public Class RegSignalInfoFormulär
         ' Str puts a leading space in front of a positive number; UpdTextBox_TextChanged still
         ' reads it as numeric.
         UpdTextBox.Text = Str(RegModul.Reg.RegInfoSettings.UpdateTime)
+        SetRegInfoTimerInterval()
 
         StapelMinLabel.Text = RegModul.Reg.RegInfoSettings.MinLimit
         StapelMaxLabel.Text = RegModul.Reg.RegInfoSettings.MaxLimit
@@ -242,7 +243,7 @@ Public Class RegSignalInfoFormulär
                 If RegModul.Reg.Regulator(RegNr).pdu > 0 Then
                     ' Example: pdu 50 with MaxLimit 100 gives 0.5, and 0.5 * 92.5 = 46.25, which
                     ' becomes a height of 46.
-                    Avvikelse = RegModul.Reg.Regulator(RegNr).pdu / RegModul.Reg.RegInfoSettings.MaxLimit
+                    Avvikelse = Andel(RegModul.Reg.Regulator(RegNr).pdu, RegModul.Reg.RegInfoSettings.MaxLimit)
                     NewHeightPlus = Avvikelse * StapelSizePlus 'Stapelns höjd
                     NewTop = StapelZero - NewHeightPlus
                     NewHeightBottom = NewTop + NewHeightPlus
@@ -258,7 +259,7 @@ Public Class RegSignalInfoFormulär
                     ' Example: pdu -25 with MinLimit -100 gives 0.25, and 0.25 * 94 = 23.5, which
                     ' is stored as a height of 24. A value of exactly zero also comes here and
                     ' gets height 0.
-                    Avvikelse = Math.Abs(RegModul.Reg.Regulator(RegNr).pdu / RegModul.Reg.RegInfoSettings.MinLimit)
+                    Avvikelse = Math.Abs(Andel(RegModul.Reg.Regulator(RegNr).pdu, RegModul.Reg.RegInfoSettings.MinLimit))
 
                     NewHeightPlus = Avvikelse * StapelSizeMinus 'Stapelns höjd
                     PStapelLabel.Height = Avvikelse * StapelSizeMinus
@@ -271,7 +272,7 @@ Public Class RegSignalInfoFormulär
                 'I-värde
                 'Kolla om stapeln är + eller -
                 If RegModul.Reg.Regulator(RegNr).idu > 0 Then
-                    Avvikelse = RegModul.Reg.Regulator(RegNr).idu / RegModul.Reg.RegInfoSettings.MaxLimit
+                    Avvikelse = Andel(RegModul.Reg.Regulator(RegNr).idu, RegModul.Reg.RegInfoSettings.MaxLimit)
                     NewHeightPlus = Avvikelse * StapelSizePlus 'Stapelns höjd
                     NewTop = StapelZero - NewHeightPlus
                     NewHeightBottom = NewTop + NewHeightPlus
@@ -281,7 +282,7 @@ Public Class RegSignalInfoFormulär
                     IStapelLabel.Top = NewTop + NewHeightMinus + 1
 
                 Else
-                    Avvikelse = Math.Abs(RegModul.Reg.Regulator(RegNr).idu / RegModul.Reg.RegInfoSettings.MinLimit)
+                    Avvikelse = Math.Abs(Andel(RegModul.Reg.Regulator(RegNr).idu, RegModul.Reg.RegInfoSettings.MinLimit))
 
                     IStapelLabel.Height = Avvikelse * StapelSizeMinus
 
@@ -292,7 +293,7 @@ Public Class RegSignalInfoFormulär
             Case 4
                 'D-värde
                 If RegModul.Reg.Regulator(RegNr).dduFinal > 0 Then
-                    Avvikelse = RegModul.Reg.Regulator(RegNr).dduFinal / RegModul.Reg.RegInfoSettings.MaxLimit
+                    Avvikelse = Andel(RegModul.Reg.Regulator(RegNr).dduFinal, RegModul.Reg.RegInfoSettings.MaxLimit)
                     NewHeightPlus = Avvikelse * StapelSizePlus 'Stapelns höjd
                     NewTop = StapelZero - NewHeightPlus
                     NewHeightBottom = NewTop + NewHeightPlus
@@ -302,7 +303,7 @@ Public Class RegSignalInfoFormulär
                     DStapelLabel.Top = NewTop + NewHeightMinus + 1
 
                 Else
-                    Avvikelse = Math.Abs(RegModul.Reg.Regulator(RegNr).dduFinal / RegModul.Reg.RegInfoSettings.MinLimit)
+                    Avvikelse = Math.Abs(Andel(RegModul.Reg.Regulator(RegNr).dduFinal, RegModul.Reg.RegInfoSettings.MinLimit))
 
                     DStapelLabel.Height = Avvikelse * StapelSizeMinus
 
@@ -313,7 +314,7 @@ Public Class RegSignalInfoFormulär
             Case 5
                 'Bias
                 If RegModul.Reg.Regulator(RegNr).Bias > 0 Then
-                    Avvikelse = RegModul.Reg.Regulator(RegNr).Bias / RegModul.Reg.RegInfoSettings.MaxLimit
+                    Avvikelse = Andel(RegModul.Reg.Regulator(RegNr).Bias, RegModul.Reg.RegInfoSettings.MaxLimit)
                     NewHeightPlus = Avvikelse * StapelSizePlus 'Stapelns höjd
                     NewTop = StapelZero - NewHeightPlus
                     NewHeightBottom = NewTop + NewHeightPlus
@@ -324,7 +325,7 @@ Public Class RegSignalInfoFormulär
                     BiasStapelLabel.Top = NewTop + NewHeightMinus + 1
 
                 Else
-                    Avvikelse = Math.Abs(RegModul.Reg.Regulator(RegNr).Bias / RegModul.Reg.RegInfoSettings.MinLimit)
+                    Avvikelse = Math.Abs(Andel(RegModul.Reg.Regulator(RegNr).Bias, RegModul.Reg.RegInfoSettings.MinLimit))
 
                     BiasStapelLabel.Height = Avvikelse * StapelSizeMinus
 
@@ -337,7 +338,7 @@ Public Class RegSignalInfoFormulär
                 'FF
 
                 If RegModul.Reg.Regulator(RegNr).FF_du > 0 Then
-                    Avvikelse = RegModul.Reg.Regulator(RegNr).FF_du / RegModul.Reg.RegInfoSettings.MaxLimit
+                    Avvikelse = Andel(RegModul.Reg.Regulator(RegNr).FF_du, RegModul.Reg.RegInfoSettings.MaxLimit)
                     NewHeightPlus = Avvikelse * StapelSizePlus 'Stapelns höjd
                     NewTop = StapelZero - NewHeightPlus
                     NewHeightBottom = NewTop + NewHeightPlus
@@ -348,7 +349,7 @@ Public Class RegSignalInfoFormulär
                     FFStapelLabel.Top = NewTop + NewHeightMinus + 1
 
                 Else
-                    Avvikelse = Math.Abs(RegModul.Reg.Regulator(RegNr).FF_du / RegModul.Reg.RegInfoSettings.MinLimit)
+                    Avvikelse = Math.Abs(Andel(RegModul.Reg.Regulator(RegNr).FF_du, RegModul.Reg.RegInfoSettings.MinLimit))
 
                     FFStapelLabel.Height = Avvikelse * StapelSizeMinus
 
@@ -356,23 +357,38 @@ Public Class RegSignalInfoFormulär
 
 
                 End If
-            ' The sum is always scaled against MaxLimit and drawn upward from zero; there is no
-            ' branch for a negative sum.
+            ' The sum follows the same above-zero and below-zero scaling as the parts.
             Case 7
 
                 'Summa
-                Avvikelse = RegModul.Reg.RegInfoSettings.Summa / RegModul.Reg.RegInfoSettings.MaxLimit
-                NewHeightPlus = Avvikelse * StapelSizePlus 'Stapelns höjd
-                NewTop = StapelZero - NewHeightPlus
-                NewHeightBottom = NewTop + NewHeightPlus
-                NewHeightMinus = NewHeightBottom - StapelZero
+                If RegModul.Reg.RegInfoSettings.Summa > 0 Then
+                    Avvikelse = Andel(RegModul.Reg.RegInfoSettings.Summa, RegModul.Reg.RegInfoSettings.MaxLimit)
+                    NewHeightPlus = Avvikelse * StapelSizePlus 'Stapelns höjd
+                    NewTop = StapelZero - NewHeightPlus
+                    NewHeightBottom = NewTop + NewHeightPlus
+                    NewHeightMinus = NewHeightBottom - StapelZero
 
-                SummaStapelLabel.Height = NewHeightPlus
-                SummaStapelLabel.Top = NewTop + NewHeightMinus + 1
+                    SummaStapelLabel.Height = NewHeightPlus
+                    SummaStapelLabel.Top = NewTop + NewHeightMinus + 1
+                Else
+                    Avvikelse = Math.Abs(Andel(RegModul.Reg.RegInfoSettings.Summa, RegModul.Reg.RegInfoSettings.MinLimit))
+
+                    SummaStapelLabel.Height = Avvikelse * StapelSizeMinus
+
+                    SummaStapelLabel.Top = StapelZero
+                End If
 
         End Select
 
     End Sub
+
+    ''' <summary>
+    ''' Ratio of a value to a limit; a zero limit gives 0.
+    ''' </summary>
+    Private Function Andel(ByVal Värde As Double, ByVal Gräns As Double) As Single
+        If Gräns = 0 Then Return 0
+        Return Värde / Gräns
+    End Function
 
     ''' <summary>
     ''' Called once at load and on every timer tick. It resets the shared Summa and adds only the
@@ -415,7 +431,7 @@ Public Class RegSignalInfoFormulär
         End If
         ' Example: P 50, I 20 and D 5 give a Summa of 75, and its bar height is 0.75 * 92.5 =
         ' 69.375, stored as 69.
-        Summa_label.Text = Str(FormatNumber(RegModul.Reg.RegInfoSettings.Summa, RegModul.Reg.RegInfoSettings.Decimaler))
+        Summa_label.Text = FormatNumber(RegModul.Reg.RegInfoSettings.Summa, RegModul.Reg.RegInfoSettings.Decimaler)
         UpdateStapel(7)
 
     End Sub
@@ -474,6 +490,7 @@ Public Class RegSignalInfoFormulär
             'Test om numerisk
             MinLimit = MyValue
             RegModul.Reg.RegInfoSettings.MinLimit = MinLimit
+            StapelMinLabel.Text = RegModul.Reg.RegInfoSettings.MinLimit
         End If
 
     End Sub
@@ -500,6 +517,7 @@ Public Class RegSignalInfoFormulär
             'Test om numerisk
             MaxLimit = MyValue
             RegModul.Reg.RegInfoSettings.MaxLimit = MaxLimit
+            StapelMaxLabel.Text = RegModul.Reg.RegInfoSettings.MaxLimit
         End If
     End Sub
 
@@ -519,8 +537,8 @@ Public Class RegSignalInfoFormulär
     End Sub
 
     ''' <summary>
-    ''' Applied only on Enter or when the box loses focus; until then the timer keeps its current
-    ''' interval.
+    ''' Applied at load, on Enter or when the box loses focus; until then the timer keeps its
+    ''' current interval.
     ''' </summary>
     Private Sub SetRegInfoTimerInterval()
         ' Seconds are turned into milliseconds, so an UpdateTime of 0.5 gives a 500 ms interval.
@@ -661,6 +679,7 @@ Public Class RegSignalInfoFormulär
 
         InfoForm = New PIDInfoFormulär(RegNr)
         InfoForm.ShowDialog()
+        InfoForm.Dispose()
     End Sub
 
     Private Sub D_InfoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles D_InfoButton.Click
