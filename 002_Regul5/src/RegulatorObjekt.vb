@@ -140,6 +140,7 @@ Public Class RegulatorInfo
 
 End Class
 
+    <System.Serializable()> _
 Public Class ClassRegRutEgenskaper
     ''' <summary>
     ''' Default drawing colours for the controller boxes; any of them can be replaced per instance.
