@@ -249,6 +249,7 @@ Public Class StorlekForm
             FilNamn = mySaveFileDialog.FileName
             KonfigFileMethods.SaveConfigFile(FilNamn)
         End If
+        mySaveFileDialog.Dispose()
 
     End Sub
     ''' <summary>
@@ -425,6 +426,7 @@ Public Class StorlekForm
 
         ' ShowDialog blocks until the factory form closes; its result is not checked.
         myFormFactorySettings.ShowDialog()
+        myFormFactorySettings.Dispose()
 
     End Sub
 End Class
