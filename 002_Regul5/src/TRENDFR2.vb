@@ -64,6 +64,10 @@ Public Class TrendChartFormulär
     ''' old one in a slot before adding its replacement.
     ''' </summary>
     Private TrendText(4) As ChartText
+    ''' <summary>
+    ''' The font last given to the label rows by ApplyTrendLabelsFont.
+    ''' </summary>
+    Private LabelFont As Font
 
 #Region "Pos Size Methods"
     ''' <summary>
@@ -221,6 +225,7 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
             RegModul.ATP = TrendNr
         Else
             Me.Dispose()
+            Exit Sub
         End If
 
         ' Changing the form's size raises Resize, which already fits the chart and the rows. The
@@ -253,7 +258,7 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
         ' AutoAxis chooses between library-computed ticks and the stored tick spacing.
         ApplyAxisProperties(RegModul.Trend(TrendNr).AutoAxis(Bild)) ''OK
         ApplyTrendMinMax() ' ''OK 
-        ApplyTrendLabelsFont(Bild) ''OK textstorlek bör kopplas till porportionerade ytor
+        ApplyTrendLabelsFont(TrendNr) ''OK textstorlek bör kopplas till porportionerade ytor
         ApplyTrendAxisFont(Bild) ''OK cx och Cy behöver ej justeras samtidigt som PlotArea
         ApplyTrendBGColor() ''OK
         ApplyTrendPlotAreaBGColor() ''OK
@@ -428,7 +433,9 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
                 ' sample has the same dimensions.
                 Dim CurveSample As New Bitmap(My.Resources.Solid.Width, My.Resources.Solid.Height)
                 BasicMethod.DrawCenteredDottedLine(CurveSample, DashCode, Trend(TrendNr).Kurva(Kurv).Kurvfarg, Trend(TrendNr).Kurva(Kurv).Tjocklek)
+                Dim OldSample As Image = KtypLabel(Kurv).Image
                 KtypLabel(Kurv).Image = CurveSample
+                If OldSample IsNot Nothing Then OldSample.Dispose()
                 KtypLabel(Kurv).Text = ""
 
                 ' Setting Checked raises CheckedChanged. The handler writes the same CVisible back
@@ -507,6 +514,7 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
             ElseIf e.Button = Windows.Forms.MouseButtons.Right Then
                 Dim TRSVLFRM As New TRSVLFRM(Me, Index)
                 TRSVLFRM.ShowDialog()
+                TRSVLFRM.Dispose()
             End If
         End If
 
@@ -562,6 +570,10 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
         If RulerLabels = False Then
             Me.Controls.Remove(X_DiffLabel)
             Me.Controls.Remove(Y_DiffLabel)
+            If X_DiffLabel IsNot Nothing Then X_DiffLabel.Dispose()
+            If Y_DiffLabel IsNot Nothing Then Y_DiffLabel.Dispose()
+            X_DiffLabel = Nothing
+            Y_DiffLabel = Nothing
         Else
             CreateRulerLabels(True)
         End If
@@ -948,22 +960,28 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
             ProportionFactor = theFont.Height / theFont.Size
             NewSize = ProportionFactor * radHeight / theFont.Height * RegModul.Trend(TrendNr).HeightFactor * theFont.Size
 
+            theFont.Dispose()
             theFont = BasicMethod.CreateFont(FontName, NewSize, Bold, Italic)
         End If
 
 
         If RegModul.Trend(TrendNr).LabelsCreated = True Then
             ' TagLabel.Count is AntalKurvor + 1 when the arrays were built for the current count.
-            ' If the stored count has grown since, the message is shown instead of indexing past
-            ' the arrays.
+            ' If the stored count has grown since, the message is shown instead. Every row of this
+            ' window takes the new font, as the one it had is disposed.
             If TagLabel.Count > RegModul.Trend(TrendNr).AntalKurvor Then
-                For Index = 1 To RegModul.Trend(TrendNr).AntalKurvor
-                    TrendChartForm(TrendNr).TagLabel(Index).Font = theFont
-                    TrendChartForm(TrendNr).TypLabel(Index).Font = theFont
-                    TrendChartForm(TrendNr).OmrLabel(Index).Font = theFont
-                    TrendChartForm(TrendNr).VärdeLabel(Index).Font = theFont
+                For Index = 1 To AntalKurvor
+                    TagLabel(Index).Font = theFont
+                    TypLabel(Index).Font = theFont
+                    OmrLabel(Index).Font = theFont
+                    VärdeLabel(Index).Font = theFont
                 Next Index
+                If X_DiffLabel IsNot Nothing Then X_DiffLabel.Font = theFont
+                If Y_DiffLabel IsNot Nothing Then Y_DiffLabel.Font = theFont
+                If LabelFont IsNot Nothing Then LabelFont.Dispose()
+                LabelFont = theFont
             Else
+                theFont.Dispose()
                 MessageBox.Show("Om du ökat antalet kurvor, måste du gå tillbaka till huvudmenyn och starta programmet igen", "Antalet kurvor ändrat", MessageBoxButtons.OK)
             End If
         End If
@@ -1161,10 +1179,13 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
 
     ''' <summary>
     ''' Does nothing until the chart's TrendCreated flag is set. rtPlot is indexed by curve number.
+    ''' A row beyond the chart's curves (a count raised since it was built) has no plot until the
+    ''' return to the main menu.
     ''' </summary>
     Public Sub SetCurveOnOff(ByVal Curve As Integer, ByVal Status As Boolean)
 
         If RegModul.Trend(TrendNr).TrendCreated = False Then Exit Sub
+        If Curve > UBound(UserChartControl11.rtPlot) Then Exit Sub
 
         If Status Then
             UserChartControl11.rtPlot(Curve).SetChartObjEnable(1) '' ENABLE_ON
@@ -1227,19 +1248,27 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
     End Sub
 
     ''' <summary>
-    ''' Removes the four text labels of each current row, builds new rows for the stored count, lays
-    ''' them out without a ruler row, recolors and refonts them, then tells the user a return to the
-    ''' main menu is needed.
+    ''' Removes and disposes the labels and check box of each current row, builds new rows for the
+    ''' stored count, lays them out without a ruler row, recolors and refonts them, then tells the
+    ''' user a return to the main menu is needed.
     ''' </summary>
     Sub ReCreateTrendLabels()
         Dim Index As Integer
 
-        For Index = 1 To RegModul.Trend(TrendNr).AntalKurvor
+        For Index = 1 To AntalKurvor
 
             Me.Controls.Remove(TagLabel(Index))
             Me.Controls.Remove(TypLabel(Index))
             Me.Controls.Remove(OmrLabel(Index))
             Me.Controls.Remove(VärdeLabel(Index))
+            Me.Controls.Remove(KtypLabel(Index))
+            Me.Controls.Remove(KCheckBox(Index))
+            TagLabel(Index).Dispose()
+            TypLabel(Index).Dispose()
+            OmrLabel(Index).Dispose()
+            VärdeLabel(Index).Dispose()
+            KtypLabel(Index).Dispose()
+            KCheckBox(Index).Dispose()
 
         Next Index
 
@@ -1341,6 +1370,8 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
             dc2, 0, 0, &HCC0020)
         gr_form.ReleaseHdc(dc2)
         gr_bm.ReleaseHdc(dc1)
+        gr_bm.Dispose()
+        gr_form.Dispose()
         Return bm_form
 
     End Function
