@@ -214,7 +214,7 @@ Public Class TRSVLFRM
         AnalogTextBox = CType(sender, TextBox)
         AString = AnalogTextBox.Text
         If IsNumeric(AString) Then
-            A = CInt(AString)
+            A = CInt(Math.Max(0, Math.Min(500, CDbl(AString))))
             If A < 0 Then A = 0
             If A > 500 Then A = 500
             TempKurva.Signummer = A
@@ -317,9 +317,13 @@ Public Class TRSVLFRM
         TjockTextBox.Text = Str(TempKurva.Tjocklek)
         ' The preview bitmap takes the size of the Solid resource image, and it is drawn with the
         ' curve's current dash style, colour and width.
-        Dim dlBM As New Bitmap(My.Resources.Resources.Solid.Width, My.Resources.Resources.Solid.Height)
-        BasicMethod.DrawCenteredDottedLine(dlBM, TempKurva.DashStyle, TempKurva.Kurvfarg, TempKurva.Tjocklek)
-        DashStyleLabel.Image = dlBM
+        Dim OldDashImage As Image = DashStyleLabel.Image
+        Using SolidImage As Image = My.Resources.Resources.Solid
+            Dim dlBM As New Bitmap(SolidImage.Width, SolidImage.Height)
+            BasicMethod.DrawCenteredDottedLine(dlBM, TempKurva.DashStyle, TempKurva.Kurvfarg, TempKurva.Tjocklek)
+            DashStyleLabel.Image = dlBM
+        End Using
+        If OldDashImage IsNot Nothing Then OldDashImage.Dispose()
         ' The Integer AntDec is converted to a string implicitly.
         AntDec_text.Text = TempKurva.AntDec
     End Sub
@@ -396,7 +400,7 @@ Public Class TRSVLFRM
         Dim TjockString As String
         TjockString = TjockTextBox.Text
         If IsNumeric(TjockString) Then
-            Tjocklek = CInt(TjockString)
+            Tjocklek = CInt(Math.Max(1, Math.Min(10, CDbl(TjockString))))
             If Tjocklek < 1 Then Tjocklek = 1
             If Tjocklek > 10 Then Tjocklek = 10
             TempKurva.Tjocklek = Tjocklek
@@ -414,6 +418,7 @@ Public Class TRSVLFRM
         Dim DStyleIndex As Integer
         DStyleForm.ShowDialog()
         DStyleIndex = DStyleForm.Index
+        DStyleForm.Dispose()
         If DStyleIndex > 0 Then
             TempKurva.DashStyle = DStyleIndex
             PopulateTrendKurvaSetup()
