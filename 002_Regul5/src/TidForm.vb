@@ -291,6 +291,7 @@ Public Class TidForm
             KonfigFileMethods.ConfigFilenameAndPath = KfgFN
             KonfigFileMethods.SaveConfigFile(KfgFN)
         End If
+        KfgSFD.Dispose()
 
     End Sub
 
@@ -298,7 +299,7 @@ Public Class TidForm
     ''' Visa_Timers is the flag that InitDataGridView reads to decide whether CheckBox1 is shown.
     ''' </summary>
     Private Sub CheckBox1_checkedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
-        If CheckBox1.Visible Then
+        If CheckBox1.Checked Then
             Visa_Timers = True
         Else
             Visa_Timers = False
