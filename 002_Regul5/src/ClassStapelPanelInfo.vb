@@ -435,17 +435,22 @@ Public Class ClassStapelPanelInfo
 
                 End If
 
-            ' The sum bar has no sign branch. It always uses the MaxLimit/StapelSizePlus formula
-            ' and the upward anchoring.
+            ' The sum bar follows the same above-zero and below-zero scaling as the parts.
             Case 4
-                sizeProc = Reg.RegInfoSettings.Summa / PIDtest.MaxLimit
-                Astapelhojd = sizeProc * StapelSizePlus
-                ANeg = StapelZero - Astapelhojd
-                APos = ANeg + Astapelhojd
-                anychange = (APos - StapelZero)
+                If Reg.RegInfoSettings.Summa > 0 Then
+                    sizeProc = Reg.RegInfoSettings.Summa / PIDtest.MaxLimit
+                    Astapelhojd = sizeProc * StapelSizePlus
+                    ANeg = StapelZero - Astapelhojd
+                    APos = ANeg + Astapelhojd
+                    anychange = (APos - StapelZero)
 
-                PidTestForm.SummaStapelLabel.Height = Astapelhojd
-                PidTestForm.SummaStapelLabel.Top = ANeg + anychange + 1
+                    PidTestForm.SummaStapelLabel.Height = Astapelhojd
+                    PidTestForm.SummaStapelLabel.Top = ANeg + anychange + 1
+                Else
+                    sizeProc = Math.Abs(Reg.RegInfoSettings.Summa / PIDtest.MinLimit)
+                    PidTestForm.SummaStapelLabel.Height = sizeProc * StapelSizeMinus
+                    PidTestForm.SummaStapelLabel.Top = StapelZero
+                End If
         End Select
     End Sub
 
@@ -503,7 +508,7 @@ Public Class ClassStapelPanelInfo
 
 
         'Summa
-        PidTestForm.SummaLabel.Text = Str(FormatNumber(Reg.RegInfoSettings.Summa, PIDtest.StapelPanelDecimaler))
+        PidTestForm.SummaLabel.Text = FormatNumber(Reg.RegInfoSettings.Summa, PIDtest.StapelPanelDecimaler)
         'Är summan negativ/positiv relativ nollinjen anpassa ankarpunkt
         'Anpassa teckenvärde efter stapeln
 
