@@ -883,6 +883,7 @@ Public Class PIDTrendSetupFormulär
         Dim NewForm As New DashStyleForm
         NewForm.ShowDialog()
         Dim Index As Integer = NewForm.Index
+        NewForm.Dispose()
         Return Index
     End Function
 
