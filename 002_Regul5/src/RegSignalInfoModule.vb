@@ -85,9 +85,9 @@ Module RegSignalInfoModule
 
     ' Determine the distance from the cursor to the corner
     Dim deltaX As Integer = Math.Abs(cornerPoint.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
-    ' For example, Bottom 500, menu height 24, form Top 0 and mouse Y 510 give |500 - 510 + 24| =
-    ' 14, which is inside the 25-pixel bottom zone.
-    Dim deltaY As Integer = Math.Abs(cornerPoint.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
+    ' For example, Bottom 500 and the mouse at Y 510 in the form's client area give |500 - 510| =
+    ' 10, which is inside the 25-pixel bottom zone.
+    Dim deltaY As Integer = Math.Abs(cornerPoint.Y - HuvudFormulär.PointToClient(Control.MousePosition).Y)
     ' The corner is tested first, so it wins when both distances are below 25.
     If deltaX < 25 And deltaY < 25 Then
       ' Cursor is in the corner.
