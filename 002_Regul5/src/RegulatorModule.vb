@@ -686,11 +686,11 @@ Public Class ClassLaster
 
 				' Clamp the value to be within reasonable limits.
 				If Värde < 0 Then
-					Värde = Min
+					Värde = 0
 				End If
 
 				If Värde > 100 Then
-					Värde = Max
+					Värde = 100
 				End If
 			End If
 		Else
