@@ -215,6 +215,25 @@ Public Class PIDTests
         End Try
     End Sub
 
+    ' A regulator's values window with Min 0 (zero at the bottom of the scale) and a P part of 0:
+    ' it opens and draws its bars.
+    <Fact>
+    Public Sub RegulatorValuesOpenWithMinLimitZero()
+        ConfigTests.LoadShipped()
+        Dim MinLimit As Single = RegModul.Reg.RegInfoSettings.MinLimit
+        RegModul.Reg.RegInfoSettings.MinLimit = 0
+        RegModul.Reg.Regulator(3).pdu = 0
+        Dim r As New RegSignalInfoFormulär(3)
+        Try
+            r.Show()
+            Application.DoEvents()
+            Assert.Equal("Öppnar fönster med detaljerad information om regulatorn.", r.ToolTip1.GetToolTip(r.InfoButton))   ' Load ran to its end
+        Finally
+            RegModul.Reg.RegInfoSettings.MinLimit = MinLimit
+            r.Dispose()
+        End Try
+    End Sub
+
     ' D-info: once the chart scrolls on past its 120 s, the red D scale stays at the plot's right edge
     ' (after a resize and after ↑ too) and its zero line within the plot.
     <Fact>
@@ -311,6 +330,27 @@ Public Class PIDTests
         uf.VerkställKnapp.PerformClick()
         Assert.Equal(42.0F, r.Utsignal)
         uf.Dispose()
+    End Sub
+
+    ' A load (Min 20, Max 120) whose random step drives its percent value below 0 stops at 0 %.
+    <Fact>
+    Public Sub LoadStepBelowZeroStopsAtZeroPercent()
+        LoadDefaultKfg()
+        Const n As Integer = 20
+        Dim saved = RegModul.LastInfo.Last(n), savedMode = RegModul.BasicInfo.PMode
+        Dim l As New ClassLaster(n)
+        l.Min = 20 : l.Max = 120 : l.Slope = 1 : l.Offset = 20
+        l.Värde = 10 : l.VärdeExSinus = 10 : l.Startvärde = 0
+        l.Minimiändring = 30 : l.Maximiändring = 30 : l.Fördelning = 0 : l.TimeLeft = -1 : l.UpdateTime = 1
+        RegModul.LastInfo.Last(n) = l
+        RegModul.BasicInfo.PMode = 1
+        Try
+            l.HandleAutoTimerTick()
+            Assert.Equal(0.0F, l.Värde)
+        Finally
+            RegModul.LastInfo.Last(n) = saved
+            RegModul.BasicInfo.PMode = savedMode
+        End Try
     End Sub
 
     ' A PI/PID regulator (RegTyp 2) set up in code on slot 8, restored afterwards.
