@@ -228,6 +228,60 @@ Public Class AlarmTrendTests
         Assert.Contains(seen, Function(s) s.StartsWith("MessageBoxForm:"))
     End Sub
 
+    ' A curve's A() and thickness boxes hold a number longer than an Integer to their limits.
+    <Fact>
+    Public Sub CurveDialogHoldsALongTypedNumberToTheBoxLimits()
+        Dim f As TrendChartFormulär = TrendWindow()
+        ATP = 1
+        Trend(1).Kurva(1).Sigtyp = 3
+        Dim k As New TRSVLFRM(f, 1)
+        k.Show()
+        k.GroupBox1.Controls.OfType(Of TextBox)().Single().Text = "99999999999"
+        k.TjockTextBox.Text = "99999999999"
+        k.OKButton.PerformClick()
+        f.Close()
+        Assert.Equal(500, Trend(1).Kurva(1).Signummer)
+        Assert.Equal(10, Trend(1).Kurva(1).Tjocklek)
+    End Sub
+
+    ' A curve count raised twice before the return to the main menu: each Verkställ rebuilds the
+    ' trend window's rows in place of the old ones, without a crash.
+    <Fact>
+    Public Sub CurveCountRaisedTwiceRebuildsTheTrendRows()
+        Dim f As TrendChartFormulär = TrendWindow()
+        If BildEgenskaper(1) Is Nothing Then RegulatorObjekt.CreateBilder()
+        ATP = 1
+        Dim p As TR_VAL_GEM_EG = Global.Regul5.My.MyProject.Forms.TR_VAL_GEM_EG
+        p.Show()
+        p.Ant_kurv_text.Text = "3"
+        StartMenuTests.Dialogs(Sub() p.ApplyButton.PerformClick())
+        p.Ant_kurv_text.Text = "4"
+        StartMenuTests.Dialogs(Sub() p.ApplyButton.PerformClick())
+        p.AvbrytButton.PerformClick()
+        Assert.Equal(3, f.Controls.OfType(Of CheckBox)().Count())
+        f.Close()
+    End Sub
+
+    ' Trend 2's window on picture 1 takes trend 2's label font when its settings are applied.
+    <Fact>
+    Public Sub TrendWindowTakesItsOwnTrendsLabelFont()
+        SetUp()
+        BasicInfo.VBild = 1
+        Trend(0) = New ClassTrender(0)
+        Trend(1) = New ClassTrender(1)
+        Trend(2) = New ClassTrender(2)
+        Trend(2).Synlig(1) = True
+        TrendChartForm(2) = New TrendChartFormulär(2)
+        Dim f As TrendChartFormulär = TrendChartForm(2)
+        f.UserChartControl11.InitializeGraph(2)
+        f.Show()
+        Trend(2).FontAutoSize_t = False
+        Trend(2).FontTextrutor(1) = New Font(FontFamily.GenericSerif, 13)
+        f.ApplyTrendConfiguration(1)
+        Assert.Equal(13.0F, f.TagLabel(1).Font.Size)
+        f.Close()
+    End Sub
+
     ' A modal alarm dialog closed by its Avbryt button hands the window below back (under Mono a
     ' form ended by Dispose alone left its owner disabled).
     <Fact>
