@@ -308,9 +308,7 @@ jump:
         If pp = 2 Then
             Dim s As String = "A/D-omvandlaren hinner inte uppdatera tillräckligt fort. Se Inställningar - IO-Setup i huvudmenyn."
             Dim s1 As String = "Problem med A/D-omvandling på I/O-kort."
-            Dim IOKortInfoFormulär2 As New IOKortInfoFormulär(s, IOCommand.Infotid * 1000, s1)
-            IOKortInfoFormulär2.Dispose()
-            IOKortInfoFormulär2 = New IOKortInfoFormulär(s, IOCommand.Infotid * 2000, s1)
+            Dim IOKortInfoFormulär2 As New IOKortInfoFormulär(s, IOCommand.Infotid * 2000, s1)
             ' ShowDialog blocks the UI thread until the warning form is closed.
             IOKortInfoFormulär2.ShowDialog()
             IOKortInfoFormulär2.Dispose()
