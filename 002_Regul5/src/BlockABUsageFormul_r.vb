@@ -742,7 +742,6 @@ Public Class BlockABUsageFormulär
             ' why callers set Text(5) to "" before calling.
             MyGrafikInfoObject.Text(5) = HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
@@ -773,7 +772,6 @@ Public Class BlockABUsageFormulär
             Next i
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
@@ -797,7 +795,6 @@ Public Class BlockABUsageFormulär
             Next k
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
@@ -817,7 +814,6 @@ Public Class BlockABUsageFormulär
             Next l
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
@@ -836,7 +832,6 @@ Public Class BlockABUsageFormulär
             Next m
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
@@ -855,7 +850,6 @@ Public Class BlockABUsageFormulär
             Next n
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
@@ -873,7 +867,6 @@ Public Class BlockABUsageFormulär
             Next ii
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
@@ -892,7 +885,6 @@ Public Class BlockABUsageFormulär
             Next o
             MyGrafikInfoObject.Text(5) = MyGrafikInfoObject.Text(5) & HoldString
             StrLenght = 0
-            Array.Clear(Str, 0, Str.Length)
             Str = Nothing
             HoldString = ""
         End If
