@@ -337,9 +337,6 @@ Public Class ClassGrafikBildVinkel
             Return 2
         End If
 
-        ' Code 3 is also returned when the picture box still has no image after the assignment.
-        If BildVinkelPictureBox.Image Is Nothing Then Return 3
-
         If ImageWidth > 0 Then
             ImageCurvature = ImageHeigth / ImageWidth
         Else
