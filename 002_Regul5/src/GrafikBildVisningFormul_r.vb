@@ -291,19 +291,15 @@ Public Class GrafikBildVisningFormulär
         End If
         PictureBox1.BackgroundImageLayout = ImageLayout.Stretch
         If IO.File.Exists(MyImagePathAndName) Then
-            ' Width and height are read from a temporary load of the file before the
-            ' displayed image is loaded.
+            ' Width and height are read from the displayed image once it is loaded.
             Dim OldBild As System.Drawing.Image = PictureBox1.Image
             Try
-                Using TempBild As System.Drawing.Image = System.Drawing.Image.FromFile(MyImagePathAndName)
-                    BildStorlekX = TempBild.Width   '  Bildens bredd
-                    BildStorlekY = TempBild.Height    '  Bildens höjd
-                End Using
-
                 PictureBox1.Image = System.Drawing.Image.FromFile(MyImagePathAndName)
             Catch ex As Exception
                 Return 3    ' Image could not be loaded, the file may have been corrupted
             End Try
+            BildStorlekX = PictureBox1.Image.Width   '  Bildens bredd
+            BildStorlekY = PictureBox1.Image.Height    '  Bildens höjd
             If Not IsNothing(OldBild) Then
                 OldBild.Dispose()
             End If
