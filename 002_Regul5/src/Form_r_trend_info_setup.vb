@@ -651,22 +651,18 @@ Public Class DInfoTrendSetupFormulär
 
     Private Sub ScrollRescaleMargin_text_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScrollRescaleMargin_text.TextChanged
 
-        If (IsNumeric(BasicMethod.ConvertToCorrectDecimalSeparator(Me.ScrollRescaleMargin_text.Text)) = True) Then
+        Dim Dummy As Double
+        Dim tempstring As String
+        ' Rutinen ConvertToCorrectDecimalSeparator anropas för att säkerställa att användaren haft möjlighet att använda kommatecken eller trippelpunkter
+        tempstring = BasicMethod.ConvertToCorrectDecimalSeparator(Me.ScrollRescaleMargin_text.Text)
 
-            Dim Dummy As Double
-            Dim tempstring As String
-            ' Rutinen ConvertToCorrectDecimalSeparator anropas för att säkerställa att användaren haft möjlighet att använda kommatecken eller trippelpunkter
-            tempstring = BasicMethod.ConvertToCorrectDecimalSeparator(Me.ScrollRescaleMargin_text.Text)
+        If (IsNumeric(tempstring) = True) Then
 
-            If (IsNumeric(tempstring) = True) Then
+            Dummy = tempstring
 
-                Dummy = tempstring
-
-                ' Only a margin strictly between 0 and 1 is stored, for example 0.25; 0 and 1
-                ' themselves are rejected.
-                If (Dummy > 0 And Dummy < 1) Then Me.DInfoSettingsTemp.ScrollRescaleMargin(RegNr) = Dummy
-
-            End If
+            ' Only a margin strictly between 0 and 1 is stored, for example 0.25; 0 and 1
+            ' themselves are rejected.
+            If (Dummy > 0 And Dummy < 1) Then Me.DInfoSettingsTemp.ScrollRescaleMargin(RegNr) = Dummy
 
         End If
 
