@@ -26,7 +26,7 @@ Partial Public Class FactorySettingsFormulär
             tempInteger = CInt(CSng(tempStr))
             ' Only 0 to 20 is accepted; anything else leaves the previous selection, so the box
             ' may show a number that is not the one in use.
-            If (tempInteger >= 0) And (tempStr <= 20) Then
+            If (tempInteger >= 0) Then
                 ObjektSelected = tempInteger
             End If
         End If
@@ -39,7 +39,7 @@ Partial Public Class FactorySettingsFormulär
         If IsNumeric(tempStr) AndAlso Math.Abs(CDbl(tempStr)) <= 20 Then
             tempInteger = CInt(CSng(tempStr))
             ' Same 0 to 20 rule and the same rounding as the object number.
-            If (tempInteger >= 0) And (tempStr <= 20) Then
+            If (tempInteger >= 0) Then
                 BildSelected = tempInteger
             End If
         End If
