@@ -178,10 +178,6 @@ Partial Public Class LinForm
         UtPtValue(Index - 1) = TLinTabell.Offset(Index - 1) + TLinTabell.XValueInPt(Index - 1)
         UtPtTextBox(Index).Text = FormatNumber(UtPtValue(Index - 1), TLinTabell.Decimals)
         UpdateUtEUscalelabels()
-        ' Only the first bar does this: Label1 keeps its point-count caption.
-        If Index = 1 Then
-            Label1.Text = "Antal" & vbCrLf & "punkter"
-        End If
         ' Rebinds the whole series so the chart follows the dragged point at once.
         Chart1.Series("Linearisering").Points.DataBindXY(xvalPt, UtPtValue)
         CalcSlopes()
@@ -929,7 +925,6 @@ Partial Public Class LinForm
         TLinTabell.XValueInPt(NumberOfpoints - 1) = 100
         For Index = 1 To NumberOfpoints - 2
             TLinTabell.XValueInPt(Index) = ((TLinTabell.XValueInEU(Index) - TLinTabell.XValueInEU(0)) / XRangeInEU) * 100
-            InPtTextBox(Index).Text = FormatNumber(TLinTabell.XValueInPt(Index - 1), TLinTabell.Decimals)
         Next Index
         UpdateInTextBoxes()
     End Sub
@@ -980,15 +975,14 @@ Partial Public Class LinForm
     Private Sub SetMininimumScrollBarScale()
         Dim Index As Integer = 0
 
-        ' The bars take the new range from MinimumValueScrollBars; YScaleRange is assigned
-        ' after the loop.
+        ' The bars take the new range, so YScaleRange is assigned before the loop.
+        YScaleRange = 100 - TLinTabell.MinimumValueScrollBars
         For Index = 1 To NumberOfpoints
             LinScroll(Index).Minimum = 0
-            LinScroll(Index).Maximum = (100 - TLinTabell.MinimumValueScrollBars) * 10
+            LinScroll(Index).Maximum = YScaleRange * 10
             LinScroll(Index).Refresh()
         Next Index
 
-        YScaleRange = 100 - TLinTabell.MinimumValueScrollBars
         ' The new range replaces the text of Label2, the caption above MinimumOffsetTextBox.
         Label2.Text = Str(YScaleRange)
         Chart1.ChartAreas("ChartArea1").AxisY.Minimum = TLinTabell.MinimumValueScrollBars
