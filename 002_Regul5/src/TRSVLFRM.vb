@@ -215,8 +215,6 @@ Public Class TRSVLFRM
         AString = AnalogTextBox.Text
         If IsNumeric(AString) Then
             A = CInt(Math.Max(0, Math.Min(500, CDbl(AString))))
-            If A < 0 Then A = 0
-            If A > 500 Then A = 500
             TempKurva.Signummer = A
         End If
     End Sub
@@ -401,8 +399,6 @@ Public Class TRSVLFRM
         TjockString = TjockTextBox.Text
         If IsNumeric(TjockString) Then
             Tjocklek = CInt(Math.Max(1, Math.Min(10, CDbl(TjockString))))
-            If Tjocklek < 1 Then Tjocklek = 1
-            If Tjocklek > 10 Then Tjocklek = 10
             TempKurva.Tjocklek = Tjocklek
         End If
     End Sub
