@@ -48,10 +48,10 @@ Public Class K8061BGWorkerFormulär
         'är vilka vinklar den sväng om just nu. (i vart fall den A/D-kanal som i så fall skall 
         'läsa av denna information
         Dim stringar(8) As String
-        Dim iimixar As Integer = 0
-        Dim iimixarold As Integer = 0
+        Dim BinIn As Integer = 0
+        Dim BinInPrev As Integer = 0
         Dim loopcounter As Integer = 0
-        Dim loopcounterr As Integer = 0
+        Dim BinInCounter As Integer = 0
         ' Digital inputs are read once every numberofsamples passes; with NumberOfADSamples = 4
         ' that is every 3 passes, and a value of 1 is raised from 0 to 1 so the counter can match.
         Dim numberofsamples As Integer = IOCommand.NumberOfADSamples - 1
@@ -67,7 +67,7 @@ Public Class K8061BGWorkerFormulär
         Dim i8061Stat As Integer
         Dim infocounter As Integer = 0
         Dim sleeptimeinteger As Integer
-        Dim Infotid As Single = Myiocommand.CounterStepSize
+        Dim CounterStepSize As Single = Myiocommand.CounterStepSize
         Dim previnfo As Boolean = False
 
         '###################################################
@@ -153,7 +153,7 @@ NextBlock:
                         FormatNumber(sleeptimesingle, 3), Str(Myiocommand.BlockUpdRate), _
                         Str(Myiocommand.NumberOfADSamples), _
                         stringar(1), stringar(2), stringar(3), stringar(4), stringar(5), _
-                        stringar(6), stringar(7), stringar(8), iimixar, Myiocommand.BinByteOut, _
+                        stringar(6), stringar(7), stringar(8), BinIn, Myiocommand.BinByteOut, _
                         Myiocommand.DAValues(1), Myiocommand.DAValues(2), Myiocommand.DAValues(3), _
                         Myiocommand.DAValues(4))
                     End If
@@ -177,18 +177,18 @@ NextBlock:
                 End If
             Next
 
-            loopcounterr = loopcounterr + 1
+            BinInCounter = BinInCounter + 1
 
-            If loopcounterr = numberofsamples Then
-                iimixar = ReadAllDigital(i8061Stat)
-                If Not (iimixar = iimixarold) Then
+            If BinInCounter = numberofsamples Then
+                BinIn = ReadAllDigital(i8061Stat)
+                If Not (BinIn = BinInPrev) Then
                     ' Bit 0x100 marks a digital-input report and the low byte carries the inputs,
                     ' so inputs 5 are sent as 261; codes 0, 1 and 2 never have that bit set.
-                    BackgroundWorker1.ReportProgress(256 Or iimixar)
-                    iimixarold = iimixar
+                    BackgroundWorker1.ReportProgress(256 Or BinIn)
+                    BinInPrev = BinIn
                 End If
 
-                loopcounterr = 0
+                BinInCounter = 0
             End If
             loopcounter = loopcounter + 1
 
@@ -207,10 +207,10 @@ NextBlock:
                 ' Reducing stops once the sleep is at or below 0.55, so the sleep cannot be
                 ' stepped down past that point.
                 If sleeptimesingle > 0.55 Then
-                    sleeptimesingle -= Infotid
+                    sleeptimesingle -= CounterStepSize
                 End If
             Else
-                sleeptimesingle += Infotid
+                sleeptimesingle += CounterStepSize
             End If
             ' Conversion rounds to the nearest even integer, so with a step of 0.1, 16 falls to 15
             ' only after six steps, at 15.4.
