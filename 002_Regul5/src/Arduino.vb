@@ -102,7 +102,6 @@ Partial Public Class SelectComportFormulär
 
     Public Sub HandleKortComPortRadioButtonClickedRadioButton(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim itemChecked As RadioButton
-        Dim index As Integer
 
 
         itemChecked = CType(sender, RadioButton)
@@ -110,8 +109,7 @@ Partial Public Class SelectComportFormulär
 
         OKButton.Enabled = True
 
-        index = CInt(itemChecked.Tag)
-        SelectedIndex = index
+        SelectedIndex = CInt(itemChecked.Tag)
 
     End Sub
 

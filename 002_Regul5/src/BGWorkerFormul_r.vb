@@ -101,11 +101,11 @@ Public Class K8061BGWorkerFormulär
             ShowInitInfo(Myiocommand, K8061BGworker)
             K8061BGworker.CheckIOCardStatus(Myiocommand)
         ElseIf i8061Stat = -1 Then
-            Dim i1 As Integer = MsgBox("I/O-kort K8061 redan öppnat", vbOKOnly, "Problem med I/O-kort")
+            MsgBox("I/O-kort K8061 redan öppnat", vbOKOnly, "Problem med I/O-kort")
 
 
         Else
-            Dim i1 As Integer = MsgBox("I/O-kort K8061 gick inte att initiera", vbOKOnly, "Problem med I/O-kort")
+            MsgBox("I/O-kort K8061 gick inte att initiera", vbOKOnly, "Problem med I/O-kort")
             Myiocommand.Started = False
             Exit Sub
         End If
@@ -306,9 +306,7 @@ jump:
             K8061.BinByteIn = pp And &HFF
         End If
         If pp = 2 Then
-            Dim s As String = "A/D-omvandlaren hinner inte uppdatera tillräckligt fort. Se Inställningar - IO-Setup i huvudmenyn."
-            Dim s1 As String = "Problem med A/D-omvandling på I/O-kort."
-            Dim IOKortInfoFormulär2 As New IOKortInfoFormulär(s, IOCommand.Infotid * 2000, s1)
+            Dim IOKortInfoFormulär2 As New IOKortInfoFormulär("A/D-omvandlaren hinner inte uppdatera tillräckligt fort. Se Inställningar - IO-Setup i huvudmenyn.", IOCommand.Infotid * 2000, "Problem med A/D-omvandling på I/O-kort.")
             ' ShowDialog blocks the UI thread until the warning form is closed.
             IOKortInfoFormulär2.ShowDialog()
             IOKortInfoFormulär2.Dispose()

@@ -64,11 +64,9 @@ Public Class BinLarmSetupFormulär
     End Sub
 
     Private Sub SetupDataGridView(ByVal NumberOfAlarms As Integer)
-        'The number of rows you want to add to the DataGridView.
-        Dim rows As Integer = NumberOfAlarms
         Dim CellStyle As New DataGridViewCellStyle
         'Add the rows.
-        DataGridView1.RowCount = rows
+        DataGridView1.RowCount = NumberOfAlarms
         DataGridView1.ColumnCount = 4
         DataGridView1.Columns(0).Width = 30
         DataGridView1.Columns(1).Width = 60
@@ -225,10 +223,8 @@ Public Class BinLarmSetupFormulär
     ''' bracket is missing.
     ''' </summary>
     Private Function GetParanthesisPos(ByVal MyText As String) As Point
-        Dim P1 As Integer = InStr(MyText, "(")
-        Dim P2 As Integer = InStr(MyText, ")")
-        GetParanthesisPos.X = P1
-        GetParanthesisPos.Y = P2
+        GetParanthesisPos.X = InStr(MyText, "(")
+        GetParanthesisPos.Y = InStr(MyText, ")")
     End Function
 
 

@@ -63,8 +63,7 @@ Module BlockListaSubrutiner
     NewName = SuggestSubRoutineName()
     Dim SuggestionForm As New SuggestionFormulär(NewName)
     If SuggestionForm.ShowDialog = DialogResult.OK Then
-      Dim NewNameFromSuggestionForm As String = SuggestionForm.TextBox1.Text
-      NewName = Trim(NewNameFromSuggestionForm)
+      NewName = Trim(SuggestionForm.TextBox1.Text)
       SuggestionForm.Dispose()
       BlockLista.NumberOfSubs += 1
       ReDim Preserve BlockListaSubs(BlockLista.NumberOfSubs)

@@ -43,7 +43,6 @@ Public Class BlockValForm
         End If
 
         Dim myFont As New Font("Sans Serif", 10, FontStyle.Regular)
-        Dim BlocktypStr As String
         Dim MaxBlock As Integer = 88
         ReDim rb_(MaxBlock)
         Dim myToolTip As New ToolTip()
@@ -52,8 +51,7 @@ Public Class BlockValForm
         ' them checked.
         For i As Integer = 0 To MaxBlock
             rb_(i) = New RadioButton()
-            BlocktypStr = RegModul.BlockTyp(i).Namn
-            rb_(i).Text = BlocktypStr
+            rb_(i).Text = RegModul.BlockTyp(i).Namn
             ' This is only a starting position, and SetPositions overwrites it for every index it
             ' places.
             rb_(i).Top = 20 * i
