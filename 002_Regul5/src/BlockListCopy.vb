@@ -768,13 +768,13 @@ Public Class BlockListCopyFormulär
     ''' and the grids are refilled. Undo is then disabled until the next Apply.
     ''' </summary>
     Private Sub RestoreButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreButton.Click
-        Dim Index As Integer, SubIndex As Integer
-        SubIndex = RegModul.BlockLista.NumberOfSubs
+        Dim Index As Integer, SubCount As Integer
+        SubCount = RegModul.BlockLista.NumberOfSubs
         If MessageBox.Show("Vill du ångra förändringen du just gjorde ?", "Ångra kopieringen ", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             ' The fill routines only ever add rows, so the grids are cleared first; otherwise a
             ' grid that grew during an insert would keep its extra rows after the restore.
             DataGridViewBlockLista.Rows.Clear()
-            For Index = 1 To SubIndex
+            For Index = 1 To SubCount
                 DatagridViewSub(Index).Rows.Clear()
             Next Index
             ' The lists are restored before any grid is refilled, so the grids show the restored
@@ -782,7 +782,7 @@ Public Class BlockListCopyFormulär
             RestoreFromBackupsOfLists()
             ' Index 0 refills the main grid.
             PopulateDatagridViewBlocklista(0)
-            For Index = 1 To SubIndex
+            For Index = 1 To SubCount
                 ' The same routine fills the subroutine grids when the index is greater than 0.
                 PopulateDatagridViewBlocklista(Index)
             Next Index

@@ -207,7 +207,7 @@ Module BlockListaSubrutiner
   End Sub
 
   ''' <summary>
-  ''' Tries "Subrutin 1", "Subrutin 2" and so on. Str puts a space before a positive number. NamnOK
+  ''' Tries "Subrutin 1", "Subrutin 2" and so on. Str puts a space before a positive number. NamnUpptaget
   ''' is set when the candidate is already taken. With "Subrutin 1" and "Subrutin 2" present, two
   ''' passes match and "Subrutin 3" is returned; with no subroutines, "Subrutin 1" is returned at
   ''' once.
@@ -215,23 +215,23 @@ Module BlockListaSubrutiner
   Private Function SuggestSubRoutineName() As String
     Dim NbrOfSubs As Integer
     SuggestSubRoutineName = ""
-    Dim NamnOK As Boolean
+    Dim NamnUpptaget As Boolean
     Dim i As Integer, Index As Integer = 1
-    NamnOK = False
+    NamnUpptaget = False
 
     NbrOfSubs = BlockLista.NumberOfSubs
     Do
-      NamnOK = False
+      NamnUpptaget = False
       SuggestSubRoutineName = "Subrutin" & Str(Index)
       If NbrOfSubs > 0 Then
         For i = 1 To NbrOfSubs
           If BlockListaSubs(i).Name = SuggestSubRoutineName Then
-            NamnOK = True
+            NamnUpptaget = True
             Index = Index + 1
           End If
         Next i
       End If
-    Loop Until Not NamnOK
+    Loop Until Not NamnUpptaget
 
   End Function
 

@@ -527,17 +527,17 @@ Public Class BlockToolsForm
     ''' text disables the button and leaves the field unchanged.
     ''' </summary>
     Private Sub MoveAUpStartTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveAUpStartTextBox.TextChanged
-        Dim B As Integer
+        Dim Start As Integer
         Dim Tmp As String
         Tmp = RegModul.BasicMethod.GetNumericInt(MoveAUpStartTextBox.Text)
         If IsNumeric(Tmp) Then
-            B = CInt(Tmp)
+            Start = CInt(Tmp)
         Else
-            B = 0
+            Start = 0
         End If
 
-        If B >= 1 And B < 500 Then
-            A_MoveUpStart = B
+        If Start >= 1 And Start < 500 Then
+            A_MoveUpStart = Start
             ApplyMoveAUpButton.Enabled = True
         Else
             ApplyMoveAUpButton.Enabled = False
@@ -576,15 +576,15 @@ Public Class BlockToolsForm
     ''' </summary>
     Private Sub MoveADownStartTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveADownStartTextBox.TextChanged
         Dim Tmp As String
-        Dim B As Integer
+        Dim Start As Integer
         Tmp = RegModul.BasicMethod.GetNumericInt(MoveADownStartTextBox.Text)
         If IsNumeric(Tmp) Then
-            B = CInt(Tmp)
+            Start = CInt(Tmp)
         Else
-            B = 0
+            Start = 0
         End If
-        If B > 1 And B < 500 Then
-            A_MoveDownStart = B
+        If Start > 1 And Start < 500 Then
+            A_MoveDownStart = Start
             ApplyMoveADownButton.Enabled = True
         Else
             ApplyMoveADownButton.Enabled = False
@@ -630,17 +630,17 @@ Public Class BlockToolsForm
     ''' apply.
     ''' </summary>
     Private Sub MoveBUpStartTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveBUpStartTextBox.TextChanged
-        Dim B As Integer
+        Dim Start As Integer
         Dim Tmp As String
         Tmp = RegModul.BasicMethod.GetNumericInt(MoveBUpStartTextBox.Text)
         If IsNumeric(Tmp) Then
-            B = CInt(Tmp)
+            Start = CInt(Tmp)
         Else
-            B = 0
+            Start = 0
         End If
 
-        If B >= 1 And B < 500 Then
-            B_MoveUpStart = B
+        If Start >= 1 And Start < 500 Then
+            B_MoveUpStart = Start
             ApplyMoveBUpButton.Enabled = True
         Else
             ApplyMoveBUpButton.Enabled = False
@@ -673,17 +673,17 @@ Public Class BlockToolsForm
     ''' Down starts must be 2 to 499, keeping every lowered B slot at 1 or above.
     ''' </summary>
     Private Sub MoveBDownStartTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveBDownStartTextBox.TextChanged
-        Dim B As Integer
+        Dim Start As Integer
         Dim Tmp As String
         Tmp = RegModul.BasicMethod.GetNumericInt(MoveBDownStartTextBox.Text)
         If IsNumeric(Tmp) Then
-            B = CInt(Tmp)
+            Start = CInt(Tmp)
         Else
-            B = 0
+            Start = 0
         End If
 
-        If B > 1 And B < 500 Then
-            B_MoveDownStart = B
+        If Start > 1 And Start < 500 Then
+            B_MoveDownStart = Start
             ApplyMoveBDownButton.Enabled = True
         Else
             ApplyMoveBDownButton.Enabled = False
