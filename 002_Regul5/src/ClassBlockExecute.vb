@@ -79,14 +79,14 @@ Partial Public Class ClassBlockExecute
     ''' </summary>
     Public Sub ExecuteBlockList()
         Dim btyp As Integer
-        Dim SussR As Integer
+        Dim SubIndex As Integer
         Dim n As Integer
         Dim r As Integer
         Dim s As Integer
         Dim t As Integer
         Dim V As Integer
         Dim PrimTal As Integer = 0
-        Dim tickdiff1 As Single
+        Dim UpdateRateNow As Single
 
         'Time measurement of total time for one execution of a BlockList
         BlockLista.CurTime = Environment.TickCount
@@ -290,19 +290,19 @@ Partial Public Class ClassBlockExecute
 
                 ' Type 51 always runs subroutine list Ipar4.
                 Case 51
-                    SussR = BlockLista.Block(n).Ipar4
-                    BlocksSub.ExecuteBlockListSub(SussR)
+                    SubIndex = BlockLista.Block(n).Ipar4
+                    BlocksSub.ExecuteBlockListSub(SubIndex)
 
                 Case 52
                     'HASBEL
-                    SussR = BlockLista.Block(n).Ipar4
+                    SubIndex = BlockLista.Block(n).Ipar4
                     ' FPar1 picks the polarity: 1 runs the subroutine while B(Ipar1) is True, 0
                     ' while it is False, and any other value never runs it.
                     If (B(BlockLista.Block(n).Ipar1) And BlockLista.Block(n).FPar1 = 1) Then
-                        BlocksSub.ExecuteBlockListSub(SussR)
+                        BlocksSub.ExecuteBlockListSub(SubIndex)
                     End If
                     If (Not B(BlockLista.Block(n).Ipar1) And BlockLista.Block(n).FPar1 = 0) Then
-                        BlocksSub.ExecuteBlockListSub(SussR)
+                        BlocksSub.ExecuteBlockListSub(SubIndex)
                     End If
 
                 Case 55
@@ -439,8 +439,8 @@ Partial Public Class ClassBlockExecute
         ' gives 10 Hz; with the filter at 0.1 and the old value at 8 Hz, the new value is 8 + (10
         ' - 8) * 0.1 = 8.2 Hz.
         If BlockLista.TickDiff > 0 Then
-            tickdiff1 = 1 / BlockLista.TickDiff * 1000
-            BlockLista.UpdateRateActual = BlockLista.UpdateRateActual + (tickdiff1 - BlockLista.UpdateRateActual) * BlockLista.UpdateRateFilter
+            UpdateRateNow = 1 / BlockLista.TickDiff * 1000
+            BlockLista.UpdateRateActual = BlockLista.UpdateRateActual + (UpdateRateNow - BlockLista.UpdateRateActual) * BlockLista.UpdateRateFilter
         End If
         BlockLista.FirstTimeFlag = False
     End Sub
@@ -865,24 +865,24 @@ Partial Public Class ClassBlockExecute
     ''' Example: IPar1 = 3 tests mask 4.
     ''' </summary>
     Private Sub BINCOPYTOB(ByVal Index As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer)
-        Dim RelErr As Integer = K8061.BinByteIn
+        Dim BinByte As Integer = K8061.BinByteIn
         Select Case IPar1
             Case 1
-                V = (RelErr And 1)
+                V = (BinByte And 1)
             Case 2
-                V = (RelErr And 2)
+                V = (BinByte And 2)
             Case 3
-                V = (RelErr And 4)
+                V = (BinByte And 4)
             Case 4
-                V = (RelErr And 8)
+                V = (BinByte And 8)
             Case 5
-                V = (RelErr And 16)
+                V = (BinByte And 16)
             Case 6
-                V = (RelErr And 32)
+                V = (BinByte And 32)
             Case 7
-                V = (RelErr And 64)
+                V = (BinByte And 64)
             Case 8
-                V = (RelErr And 128)
+                V = (BinByte And 128)
         End Select
         If V > 0 Then
             B(IPar2) = True
@@ -1914,14 +1914,14 @@ Partial Public Class ClassBlockExecute
         Dim DuValue As Single = 0
         Dim TickVal As Long
         Dim DeltaTickVal As Long
-        Dim besvärdu As Single
+        Dim dduUnfiltered As Single
         Dim idu As Single
         Dim DrStatus As Single
         Dim PfHandle As Single
-        Dim DtidHandle As Single
+        Dim Utsumma As Single
         Dim du As Single
-        Dim Avdvärde As Single
-        Dim Avvvärde As Single
+        Dim Abörvärde As Single
+        Dim Ärvärde As Single
 
         TickVal = BasicInfo.Watch.ElapsedMilliseconds
         DeltaTickVal = TickVal - Reg.Regulator(regnr).TickLastTime
@@ -1986,19 +1986,19 @@ Partial Public Class ClassBlockExecute
         ' Only regulator type 2 runs the PID calculation; other types only get their setpoint
         ' assigned and the update flag set.
         If (Reg.Regulator(regnr).RegTyp = 2) Then 'integrerande regulator PI-, PID- Reg.Regulator(regnr).Utsignal=Ipar som är hittills intgrerad deviation i mA
-            Avdvärde = Reg.Regulator(regnr).Abörvärde
-            Avvvärde = Reg.Regulator(regnr).Ärvärde
+            Abörvärde = Reg.Regulator(regnr).Abörvärde
+            Ärvärde = Reg.Regulator(regnr).Ärvärde
             Dim vx As Single
             Dim Ut As Single
 
-            DtidHandle = Reg.Regulator(regnr).Utsignal
+            Utsumma = Reg.Regulator(regnr).Utsignal
             idu = Reg.Regulator(regnr).idu
             DrStatus = Reg.Regulator(regnr).DR_status
             PfHandle = Reg.Regulator(regnr).Gain
 
             ' Error is process minus setpoint; DR_status then sets the sign, so the direction of
             ' action comes from that value.
-            vx = Avvvärde - Avdvärde
+            vx = Ärvärde - Abörvärde
             tidsdiff = DeltaTickVal / 1000.0F 'tiden mellan två regleranrop i sekunder
             ' With PBandUsed the gain is 1 / PBand, so PBand 50 gives 0.02. A PBand of 0 or less
             ' keeps Gain.
@@ -2034,11 +2034,11 @@ Partial Public Class ClassBlockExecute
                     End If
                     Reg.Regulator(regnr).idu = idu
                 End If
-                DtidHandle = idu + Reg.Regulator(regnr).pdu
+                Utsumma = idu + Reg.Regulator(regnr).pdu
 
                 If (Reg.Regulator(regnr).FF_used And Reg.Regulator(regnr).FF_on) Then
                     Reg.Regulator(regnr).FF_du = Reg.Regulator(regnr).FF_value * Reg.Regulator(regnr).FFGain
-                    DtidHandle += Reg.Regulator(regnr).FF_du
+                    Utsumma += Reg.Regulator(regnr).FF_du
                 Else
                     Reg.Regulator(regnr).FF_du = 0
                 End If
@@ -2047,30 +2047,30 @@ Partial Public Class ClassBlockExecute
                 If Reg.Regulator(regnr).Dtid > 0 Then
                     du = DrStatus * PfHandle * Reg.Regulator(regnr).Lutning  'D-filtrering med behållen D-del i filtret
                     Reg.Regulator(regnr).dduAfterGain = du
-                    besvärdu = Reg.Regulator(regnr).Dtid * du
-                    Reg.Regulator(regnr).dduUnfiltered = besvärdu
+                    dduUnfiltered = Reg.Regulator(regnr).Dtid * du
+                    Reg.Regulator(regnr).dduUnfiltered = dduUnfiltered
                     Ut = Reg.Regulator(regnr).dduFinal
                     If tidsdiff > 0 Then
-                        Ut += (tidsdiff / (tidsdiff + Reg.Regulator(regnr).DFilter)) * (besvärdu - Ut)
+                        Ut += (tidsdiff / (tidsdiff + Reg.Regulator(regnr).DFilter)) * (dduUnfiltered - Ut)
                         Reg.Regulator(regnr).dduFinal = Ut
                     End If
                 Else
                     Ut = 0
                 End If
 
-                DtidHandle += Ut
+                Utsumma += Ut
                 ' Anti-windup runs before clamping: Idu_fix resets the integral part so the sum
                 ' sits exactly on the violated limit. The output is then clamped to UtMin..UtMax.
-                If (DtidHandle > Reg.Regulator(regnr).UtMax Or DtidHandle < Reg.Regulator(regnr).UtMin) Then
-                    Idu_fix(Reg.Regulator(regnr).pdu, idu, Ut, DtidHandle, Reg.Regulator(regnr).FF_du, regnr) 'korrigera ev. ned-ni-del
+                If (Utsumma > Reg.Regulator(regnr).UtMax Or Utsumma < Reg.Regulator(regnr).UtMin) Then
+                    Idu_fix(Reg.Regulator(regnr).pdu, idu, Ut, Utsumma, Reg.Regulator(regnr).FF_du, regnr) 'korrigera ev. ned-ni-del
                 End If
-                If DtidHandle > Reg.Regulator(regnr).UtMax Then
-                    DtidHandle = Reg.Regulator(regnr).UtMax
+                If Utsumma > Reg.Regulator(regnr).UtMax Then
+                    Utsumma = Reg.Regulator(regnr).UtMax
                 End If
-                If DtidHandle < Reg.Regulator(regnr).UtMin Then
-                    DtidHandle = Reg.Regulator(regnr).UtMin
+                If Utsumma < Reg.Regulator(regnr).UtMin Then
+                    Utsumma = Reg.Regulator(regnr).UtMin
                 End If
-                Reg.Regulator(regnr).Utsignal = DtidHandle
+                Reg.Regulator(regnr).Utsignal = Utsumma
             End If
         End If
         Reg.Regulator(regnr).RequestUpdateUtsignal = True
