@@ -65,7 +65,7 @@ Public Class ClassBlockSubExecute
 
 
         Dim bt As Integer
-        Dim IB, IJ, ISBlk, InJMP As Integer
+        Dim IB, IJ, ISBlk, CalledSubIndex As Integer
         Dim nn As Integer
 
         ' Index 0 is never run, and returning here also skips the jump reset, the LoopCount step
@@ -227,15 +227,15 @@ Public Class ClassBlockSubExecute
                     End If
                 Case 52
                     If SubIndex > 0 Then
-                        InJMP = BlockListaSubs(SubIndex).SubRoutineBlockList.Block(IB).Ipar4
+                        CalledSubIndex = BlockListaSubs(SubIndex).SubRoutineBlockList.Block(IB).Ipar4
                         ' Conditional call: FPar1 1 calls while B(Ipar1) is True, and FPar1 0
                         ' calls while it is False. Any other FPar1 never calls, and at most one of
                         ' the two tests can hold in a pass.
                         If B(BlockListaSubs(SubIndex).SubRoutineBlockList.Block(IB).Ipar1) And BlockListaSubs(SubIndex).SubRoutineBlockList.Block(IB).FPar1 = 1 Then
-                            BlocksSub.ExecuteBlockListSub(InJMP)
+                            BlocksSub.ExecuteBlockListSub(CalledSubIndex)
                         End If
                         If Not B(BlockListaSubs(SubIndex).SubRoutineBlockList.Block(IB).Ipar1) And BlockListaSubs(SubIndex).SubRoutineBlockList.Block(IB).FPar1 = 0 Then
-                            BlocksSub.ExecuteBlockListSub(InJMP)
+                            BlocksSub.ExecuteBlockListSub(CalledSubIndex)
                         End If
                     End If
                 Case 53
@@ -787,15 +787,15 @@ Public Class ClassBlockSubExecute
     ''' ADAverage with that channel's slope and offset, then clamps to 0 to 100.
     ''' </summary>
     Private Sub ADCOPYTOA(ByVal SubIndex As Integer, ByVal BlockIndex As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer)
-        Dim SubBuffIndex As Integer
+        Dim Channel As Integer
 
         If Not BasicInfo.JALVELIN_PC Then
             Exit Sub
         End If
-        SubBuffIndex = IPar1
+        Channel = IPar1
 
         ' For example, ADAverage 512 with slope 1 and offset 0 gives 512/10.24 = 50.
-        A(IPar2) = CSng(Adda_Globals_Module.IOCommand.ADDAChannelInfo(SubBuffIndex).ADslope * Adda_Globals_Module.IOCommand.ADAverage(SubBuffIndex) / 10.24 + Adda_Globals_Module.IOCommand.ADDAChannelInfo(SubBuffIndex).ADOffset)
+        A(IPar2) = CSng(Adda_Globals_Module.IOCommand.ADDAChannelInfo(Channel).ADslope * Adda_Globals_Module.IOCommand.ADAverage(Channel) / 10.24 + Adda_Globals_Module.IOCommand.ADDAChannelInfo(Channel).ADOffset)
         If A(IPar2) < 0 Then A(IPar2) = 0
         If A(IPar2) > 100 Then A(IPar2) = 100
     End Sub
@@ -1664,15 +1664,15 @@ Public Class ClassBlockSubExecute
         Dim AValue As Single
         Dim ThisConstant As Single
         Dim TanValue As Single = 0.0F
-        Dim Half As Integer
+        Dim AngleCount As Integer
         Dim Positive As Boolean
 
         AValue = A(A1Index)
-        Half = 0
+        AngleCount = 0
         If Ipar5Value = 0 Then
             If AValue / 360.0F > 1.0F Then
-                Half = CInt(AValue / 360.0F)
-                AValue -= (Half * 360)
+                AngleCount = CInt(AValue / 360.0F)
+                AValue -= (AngleCount * 360)
             End If
             ThisConstant = 0.017453292F
             If Ipar5Value >= 0 And Ipar5Value <= 180 Then
@@ -1682,8 +1682,8 @@ Public Class ClassBlockSubExecute
             End If
         Else
             If AValue / Math.PI * 2.0R > 1.0F Then
-                Half = CInt((AValue / Math.PI * 2.0R))
-                AValue = CSng(AValue - (Half * Math.PI * 2.0R))
+                AngleCount = CInt((AValue / Math.PI * 2.0R))
+                AValue = CSng(AValue - (AngleCount * Math.PI * 2.0R))
             End If
             ThisConstant = 1.0F
             If Ipar5Value >= 0 And Ipar5Value <= Math.PI Then
