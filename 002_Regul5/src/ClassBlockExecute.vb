@@ -85,7 +85,6 @@ Partial Public Class ClassBlockExecute
         Dim s As Integer
         Dim t As Integer
         Dim V As Integer
-        Dim PrimTal As Integer = 0
         Dim UpdateRateNow As Single
 
         'Time measurement of total time for one execution of a BlockList
@@ -424,8 +423,7 @@ Partial Public Class ClassBlockExecute
             ResetJMPBlocks()
         End If
         For n = 1 To BlockLista.NumberOfSubs
-            PrimTal = BlockListaSubs(n).NumberOfJMP
-            If PrimTal > 0 Then
+            If BlockListaSubs(n).NumberOfJMP > 0 Then
                 BlockListaSubs(n).ResetJMPBlocks()
             End If
         Next
@@ -1403,7 +1401,6 @@ Partial Public Class ClassBlockExecute
     ''' </summary>
     Private Sub PARAMSET(ByVal BlockIndex As Integer, ByVal B1Index As Integer, ByVal A2Index As Integer, ByVal Fpar1Value As Single, ByVal Fpar2Value As Single, ByVal Ipar3Value As Integer, ByVal Ipar4Value As Integer)
         Dim Param, Rampvalue As Single
-        Dim TotalSteps As Single
         If Not B(B1Index) And Not BlockLista.Block(BlockIndex).BoolTemp1 Then
             Exit Sub
         End If
@@ -1447,8 +1444,7 @@ Partial Public Class ClassBlockExecute
                     Case 6
                         Rampvalue = Reg.Regulator(Ipar4Value).FFGain
                 End Select
-                TotalSteps = Param - Rampvalue
-                BlockLista.Block(BlockIndex).FTemp1 = TotalSteps / BlockLista.Block(BlockIndex).ITemp1
+                BlockLista.Block(BlockIndex).FTemp1 = (Param - Rampvalue) / BlockLista.Block(BlockIndex).ITemp1
             End If
             BlockLista.Block(BlockIndex).BoolTemp1 = True
         End If

@@ -65,7 +65,7 @@ Public Class ClassBlockSubExecute
 
 
         Dim bt As Integer
-        Dim IB, IJ, ISBlk, CalledSubIndex As Integer
+        Dim IB, ISBlk, CalledSubIndex As Integer
         Dim nn As Integer
 
         ' Index 0 is never run, and returning here also skips the jump reset, the LoopCount step
@@ -343,8 +343,7 @@ Public Class ClassBlockSubExecute
         ' Every subroutine whose NumberOfJMP is above 0 is then asked to reset its jump blocks
         ' through its own ResetJMPBlocks.
         For nn = 1 To BlockLista.NumberOfSubs
-            IJ = BlockListaSubs(nn).NumberOfJMP
-            If IJ > 0 Then
+            If BlockListaSubs(nn).NumberOfJMP > 0 Then
                 Call BlockListaSubs(nn).ResetJMPBlocks()
             End If
 
