@@ -315,7 +315,7 @@ jump:
         If pp = 0 Then
             K8061.CardAddress = IOCommand.CardAddress
             ' Progress information is decoded only in PMode 1.
-            If BasicInfo.PMode = 1 Then
+            If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
                 DecodeProgressInfo()
             End If
         End If

@@ -74,8 +74,8 @@ Public Class BildEgenskaperFormulär
 
         ' Clones every page so edits in the dialog do not reach BildEgenskaper until
         ' OKButton_Click copies them back.
-        ReDim TempBildegenskaper(20)
-        For I = 1 To 20
+        ReDim TempBildegenskaper(ClassBasicInfo.AntalBilder)
+        For I = 1 To ClassBasicInfo.AntalBilder
             TempBildegenskaper(I) = New ClassBildEgenskaper(I)
             TempBildegenskaper(I) = BasicMethod.CloneViaSerialization(BildEgenskaper(I))
         Next
@@ -354,7 +354,7 @@ Public Class BildEgenskaperFormulär
         Next
 
 
-        For I = 1 To 20
+        For I = 1 To ClassBasicInfo.AntalBilder
             ' All 20 pages are cloned back, so the live settings never share objects with the
             ' working copy.
             BildEgenskaper(I) = BasicMethod.CloneViaSerialization(TempBildegenskaper(I))

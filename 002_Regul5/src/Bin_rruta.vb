@@ -24,7 +24,7 @@ Public Class ClassBinärRutor
     ''' Holds one visibility flag per picture, indexed 0 to 20 by the Bild value passed to
     ''' SetBinRutaSizeAndPos. The constructor starts the box hidden in every picture.
     ''' </summary>
-    Public Synlig(20) As Boolean
+    Public Synlig(ClassBasicInfo.AntalBilder) As Boolean
     Public Knapp_used As Boolean
     Public Indikator_used As Boolean
     Public KnappStatus As Boolean
@@ -58,9 +58,9 @@ Public Class ClassBinärRutor
         Me.KnappStatus = False
         Me.IndikatorStatus = False
         ' The loop below fills the layout entries 0 to 20 of this area, one per picture.
-        Me.BinrutaArea = New ClassPosAndSize(BinRutaNr, 20)
+        Me.BinrutaArea = New ClassPosAndSize(BinRutaNr, ClassBasicInfo.AntalBilder)
 
-        For n = 0 To 20
+        For n = 0 To ClassBasicInfo.AntalBilder
             Me.BinrutaArea.LeftProc(n) = 10
             Me.BinrutaArea.TopProc(n) = 10
             Me.BinrutaArea.WidthProc(n) = 15

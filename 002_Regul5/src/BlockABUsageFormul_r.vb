@@ -103,10 +103,10 @@ Public Class BlockABUsageFormulär
         DataGridView1.RowCount = 0
 
         ' Add Knappar
-        For i = 1 To 20
+        For i = 1 To ClassBasicInfo.AntalKnappar
             ' Every button is checked on each of the 20 pages. A button used on pages 2 and 5
             ' gives two rows that differ only in the page and rate columns.
-            For j = 1 To 20
+            For j = 1 To ClassBasicInfo.AntalBilder
                 If BinKnapp(i).Använd(j) = True Then
                     ' Create a new Row
 
@@ -144,8 +144,8 @@ Public Class BlockABUsageFormulär
         Next
 
         ' Add BinärRutor
-        For i = 1 To 10
-            For j = 1 To 20
+        For i = 1 To ClassBasicInfo.AntalBinärRutor
+            For j = 1 To ClassBasicInfo.AntalBilder
                 If BinärRutaInfo(i).Synlig(j) = True Then
                     ' Create a new Row
 
@@ -182,7 +182,7 @@ Public Class BlockABUsageFormulär
 
 
         ' Add Grafikobjekt
-        For BildSida = 1 To 20
+        For BildSida = 1 To ClassBasicInfo.AntalBilder
             ' Reads indexes 1 to Count - 1 of each page's list, so index 0 is never listed. A page
             ' whose list has Count 1 or less adds no rows.
             For j = 1 To Grafik.Grafiklista(BildSida).Count - 1

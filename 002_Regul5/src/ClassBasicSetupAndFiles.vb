@@ -105,8 +105,7 @@ Public Class ClassBasicInfo
     Public ProgramDatafolder As String
 
     ''' <summary>
-    ''' Counts of pictures, trends, buttons and binary boxes; the loops in ClassBasicMethods use the
-    ''' same limits of 20 and 10 written as literal numbers.
+    ''' Counts of pictures, trends, buttons and binary boxes.
     ''' </summary>
     Public Const AntalBilder As Integer = 20
     Public Const AntalTrender As Integer = 20
@@ -576,7 +575,7 @@ Public Class ClassBasicMethods
             End If
         Next
 
-        For I = 1 To 20
+        For I = 1 To ClassBasicInfo.AntalTrender
             If Trend(I).Synlig(BasicInfo.VBild) Then
                 Trend(I).TrendAreaPosAndSize.StoreTrendRutaPosAndSize(BasicInfo.VBild)
                 If Remove Then
@@ -597,7 +596,7 @@ Public Class ClassBasicMethods
         Next
 
 
-        For I = 1 To 20
+        For I = 1 To ClassBasicInfo.AntalKnappar
             If BinKnapp(I).Använd(BasicInfo.VBild) Then
                 ' Button positions are saved through HuvudFormulär.SparaKnappPos rather than
                 ' through an area object.
@@ -609,7 +608,7 @@ Public Class ClassBasicMethods
             End If
         Next
 
-        For I = 1 To 10
+        For I = 1 To ClassBasicInfo.AntalBinärRutor
             If BinärRutaInfo(I).Synlig(BasicInfo.VBild) Then
                 BinärRutaInfo(I).BinrutaArea.StoreBinRutaArea(BasicInfo.VBild)
                 If Remove Then
@@ -821,7 +820,7 @@ ByVal MyColor As Color, ByVal Thickness As Integer)
         Dim I As Integer
         Dim TempUsed As Boolean = False
 
-        For I = 1 To 20
+        For I = 1 To ClassBasicInfo.AntalBilder
             If Trend(TrendNr).Synlig(I) Then
                 TempUsed = True
             End If

@@ -893,7 +893,7 @@ Partial Public Class ClassGrafik
     Public Sub ClearAllGraphicObjectsList()
         Dim BNr As Integer
 
-        For BNr = 1 To 20
+        For BNr = 1 To ClassBasicInfo.AntalBilder
             Call RegModul.Grafik.RemoveAllGraphicObjectsOnScreen(BNr)
             RegModul.Grafik.Grafiklista(BNr).Clear()
             RegModul.Grafik.AntalObjekt(BNr) = 0
@@ -1774,7 +1774,7 @@ Partial Public Class ClassGrafik
             AddHandler MyObject.AnimateTimer.Tick, AddressOf MyObject.HandleAnimateTimer_Tick
         End If
         MyObject.AnimateTimer.Interval = Max(1, CInt(MyObject.TimerInterval * 1000))
-        If BasicInfo.PMode = 1 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
             MyFrames = MyObject.SeparateGif(MyObject.PictureFileName)
             MyObject.MyFrames = MyFrames
             MyObject.AnimateTimer.Enabled = True

@@ -213,7 +213,7 @@ Public Class ClassGrafikBildVinkel
         ' In PMode 2 both controls always get a frame so the element can be found while editing;
         ' otherwise CInt(True) is -1, so Math.Abs gives 1 (FixedSingle) and False gives 0 (None),
         ' the same choice as the FrameUsed block above.
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
             BildVinkelPanel.BorderStyle = BorderStyle.FixedSingle
             BildVinkelPictureBox.BorderStyle = BorderStyle.FixedSingle
         Else
@@ -232,7 +232,7 @@ Public Class ClassGrafikBildVinkel
             BildVinkelPictureBox.Image = MyImage
         End If
         'Prepare eventhandlers for the dynamic input field panel
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
             ' Handlers go on the picture box, not the panel, which is why they move and resize
             ' sender.parent, the panel that contains it.
             AddHandler BildVinkelPictureBox.MouseDown, AddressOf HandleDynamicBildVinkelPanelMouseDown

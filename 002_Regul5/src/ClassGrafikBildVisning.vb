@@ -163,7 +163,7 @@ Public Class ClassGrafikBildVisning
 
         ' When PMode is 2, both controls get a visible border so the panel's extent shows while it
         ' is being placed. This overrides the first entry's border choice.
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
             BildVisningPanel.BorderStyle = BorderStyle.FixedSingle
             BildVisningPictureBox.BorderStyle = BorderStyle.FixedSingle
         End If
@@ -174,7 +174,7 @@ Public Class ClassGrafikBildVisning
         BildVisningPictureBox.Refresh()
         ' The drag and resize handlers are attached only when PMode is 2. In any other mode the
         ' picture box does not react to the mouse.
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
             AddHandler BildVisningPictureBox.MouseDown, AddressOf HandleDynamicBildVisningPanelMouseDown
             AddHandler BildVisningPictureBox.MouseMove, AddressOf HandleDynamicBildVisningPanelMouseMove
             AddHandler BildVisningPictureBox.MouseUp, AddressOf HandleDynamicBildVisningPanelMouseUp

@@ -336,7 +336,7 @@ Public Class ClassGrafikManometer
         '***********************************************
         '   Finally, activation of events if in aktiv control mode
         '***********************************************
-        If BasicInfo.PMode = 2 Then 'Detta är bara aktivt om konfigurering är o
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then 'Detta är bara aktivt om konfigurering är o
             AddHandler Me.UserChartcontrol11.MouseDown, AddressOf Me.HandleDynamicPanelMouseDown
             AddHandler Me.UserChartcontrol11.MouseMove, AddressOf Me.HandleDynamicPanelMouseMove
             AddHandler Me.UserChartcontrol11.MouseUp, AddressOf Me.HandleDynamicPanelMouseUp

@@ -781,7 +781,7 @@ Public Class ClassGrafikRotameter
     ''' </summary>
     Sub HandleDynamicRotameterPanelPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         'Denna rutin ritar aktuell rektangel och cirkel
-        If RedrawRectangleFlag = True AndAlso BasicInfo.PMode = 2 Then     'Om flaggan RedrawRectangleFlag högt rita ut rektangeln
+        If RedrawRectangleFlag = True AndAlso BasicInfo.PMode = BasicInfo.ProgramMode.Design Then     'Om flaggan RedrawRectangleFlag högt rita ut rektangeln
             If BGUsed = True Then   'Bakgrundsbild används
 
                 ' With a background, the tube is centred horizontally from the fractions. For the

@@ -149,7 +149,7 @@ Public Class ClassGrafikScrollBar
         chartVu.BorderStyle = BorderStyle.None
         ScrollBarPanel.BorderStyle = BorderStyle.FixedSingle
         ' In PMode 2 the chart control is disabled, so the operator cannot drag the bar.
-        If RegModul.BasicInfo.PMode = 2 Then
+        If RegModul.BasicInfo.PMode = RegModul.BasicInfo.ProgramMode.Design Then
             userchartcontrol11.Enabled = False
         Else
             userchartcontrol11.Enabled = True
