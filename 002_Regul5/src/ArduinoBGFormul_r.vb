@@ -357,9 +357,9 @@ Public Class ArduinoBGFormulär
         ' Abörvärde takes the external value while LE_Status is set and the local setpoint
         ' otherwise; it is updated even when nothing is sent.
         If Reg.Regulator(RegNr).LE_Status Then
-            Reg.Regulator(RegNr).Abörvärde = CSng(Reg.Regulator(RegNr).Externvärde)
+            Reg.Regulator(RegNr).Abörvärde = Reg.Regulator(RegNr).Externvärde
         Else
-            Reg.Regulator(RegNr).Abörvärde = CSng(Reg.Regulator(RegNr).Börvärde)
+            Reg.Regulator(RegNr).Abörvärde = Reg.Regulator(RegNr).Börvärde
         End If
 
         ' This function sends to the board controller : The P & I - parts, MA - Status, Limit Min, Limit Max and SetPoints

@@ -469,7 +469,7 @@ Public Class ClassBlockSubExecute
     ''' </summary>
     Private Sub ACOPYTOÄR(ByVal IPar1 As Integer, ByVal IPar2 As Integer)
 
-        Reg.Regulator(IPar2).Ärvärde = CSng(A(IPar1))
+        Reg.Regulator(IPar2).Ärvärde = A(IPar1)
         ' Samples are only stored while Dtid is above 0 and time has advanced, so a regulator
         ' without derivative action gets none.
         If Reg.Regulator(IPar2).Dtid > 0 AndAlso BlockLista.TickDiff > 0 Then

@@ -976,7 +976,7 @@ Partial Public Class ClassGrafik
         ' A stored font size of zero or less falls back to Arial 18, plain; otherwise the stored
         ' name is used with the size rounded to a whole number.
         If (FontSize <= 0.0F) Then
-            VärdeObjekt.TextFont = RegModul.BasicMethod.CreateFont("Arial", CInt(18), False, False)
+            VärdeObjekt.TextFont = RegModul.BasicMethod.CreateFont("Arial", 18, False, False)
         Else
             VärdeObjekt.TextFont = RegModul.BasicMethod.CreateFont(FontName, CType(FontSize, Integer), FontEmphasizeBold, FontEmphasizeItalic)
         End If

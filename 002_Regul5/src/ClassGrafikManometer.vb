@@ -374,13 +374,13 @@ Public Class ClassGrafikManometer
         ' shows 0.
         Select Case SigTyp
             Case 1
-                TestVärde = CSng(Reg.Regulator(SigNummer).Abörvärde)
+                TestVärde = Reg.Regulator(SigNummer).Abörvärde
             Case 2
-                TestVärde = CSng(Reg.Regulator(SigNummer).Ärvärde)
+                TestVärde = Reg.Regulator(SigNummer).Ärvärde
             Case 3
-                TestVärde = CSng(Reg.Regulator(SigNummer).Utsignal)
+                TestVärde = Reg.Regulator(SigNummer).Utsignal
             Case 4
-                TestVärde = CSng(LastInfo.Last(SigNummer).Värde)
+                TestVärde = LastInfo.Last(SigNummer).Värde
             Case 6
                 TestVärde = A(SigNummer)
         End Select
@@ -405,7 +405,7 @@ Public Class ClassGrafikManometer
         ' FirstOrDefault gives Nothing when none is open, and then no text boxes are refreshed.
         MForm = Application.OpenForms _
             .Cast(Of Object) _
-            .Where(Function(w) CStr(CType(w, Form).GetType().Name) = GetType(GrafikManometerFormular).Name) _
+            .Where(Function(w) CType(w, Form).GetType().Name = GetType(GrafikManometerFormular).Name) _
             .Select(Function(w) w) _
             .FirstOrDefault
         If Not IsNothing(MForm) Then
@@ -592,7 +592,7 @@ Public Class ClassGrafikManometer
         Dim MForm As GrafikManometerFormular
         MForm = Application.OpenForms _
             .Cast(Of Object) _
-            .Where(Function(w) CStr(CType(w, Form).GetType().Name) = GetType(GrafikManometerFormular).Name) _
+            .Where(Function(w) CType(w, Form).GetType().Name = GetType(GrafikManometerFormular).Name) _
             .Select(Function(w) w) _
             .FirstOrDefault
         If Not IsNothing(MForm) Then
