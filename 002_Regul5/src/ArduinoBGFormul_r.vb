@@ -89,7 +89,7 @@ Public Class ArduinoBGFormulär
         Dim BinOutCnbr As Integer
         Dim BinStatus As Integer
 
-        Dim SerialStrin As String
+        Dim MessageType As String
 
         Dim SerialBufferSize As Integer
         Dim myData As Integer
@@ -103,8 +103,8 @@ Public Class ArduinoBGFormulär
 
         If Not Arduino.SetupMode Then
             Try
-                SerialStrin = Strings.Left(myString, 1)
-                Select Case SerialStrin
+                MessageType = Strings.Left(myString, 1)
+                Select Case MessageType
                     Case "A"
                         ' Card types 4 and 6 send one channel digit and then the value times ten,
                         ' e.g. "A2253" gives channel 2 = 25.3. A non-numeric field throws and
@@ -322,14 +322,14 @@ Public Class ArduinoBGFormulär
 
         Dim ValueStr As String
         Dim CommandString As String
-        Dim PIDDString As String
+        Dim ChannelValueStr As String
 
         If Value > 180 Then Value = 180
         If Value < 0 Then Value = 0
 
         ValueStr = Strings.Trim(Str(Value)).PadLeft(3, "0")
-        PIDDString = Strings.Trim(Str(Channel) & ValueStr)
-        CommandString = "R" & PIDDString & "E" & Chr(10)
+        ChannelValueStr = Strings.Trim(Str(Channel) & ValueStr)
+        CommandString = "R" & ChannelValueStr & "E" & Chr(10)
 
         Try
             If SerialPort.IsOpen Then
@@ -626,7 +626,7 @@ Public Class ArduinoBGFormulär
         Dim MyPortIndex As Integer
         Dim arduinoConnected As Boolean = False
         Dim strMyPortName As String = ""
-        Dim found As Integer = 0
+        Dim NewIndex As Integer = 0
         Dim strPort As String = ""
 
         'This Sub are called from Load_BasicInfo and from Menumodule.MenuSystemInstanllningar_Click
@@ -639,11 +639,11 @@ Public Class ArduinoBGFormulär
         ' there are ports, so the description lookup by index stays in range.
         If My.Computer.Ports.SerialPortNames.Count > Arduino.PortDescriptionArray.Count Then ReDim Preserve Arduino.PortDescriptionArray(My.Computer.Ports.SerialPortNames.Count)
         For Each MyPortName In My.Computer.Ports.SerialPortNames
-            found = Arduino.MyPortsList.Count
+            NewIndex = Arduino.MyPortsList.Count
             ' The name is padded to nine characters so descriptions line up, and a space always
             ' follows it, e.g. "COM3" plus six spaces followed by its description.
             strPort = MyPortName.PadRight(9) & " "
-            Arduino.MyPortsList.Add(strPort & Arduino.PortDescriptionArray(found))
+            Arduino.MyPortsList.Add(strPort & Arduino.PortDescriptionArray(NewIndex))
             If Not IO_Form Is Nothing Then IO_Form.cbxSerialPort.Items.Add(Arduino.MyPortsList.Last)
             IOCommand.NumberOfUSBPorts += 1
             ReDim Preserve IOCommand.PortNames(IOCommand.NumberOfUSBPorts)
@@ -814,7 +814,7 @@ Public Class ArduinoBGFormulär
         Dim IValue As Integer
         Dim ValueStr As String
         Dim CommandString As String
-        Dim PIDDString As String
+        Dim ChannelValueStr As String
 
         If IOCommand.IO_Korttyp = 5 Then
             IValue = CInt(Value * 10)
@@ -831,8 +831,8 @@ Public Class ArduinoBGFormulär
         End If
 
         ValueStr = Strings.Trim(Str(IValue)).PadLeft(3, "0")
-        PIDDString = Strings.Trim(Str(Channel) & ValueStr)
-        CommandString = "a" & PIDDString & "E" & Chr(10)
+        ChannelValueStr = Strings.Trim(Str(Channel) & ValueStr)
+        CommandString = "a" & ChannelValueStr & "E" & Chr(10)
 
         Try
             ' Unlike the other senders this method does not open the port; if Write throws, the
