@@ -345,7 +345,7 @@ Public Class SoundSetupFormulär
     ''' </summary>
     Private Sub FileTextBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileTextBox.Click
         Dim OriginalLibraryPath As String
-        Dim ENewLibraryPath As String = ""
+        Dim NewLibraryPath As String = ""
         If BasicInfo.SoundSubDirectoryExists Then
 
             OpenFileDialog1.RestoreDirectory = True
@@ -376,12 +376,12 @@ Public Class SoundSetupFormulär
                 ' path made current and its folder taken.
                 If MyGrafikSoundObjekt.NewSoundPathAndFileName > "" Then
 
-                    ENewLibraryPath = Path.GetDirectoryName(MyGrafikSoundObjekt.NewSoundPathAndFileName)
+                    NewLibraryPath = Path.GetDirectoryName(MyGrafikSoundObjekt.NewSoundPathAndFileName)
                     MyGrafikSoundObjekt.SoundPathAndFileName = MyGrafikSoundObjekt.NewSoundPathAndFileName
                 End If
                 ' This is plain case-sensitive string equality. A file from any other folder, or
                 ' the same folder written differently, sets SoundDifferentPath to True.
-                If OriginalLibraryPath = ENewLibraryPath Then
+                If OriginalLibraryPath = NewLibraryPath Then
                     MyGrafikSoundObjekt.SoundDifferentPath = False
                 Else
                     MyGrafikSoundObjekt.SoundDifferentPath = True
