@@ -365,7 +365,7 @@ Public Class ClassBasicMethods
 
         Dim temp As String
         Dim i, Nbr As Integer
-        Dim Default_Sign As String
+        Dim Ch As String
 
         temp = ""
         ' -- Ta hänsyn till om decimalkomma används
@@ -374,9 +374,9 @@ Public Class ClassBasicMethods
         Nbr = Len(Cellstring)
 
         For i = 1 To Nbr
-            Default_Sign = Mid(Cellstring, i, 1)
-            If IsNumeric(Default_Sign) Or Default_Sign = "," Or Default_Sign = "." Or Default_Sign = "-" Then
-                temp = temp + Default_Sign
+            Ch = Mid(Cellstring, i, 1)
+            If IsNumeric(Ch) Or Ch = "," Or Ch = "." Or Ch = "-" Then
+                temp = temp + Ch
             End If
 
         Next
@@ -389,7 +389,7 @@ Public Class ClassBasicMethods
     ''' bold italic gives "Arial 8.25 Fet Kursiv".
     ''' </summary>
     Public Function CreateFontInfo(ByVal MyFont As System.Drawing.Font) As String
-        Dim Bold, Itslic As String
+        Dim Bold, Italic As String
 
         If MyFont.Bold Then
             Bold = " Fet"
@@ -399,12 +399,12 @@ Public Class ClassBasicMethods
 
 
         If MyFont.Italic Then
-            Itslic = " Kursiv"
+            Italic = " Kursiv"
         Else
-            Itslic = ""
+            Italic = ""
         End If
 
-        Return MyFont.Name & Str$(MyFont.Size) & Bold & Itslic
+        Return MyFont.Name & Str$(MyFont.Size) & Bold & Italic
 
     End Function
 
@@ -440,7 +440,7 @@ Public Class ClassBasicMethods
         Dim Temp As String = ""
         Dim Temp2 As String = ""
         Dim i, Nbr As Integer
-        Dim Default_Sign As String
+        Dim Ch As String
         Dim Count As Integer
 
         Count = 0
@@ -449,21 +449,21 @@ Public Class ClassBasicMethods
         ' -- Ta hänsyn till om decimalkomma används
         If BasicInfo.NumberDecimalSeparator = "." Then
             For i = 1 To Nbr
-                Default_Sign = Mid(Instring, i, 1)
-                If Default_Sign = "," Then
-                    Default_Sign = "."
+                Ch = Mid(Instring, i, 1)
+                If Ch = "," Then
+                    Ch = "."
                     Count += 1
                 End If
-                Temp += Default_Sign
+                Temp += Ch
             Next
         Else
             For i = 1 To Nbr
-                Default_Sign = Mid(Instring, i, 1)
-                If Default_Sign = "." Then
-                    Default_Sign = ","
+                Ch = Mid(Instring, i, 1)
+                If Ch = "." Then
+                    Ch = ","
                     Count += 1
                 End If
-                Temp += Default_Sign
+                Temp += Ch
             Next
         End If
 
