@@ -416,7 +416,7 @@ Public Class SoundSetupFormulär
     ''' which re-enters this handler with Repeat False.
     ''' </summary>
     Private Sub ContinuosCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RepeatCheckBox.CheckedChanged
-        MyGrafikSoundObjekt.Repeat = CBool(RepeatCheckBox.Checked)
+        MyGrafikSoundObjekt.Repeat = RepeatCheckBox.Checked
         CheckWav()
         PopulateForm()
     End Sub
