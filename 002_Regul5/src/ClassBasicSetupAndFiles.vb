@@ -438,7 +438,6 @@ Public Class ClassBasicMethods
     ''' </summary>
     Public Function ConvertToCorrectDecimalSeparator(ByVal Instring As String) As String
         Dim Temp As String = ""
-        Dim Temp2 As String = ""
         Dim i, Nbr As Integer
         Dim Ch As String
         Dim Count As Integer
@@ -471,9 +470,7 @@ Public Class ClassBasicMethods
 
         'Temp innehåller nu sträng med rätt decimalkomma
 
-        Temp2 = CheckDecimalSeparators(Temp)
-
-        Return Temp2
+        Return CheckDecimalSeparators(Temp)
 
     End Function
 

@@ -289,13 +289,10 @@ Public Class ClassGrafikFärgRuta
     End Function
 
     Public Function GetColorNumber(ByVal InValue As Single) As Single
-        Dim FloatTemp As Single
 
         ' Dividing by 101 rather than 100 keeps an input of 100 just below the last index:
         ' 100/101*4 is about 3.96 with 5 colours.
-        FloatTemp = InValue / 101 * (NumberOfColors - 1)
-
-        Return FloatTemp
+        Return InValue / 101 * (NumberOfColors - 1)
     End Function
 
 #End Region
