@@ -625,22 +625,22 @@ Partial Public Class ClassBlockExecute
     ''' uses slots 0..3, and an input written on tick k appears on tick k + 4.
     ''' </summary>
     Private Sub DÖDTID(ByVal Index As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer)
-        Dim i As Integer
-        Dim iStart As Integer = BlockLista.Block(Index).ITemp1
-        Dim li As Integer = DödtidsFunktion(iStart).Pekare
-        i = DödtidsFunktion(iStart).BufferSize
+        Dim BufSize As Integer
+        Dim BuffIndex As Integer = BlockLista.Block(Index).ITemp1
+        Dim Pointer As Integer = DödtidsFunktion(BuffIndex).Pekare
+        BufSize = DödtidsFunktion(BuffIndex).BufferSize
 
         ' A dead time of 0 or a buffer size of 1 passes the input straight through with no delay.
-        If (BlockLista.Block(Index).FPar1 = 0 Or i = 1) Then
+        If (BlockLista.Block(Index).FPar1 = 0 Or BufSize = 1) Then
             A(IPar2) = A(IPar1)
         Else
-            A(IPar2) = DödtidsFunktion(iStart).Buffert(li)
-            DödtidsFunktion(iStart).Buffert(li) = A(IPar1)
-            li = li + 1
-            If li > i Then
-                li = 0
+            A(IPar2) = DödtidsFunktion(BuffIndex).Buffert(Pointer)
+            DödtidsFunktion(BuffIndex).Buffert(Pointer) = A(IPar1)
+            Pointer = Pointer + 1
+            If Pointer > BufSize Then
+                Pointer = 0
             End If
-            DödtidsFunktion(iStart).Pekare = li
+            DödtidsFunktion(BuffIndex).Pekare = Pointer
         End If
     End Sub
 
