@@ -1696,7 +1696,7 @@ Partial Public Class ClassBlockExecute
         If A3Index > 0 Then
             Tempvalue += A(A3Index)
         End If
-        A(A4Index) = CSng(Tempvalue / BlockLista.Block(BlockIndex).ITemp1)
+        A(A4Index) = Tempvalue / BlockLista.Block(BlockIndex).ITemp1
     End Sub
     ''' <summary>
     ''' Command block: when B(B1Index) is True, it sets the regulator's MA_STATUS from B(B2Index) if

@@ -1123,7 +1123,7 @@ Public Class ClassBlockSubExecute
             If Temp > 0 Then
                 ' PTid is the run time the error needs. A pulse is given only if it exceeds one
                 ' tick, so errors smaller than one tick's travel cause no output.
-                PTid = CSng(Temp / CSng(100) * FPar1)
+                PTid = Temp / CSng(100) * FPar1
                 If PTid > BlockLista.TickDiff / 1000.0R Then
                     B(IPar2) = True
                     ' The model moves by one tick's travel, 100*dt/FPar1 percent. With FPar1 50 s,
@@ -1133,7 +1133,7 @@ Public Class ClassBlockSubExecute
                 End If
 
             Else
-                PTid = CSng(Math.Abs(Temp) / CSng(100) * FPar2)
+                PTid = Math.Abs(Temp) / CSng(100) * FPar2
                 If PTid > BlockLista.TickDiff / 1000.0R Then
                     B(IPar3) = True
                     FTemp1 = CSng(FTemp1 - (100 * (BlockLista.TickDiff)) / 1000.0R / FPar2)
@@ -1160,14 +1160,14 @@ Public Class ClassBlockSubExecute
         If Math.Abs(Temp) > FPar3 Then
 
             If Temp > 0 Then
-                PTid = CSng(Temp / CSng(100) * FPar1)
+                PTid = Temp / CSng(100) * FPar1
                 If PTid > BlockLista.TickDiff / 1000.0R Then
                     B(IPar2) = True
 
                 End If
 
             Else
-                PTid = CSng(Math.Abs(Temp) / CSng(100) * FPar2)
+                PTid = Math.Abs(Temp) / CSng(100) * FPar2
                 If PTid > BlockLista.TickDiff / 1000.0R Then
                     B(IPar3) = True
 
@@ -1869,7 +1869,7 @@ Public Class ClassBlockSubExecute
             Sum = Sum + A(A3Index)
         End If
 
-        A(A4Index) = CSng(Sum / BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).ITemp1) 'Skriv ut medelvärdet i A4Index
+        A(A4Index) = Sum / BlockListaSubs(SubIndex).SubRoutineBlockList.Block(BlockIndex).ITemp1 'Skriv ut medelvärdet i A4Index
     End Sub
 
     ''' <summary>
