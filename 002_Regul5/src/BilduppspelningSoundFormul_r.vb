@@ -453,7 +453,7 @@ Public Class SoundSetupFormulär
             SoundData = CInt(SoundStringData)
             If SoundData >= 0 And SoundData < 500 Then
                 BStopTextBox.Text = Str(SoundData)
-                MyGrafikSoundObjekt.BStopIndex = CInt(SoundData)
+                MyGrafikSoundObjekt.BStopIndex = SoundData
             Else
                 BStopTextBox.BackColor = Color.Red
             End If
@@ -491,8 +491,8 @@ Public Class SoundSetupFormulär
             If SoundData >= 0 And SoundData <= 100 Then
                 VolumeTextBox.Text = Str(SoundData)
 
-                MyGrafikSoundObjekt.FixedVolume = CSng(SoundData)
-                MyGrafikSoundObjekt.snd.SetVolume(MyGrafikSoundObjekt.SoundAlias, CInt(CSng(SoundData) * 10))
+                MyGrafikSoundObjekt.FixedVolume = SoundData
+                MyGrafikSoundObjekt.snd.SetVolume(MyGrafikSoundObjekt.SoundAlias, CInt(SoundData * 10))
             Else
                 VolumeTextBox.BackColor = Color.Red
             End If
@@ -544,7 +544,7 @@ Public Class SoundSetupFormulär
             SoundData = CInt(SoundStringData)
             If SoundData >= 0 And SoundData < 500 Then
                 AVolymTextBox.Text = Str(SoundData)
-                MyGrafikSoundObjekt.AIndexVolume = CInt(SoundData)
+                MyGrafikSoundObjekt.AIndexVolume = SoundData
             Else
                 AVolymTextBox.BackColor = Color.Red
             End If
@@ -570,7 +570,7 @@ Public Class SoundSetupFormulär
             SoundData = CInt(SoundStringData)
             If SoundData >= 0 And SoundData < 500 Then
                 BStartTextBox.Text = Str(SoundData)
-                MyGrafikSoundObjekt.BStartIndex = CInt(SoundData)
+                MyGrafikSoundObjekt.BStartIndex = SoundData
             Else
                 BStartTextBox.BackColor = Color.Red
             End If
