@@ -340,7 +340,7 @@ Public Class ClassGrafikScrollBar
     ''' </summary>
     Public Sub InitializeScaleLabelsLodrät()
         Dim LabelPos(NumberOfScaleLabels) As Integer
-        Dim startvalue As Single
+        Dim stepvalue As Single
         Dim i As Integer
         Dim top, bottom As Integer
         Dim deltapos, labelareaheight As Integer
@@ -392,9 +392,9 @@ Public Class ClassGrafikScrollBar
                 deltapos = labelareaheight / (NumberOfScaleLabels - 1)
                 ' Percentage step between labels. N = 5 gives 25, so labels 2 to 4 show the values
                 ' for 25, 50 and 75.
-                startvalue = 100 / (NumberOfScaleLabels - 1)
+                stepvalue = 100 / (NumberOfScaleLabels - 1)
                 For i = 2 To NumberOfScaleLabels - 1
-                    ScaleLabel(i).Text = GetScaleText(SigTyp, SigNummer, startvalue * (i - 1))
+                    ScaleLabel(i).Text = GetScaleText(SigTyp, SigNummer, stepvalue * (i - 1))
                     ScaleLabel(i).Top = bottom - deltapos * (i - 1) - (ScaleLabel(i).Height / 2)
                 Next i
             End If
@@ -409,7 +409,7 @@ Public Class ClassGrafikScrollBar
     ''' </summary>
     Public Sub InitializeScaleLabelsVågrät()
         Dim LabelPos(NumberOfScaleLabels) As Integer
-        Dim startvalue As Single
+        Dim stepvalue As Single
         Dim i As Integer
         Dim left, right As Integer
         Dim deltapos, labelareawidth As Integer
@@ -453,9 +453,9 @@ Public Class ClassGrafikScrollBar
             ScaleLabel(NumberOfScaleLabels).Left = right - (ScaleLabel(NumberOfScaleLabels).Width / 2)
             If NumberOfScaleLabels > 2 Then
                 deltapos = labelareawidth / (NumberOfScaleLabels - 1)
-                startvalue = 100 / (NumberOfScaleLabels - 1)
+                stepvalue = 100 / (NumberOfScaleLabels - 1)
                 For i = 2 To NumberOfScaleLabels - 1
-                    ScaleLabel(i).Text = GetScaleText(SigTyp, SigNummer, startvalue * (i - 1))
+                    ScaleLabel(i).Text = GetScaleText(SigTyp, SigNummer, stepvalue * (i - 1))
                     ScaleLabel(i).Left = left + deltapos * (i - 1) - (ScaleLabel(i).Width / 2)
                 Next i
             End If
