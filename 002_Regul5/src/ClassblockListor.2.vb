@@ -289,51 +289,51 @@ Partial Public Class ClassblockListor
 
         ' Subtracts: Par1 is the minuend, Par2 the subtrahend and Par3 the difference (ToolTipText
         ' 1 to 3). The templates, ParameterTyp and masks are the same as for MUL and ADD.
-        BlockTyp(BlocklistMin).Namn = "SUB"
-        BlockTyp(BlocklistMin).EndText = "                        "
-        BlockTyp(BlocklistMin).PreText = "A  A  A                 "
-        BlockTyp(BlocklistMin).ParamEmptyText = "-  -  -  -  -  -  -  -  "
-        BlockTyp(BlocklistMin).ParameterTyp = "11100000"
-        BlockTyp(BlocklistMin).ParameterSpec = "00000000"
-        BlockTyp(BlocklistMin).Nollkoll = "01000000"
-        BlockTyp(BlocklistMin).ParKonst = "00000000"
-        BlockTyp(BlocklistMin).A_mask(1) = True
-        BlockTyp(BlocklistMin).A_mask(2) = True
-        BlockTyp(BlocklistMin).A_mask(3) = True
-        BlockTyp(BlocklistMin).A_mask(4) = False
-        BlockTyp(BlocklistMin).B_mask(1) = False
-        BlockTyp(BlocklistMin).B_mask(2) = False
-        BlockTyp(BlocklistMin).B_mask(3) = False
-        BlockTyp(BlocklistMin).B_mask(4) = False
+        BlockTyp(10).Namn = "SUB"
+        BlockTyp(10).EndText = "                        "
+        BlockTyp(10).PreText = "A  A  A                 "
+        BlockTyp(10).ParamEmptyText = "-  -  -  -  -  -  -  -  "
+        BlockTyp(10).ParameterTyp = "11100000"
+        BlockTyp(10).ParameterSpec = "00000000"
+        BlockTyp(10).Nollkoll = "01000000"
+        BlockTyp(10).ParKonst = "00000000"
+        BlockTyp(10).A_mask(1) = True
+        BlockTyp(10).A_mask(2) = True
+        BlockTyp(10).A_mask(3) = True
+        BlockTyp(10).A_mask(4) = False
+        BlockTyp(10).B_mask(1) = False
+        BlockTyp(10).B_mask(2) = False
+        BlockTyp(10).B_mask(3) = False
+        BlockTyp(10).B_mask(4) = False
         For int1 = 1 To 8
-            BlockTyp(BlocklistMin).Selstart(int1) = 1
+            BlockTyp(10).Selstart(int1) = 1
         Next int1
-        BlockTyp(BlocklistMin).ToolTipText(0) = "Minska värdet i en analog minnesplats, med värdet i en annan plats. Spara resultatet i en tredje minnesplats."
-        BlockTyp(BlocklistMin).ToolTipText(1) = "Minuend"
-        BlockTyp(BlocklistMin).ToolTipText(2) = "Subtrahend"
-        BlockTyp(BlocklistMin).ToolTipText(3) = "Differens"
+        BlockTyp(10).ToolTipText(0) = "Minska värdet i en analog minnesplats, med värdet i en annan plats. Spara resultatet i en tredje minnesplats."
+        BlockTyp(10).ToolTipText(1) = "Minuend"
+        BlockTyp(10).ToolTipText(2) = "Subtrahend"
+        BlockTyp(10).ToolTipText(3) = "Differens"
 
         ' Copies a controller's actual value into an analog location. 'ÄR' fills column 1, the
         ' analog destination is column 2, and ParameterSpec '30000000' marks position 1.
-        BlockTyp(DefaultAntalPunkterLintabeller).Namn = "ÄRCOPYTOA"
-        BlockTyp(DefaultAntalPunkterLintabeller).EndText = "                        "
-        BlockTyp(DefaultAntalPunkterLintabeller).PreText = "ÄR A  ------------------"
-        BlockTyp(DefaultAntalPunkterLintabeller).ParamEmptyText = "------------------------"
-        BlockTyp(DefaultAntalPunkterLintabeller).ParameterTyp = "11000000"
-        BlockTyp(DefaultAntalPunkterLintabeller).ParameterSpec = "30000000"
-        BlockTyp(DefaultAntalPunkterLintabeller).ParKonst = "00000000"
-        BlockTyp(DefaultAntalPunkterLintabeller).A_mask(1) = False
-        BlockTyp(DefaultAntalPunkterLintabeller).A_mask(2) = True
-        BlockTyp(DefaultAntalPunkterLintabeller).A_mask(3) = False
-        BlockTyp(DefaultAntalPunkterLintabeller).A_mask(4) = False
-        BlockTyp(DefaultAntalPunkterLintabeller).B_mask(1) = False
-        BlockTyp(DefaultAntalPunkterLintabeller).B_mask(2) = False
-        BlockTyp(DefaultAntalPunkterLintabeller).B_mask(3) = False
-        BlockTyp(DefaultAntalPunkterLintabeller).B_mask(4) = False
+        BlockTyp(11).Namn = "ÄRCOPYTOA"
+        BlockTyp(11).EndText = "                        "
+        BlockTyp(11).PreText = "ÄR A  ------------------"
+        BlockTyp(11).ParamEmptyText = "------------------------"
+        BlockTyp(11).ParameterTyp = "11000000"
+        BlockTyp(11).ParameterSpec = "30000000"
+        BlockTyp(11).ParKonst = "00000000"
+        BlockTyp(11).A_mask(1) = False
+        BlockTyp(11).A_mask(2) = True
+        BlockTyp(11).A_mask(3) = False
+        BlockTyp(11).A_mask(4) = False
+        BlockTyp(11).B_mask(1) = False
+        BlockTyp(11).B_mask(2) = False
+        BlockTyp(11).B_mask(3) = False
+        BlockTyp(11).B_mask(4) = False
         For int1 = 1 To 8
-            BlockTyp(DefaultAntalPunkterLintabeller).Selstart(int1) = 1
+            BlockTyp(11).Selstart(int1) = 1
         Next int1
-        BlockTyp(DefaultAntalPunkterLintabeller).ToolTipText(0) = "Kopiera en regulators ärvärde till en analog minnesplats."
+        BlockTyp(11).ToolTipText(0) = "Kopiera en regulators ärvärde till en analog minnesplats."
 
         ' Adds two analog locations into a third: Par1 and Par2 are the addends and Par3 is the
         ' sum.
