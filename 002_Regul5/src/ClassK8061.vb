@@ -381,10 +381,10 @@ Option Strict On
     Private Sub ApplyDefaultSlopeAndOffset()
         Dim i As Integer
         For i = 1 To 8
-            IOCommand.ADDAChannelInfo(i).ADOffset = CType(-24.8, Single)
-            IOCommand.ADDAChannelInfo(i).ADslope = CType(1.26, Single)
-            IOCommand.ADDAChannelInfo(i).DAOffset = CType(48.7, Single)
-            IOCommand.ADDAChannelInfo(i).DAslope = CType(0.76, Single)
+            IOCommand.ADDAChannelInfo(i).ADOffset = ClassIOCommands.DefaultADOffset
+            IOCommand.ADDAChannelInfo(i).ADslope = ClassIOCommands.DefaultADSlope
+            IOCommand.ADDAChannelInfo(i).DAOffset = ClassIOCommands.DefaultDAOffset
+            IOCommand.ADDAChannelInfo(i).DAslope = ClassIOCommands.DefaultDASlope
         Next
     End Sub
 
