@@ -355,7 +355,7 @@
         ' time since the previous call. The frequency therefore does not depend on how often the
         ' method is called.
         Dim TickNow As UInt64 = CULng(CLng(Environment.TickCount) And &HFFFFFFFFL)
-        Dim ElapsedSecs As UInt64
+        Dim ElapsedMs As UInt64
         Dim AngleNow As Single
         ' The first call only records the tick and outputs the offset. The wave starts at its
         ' centre value from the next call on.
@@ -364,12 +364,12 @@
             PIDtest.SinusValue = PIDtest.SinusOffset
             Exit Sub
         End If
-        ElapsedSecs = (TickNow + &H100000000UL - PIDtest.SinusLastTick) And &HFFFFFFFFUL
+        ElapsedMs = (TickNow + &H100000000UL - PIDtest.SinusLastTick) And &HFFFFFFFFUL
         PIDtest.SinusLastTick = TickNow
         AngleNow = PIDtest.SinusAngle
         ' The angle step equals elapsed seconds divided by the wavelength, times 2π. For example,
         ' 500 ms with wavelength 30 adds 0.5/30*2π ≈ 0.105 rad.
-        AngleNow = AngleNow + ElapsedSecs / 1000 / PIDtest.SinusWaveLength * 2 * System.Math.PI
+        AngleNow = AngleNow + ElapsedMs / 1000 / PIDtest.SinusWaveLength * 2 * System.Math.PI
         ' Only one period is subtracted, so the angle stays within 0 to 2π only while calls come
         ' less than one wavelength apart. Sin gives the same value either way.
         If AngleNow > (2 * System.Math.PI) Then
