@@ -361,15 +361,14 @@ Partial Public Class ClassGrafikSpray
         Dim Position As Point
         ' Late-bound access to the panel's right and bottom edge. The cursor is compared with
         ' that corner in screen coordinates, correcting by the form's left, top and the menu height.
-        ' Being within 20 pixels on both axes selects resizing instead of moving. The
-        ' distanceY name actually holds the horizontal distance.
+        ' Being within 20 pixels on both axes selects resizing instead of moving.
         Position.X = CInt(sender.right)
         Position.Y = CInt(sender.bottom)
-        Dim distanceY As Integer = System.Math.Abs((Position.X - Control.MousePosition.X) + HuvudFormulär.Left)
-        Dim distanceX As Integer = System.Math.Abs((Position.Y - Control.MousePosition.Y) + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
+        Dim distanceX As Integer = System.Math.Abs((Position.X - Control.MousePosition.X) + HuvudFormulär.Left)
+        Dim distanceY As Integer = System.Math.Abs((Position.Y - Control.MousePosition.Y) + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
         Dim resizing As Boolean
 
-        If (distanceY < 20 And distanceX < 20) Then
+        If (distanceX < 20 And distanceY < 20) Then
 
             sender.Cursor = Cursors.Cross
             resizing = True
