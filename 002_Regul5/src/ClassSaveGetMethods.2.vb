@@ -164,11 +164,9 @@ Partial Public Class ClassSaveGetMethods
     ''' settings and then all 15 linearisation tables.
     ''' </summary>
     Private Sub SaveBlocklista(ByRef objWriter As System.IO.StreamWriter)
-        Dim Wnc As Integer
-        Wnc = 1
         ' Blocks are numbered from 1 to NumberOfBlocks. With zero blocks no rows are written. The
         ' block count itself is not written here, unlike in the subroutine writer.
-        For e = Wnc To RegModul.BlockLista.NumberOfBlocks
+        For e = 1 To RegModul.BlockLista.NumberOfBlocks
             ' Each block row is 16 lines: type, four integer parameters, four further parameters,
             ' comment, row colour as ARGB and five reserved lines. The subroutine writer uses the
             ' same row layout.
