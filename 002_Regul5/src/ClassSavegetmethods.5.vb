@@ -496,10 +496,9 @@ Partial Public Class ClassSaveGetMethods
 
             Pos = Pos + 1
             currentrow = RegModul.BasicInfo.Mystrings(Pos)
-            dummystr = currentrow
             ' Only the file name is kept, so "pics\back.bmp" is stored as "back.bmp", and any
             ' directory in the saved line is dropped.
-            RegModul.BildEgenskaper(T).BGBild = Path.GetFileName(dummystr)
+            RegModul.BildEgenskaper(T).BGBild = Path.GetFileName(currentrow)
 
             ' These three lines exist only when the version is exactly "5". For other versions,
             ' BGBildUsed and the offsets keep their current values.
