@@ -245,12 +245,12 @@ Partial Public Class ClassSaveGetMethods
         '------------------------------------------------------------------------------
         '               BlockListaSubs
         '------------------------------------------------------------------------------
-        Dim SubNr As Integer
+        Dim NumberOfBlocks As Integer
         For k3 = 1 To BlockLista.NumberOfSubs
             Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)
             ' The block count comes before the constructor row, but it is applied only after the
             ' object exists.
-            SubNr = CInt(currentrow)
+            NumberOfBlocks = CInt(currentrow)
             Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)
             BlockListaSubs(k3) = New ClassBlocklistaSubroutines(k3, currentrow)
             ' The tooltip row is present only when GammalGrafikTootip is False. When it is True,
@@ -262,8 +262,8 @@ Partial Public Class ClassSaveGetMethods
             Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)
             BlockListaSubs(k3).DebugColor = Color.FromArgb(CInt(currentrow))
             ' NumberOfBlocks is assigned before any of the subroutine's blocks are filled.
-            BlockListaSubs(k3).SubRoutineBlockList.NumberOfBlocks = SubNr
-            For k2 = 1 To SubNr
+            BlockListaSubs(k3).SubRoutineBlockList.NumberOfBlocks = NumberOfBlocks
+            For k2 = 1 To NumberOfBlocks
                 Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)
                 BlockListaSubs(k3).SubRoutineBlockList.Block(k2).Btyp = CInt(currentrow)
                 Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)
