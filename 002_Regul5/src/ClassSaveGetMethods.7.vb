@@ -242,7 +242,7 @@ Partial Public Class ClassSaveGetMethods
             Next
         Else
             ' This branch runs for every version other than "4". It reads a single block using the
-            ' True area flag and DecodeFont.
+            ' False area flag and DecodeFont.
             RegModul.LarmHantering.LarmRutaArea.GetAreaFromMyStrings(Pos, False)
             Pos = Pos + 1 : currentrow = RegModul.BasicInfo.Mystrings(Pos)
             ' The grid height row is read with CInt, so a fractional value is rounded half to even
