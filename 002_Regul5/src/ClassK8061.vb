@@ -219,7 +219,7 @@ Option Strict On
         n = 1
         NumberOfADChannelsUsed = 0
         'Natural controller hardware doesn't use any IO-card at all
-        If IOCommand.IO_Korttyp = 4 Then
+        If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
             ' Leaves before the ADUsed flags are cleared, so card type 4 keeps the earlier flags
             ' while the local count is zero.
             Exit Sub

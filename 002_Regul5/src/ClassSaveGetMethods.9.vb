@@ -361,7 +361,7 @@ Partial Public Class ClassSaveGetMethods
             ' Both the board type and the next entry being "ArduinoSection" are required; the
             ' cursor is moved onto that marker before the Arduino decoder runs, and a type 4 or 5
             ' without the marker skips Arduino decoding.
-            If ((IOCommand.IO_Korttyp = 4) Or (IOCommand.IO_Korttyp = 5)) AndAlso _
+            If ((IOCommand.IO_Korttyp = IOKorttyper.Arduinokort) Or (IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50)) AndAlso _
                (BasicInfo.Mystrings(ii + 1) = "ArduinoSection") Then   ' Om Arduino-kort
                 ii += 1
                 DecodeConfigStrings_Arduino(ii, TmpString)
