@@ -95,7 +95,7 @@ Partial Public Class ClassSaveGetMethods
     Private Sub DecodeGrafikObjektRotameter(ByVal BildNr As Integer, ByVal ItemNr As Integer, ByRef Mystrings() As String, ByRef Pos As Integer)
         Dim MyString As String
         Dim MyRotameter As New ClassGrafikRotameter(ItemNr)
-        Dim myInt As Boolean
+        Dim myBool As Boolean
         RegModul.Grafik.AddRotameterObjectToList(New ClassGrafikRotameter(ItemNr), BildNr)
 
         Pos = Pos + 1
@@ -111,7 +111,7 @@ Partial Public Class ClassSaveGetMethods
         ' If the third token parses as a Boolean, for example "True", it is really the background
         ' flag, so Pos steps back and the next read takes the same "True" as bgused. A token such
         ' as "2" is not a Boolean, so it becomes riktning = 2.
-        If Boolean.TryParse(MyString, myInt) Then
+        If Boolean.TryParse(MyString, myBool) Then
             Pos = Pos - 1 'fanns bara i 5.0.008 och senare, i den 001 var riktning return i positionandsize
         Else
             RegModul.Grafik.Grafiklista(BildNr)(ItemNr).riktning = CInt(MyString)
