@@ -55,8 +55,8 @@ Partial Public Class ClassSaveGetMethods
         Grafik.Grafiklista(BildNr)(ItemNr).OwntimerUsed = Convert.ToBoolean(Temp)
         Pos += 1
         Temp = BasicInfo.Mystrings(Pos)
-        ' CSng parses with the current culture, and unlike the position fields this value does not
-        ' go through the decimal-separator conversion first.
+        ' CSng parses with the current culture, so like the position fields this value goes
+        ' through the decimal-separator conversion first.
         Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(Temp))
         Pos += 1
         Temp = BasicInfo.Mystrings(Pos)
@@ -160,7 +160,7 @@ Partial Public Class ClassSaveGetMethods
         Grafik.Grafiklista(BildNr)(ItemNr).UseChoosenTime = Convert.ToBoolean(Temp)
         Pos += 1
         Temp = BasicInfo.Mystrings(Pos)
-        ' Unlike UpdateRate, the chosen animation time and the timer interval go through the
+        ' Like UpdateRate, the chosen animation time and the timer interval go through the
         ' decimal-separator conversion before CSng.
         Grafik.Grafiklista(BildNr)(ItemNr).ChoosenAnimateTime = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(Temp))
         Pos += 1
