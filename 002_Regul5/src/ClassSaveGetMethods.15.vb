@@ -114,7 +114,6 @@ Partial Public Class ClassSaveGetMethods
         ' parameter, both indexed by the same Pos.
         RegModul.Grafik.Grafiklista(BildNr)(ItemNr).AIndex = CInt(Mystr)
 
-        '#Change 18
         Pos = Pos + 1 'Note need to be +1 since it is a string array and it starts at 0
         Mystr = RegModul.BasicInfo.Mystrings(Pos)
         ' NumberOfImages sets how many four-field groups (picture, border, stretch, centre)

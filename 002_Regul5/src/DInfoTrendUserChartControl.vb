@@ -953,7 +953,7 @@ Public Class DInfoTrendUserChartControl
     ''' </summary>
     Private Sub UpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpButton.Click
 
-        If Math.Abs(Reg.RegInfoSettings.YminD) >= Reg.RegInfoSettings.DYaxis3RangeStep Then ' Bug#10 164
+        If Math.Abs(Reg.RegInfoSettings.YminD) >= Reg.RegInfoSettings.DYaxis3RangeStep Then
             Reg.RegInfoSettings.YminD -= Reg.RegInfoSettings.DYaxis3RangeStep
             Reg.RegInfoSettings.YmaxD += Reg.RegInfoSettings.DYaxis3RangeStep
         End If
