@@ -61,8 +61,8 @@ Partial Public Class ClassSaveGetMethods
         '
         Pos = Pos + 1
         Mystr = RegModul.BasicInfo.Mystrings(Pos)
-        ' Unlike the position fields, the update rate goes straight to CSng without separator
-        ' conversion, so it is parsed with the current culture.
+        ' Like the position fields, the update rate goes through the separator conversion
+        ' before CSng, which parses with the current culture.
         RegModul.Grafik.Grafiklista(BildNr)(ItemNr).UpdateRate = CSng(RegModul.BasicMethod.ConvertToCorrectDecimalSeparator(Mystr))
         '
 
