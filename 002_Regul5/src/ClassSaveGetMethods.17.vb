@@ -131,7 +131,7 @@ Partial Public Class ClassSaveGetMethods
         Dim i As Integer
         ' The loop runs 1 to NumberOfImages but indexes the zero-based lists with i - 1. Each list
         ' must hold at least that many entries, and a count of 0 writes no image lines.
-        For i = CInt(1) To CInt(MyObject.NumberOfImages)
+        For i = 1 To MyObject.NumberOfImages
             ' Each image's Tag is reduced to its file name, like the animation picture.
             objWriter.WriteLine(IO.Path.GetFileName(MyObject.MyImageList(i - 1).Tag))
             objWriter.WriteLine(MyObject.MyBorderList(i - 1))
