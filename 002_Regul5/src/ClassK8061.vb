@@ -229,7 +229,7 @@ Option Strict On
             IOCommand.ADDAChannelInfo(i).ADUsed = False
         Next
         IOCommand.NumberOfADChannelsUsed = NumberOfADChannelsUsed
-        For b = 1 To 500
+        For b = 1 To ClassblockListor.BlocklistMax
             If BlockLista.Block(b).Btyp = 24 Then
                 If BlockLista.Block(b).Ipar1 > 0 And BlockLista.Block(b).Ipar1 < 9 Then
 
@@ -251,7 +251,7 @@ Option Strict On
 
         'Also handle subroutines
         For SubNumber = 1 To BlockLista.NumberOfSubs
-            For b = 1 To 500
+            For b = 1 To ClassblockListor.BlocklistMax
                 If BlockListaSubs(SubNumber).SubRoutineBlockList.Block(b).Btyp = 24 Then
                     If BlockListaSubs(SubNumber).SubRoutineBlockList.Block(b).Ipar1 > 0 And BlockListaSubs(SubNumber).SubRoutineBlockList.Block(b).Ipar1 < 9 Then
 
