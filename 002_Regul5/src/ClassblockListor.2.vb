@@ -631,10 +631,7 @@ Partial Public Class ClassblockListor
         BlockTyp(23).B_mask(2) = False
         BlockTyp(23).B_mask(3) = False
         BlockTyp(23).B_mask(4) = False
-        ' Par5's default is not a literal; it is read from Blocklista_min_Updtid at the moment
-        ' this method runs. That member must therefore hold its intended value before BlockTypInit
-        ' is called.
-        BlockTyp(23).FParInit(1) = Blocklista_min_Updtid
+        BlockTyp(23).FParInit(1) = 0.01
         For int1 = 1 To 8
             BlockTyp(23).Selstart(int1) = 1
         Next int1
