@@ -88,7 +88,7 @@ Public Class DInfoTrendChartFormulär
     ''' about 34.
     ''' </summary>
     Private Sub ResizePanel1()
-        Dim PanelHeight, TopPartiHeight, ClientRectHeight As Integer, DashboardName As String
+        Dim PanelHeight, TopPartiHeight, ClientRectHeight As Integer, DFilterToolTipText As String
         Dim Textx2size As Single
 
 
@@ -142,8 +142,8 @@ Public Class DInfoTrendChartFormulär
 
         ' The tooltip only formats the stored Dtid, DMax and DFilter values. DFilter is read, not
         ' computed, here.
-        DashboardName = "D-Filter = DTid/DMax " & FormatNumber(RegModul.Reg.Regulator(RegNr).Dtid, 1) & "/" & FormatNumber(RegModul.Reg.DMax, 1) & " = " & FormatNumber(RegModul.Reg.Regulator(RegNr).DFilter, 2)
-        ToolTip1.SetToolTip(DFltTidLabel, DashboardName)
+        DFilterToolTipText = "D-Filter = DTid/DMax " & FormatNumber(RegModul.Reg.Regulator(RegNr).Dtid, 1) & "/" & FormatNumber(RegModul.Reg.DMax, 1) & " = " & FormatNumber(RegModul.Reg.Regulator(RegNr).DFilter, 2)
+        ToolTip1.SetToolTip(DFltTidLabel, DFilterToolTipText)
 
         ' These come after the panel is sized, because they read Panel1.Top, Width and Right.
         PlaceCheckboxes()
@@ -194,7 +194,7 @@ Public Class DInfoTrendChartFormulär
     End Sub
     Private Sub PlaceCheckboxes()
         Dim i As Integer
-        Dim RutHöjd, RutYplacering, boxSize, foskfaktor As Single
+        Dim RutHöjd, RutYplacering, boxSize, PanelWidth As Single
 
         If Not DCurveCheckboxesCreated Then Exit Sub
 
@@ -203,7 +203,7 @@ Public Class DInfoTrendChartFormulär
         RutHöjd = Panel1.Top - DInfoTrendUserChartControl1.Bottom 'Plats mellan chart och panel1
         boxSize = RutHöjd * 0.9
         RutYplacering = DInfoTrendUserChartControl1.Bottom + (RutHöjd - boxSize) / 2
-        foskfaktor = Panel1.Width
+        PanelWidth = Panel1.Width
         For i = 1 To 5
             DCurveCheckbox(i).Height = boxSize
             DCurveCheckbox(i).Top = RutYplacering
@@ -212,10 +212,10 @@ Public Class DInfoTrendChartFormulär
         DCurveCheckbox(1).Left = Panel1.Right + 5 'Ärvärde.
         ' These fractions of the panel width roughly line up with the label columns at 0.053,
         ' 0.32, 0.6 and 0.91.
-        DCurveCheckbox(2).Left = foskfaktor * 0.05
-        DCurveCheckbox(3).Left = foskfaktor * 0.32
-        DCurveCheckbox(4).Left = foskfaktor * 0.6
-        DCurveCheckbox(5).Left = foskfaktor * 0.9
+        DCurveCheckbox(2).Left = PanelWidth * 0.05
+        DCurveCheckbox(3).Left = PanelWidth * 0.32
+        DCurveCheckbox(4).Left = PanelWidth * 0.6
+        DCurveCheckbox(5).Left = PanelWidth * 0.9
         ' The measured value is shown under its checkbox, right of the panel, at the slope label's
         ' height.
         MeasValueLabel.Height = LutLabel.Height
@@ -241,27 +241,27 @@ Public Class DInfoTrendChartFormulär
     End Sub
     ''' <summary>
     ''' Lays out the two buttons inside the group box's client area, one above and one below its
-    ''' middle. NyBoxHeight holds the client width. For example, font height 13 and client height 50
+    ''' middle. For example, font height 13 and client height 50
     ''' give padding 6.5, Yspace 28.25 and BoxSize about 15.5, so the tops are about 11.6 and 29.4.
     ''' </summary>
     Private Sub PlaceRadioButtons()
         Dim BoxSize, padding As Single, ybox, xbox, Yspace As Single
-        Dim BoxHeight, NyBoxHeight As Single
+        Dim BoxHeight, NyBoxWidth As Single
 
         padding = NyGroupBox1.Font.Height / 2
         xbox = NyGroupBox1.Left
         ybox = NyGroupBox1.Top
         BoxHeight = NyGroupBox1.ClientRectangle.Height - padding
-        NyBoxHeight = NyGroupBox1.ClientRectangle.Width
+        NyBoxWidth = NyGroupBox1.ClientRectangle.Width
         Yspace = BoxHeight / 2 + padding
         BoxSize = Yspace * 0.55
 
         DRadioButton(1).Height = BoxSize
         DRadioButton(2).Height = BoxSize
-        DRadioButton(1).Left = NyBoxHeight * 0.05
-        DRadioButton(2).Left = NyBoxHeight * 0.05
-        DRadioButton(1).Width = NyBoxHeight * 0.8
-        DRadioButton(2).Width = NyBoxHeight * 0.8
+        DRadioButton(1).Left = NyBoxWidth * 0.05
+        DRadioButton(2).Left = NyBoxWidth * 0.05
+        DRadioButton(1).Width = NyBoxWidth * 0.8
+        DRadioButton(2).Width = NyBoxWidth * 0.8
         DRadioButton(1).Top = Yspace - BoxSize - Yspace * 0.04
         DRadioButton(2).Top = Yspace + Yspace * 0.04
     End Sub
