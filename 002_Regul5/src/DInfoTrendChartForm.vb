@@ -61,10 +61,7 @@ Public Class DInfoTrendChartFormulär
         DInfoTrendUserChartControl1.Top = 0
         DInfoTrendUserChartControl1.Left = 0
         DInfoTrendUserChartControl1.Width = ClientRectangle.Width
-        Dim ch As Integer = ClientRectangle.Height
-        Dim pch As Integer
-        pch = RegModul.Reg.RegInfoSettings.pty * ch
-        DInfoTrendUserChartControl1.Height = pch
+        DInfoTrendUserChartControl1.Height = RegModul.Reg.RegInfoSettings.pty * ClientRectangle.Height
 
     End Sub
     ''' <summary>
