@@ -473,10 +473,10 @@ Public Class DInfoTrendUserChartControl
     ''' </summary>
     Public Sub ApplyDInfoTrendPlotArea(ByVal RegNr As Integer)
         Dim PlotAreaLeft, PlotAreaTop, PlotAreaHeight, PlotAreaWidth As Single
-        PlotAreaLeft = CSng(Reg.RegInfoSettings.DPlotArea.LeftProc(RegNr) / 100.0F)
-        PlotAreaWidth = CSng(Reg.RegInfoSettings.DPlotArea.WidthProc(RegNr) / 100.0F)
-        PlotAreaTop = CSng(Reg.RegInfoSettings.DPlotArea.TopProc(RegNr) / 100.0F)
-        PlotAreaHeight = CSng(Reg.RegInfoSettings.DPlotArea.HeightProc(RegNr) / 100.0F)
+        PlotAreaLeft = Reg.RegInfoSettings.DPlotArea.LeftProc(RegNr) / 100.0F
+        PlotAreaWidth = Reg.RegInfoSettings.DPlotArea.WidthProc(RegNr) / 100.0F
+        PlotAreaTop = Reg.RegInfoSettings.DPlotArea.TopProc(RegNr) / 100.0F
+        PlotAreaHeight = Reg.RegInfoSettings.DPlotArea.HeightProc(RegNr) / 100.0F
         pTransform1.SetGraphBorderDiagonal(PlotAreaLeft, PlotAreaTop, PlotAreaWidth, PlotAreaHeight)
         pTransform2.SetGraphBorderDiagonal(PlotAreaLeft, PlotAreaTop, PlotAreaWidth, PlotAreaHeight)
         pTransform3.SetGraphBorderDiagonal(PlotAreaLeft, PlotAreaTop, PlotAreaWidth, PlotAreaHeight)
