@@ -780,7 +780,7 @@ Public Class DebugForm
         Dim Pt As Point
         Dim VSplit As Boolean
         Dim HSplit As Boolean
-        Dim Move As Boolean
+        Dim CornerResize As Boolean
         Dim SubIndex As Integer
         Dim DistToRight As Integer
         Dim DistToBottom As Integer
@@ -801,30 +801,30 @@ Public Class DebugForm
         ' the mouse.
         If (DistToRight < 25 And DistToBottom < 25) Then
             sender.Cursor = Cursors.Cross
-            Move = True
+            CornerResize = True
             HSplit = False
             VSplit = False
         ElseIf (DistToBottom < 25) Then
             sender.Cursor = Cursors.HSplit
-            Move = False
+            CornerResize = False
             HSplit = True
             VSplit = False
         ElseIf (DistToRight < 25) Then
             sender.Cursor = Cursors.VSplit
-            Move = False
+            CornerResize = False
             HSplit = False
             VSplit = True
         Else
-            Move = False
+            CornerResize = False
             HSplit = False
             VSplit = False
             sender.Cursor = Cursors.Arrow
         End If
 
-        ' Move, HSplit and VSplit were computed above from the current mouse position, so a drag
+        ' CornerResize, HSplit and VSplit were computed above from the current mouse position, so a drag
         ' that strays more than 25 pixels from an edge switches to moving the panel.
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
-            If (Not Move) Then
+            If (Not CornerResize) Then
                 If (Not HSplit) Then
                     If (Not VSplit) Then
                         HuvudFormulär.DebugPanelSub(SubIndex).Left = MousePosition.X - HuvudFormulär.DebugSubOff.X
