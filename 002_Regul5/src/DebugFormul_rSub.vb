@@ -63,16 +63,16 @@ Public Class DebugFormulärSub
 
         Dim Blocknr As Integer ' radnummer för blocket, nollbaserat medans det andra är 1 baserat
         Dim BTyp As Integer 'blocktyp
-        Dim B As String 'innehåller slutdelen för varje parameter
+        Dim EndString As String 'innehåller slutdelen för varje parameter
         Dim NoStart As String 'Slutsträngen ifall satsen inte inleds korrekt utifrån en JMP typ, börjar och eller nollstartas
-        Dim Changed As String 'innehåller ändring som gjorts, parameteren syntest annars
+        Dim BlockName As String
         Dim i As Integer 'Loop
 
         Dim DebugValue As String = ""
 
-        Dim NewRow As String
-        Dim ChangeString As String = ""
-        Dim StartString As String
+        Dim NollkollLatch As String
+        Dim ParameterText As String = ""
+        Dim NollkollChar As String
         Dim Parametertyp As Integer
 
         ' Row 0 is never filled; Load passes 1 to NumberOfBlocks.
@@ -87,11 +87,11 @@ Public Class DebugFormulärSub
         RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.tBkommentar = RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Bkommentar
 
         'namnet för funktionen
-        Changed = Trim(RegModul.BlockTyp(BTyp).Namn)
+        BlockName = Trim(RegModul.BlockTyp(BTyp).Namn)
 
         Dim Pretext As String
-        StartString = 0
-        NewRow = 0
+        NollkollChar = 0
+        NollkollLatch = 0
 
         'hantera bara de parametrar som hålls synliga
         For i = 1 To 8
@@ -103,7 +103,7 @@ Public Class DebugFormulärSub
             Parametertyp = CInt((Mid$(RegModul.BlockTyp(BTyp).ParameterTyp, i, 1)))
 
             'kolla ifall satsen har rätt början 
-            B = Mid$(RegModul.BlockTyp(BTyp).EndText, (i - 1) * 3 + 1, 3)
+            EndString = Mid$(RegModul.BlockTyp(BTyp).EndText, (i - 1) * 3 + 1, 3)
             'hämta ut informationen om felaktig start
             NoStart = Mid$(RegModul.BlockTyp(BTyp).ParamEmptyText, (i - 1) * 3 + 1, 1)
 
@@ -113,12 +113,12 @@ Public Class DebugFormulärSub
             ' the outer Trim removes.
             Pretext = Trim(Mid$(RegModul.BlockTyp(BTyp).PreText, (i - 1) * 3 + 1, 3)) & " "
 
-            ' NewRow latches to "1" at the first parameter whose Nollkoll character is "1" and is
+            ' NollkollLatch latches to "1" at the first parameter whose Nollkoll character is "1" and is
             ' never reset inside the loop. A flag at position 2, for example, is still set when i
             ' reaches 5.
-            StartString = Mid$(RegModul.BlockTyp(BTyp).Nollkoll, i, 1)
-            If StartString = "1" Then
-                NewRow = "1"
+            NollkollChar = Mid$(RegModul.BlockTyp(BTyp).Nollkoll, i, 1)
+            If NollkollChar = "1" Then
+                NollkollLatch = "1"
             End If
 
             'Hämta ut värdet som skall visas på skärmen
@@ -126,21 +126,21 @@ Public Class DebugFormulärSub
                 ' Parameters 1 to 4 come from the integer fields and 5 to 8 from the float fields.
                 ' Str puts a leading space before non-negative numbers, and Trim strips it.
                 Case 1
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar1))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar1))
                 Case 2
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar2))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar2))
                 Case 3
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar3))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar3))
                 Case 4
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar4))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar4))
                 Case 5
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar1))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar1))
                 Case 6
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar2))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar2))
                 Case 7
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar3))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar3))
                 Case 8
-                    ChangeString = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar4))
+                    ParameterText = Trim(Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar4))
             End Select
 
             Select Case Parametertyp
@@ -149,20 +149,20 @@ Public Class DebugFormulärSub
                     DebugValue = NoStart
                 Case 1
                     ' Types 1 and 2 currently produce identical text.
-                    DebugValue = Trim(Pretext & Trim(Str(ChangeString)) & " " & B)
+                    DebugValue = Trim(Pretext & Trim(Str(ParameterText)) & " " & EndString)
                 Case 2
-                    DebugValue = Trim(Pretext & Trim(Str(ChangeString)) & " " & B)
+                    DebugValue = Trim(Pretext & Trim(Str(ParameterText)) & " " & EndString)
                 Case 3
                     'jmp till funktioner för reglering
                     'hämta ut information från listan över namnen för jmp reglerfunktionerna.
-                    If ChangeString > 0 Then
+                    If ParameterText > 0 Then
                         'hantera enbart blocktyperna jump och sub
                         'läs in namnet och spara detta i parametern
                         If RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Btyp = 51 Or RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Btyp = 52 Then
                             ' The parameter value is used as an index into BlockListaSubs to show
                             ' the name of the subroutine it refers to, only for block types 51 and
                             ' 52.
-                            DebugValue = RegModul.BlockListaSubs(ChangeString).Name
+                            DebugValue = RegModul.BlockListaSubs(ParameterText).Name
                         End If
                     Else
                         ' A value of zero or below shows question marks instead of a name.
@@ -173,7 +173,7 @@ Public Class DebugFormulärSub
             ' For the first float parameter, when the Nollkoll latch is set and Ipar2 is zero, the
             ' bare FPar1 number replaces the formatted text. It drops the prefix and end text and
             ' keeps Str's leading space.
-            If i = 5 And NewRow = "1" And RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar2 = 0 Then DebugValue = Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar1)
+            If i = 5 And NollkollLatch = "1" And RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Ipar2 = 0 Then DebugValue = Str(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).FPar1)
 
             ' DebugValue
             Select Case i
@@ -201,8 +201,7 @@ Public Class DebugFormulärSub
         'sätter samma kod i datagridview
 
         RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).DebugTextStatic(0) = Str(Row) ' radnummer
-        ' Changed holds the trimmed name of the block type.
-        RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).DebugTextStatic(1) = Changed 'blocktypens namn
+        RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).DebugTextStatic(1) = BlockName 'blocktypens namn
         ' The comment goes to column 14 with quotes removed.
         RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).DebugTextStatic(14) = RegModul.BasicMethod.RemoveQuotes(RegModul.BlockListaSubs(SubIndex).SubRoutineBlockList.Block(Row).Bkommentar) 'kommentar
 
