@@ -114,7 +114,7 @@ Public Class DtrendTexterSetupFormulär
             XPos = CSng(InputString)
             If XPos < 0 Then XPos = 0
             If XPos > 100 Then XPos = 100
-            DInfoObject.TrendText(RegNr).TextPos_x(TextNr) = CSng(XPos / 100)
+            DInfoObject.TrendText(RegNr).TextPos_x(TextNr) = XPos / 100
         Else
             ' Input is not numeric, keep current position
         End If
@@ -148,7 +148,7 @@ Public Class DtrendTexterSetupFormulär
             YPos = CSng(InputString)
             If YPos < 0 Then YPos = 0
             If YPos > 100 Then YPos = 100
-            DInfoObject.TrendText(RegNr).TextPos_y(TextNr) = CSng(YPos / 100)
+            DInfoObject.TrendText(RegNr).TextPos_y(TextNr) = YPos / 100
         Else
             ' Input is not numeric, keep current position
         End If
