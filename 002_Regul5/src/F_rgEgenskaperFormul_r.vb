@@ -30,7 +30,7 @@ Public Partial Class FärgEgenskaperFormulär
         Me.Text = "Färger för rutor"
         Col1W = 200
 
-        Dim FontBold As New Font("Sans Serif", 13, FontStyle.Regular)
+        Dim LabelFont As New Font("Sans Serif", 13, FontStyle.Regular)
 
         Dim AlarmStylePos As Int32
         Dim j As Int32
@@ -49,11 +49,11 @@ Public Partial Class FärgEgenskaperFormulär
             ' This Top is only provisional; SetPositions moves every label to its computed row.
             InfoLabel(j).Top = 20 * j
             InfoLabel(j).Width = 200
-            InfoLabel(j).Font = FontBold
+            InfoLabel(j).Font = LabelFont
             InfoLabel(j).BorderStyle = BorderStyle.FixedSingle
             InfoLabel(j).AutoSize = False
             ' Mono draws no line a label can't hold whole: room for the font's line (22 px at 13 pt here) and the border.
-            InfoLabel(j).Height = FontBold.Height + 3
+            InfoLabel(j).Height = LabelFont.Height + 3
             Me.Controls.Add(InfoLabel(j))
         Next
         ReDim FärgLabel(AlarmStylePos)
