@@ -94,8 +94,8 @@ Public Class RutEgenskaperFormulär
     ''' TempRegulator.
     ''' </summary>
     Private Sub ValueTextB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim Label As TextBox = CType(sender, Windows.Forms.TextBox)
-        Dim QuestionNr As Integer = Label.Tag
+        Dim ValueBox As TextBox = CType(sender, Windows.Forms.TextBox)
+        Dim QuestionNr As Integer = ValueBox.Tag
         Select Case QuestionNr
             Case 2 'Regulatortyp 
                 ' Cycles through 0 to 4 and wraps back to 0. These are the five types FillValues
@@ -120,10 +120,10 @@ Public Class RutEgenskaperFormulär
     ''' next GotFocus. Rows 2, 3, 12, 13 and 17 are click-only and fall through with no case.
     ''' </summary>
     Private Sub ValueTextB_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim Label As TextBox = CType(sender, Windows.Forms.TextBox)
+        Dim ValueBox As TextBox = CType(sender, Windows.Forms.TextBox)
         Dim QuestionNr As Integer
         Dim CurrentValue As String
-        QuestionNr = Label.Tag
+        QuestionNr = ValueBox.Tag
         CurrentValue = ValueTextB(QuestionNr).Text
         Fel = False
         Select Case QuestionNr
@@ -256,9 +256,9 @@ Public Class RutEgenskaperFormulär
     ''' Clears the red error colour when a box is entered again. Fel is not reset here.
     ''' </summary>
     Private Sub ValueTextB_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim Label As TextBox = CType(sender, Windows.Forms.TextBox)
+        Dim ValueBox As TextBox = CType(sender, Windows.Forms.TextBox)
         Dim QuestionNr As Integer
-        QuestionNr = Label.Tag
+        QuestionNr = ValueBox.Tag
         ValueTextB(QuestionNr).BackColor = Color.White
     End Sub
     ''' <summary>
