@@ -268,13 +268,13 @@ Public Class RutEgenskaperFormulär
     ''' 400 gives H = 12.5 and Row1 = 20 + 12.5 = 32.5, which rounds to 32.
     ''' </summary>
     Private Sub CalcPositions()
-        Dim H, Various As Single
+        Dim H, LeftMargin As Single
         H = Me.Height / 32.0
-        Various = Me.Width / 17.0
-        Col0 = Various
+        LeftMargin = Me.Width / 17.0
+        Col0 = LeftMargin
         ' The value column starts a fixed 290 pixels to the right of the caption column. That
         ' leaves room for the 270-pixel-wide labels.
-        Col1 = (290 + Various)
+        Col1 = (290 + LeftMargin)
         Row0 = H
         Row1 = Me.Height * 0.05 + H
         Row2 = Me.Height * 0.11 + H
