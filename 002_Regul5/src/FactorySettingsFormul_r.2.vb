@@ -191,7 +191,7 @@ Partial Public Class FactorySettingsFormulär
         ' object. Unlike the controller methods, there is no upper check here.
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassLastInfo.AntalLaster
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
@@ -200,7 +200,7 @@ Partial Public Class FactorySettingsFormulär
         ' entries: object 3 on pages 1 to 20.
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -232,14 +232,14 @@ Partial Public Class FactorySettingsFormulär
 
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassLastInfo.AntalLaster
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -268,14 +268,14 @@ Partial Public Class FactorySettingsFormulär
 
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassLastInfo.AntalLaster
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -303,14 +303,14 @@ Partial Public Class FactorySettingsFormulär
 
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassLastInfo.AntalLaster
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -352,7 +352,7 @@ Partial Public Class FactorySettingsFormulär
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -391,7 +391,7 @@ Partial Public Class FactorySettingsFormulär
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -428,7 +428,7 @@ Partial Public Class FactorySettingsFormulär
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -466,7 +466,7 @@ Partial Public Class FactorySettingsFormulär
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -502,7 +502,7 @@ Partial Public Class FactorySettingsFormulär
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -540,7 +540,7 @@ Partial Public Class FactorySettingsFormulär
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected
@@ -577,7 +577,7 @@ Partial Public Class FactorySettingsFormulär
         End If
         If BildSelected = 0 Then
             BStart = 1
-            BSlut = 20
+            BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected
             BSlut = BildSelected

@@ -22,7 +22,7 @@ Partial Public Class FactorySettingsFormulär
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -61,7 +61,7 @@ Partial Public Class FactorySettingsFormulär
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -99,7 +99,7 @@ Partial Public Class FactorySettingsFormulär
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -140,7 +140,7 @@ Partial Public Class FactorySettingsFormulär
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -175,7 +175,7 @@ Partial Public Class FactorySettingsFormulär
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -207,12 +207,12 @@ Partial Public Class FactorySettingsFormulär
 
         ' When ObjektSelected is nonzero, the loop runs once, with O equal to that object.
         If ObjektSelected = 0 Then
-            OStart = 1 : OSlut = 10
+            OStart = 1 : OSlut = ClassBasicInfo.AntalBinärRutor
         Else
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -243,12 +243,12 @@ Partial Public Class FactorySettingsFormulär
         End If
 
         If ObjektSelected = 0 Then
-            OStart = 1 : OSlut = 10
+            OStart = 1 : OSlut = ClassBasicInfo.AntalBinärRutor
         Else
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -283,7 +283,7 @@ Partial Public Class FactorySettingsFormulär
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If
@@ -319,7 +319,7 @@ Partial Public Class FactorySettingsFormulär
             OStart = ObjektSelected : OSlut = ObjektSelected
         End If
         If BildSelected = 0 Then
-            BStart = 1 : BSlut = 20
+            BStart = 1 : BSlut = ClassBasicInfo.AntalBilder
         Else
             BStart = BildSelected : BSlut = BildSelected
         End If

@@ -73,7 +73,7 @@ Partial Public Class FactorySettingsFormulär
         Dim j As Integer
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassLastInfo.AntalLaster
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
@@ -92,7 +92,7 @@ Partial Public Class FactorySettingsFormulär
         ' Trends use the range 1 to 20, like loads and buttons.
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassBasicInfo.AntalTrender
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
@@ -107,7 +107,7 @@ Partial Public Class FactorySettingsFormulär
         Dim j As Integer
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassLastInfo.AntalLaster
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
@@ -125,7 +125,7 @@ Partial Public Class FactorySettingsFormulär
         ' and buttons.
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 10
+            OSlut = ClassBasicInfo.AntalBinärRutor
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
@@ -140,7 +140,7 @@ Partial Public Class FactorySettingsFormulär
         Dim j As Integer
         If ObjektSelected = 0 Then
             OStart = 1
-            OSlut = 20
+            OSlut = ClassBasicInfo.AntalKnappar
         Else
             OStart = ObjektSelected
             OSlut = ObjektSelected
