@@ -407,7 +407,7 @@ Public Class DInfoTrendSetupFormulär
         ' The chart is reconfigured before DMax is updated. DMaxTextBox_TextChanged keeps DMax at
         ' 0.1 or above, so the divisor is never zero or negative.
         Reg.DMax = Me.DMax
-        For r = 1 To 12
+        For r = 1 To RegulatorInfo.AntalRegulatorer
 
             ' Every controller is recomputed, not only RegNr: with Dtid 30 and DMax 10, DFilter
             ' becomes 3; with DMax 0.1, DFilter is 10 times Dtid.
