@@ -203,7 +203,7 @@ Imports System.Drawing.Imaging
     Public Function LoadImageToPictureBox(ByVal ImageName As String, ByVal AddPath As Boolean) As Integer
         Dim PictureFileName As String
         Dim PictureFileNameEff As String
-        Dim ImagePictureSkräll As Single = 0
+        Dim ImageAspect As Single = 0
         Dim ImageWidth As Integer
         Dim ImageHeight As Integer
         Dim Skalvarde As Integer = 0
@@ -235,11 +235,11 @@ Imports System.Drawing.Imaging
         End If
 
 
-        ' Determine ImagePictureSkräll
+        ' Determine ImageAspect
         If ImageWidth > 0 Then
-            ImagePictureSkräll = ImageHeight / ImageWidth
+            ImageAspect = ImageHeight / ImageWidth
         Else
-            ImagePictureSkräll = 1
+            ImageAspect = 1
         End If
 
         Return 0
