@@ -42,11 +42,12 @@ Public Class GrafikAnimeringFormular
     Private FileCancelled As Boolean = False
     Private PathAndFileName As String = ""
     ''' <summary>
-    ''' x and y are filled in Load from the first frame dimension of the loaded image and used once
+    ''' FrameDim and FrameDimGuid are filled in Load from the first frame dimension of the loaded
+    ''' image and used once
     ''' to count its frames.
     ''' </summary>
-    Private x As FrameDimension
-    Private y As Guid = New Guid
+    Private FrameDim As FrameDimension
+    Private FrameDimGuid As Guid = New Guid
     Private FrameCount As Integer
     ''' <summary>
     ''' Last GetTickCount reading in FrameTimer_Tick, in milliseconds, compared against
@@ -149,9 +150,9 @@ Public Class GrafikAnimeringFormular
         If Not IsNothing(PictureBox1.Image) Then
             ' For an animated GIF the first entry of FrameDimensionsList is the time dimension, so
             ' GetFrameCount on it gives the number of frames.
-            y = PictureBox1.Image.FrameDimensionsList(0)
-            x = New FrameDimension(y)
-            FrameCount = PictureBox1.Image.GetFrameCount(x)
+            FrameDimGuid = PictureBox1.Image.FrameDimensionsList(0)
+            FrameDim = New FrameDimension(FrameDimGuid)
+            FrameCount = PictureBox1.Image.GetFrameCount(FrameDim)
             FrameTimer.Enabled = True
 
         End If
@@ -405,12 +406,12 @@ Public Class GrafikAnimeringFormular
                 FrameCountText = "Antal 'Frames' i animeringen " & Str(MyGrafikAnimateObjekt.FrameCount)
                 AnimateTimeText = "Tid för animeringen [mS] " & Str(MyGrafikAnimateObjekt.ClipAnimateTime)
             Else
-                ' This local x hides the FrameDimension field of the same name. It is a throwaway
+                ' TempAnimering is a throwaway
                 ' object used only to read FrameCount and ClipAnimateTime after the split.
-                Dim x As New ClassGrafikAnimering
-                x.MyFrames = x.SeparateGif(MyImage)
-                FrameCountText = "Antal 'Frames' i animeringen " & Str(x.FrameCount)
-                AnimateTimeText = "Tid för animeringen [mS] " & Str(x.ClipAnimateTime)
+                Dim TempAnimering As New ClassGrafikAnimering
+                TempAnimering.MyFrames = TempAnimering.SeparateGif(MyImage)
+                FrameCountText = "Antal 'Frames' i animeringen " & Str(TempAnimering.FrameCount)
+                AnimateTimeText = "Tid för animeringen [mS] " & Str(TempAnimering.ClipAnimateTime)
             End If
         Else
             FrameCountText = "---"
@@ -1143,7 +1144,7 @@ Public Class GrafikAnimeringFormular
     ''' guard; the designer sets no Text on CommentTextBox, so it does not fire before the object
     ''' exists.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafikAnimateObjekt.Comment = CommentTextBox.Text
 
     End Sub
