@@ -375,7 +375,7 @@ Public Class GrafikBildVinkelFormulär
     Dim ObjectfindInList As Boolean = False
     ' The object's Tag is what its panel on HuvudFormulär carries, so it identifies the matching
     ' panel in the loop below.
-    Dim ThisTag As Integer = CInt(MyGrafikBildVinkelObjekt.Tag)
+    Dim ThisTag As Integer = MyGrafikBildVinkelObjekt.Tag
     If e.KeyCode = System.Windows.Forms.Keys.Enter Then
       e.SuppressKeyPress = True     'TROTS att detta är satt av KeyPress... spelas ljudet upp
       ApplyXpos()
@@ -400,7 +400,7 @@ Public Class GrafikBildVinkelFormulär
           HuvudFormulär.Controls.Add(MyGrafikBildVinkelObjekt.BildVinkelPanel)
         Else
           'Det finns ett block då flyttas detta
-          MyGrafikBildVinkelObjekt.BildVinkelPanel.Left = CInt(MyGrafikBildVinkelObjekt.XposP)
+          MyGrafikBildVinkelObjekt.BildVinkelPanel.Left = MyGrafikBildVinkelObjekt.XposP
         End If
       End If
     End If
@@ -517,7 +517,7 @@ Public Class GrafikBildVinkelFormulär
   ''' </summary>
   Private Sub YPosTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles YPosTextBox.KeyDown
     Dim ObjectfindInList As Boolean = False
-    Dim ThisTag As Integer = CInt(MyGrafikBildVinkelObjekt.Tag)
+    Dim ThisTag As Integer = MyGrafikBildVinkelObjekt.Tag
 
     If e.KeyCode = System.Windows.Forms.Keys.Enter Then
       e.SuppressKeyPress = True     'TROTS att detta är satt av KeyPress... spelas ljudet upp
@@ -542,7 +542,7 @@ Public Class GrafikBildVinkelFormulär
           HuvudFormulär.Controls.Add(MyGrafikBildVinkelObjekt.BildVinkelPanel)
         Else
           'Det finns ett block då flyttas detta
-          MyGrafikBildVinkelObjekt.BildVinkelPanel.Top = CInt(MyGrafikBildVinkelObjekt.YposP)
+          MyGrafikBildVinkelObjekt.BildVinkelPanel.Top = MyGrafikBildVinkelObjekt.YposP
         End If
       End If
     End If
@@ -613,7 +613,7 @@ Public Class GrafikBildVinkelFormulär
   ''' </summary>
   Private Sub BreddTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BreddTextBox.KeyDown
     Dim ObjectfindInList As Boolean = False
-    Dim ThisTag As Integer = CInt(MyGrafikBildVinkelObjekt.Tag)
+    Dim ThisTag As Integer = MyGrafikBildVinkelObjekt.Tag
 
     If e.KeyCode = System.Windows.Forms.Keys.Enter Then
       e.SuppressKeyPress = True     'TROTS att detta är satt av KeyPress... spelas ljudet upp
@@ -638,7 +638,7 @@ Public Class GrafikBildVinkelFormulär
           HuvudFormulär.Controls.Add(MyGrafikBildVinkelObjekt.BildVinkelPanel)
         Else
           'Det finns ett block då flyttas detta
-          MyGrafikBildVinkelObjekt.BildVinkelPanel.Width = CInt(MyGrafikBildVinkelObjekt.BreddP)
+          MyGrafikBildVinkelObjekt.BildVinkelPanel.Width = MyGrafikBildVinkelObjekt.BreddP
         End If
       End If
     End If
@@ -680,7 +680,7 @@ Public Class GrafikBildVinkelFormulär
   ''' </summary>
   Private Sub LängdTextBox_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LängdTextBox.KeyDown
     Dim ObjectfindInList As Boolean = False
-    Dim ThisTag As Integer = CInt(MyGrafikBildVinkelObjekt.Tag)
+    Dim ThisTag As Integer = MyGrafikBildVinkelObjekt.Tag
 
     If e.KeyCode = System.Windows.Forms.Keys.Enter Then
       e.SuppressKeyPress = True     'TROTS att detta är satt av KeyPress... spelas ljudet upp
@@ -705,7 +705,7 @@ Public Class GrafikBildVinkelFormulär
           HuvudFormulär.Controls.Add(MyGrafikBildVinkelObjekt.BildVinkelPanel)
         Else
           'Det finns ett block då flyttas detta
-          MyGrafikBildVinkelObjekt.BildVinkelPanel.Height = CInt(MyGrafikBildVinkelObjekt.LängdP)
+          MyGrafikBildVinkelObjekt.BildVinkelPanel.Height = MyGrafikBildVinkelObjekt.LängdP
         End If
       End If
     End If
@@ -953,7 +953,7 @@ Public Class GrafikBildVinkelFormulär
   ''' </summary>
   Private Sub UpdateRotationValue()
     MyGrafikBildVinkelObjekt.Rotation = CSng((1000 - RotationScrollBar.Value) / 10)
-    RotationLabel.Text = CStr(Math.Round(CSng(MyGrafikBildVinkelObjekt.Rotation * MyGrafikBildVinkelObjekt.RotationSlope + MyGrafikBildVinkelObjekt.RotationOffset), 1))
+    RotationLabel.Text = CStr(Math.Round(MyGrafikBildVinkelObjekt.Rotation * MyGrafikBildVinkelObjekt.RotationSlope + MyGrafikBildVinkelObjekt.RotationOffset, 1))
     MyGrafikBildVinkelObjekt.DrawImage(MyGrafikBildVinkelObjekt.MyImage, PictureBox1, MyGrafikBildVinkelObjekt.Rotation, MyGrafikBildVinkelObjekt.ScaleValue, True, True)
     MyGrafikBildVinkelObjekt.DrawImage(MyGrafikBildVinkelObjekt.MyImage, MyGrafikBildVinkelObjekt.BildVinkelPictureBox, MyGrafikBildVinkelObjekt.Rotation, MyGrafikBildVinkelObjekt.ScaleValue, True, True)
   End Sub
@@ -967,7 +967,7 @@ Public Class GrafikBildVinkelFormulär
   ''' </summary>
   Private Sub UpdateScaleFactorValue()
     MyGrafikBildVinkelObjekt.ScaleValue = CSng((1000 - ScaleFactorScrollBar.Value) * 0.1)
-    ScaleLabel.Text = CStr(Math.Round(CSng(MyGrafikBildVinkelObjekt.ScaleValue * MyGrafikBildVinkelObjekt.ScaleSlope + MyGrafikBildVinkelObjekt.ScaleOffset), 3))
+    ScaleLabel.Text = CStr(Math.Round(MyGrafikBildVinkelObjekt.ScaleValue * MyGrafikBildVinkelObjekt.ScaleSlope + MyGrafikBildVinkelObjekt.ScaleOffset, 3))
     MyGrafikBildVinkelObjekt.DrawImage(MyGrafikBildVinkelObjekt.MyImage, PictureBox1, MyGrafikBildVinkelObjekt.Rotation, MyGrafikBildVinkelObjekt.ScaleValue, True, True)
     MyGrafikBildVinkelObjekt.DrawImage(MyGrafikBildVinkelObjekt.MyImage, MyGrafikBildVinkelObjekt.BildVinkelPictureBox, MyGrafikBildVinkelObjekt.Rotation, MyGrafikBildVinkelObjekt.ScaleValue, True, True)
   End Sub
@@ -977,7 +977,7 @@ Public Class GrafikBildVinkelFormulär
   ''' Transparent and BGColor.
   ''' </summary>
   Private Sub BGTransparentCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BGTransparentCheckBox.CheckedChanged
-    MyGrafikBildVinkelObjekt.BGTransparent = CBool(BGTransparentCheckBox.Checked)
+    MyGrafikBildVinkelObjekt.BGTransparent = BGTransparentCheckBox.Checked
     If MyGrafikBildVinkelObjekt.BGTransparent = True Then
 
     Else
@@ -1134,7 +1134,7 @@ Public Class GrafikBildVinkelFormulär
   ''' on.
   ''' </summary>
   Private Sub StretchCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles StretchCheckBox.CheckedChanged
-    MyGrafikBildVinkelObjekt.Stretch = CBool(StretchCheckBox.Checked)
+    MyGrafikBildVinkelObjekt.Stretch = StretchCheckBox.Checked
     If MyGrafikBildVinkelObjekt.ImageValid Then
       Call SetCheckBoxes(True)
     Else
