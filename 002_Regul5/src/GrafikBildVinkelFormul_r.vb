@@ -824,7 +824,7 @@ Public Class GrafikBildVinkelFormulär
   ''' <summary>
   ''' Every keystroke in the comment box is stored in the object's Comment.
   ''' </summary>
-  Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+  Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
     MyGrafikBildVinkelObjekt.Comment = CommentTextBox.Text
   End Sub
 
@@ -942,7 +942,7 @@ Public Class GrafikBildVinkelFormulär
     Me.TopMost = True
   End Sub
 
-  Private Sub BorderScrollBar_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles RotationScrollBar.Scroll
+  Private Sub RotationScrollBar_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles RotationScrollBar.Scroll
     UpdateRotationValue()
   End Sub
   ''' <summary>
