@@ -1076,7 +1076,7 @@ Public Class GrafikBildVisningFormulär
     ''' <summary>
     ''' Comment text is stored in the object on every keystroke.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
 
         MyGrafikBildVisningObjekt.Comment = CommentTextBox.Text
 
@@ -1149,14 +1149,14 @@ Public Class GrafikBildVisningFormulär
         ' the delete button is still updated with the previous SelectedIndex.
         Try
 
-            Dim ListCount As Integer
+            Dim FocusedIndex As Integer
             Dim ListIndex As Integer
 
-            ListCount = ListView1.FocusedItem.Index
-            ListIndex = ListCount + 1
+            FocusedIndex = ListView1.FocusedItem.Index
+            ListIndex = FocusedIndex + 1
             SelectedIndex = ListIndex
             ShowImage(ListIndex, True)
-            SetUpDownArrows(ListCount, MyGrafikBildVisningObjekt.NumberOfImages - 1)
+            SetUpDownArrows(FocusedIndex, MyGrafikBildVisningObjekt.NumberOfImages - 1)
             SetCheckBoxes()
 
         Catch ex As Exception
