@@ -496,7 +496,7 @@ Public Class GrafikBinRutaFormular
     ''' <summary>
     ''' Stores the comment on every keystroke, so no separate commit is needed.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafikBinRutaObjekt.Comment = CommentTextBox.Text
     End Sub
 
@@ -515,12 +515,12 @@ Public Class GrafikBinRutaFormular
     ''' </summary>
     Private Sub UpdateRateTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateRateTextBox.LostFocus
         Dim TempString As String = UpdateRateTextBox.Text
-        Dim NyVänte As Single
+        Dim NewRate As Single
         If IsNumeric(TempString) Then
-            NyVänte = CSng(TempString)
-            If NyVänte > 0 Then
-                UpdateRateTextBox.Text = CStr(NyVänte)
-                MyGrafikBinRutaObjekt.UpdateRate = NyVänte
+            NewRate = CSng(TempString)
+            If NewRate > 0 Then
+                UpdateRateTextBox.Text = CStr(NewRate)
+                MyGrafikBinRutaObjekt.UpdateRate = NewRate
             Else
                 UpdateRateTextBox.BackColor = Color.Red
             End If
