@@ -1396,19 +1396,19 @@ Public Class GrafikFärgRutaFormulär
         VScrollValue = VScrollBar1.Value
 
         Dim ColorNumber As Single = MyGrafikFärgRutaObjekt.GetColorNumber(VScrollValue)
-        Dim Volume As Integer = CInt(System.Math.Truncate(ColorNumber))
-        Dim MyFraction As Single = ColorNumber - Volume
+        Dim ColorIndex As Integer = CInt(System.Math.Truncate(ColorNumber))
+        Dim MyFraction As Single = ColorNumber - ColorIndex
         Dim Percentage As Single = 255 - MyFraction * 255
 
         Dim MyColor As Color
 
-        ' Example with 4 colours: 1.25 gives Volume 1 and weight 191.25, blending ColorArray(2)
+        ' Example with 4 colours: 1.25 gives ColorIndex 1 and weight 191.25, blending ColorArray(2)
         ' and ColorArray(3). 3.5 reaches the last segment and blends ColorArray(4) with
         ' ColorArray(1) at weight 127.5.
-        If Volume < MyGrafikFärgRutaObjekt.NumberOfColors - 1 Then
-            MyColor = MyGrafikFärgRutaObjekt.BlendColor(MyGrafikFärgRutaObjekt.ColorArray(Volume + 1), MyGrafikFärgRutaObjekt.ColorArray(Volume + 2), Percentage)
+        If ColorIndex < MyGrafikFärgRutaObjekt.NumberOfColors - 1 Then
+            MyColor = MyGrafikFärgRutaObjekt.BlendColor(MyGrafikFärgRutaObjekt.ColorArray(ColorIndex + 1), MyGrafikFärgRutaObjekt.ColorArray(ColorIndex + 2), Percentage)
         Else
-            MyColor = MyGrafikFärgRutaObjekt.BlendColor(MyGrafikFärgRutaObjekt.ColorArray((Volume Mod MyGrafikFärgRutaObjekt.NumberOfColors) + 1), MyGrafikFärgRutaObjekt.ColorArray(1), Percentage)
+            MyColor = MyGrafikFärgRutaObjekt.BlendColor(MyGrafikFärgRutaObjekt.ColorArray((ColorIndex Mod MyGrafikFärgRutaObjekt.NumberOfColors) + 1), MyGrafikFärgRutaObjekt.ColorArray(1), Percentage)
 
         End If
 
@@ -1465,7 +1465,7 @@ Public Class GrafikFärgRutaFormulär
     ''' <summary>
     ''' Every keystroke is copied to the object's Comment, so the text needs no separate apply step.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafikFärgRutaObjekt.Comment = CommentTextBox.Text
 
     End Sub
