@@ -1124,7 +1124,7 @@ Public Class GrafikLinjeFormulär
     ''' <summary>
     ''' Every keystroke goes into the object at once, without validation.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafiklinjeObjekt.Comment = CommentTextBox.Text
     End Sub
 

@@ -102,7 +102,7 @@ Partial Public Class GrafikManometerFormular
     ''' <summary>
     ''' The comment is stored on every keystroke, and no apply step runs here.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
 
         MyGrafikManometerObjekt.Comment = CommentTextBox.Text
     End Sub
