@@ -32,7 +32,7 @@ Partial Public Class GrafikListaFormulär
 
 
         CopyToPageComboBox.Items.Clear()
-        For k As Integer = 1 To 20
+        For k As Integer = 1 To ClassBasicInfo.AntalBilder
             CopyToPageComboBox.Items.Add(Str(k) & " " & RegModul.BildEgenskaper(k).ÖverskriftText)
         Next k
 
