@@ -18,9 +18,9 @@ Partial Public Class GrafikListaFormulär
 
         ' A type string that matches no Case falls through the Select, and the method ends without
         ' adding anything.
-        Dim s1 As String = Grafik.Grafiklista(MyBild)(ItemIndex).GrafikTyp
+        Dim GrafikTyp As String = Grafik.Grafiklista(MyBild)(ItemIndex).GrafikTyp
 
-        Select Case s1
+        Select Case GrafikTyp
 
             Case "värdesvisning"
                 ' The instance created here is replaced by the clone on the next statement, so

@@ -22,7 +22,7 @@ Partial Public Class GrafikListaFormulär
         Dim manometer As ClassGrafikManometer
         Dim färgruta As ClassGrafikFärgRuta
         Dim scrollbar As ClassGrafikScrollBar
-        Dim trendvisning As Rectangle2D
+        Dim rect2d As Rectangle2D
         Dim animering As ClassGrafikAnimering
         Dim bildvisning As ClassGrafikBildVisning
         Dim bildnr As Integer
@@ -168,8 +168,8 @@ Partial Public Class GrafikListaFormulär
                 ' The 3D face frame covers the rectangle starting at 0,0 with width and height 1
                 ' in pTransform1's coordinates. It uses facePlateAttrib, so that attribute is set
                 ' first.
-                trendvisning = New Rectangle2D(0.0, 0.0, 1.0, 1.0)
-                scrollbar.frame3d = New RT3DFrame(scrollbar.pTransform1, trendvisning, scrollbar.facePlateAttrib, 3)
+                rect2d = New Rectangle2D(0.0, 0.0, 1.0, 1.0)
+                scrollbar.frame3d = New RT3DFrame(scrollbar.pTransform1, rect2d, scrollbar.facePlateAttrib, 3)
                 scrollbar.attrib1 = New ChartAttribute(Color.Black, 3.0, 0, scrollbar.BGScrollBarColor)
                 scrollbar.formControlTrackBar1 = New RTFormControlPanelMeter(scrollbar.pTransform1, scrollbar.RullningsList, scrollbar.attrib1)
                 Grafik.AddScrollBarObjectToList(scrollbar, NyBild)
