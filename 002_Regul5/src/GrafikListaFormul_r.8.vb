@@ -35,7 +35,7 @@ Partial Public Class GrafikListaFormulär
         Dim värdeRadioButton As RadioButton
         Dim becRadioButton As RadioButton
         Dim orcRadioButton As RadioButton
-        Dim animerINGRadioButton As RadioButton
+        Dim animeringRadioButton As RadioButton
         Dim soundRadioButton As RadioButton
         Dim bildvisningRadioButton As RadioButton
         Dim bildVinkelRadioButton As RadioButton
@@ -137,15 +137,15 @@ Partial Public Class GrafikListaFormulär
         ' Position new button just below the previous one.
         scrollBarRadioButton.Left = 15
         scrollBarRadioButton.Top = FärgRutaRadioButton.Bottom + 5
-        animerINGRadioButton = New RadioButton
-        AddHandler animerINGRadioButton.Click, AddressOf Me.HandleDynamicAnimateRadioButtonClicked
+        animeringRadioButton = New RadioButton
+        AddHandler animeringRadioButton.Click, AddressOf Me.HandleDynamicAnimateRadioButtonClicked
         AddHandler SelectGrafikTypForm.Load, AddressOf Me.HandleDynamicFormLoad
-        SelectGrafikTypForm_ToolTip.SetToolTip(animerINGRadioButton, "Visning av animerad GIF- eller PNG-bild. Styrs av binär signal")
-        animerINGRadioButton.Text = "Animering"
-        SelectGrafikTypForm.Controls.Add(animerINGRadioButton)
+        SelectGrafikTypForm_ToolTip.SetToolTip(animeringRadioButton, "Visning av animerad GIF- eller PNG-bild. Styrs av binär signal")
+        animeringRadioButton.Text = "Animering"
+        SelectGrafikTypForm.Controls.Add(animeringRadioButton)
         ' Position new button just below the previous one.
-        animerINGRadioButton.Left = 15
-        animerINGRadioButton.Top = scrollBarRadioButton.Bottom + 5
+        animeringRadioButton.Left = 15
+        animeringRadioButton.Top = scrollBarRadioButton.Bottom + 5
         soundRadioButton = New RadioButton
         AddHandler soundRadioButton.Click, AddressOf Me.HandleDynamicSoundRadioButtonClicked
         AddHandler SelectGrafikTypForm.Load, AddressOf Me.HandleDynamicFormLoad
@@ -154,7 +154,7 @@ Partial Public Class GrafikListaFormulär
         SelectGrafikTypForm.Controls.Add(soundRadioButton)
         ' Position new button just below the previous one.
         soundRadioButton.Left = 15
-        soundRadioButton.Top = animerINGRadioButton.Bottom + 5
+        soundRadioButton.Top = animeringRadioButton.Bottom + 5
         'bildvisning
         bildvisningRadioButton = New RadioButton
         AddHandler bildvisningRadioButton.Click, AddressOf Me.HandleDynamicBildVisningRadioButtonClicked
@@ -506,8 +506,8 @@ Partial Public Class GrafikListaFormulär
             bildfiler = Directory.GetFiles(BasicInfo.ProgramDatafolder & BasicInfo.ImageSubDirectory)
             ' The final True is the only argument that differs from the sound-file list in
             ' SoundsButton_Click, which passes False.
-            Dim MedeltidFormulär As New GrafikListaFilerFormulär(Me, "Lista med tillgängliga bildfiler", bildfiler, True)
-            MedeltidFormulär.ShowDialog()
+            Dim FilListaFormulär As New GrafikListaFilerFormulär(Me, "Lista med tillgängliga bildfiler", bildfiler, True)
+            FilListaFormulär.ShowDialog()
         Else
             ' The error message shows the full folder path that was expected.
             MessageBox.Show("Bibliotek " & BasicInfo.ProgramDatafolder & BasicInfo.ImageSubDirectory, _
@@ -517,12 +517,12 @@ Partial Public Class GrafikListaFormulär
     End Sub
     Private Sub SoundsButton_Click(sender As System.Object, e As System.EventArgs) Handles SoundsButton.Click
         If BasicInfo.SoundSubDirectoryExists Then
-            Dim bildfiler() As String
+            Dim ljudfiler() As String
             ' Same steps as ImagesButton_Click, but with the sound subdirectory and the last
             ' constructor argument set to False.
-            bildfiler = Directory.GetFiles(BasicInfo.ProgramDatafolder & BasicInfo.SoundSubDirectory)
-            Dim MedeltidFormulär As New GrafikListaFilerFormulär(Me, "Lista med tillgängliga ljudfiler", bildfiler, False)
-            MedeltidFormulär.ShowDialog()
+            ljudfiler = Directory.GetFiles(BasicInfo.ProgramDatafolder & BasicInfo.SoundSubDirectory)
+            Dim FilListaFormulär As New GrafikListaFilerFormulär(Me, "Lista med tillgängliga ljudfiler", ljudfiler, False)
+            FilListaFormulär.ShowDialog()
         Else
             MessageBox.Show("Bibliotek " & BasicInfo.ProgramDatafolder & BasicInfo.SoundSubDirectory, _
                             "Bibliotek saknas", MessageBoxButtons.OK, _
