@@ -179,8 +179,8 @@ Partial Public Class GrafikManometerFormular
         Dim DistanceTop As Single
         Dim Height As Single
         Dim Width As Single
+        Dim SlotHeight As Single
         Dim RadioButtonHeight As Single
-        Dim RadioButtonWidth As Single
         Dim a As Integer
         FontHeight = CSng(GroupBox1.Font.Height / 2)
         DistanceLeft = GroupBox1.Left
@@ -188,11 +188,11 @@ Partial Public Class GrafikManometerFormular
         Height = (0.95 * GroupBox1.ClientRectangle.Height - FontHeight)
         Width = GroupBox1.ClientRectangle.Width
 
-        RadioButtonHeight = Height / 6
-        RadioButtonWidth = RadioButtonHeight * 0.65
+        SlotHeight = Height / 6
+        RadioButtonHeight = SlotHeight * 0.65
 
         For a = 1 To 5
-            ValueRadioButton(a).Height = RadioButtonWidth
+            ValueRadioButton(a).Height = RadioButtonHeight
             ValueRadioButton(a).Left = Width * 0.15
             ' Buttons 4 and 5 get only 40% of the width, so a 30%-wide entry box fits 7 pixels to
             ' the right of each.
@@ -202,19 +202,19 @@ Partial Public Class GrafikManometerFormular
                 ValueRadioButton(a).Width = Width * 0.8
             End If
 
-            ValueRadioButton(a).Top = CSng(RadioButtonHeight * a - RadioButtonHeight / 2)
+            ValueRadioButton(a).Top = CSng(SlotHeight * a - SlotHeight / 2)
 
         Next a
 
         ' The entry boxes take their height and top from their buttons' rows, so each number sits
         ' on the same line as its button.
         LValueTextBox.Width = Width * 0.3
-        LValueTextBox.Height = RadioButtonWidth
+        LValueTextBox.Height = RadioButtonHeight
         LValueTextBox.Top = ValueRadioButton(4).Top
         LValueTextBox.Left = ValueRadioButton(4).Right + 7
 
         AValueTextBox.Width = Width * 0.3
-        AValueTextBox.Height = RadioButtonWidth
+        AValueTextBox.Height = RadioButtonHeight
         AValueTextBox.Top = ValueRadioButton(5).Top
         AValueTextBox.Left = ValueRadioButton(5).Right + 7
 
