@@ -147,9 +147,9 @@ Public Class DInfoTrendSetupFormulär
     ''' Maps the grid type code to its label: 1 gives Minor, 2 gives Major, 3 gives Max, and any
     ''' other value leaves the label blank.
     ''' </summary>
-    Private Sub PopulateGridTypeLabel_x(ByVal Dummy As Int32)
+    Private Sub PopulateGridTypeLabel_x(ByVal GridType As Int32)
 
-        Select Case Dummy
+        Select Case GridType
             Case 1
                 Me.GridTypeLabel_x.Text = "Minor"
             Case 2
@@ -161,9 +161,9 @@ Public Class DInfoTrendSetupFormulär
 
     End Sub
 
-    Private Sub PopulateGridTypeLabel_y(ByVal Dummy As Int32)
+    Private Sub PopulateGridTypeLabel_y(ByVal GridType As Int32)
 
-        Select Case Dummy
+        Select Case GridType
             Case 1
                 Me.GridTypeLabel_y.Text = "Minor"
             Case 2
@@ -249,26 +249,26 @@ Public Class DInfoTrendSetupFormulär
 
         ' Clicking cycles the code 1→2→3→1. A stored 3 becomes 4, wraps to 1 and shows Minor; a
         ' stored 0 is first raised to 1 and then becomes 2 (Major).
-        Dim Dummy As Int32 = Me.DInfoSettingsTemp.GridType_x(RegNr)
+        Dim GridType As Int32 = Me.DInfoSettingsTemp.GridType_x(RegNr)
 
-        If (Dummy < 1) Then Dummy = 1 ' Osäkerhet i samband med inför genomkörning av program
-        Dummy = Dummy + 1
-        If (Dummy > 3) Then Dummy = 1
-        Me.DInfoSettingsTemp.GridType_x(RegNr) = Dummy
-        Me.PopulateGridTypeLabel_x(Dummy)
+        If (GridType < 1) Then GridType = 1 ' Osäkerhet i samband med inför genomkörning av program
+        GridType = GridType + 1
+        If (GridType > 3) Then GridType = 1
+        Me.DInfoSettingsTemp.GridType_x(RegNr) = GridType
+        Me.PopulateGridTypeLabel_x(GridType)
 
     End Sub
 
     Private Sub GridTypeLabel_y_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GridTypeLabel_y.Click
 
         ' Same cycle as the X grid type, applied to the Y-axis array.
-        Dim Dummy As Int32 = Me.DInfoSettingsTemp.GridType_y(RegNr)
+        Dim GridType As Int32 = Me.DInfoSettingsTemp.GridType_y(RegNr)
 
-        If (Dummy < 1) Then Dummy = 1 ' Osäkerhet i samband med inför genomkörning av program
-        Dummy = Dummy + 1
-        If (Dummy > 3) Then Dummy = 1
-        Me.DInfoSettingsTemp.GridType_y(RegNr) = Dummy
-        Me.PopulateGridTypeLabel_y(Dummy)
+        If (GridType < 1) Then GridType = 1 ' Osäkerhet i samband med inför genomkörning av program
+        GridType = GridType + 1
+        If (GridType > 3) Then GridType = 1
+        Me.DInfoSettingsTemp.GridType_y(RegNr) = GridType
+        Me.PopulateGridTypeLabel_y(GridType)
 
     End Sub
 
