@@ -662,14 +662,11 @@ Partial Public Class PIDTestFormulär
     ''' DInfoPanelDecimaler decimals, and only when DInfoUpDateFlag is set.
     ''' </summary>
     Sub UpdateDInfoPanelLabels()
-        Dim VFKorrektionsFelMedGain As Single
-
         If Not DInfoUpDateFlag Then Exit Sub
 
         ' The Lutning value goes into the slope label; the other three labels show the D term
         ' after gain, unfiltered and final.
-        VFKorrektionsFelMedGain = Reg.Regulator(0).Lutning
-        LutLabel.Text = FormatNumber(VFKorrektionsFelMedGain, PIDtest.DInfoPanelDecimaler)
+        LutLabel.Text = FormatNumber(Reg.Regulator(0).Lutning, PIDtest.DInfoPanelDecimaler)
         DduAfterGainLabel.Text = FormatNumber(Reg.Regulator(0).dduAfterGain, PIDtest.DInfoPanelDecimaler)
         DDUnfilteredLabel.Text = FormatNumber(Reg.Regulator(0).dduUnfiltered, PIDtest.DInfoPanelDecimaler)
         DduFinalLabel.Text = FormatNumber(Reg.Regulator(0).dduFinal, PIDtest.DInfoPanelDecimaler)
