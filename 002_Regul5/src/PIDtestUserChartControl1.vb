@@ -140,24 +140,24 @@ Inherits ChartView
             inputChannel(curveIndex).MaximumValue = RegModul.Trend(TrendNr).YMax
         Next
 
-        Dim tmpRange_Renamed As Double
-        tmpRange_Renamed = RegModul.Trend(TrendNr).XRange
+        Dim tmpRange As Double
+        tmpRange = RegModul.Trend(TrendNr).XRange
         ' Time per sample in the trend's x unit. Example: XRange 60 and NumPoints 120 give 0.5.
-        samplepoint = tmpRange_Renamed / Xpoints
+        samplepoint = tmpRange / Xpoints
 
 
         ' A zero or negative range leaves the timer on its designer interval of 200 ms.
         If samplepoint > 0 Then
             If RegModul.Trend(TrendNr).X_enhet = False Then
                 'Fixing the sample rate in seconds
-                samplepoint = tmpRange_Renamed / Xpoints
+                samplepoint = tmpRange / Xpoints
                 ' Example: samplepoint 0.5 seconds gives a 500 ms tick. CInt rounds, so a fraction
                 ' of a millisecond is lost.
                 Timer2StartInterval = CInt(samplepoint * 1000)
                 Me.Timer2.Interval = Timer2StartInterval
             Else
                 'Fixing the sample rate in Minutes
-                samplepoint = tmpRange_Renamed / Xpoints
+                samplepoint = tmpRange / Xpoints
                 ' Same sample spacing, but the x axis is in minutes. Example: 0.5 minutes gives a
                 ' 30000 ms tick.
                 Timer2StartInterval = CInt(samplepoint * 1000 * 60)
