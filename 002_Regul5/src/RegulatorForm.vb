@@ -586,7 +586,7 @@ Partial Public Class RegulatorFormulär
     ''' Stapel_botten_pos_y 384, Stapelbredd 15, LarmFnuttbredd 9 and FnuttBredd 8.
     ''' </summary>
     Public Sub BeräknaSkalor()
-        Dim Skalbredd, yf1 As Single
+        Dim Skalhöjd, yf1 As Single
         Dim n As Integer
         Dim Yfnutt As Single
         Dim ystart As Single
@@ -599,10 +599,10 @@ Partial Public Class RegulatorFormulär
         Reg.Regulator(CInt(Me.Tag)).Stapelbredd = CInt(StapelBredd * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerWidthInPix)     'Bredd på stapeldiagram
         Reg.Regulator(CInt(Me.Tag)).LarmFnuttbredd = CInt(larm_bredd * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerWidthInPix)     'Bredd på Larmlinjerna
         Reg.Regulator(CInt(Me.Tag)).FnuttBredd = CInt(FNBREDD * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerHeightInPix)   'Fnuttbredd
-        ' Skalbredd is the scale span in pixels, split into ten intervals. At height 400 it is
+        ' Skalhöjd is the scale span in pixels, split into ten intervals. At height 400 it is
         ' 344, so yf1 is 34.4.
-        Skalbredd = STHÖJD * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerHeightInPix              'Skalans höjd
-        yf1 = Skalbredd / 10            'Delta y för skalstick
+        Skalhöjd = STHÖJD * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerHeightInPix              'Skalans höjd
+        yf1 = Skalhöjd / 10            'Delta y för skalstick
         ystart = Reg.Regulator(CInt(Me.Tag)).Stapel_botten_pos_y 'Skalans botten
         'STAPELBOTTEN
         n = CInt(ystart)
