@@ -44,22 +44,22 @@ Partial Public Class PIDTestFormulär
     Sub RitaStapelPanelSkala(Optional ByVal g As System.Drawing.Graphics = Nothing)
         Const NumTicks As Integer = 10
         Dim MyTick(NumTicks) As Single
-        Dim Xaxis, Ticky, TickStep, Tjocklek, P, MySize As Single
+        Dim Xaxis, Ticky, TickStep, TickTop, P, MySize As Single
         Dim MyPen As New System.Drawing.Pen(Color.Black)
         Dim OwnGraphics As Boolean = g Is Nothing
         If OwnGraphics Then g = ShapeContainer2.CreateGraphics
         Dim I As Integer
 
         Xaxis = ZeroLineShape.X1
-        Tjocklek = StapelMaxLabel.Top + StapelMaxLabel.Height / 2
+        TickTop = StapelMaxLabel.Top + StapelMaxLabel.Height / 2
         Ticky = StapelMinLabel.Bottom - StapelMinLabel.Height / 2
-        TickStep = (Ticky - Tjocklek) / NumTicks
-        P = Tjocklek
+        TickStep = (Ticky - TickTop) / NumTicks
+        P = TickTop
         For I = 0 To NumTicks
             MyTick(I) = P
             P += TickStep
         Next
-        g.DrawLine(MyPen, Xaxis, Tjocklek, Xaxis, Ticky)
+        g.DrawLine(MyPen, Xaxis, TickTop, Xaxis, Ticky)
         For I = 0 To NumTicks
             If I = 0 Or I = 5 Or I = 10 Then
                 MySize = Xaxis - 10

@@ -558,7 +558,7 @@ Public Class RegSignalInfoFormulär
         Dim Xaxis As Single
         Dim Ticky As Single
         Dim TickStep As Single
-        Dim Tjocklek As Single
+        Dim TickTop As Single
 
         Dim MyPen As New System.Drawing.Pen(Color.Black)
 
@@ -570,16 +570,16 @@ Public Class RegSignalInfoFormulär
 
         'Skala
         Xaxis = ZeroLineShape.X1
-        Tjocklek = StapelMaxLabel.Top + StapelMaxLabel.Height / 2
+        TickTop = StapelMaxLabel.Top + StapelMaxLabel.Height / 2
         Ticky = StapelMinLabel.Bottom - StapelMinLabel.Height / 2
         ' Ten equal steps between the two ends of the scale; at design size this is 186 / 10 =
         ' 18.6 pixels per step.
-        TickStep = (Ticky - Tjocklek) / NumTicks
+        TickStep = (Ticky - TickTop) / NumTicks
 
         'Fyll vektor med tick-värden
         Dim P As Single 'En närvarande punkt
 
-        P = Tjocklek
+        P = TickTop
         ' MyTick(NumTicks) has 11 elements, indexes 0 to 10, so both ends of the scale get a tick.
         For I = 0 To NumTicks
             MyTick(I) = P
@@ -587,7 +587,7 @@ Public Class RegSignalInfoFormulär
         Next
 
         'Rita skal-linjen
-        g.DrawLine(MyPen, Xaxis, Tjocklek, Xaxis, Ticky)
+        g.DrawLine(MyPen, Xaxis, TickTop, Xaxis, Ticky)
 
         'Rita ut skaltickar
         Dim MySize As Single
