@@ -1054,11 +1054,9 @@ Public Class PIDTrendSetupFormulär
         PIDsaveConfigFileDlg.FilterIndex = 2
         PIDsaveConfigFileDlg.RestoreDirectory = True
 
-        Dim PIDsaveRecipeResult As DialogResult = PIDsaveConfigFileDlg.ShowDialog()
-
         ' On OK, the chosen path is recorded as the current configuration file and then written by
         ' KonfigFileMethods.SaveConfigFile.
-        If PIDsaveRecipeResult = Windows.Forms.DialogResult.OK Then
+        If PIDsaveConfigFileDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Newfilename = PIDsaveConfigFileDlg.FileName()
             KonfigFileMethods.ConfigFilenameAndPath = Newfilename
             KonfigFileMethods.SaveConfigFile(Newfilename)
