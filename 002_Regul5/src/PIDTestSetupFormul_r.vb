@@ -141,7 +141,6 @@ Public Class PIDTestSetupFormulär
     ''' </summary>
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         Dim TempRegForm As RegulatorFormulär
-        Dim TempPIDtest As ClassPIDTest
         Dim TempScooterLabel(6) As Label
         Dim i As Integer
 
@@ -154,10 +153,9 @@ Public Class PIDTestSetupFormulär
         Next
 
         ' Load new values
-        TempPIDtest = BasicMethod.CloneViaSerialization(PIDtestTemp)
         ' From here the global PIDtest refers to the serialized clone, not to PIDtestTemp. Later
         ' edits in this form therefore reach the display only on the next Apply.
-        PIDtest = TempPIDtest
+        PIDtest = BasicMethod.CloneViaSerialization(PIDtestTemp)
 
         ' Restore old values
         RegForm(0) = TempRegForm
