@@ -321,9 +321,7 @@ Public Class PIDUserChartControl1
             inputChannel(i).MinimumValue = PIDtest.Ymin
             inputChannel(i).MaximumValue = PIDtest.Ymax
         Next
-        Dim xrange1 As Double
-        xrange1 = PIDtest.Xmax - PIDtest.Xmin
-        samplepoint = xrange1 / Antal
+        samplepoint = (PIDtest.Xmax - PIDtest.Xmin) / Antal
         Timer2.Interval = CInt(samplepoint * 1000)
 
     End Sub
@@ -549,14 +547,12 @@ Public Class PIDUserChartControl1
     Public Function GetScooterValue(ByVal I As Integer) As Single
         ' Finds the value of a rtGraph at a specified Scooter position
         Dim ScooterPos As Single
-        Dim maxval As Double
         Dim vector1, scootervector As Integer
 
         ScooterPos = CSng(Scooter.GetAxisIntercept)
         scootervector = CInt(ScooterPos / PIDtest.XRange * PIDtest.NumPoints)
         vector1 = PIDtest.XCount - scootervector
-        maxval = Me.inputChannel(I).GetHistoryValue(vector1)
-        Return CSng(maxval)
+        Return CSng(Me.inputChannel(I).GetHistoryValue(vector1))
 
     End Function
 
