@@ -7,7 +7,7 @@ Module RegulatorObjekt
     ''' </summary>
     Public Sub CreateRegulatorer()
         Dim a As Integer
-        For a = 0 To 12
+        For a = 0 To RegulatorInfo.AntalRegulatorer
             RegModul.Reg.Regulator(a) = New ClassRegulator(a)
         Next
     End Sub
@@ -15,21 +15,21 @@ Module RegulatorObjekt
     Public Sub CreateTrender()
         Dim a As Integer
         ' Creates 21 trends, at indices 0 to 20, and passes each one its slot number.
-        For a = 0 To 20
+        For a = 0 To ClassBasicInfo.AntalTrender
             RegModul.Trend(a) = New ClassTrender(a)
         Next
     End Sub
 
     Public Sub CreateBilder()
         Dim a As Integer
-        For a = 0 To 20
+        For a = 0 To ClassBasicInfo.AntalBilder
             RegModul.BildEgenskaper(a) = New ClassBildEgenskaper(a)
         Next
     End Sub
 
     Public Sub CreateGlistor()
         Dim a As Integer
-        For a = 0 To 20
+        For a = 0 To ClassBasicInfo.AntalBilder
             RegModul.GrafikLista_v4(a) = New GrafikListor_V4()
         Next
     End Sub
@@ -42,7 +42,7 @@ Module RegulatorObjekt
 
     Public Sub CreateKnappar()
         Dim a As Integer
-        For a = 0 To 20
+        For a = 0 To ClassBasicInfo.AntalKnappar
             RegModul.BinKnapp(a) = New ClassKnappar(a)
             RegModul.BinButton(a) = New Button()
             ' Tag stores the same index as BinKnapp(a), which pairs each button with its
@@ -53,14 +53,14 @@ Module RegulatorObjekt
 
     Public Sub CreateBinRutor()
         Dim a As Integer
-        For a = 0 To 10
+        For a = 0 To ClassBasicInfo.AntalBinärRutor
             RegModul.BinärRutaInfo(a) = New ClassBinärRutor(a)
         Next
     End Sub
 
     Public Sub CreateBlockTyper()
         Dim a As Integer
-        For a = 0 To 88
+        For a = 0 To ClassblockListor.AntalBlocktyper
             RegModul.BlockTyp(a) = New ClassBlockTyper()
         Next
         ' Runs only after all 89 type slots (0 to 88) exist, so initialisation never meets an
