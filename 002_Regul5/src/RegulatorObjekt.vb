@@ -128,13 +128,11 @@ Public Class RegulatorInfo
         PID_Dmax = 9
 
         Dim a As Integer
-        Dim b As ClassRegulator
 
         PBandUsed = False
 
         For a = 0 To Size
-            b = New ClassRegulator(a)
-            Regulator(a) = b
+            Regulator(a) = New ClassRegulator(a)
         Next
     End Sub
 
