@@ -117,33 +117,33 @@ Module RegModul
 	''' <summary>
 	''' Shared numeric and boolean arrays with indices 0 to 500.
 	''' </summary>
-	Public A(500) As Single
-	Public B(500) As Boolean
+	Public A(ClassblockListor.maxA) As Single
+	Public B(ClassblockListor.maxB) As Boolean
 
 	''' <summary>
 	''' Regulator data passed 12 at construction; the forms and labels for each regulator are
 	''' indexed separately in RegForm.
 	''' </summary>
-	Public Reg As New RegulatorInfo(12)
+	Public Reg As New RegulatorInfo(RegulatorInfo.AntalRegulatorer)
 
 	''' <summary>
 	''' VB array bounds are upper indices, so RegForm has slots 0 to 8 and the 20-sized arrays below
 	''' have 0 to 20.
 	''' </summary>
 	Public RegForm(8) As RegulatorFormulär
-	Public BinrutaForm(10) As BinärRutaFormulär
+	Public BinrutaForm(ClassBasicInfo.AntalBinärRutor) As BinärRutaFormulär
 
-	Public TrendChartForm(20) As TrendChartFormulär
-	Public Trend(20) As ClassTrender
-	Public BildEgenskaper(20) As ClassBildEgenskaper
+	Public TrendChartForm(ClassBasicInfo.AntalTrender) As TrendChartFormulär
+	Public Trend(ClassBasicInfo.AntalTrender) As ClassTrender
+	Public BildEgenskaper(ClassBasicInfo.AntalBilder) As ClassBildEgenskaper
 
 	Public LarmHantering As New ClassLarmHantering
 
-	Public GrafikLista_v4(20) As GrafikListor_V4
-	Public BlockTyp(88) As ClassBlockTyper
-	Public BinKnapp(20) As ClassKnappar
-	Public BinärRutaInfo(10) As ClassBinärRutor
-	Public BinButton(20) As Button
+	Public GrafikLista_v4(ClassBasicInfo.AntalBilder) As GrafikListor_V4
+	Public BlockTyp(ClassblockListor.AntalBlocktyper) As ClassBlockTyper
+	Public BinKnapp(ClassBasicInfo.AntalKnappar) As ClassKnappar
+	Public BinärRutaInfo(ClassBasicInfo.AntalBinärRutor) As ClassBinärRutor
+	Public BinButton(ClassBasicInfo.AntalKnappar) As Button
 
 	Public LastInfo As New ClassLastInfo
 
@@ -428,7 +428,7 @@ Public Class ClassLastInfo
 	End Sub
 
 	Sub New()
-		ReDim Last(20)
+		ReDim Last(AntalLaster)
 		For i As Integer = 1 To AntalLaster
 			Last(i) = New ClassLaster(i)
 		Next
