@@ -448,12 +448,12 @@ Public Class ClassLaster
 	''' <summary>
 	''' Synlig, Ram, Trans and Font_ hold one entry per picture, indexed 0 to 20.
 	''' </summary>
-	Public Synlig(20) As Boolean
+	Public Synlig(ClassBasicInfo.AntalBilder) As Boolean
 	Public Created As Boolean
 
 	Public BgColor As Color
-	Public Ram(20) As Boolean
-	Public Trans(20) As Boolean
+	Public Ram(ClassBasicInfo.AntalBilder) As Boolean
+	Public Trans(ClassBasicInfo.AntalBilder) As Boolean
 
 	''' <summary>
 	''' The label is not serialized, so it is missing after deserialization; SetLastLabelProperties
@@ -462,7 +462,7 @@ Public Class ClassLaster
 	<NonSerialized()>
 	Public LastLabel As Label
 
-	Public Font_(20) As Font
+	Public Font_(ClassBasicInfo.AntalBilder) As Font
 	Public TextColor As Color
 
 	Public Decimals As Integer
@@ -532,10 +532,10 @@ Public Class ClassLaster
 		Decimals = 1
 		Created = False
 
-		LastLabelArea = New ClassPosAndSize(MyIndex, 20)
-		LastSetRutaArea = New ClassPosAndSize(MyIndex, 20)
+		LastLabelArea = New ClassPosAndSize(MyIndex, ClassBasicInfo.AntalBilder)
+		LastSetRutaArea = New ClassPosAndSize(MyIndex, ClassBasicInfo.AntalBilder)
 
-		For j As Integer = 0 To 20
+		For j As Integer = 0 To ClassBasicInfo.AntalBilder
 			With LastLabelArea
 				.LeftProc(j) = 10
 				.TopProc(j) = 10
