@@ -158,7 +158,7 @@ Public Class RegSignalInfoFormulär
     ''' are visible with the same conditions that UpdateInfoLabels uses to fill values.
     ''' </summary>
     Private Sub CalcStapelLimits()
-        Dim OnePercent As Single
+        Dim PlusFraction As Single
 
         ' Uses label centres as the ends of the scale; at design size the top is 9 + 13/2 = 15.5
         ' and the bottom is 208 - 13/2 = 201.5, which gives a StapelSize of 186.
@@ -167,12 +167,12 @@ Public Class RegSignalInfoFormulär
 
         StapelSize = StapelBottom - StapelTop
 
-        ' Despite its name, this is the fraction of the height that lies above zero: MaxLimit /
+        ' This is the fraction of the height that lies above zero: MaxLimit /
         ' (MaxLimit + |MinLimit|). With Max 100 and Min -100 it is 0.5; with Min 0 it is 1, so
         ' zero sits at the bottom. The sign of MinLimit does not matter because of the Abs.
-        OnePercent = RegModul.Reg.RegInfoSettings.MaxLimit / Math.Abs(RegModul.Reg.RegInfoSettings.MaxLimit + Math.Abs(RegModul.Reg.RegInfoSettings.MinLimit))
+        PlusFraction = RegModul.Reg.RegInfoSettings.MaxLimit / Math.Abs(RegModul.Reg.RegInfoSettings.MaxLimit + Math.Abs(RegModul.Reg.RegInfoSettings.MinLimit))
         ' Example: 186 * 0.5 + 15.5 = 108.5, which is stored as 108.
-        StapelZero = StapelSize * OnePercent + StapelTop
+        StapelZero = StapelSize * PlusFraction + StapelTop
         'Flytta nolla-shapes
         ZeroLineShape.Y1 = StapelZero
         ZeroLineShape.Y2 = StapelZero
