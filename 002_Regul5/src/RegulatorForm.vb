@@ -466,7 +466,7 @@ Partial Public Class RegulatorFormulär
     Private Sub RitaSkala(ByVal Typ As Integer)
         Dim myPen As System.Drawing.Pen = New System.Drawing.Pen(Reg.RegRutEgenskaper.Skal_farg)
         Dim xpos As Single
-        Dim startposy As Single
+        Dim startposx As Single
         Dim IY As Integer
 
         If Not IsShown Then Exit Sub
@@ -565,12 +565,12 @@ Partial Public Class RegulatorFormulär
 
 
             If n = 0 Or n = 5 Or n = 10 Then
-                startposy = xpos - Reg.Regulator(CInt(Me.Tag)).FnuttBredd * 2
+                startposx = xpos - Reg.Regulator(CInt(Me.Tag)).FnuttBredd * 2
             Else
-                startposy = xpos - Reg.Regulator(CInt(Me.Tag)).FnuttBredd
+                startposx = xpos - Reg.Regulator(CInt(Me.Tag)).FnuttBredd
             End If
             IY = Reg.Regulator(CInt(Me.Tag)).Fnutt_Y(n)
-            formGraphics.DrawLine(myPen, xpos, IY, startposy, IY) ' Draw fnuttar to screen.
+            formGraphics.DrawLine(myPen, xpos, IY, startposx, IY) ' Draw fnuttar to screen.
         Next
         ' The pen and the Graphics hold GDI+ resources and are released at the end of the call,
         ' since this runs on every redraw.
