@@ -1449,7 +1449,7 @@ Partial Public Class RegulatorFormulär
         metyplab = MET_Label.Left
         metslabsize = MO_Label.Width
         mealabsize = MET_Label.Width
-        MET_Label.Left = CInt(metloutx + CDbl(metslabsize / 2) - CDbl(mealabsize / 2))
+        MET_Label.Left = CInt(metloutx + metslabsize / 2 - mealabsize / 2)
     End Sub
 
     ''' <summary>
