@@ -1442,14 +1442,14 @@ Partial Public Class RegulatorFormulär
     ''' width 82 and MET width 90 give Left 180 + 41 − 45 = 176.
     ''' </summary>
     Public Sub CentreraMetLabel()
-        Dim metloutx As Integer
-        Dim metyplab As Integer
-        Dim metslabsize, mealabsize As Integer
-        metloutx = MO_Label.Left
-        metyplab = MET_Label.Left
-        metslabsize = MO_Label.Width
-        mealabsize = MET_Label.Width
-        MET_Label.Left = CInt(metloutx + metslabsize / 2 - mealabsize / 2)
+        Dim moxpos As Integer
+        Dim metxpos As Integer
+        Dim mobredd, metbredd As Integer
+        moxpos = MO_Label.Left
+        metxpos = MET_Label.Left
+        mobredd = MO_Label.Width
+        metbredd = MET_Label.Width
+        MET_Label.Left = CInt(moxpos + mobredd / 2 - metbredd / 2)
     End Sub
 
     ''' <summary>
