@@ -206,8 +206,7 @@ Public Class ClassRegulSound
         InitiateSound()
         IntSound = 1
         snd.Name = SoundAlias
-        Dim SoundName As String = SoundPathAndFileName
-        snd.Play(SoundName, False, CInt(10 * FixedVolume))
+        snd.Play(SoundPathAndFileName, False, CInt(10 * FixedVolume))
     End Sub
     ''' <summary>
     ''' Same sequence as PlaySoundOnce, but the device is told to loop.
@@ -219,8 +218,7 @@ Public Class ClassRegulSound
         InitiateSound()
         IntSound = 1
         snd.Name = SoundAlias
-        Dim SoundName As String = SoundPathAndFileName
-        snd.Play(SoundName, True, CInt(10 * FixedVolume))
+        snd.Play(SoundPathAndFileName, True, CInt(10 * FixedVolume))
     End Sub
     ''' <summary>
     ''' Same steps as PlaySoundRepeat.
@@ -232,8 +230,7 @@ Public Class ClassRegulSound
         InitiateSound()
         IntSound = 1
         snd.Name = SoundAlias
-        Dim SoundName As String = SoundPathAndFileName
-        snd.Play(SoundName, True, CInt(10 * FixedVolume))
+        snd.Play(SoundPathAndFileName, True, CInt(10 * FixedVolume))
     End Sub
     ''' <summary>
     ''' Uses the same once-per-loop guard as CheckStop, but doesn't store new loop counts, so it can
