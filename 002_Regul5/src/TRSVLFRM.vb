@@ -214,7 +214,7 @@ Public Class TRSVLFRM
         AnalogTextBox = CType(sender, TextBox)
         AString = AnalogTextBox.Text
         If IsNumeric(AString) Then
-            A = CInt(Math.Max(0, Math.Min(500, CDbl(AString))))
+            A = CInt(Math.Max(0, Math.Min(ClassblockListor.maxA, CDbl(AString))))
             TempKurva.Signummer = A
         End If
     End Sub
