@@ -208,14 +208,12 @@ Public Class TRSVLFRM
     ''' 500 after CInt rounding, so "-4" gives 0, "800" gives 500 and "12.7" gives 13.
     ''' </summary>
     Private Sub A_TextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim A As Integer
         Dim AString As String
         Dim AnalogTextBox As TextBox
         AnalogTextBox = CType(sender, TextBox)
         AString = AnalogTextBox.Text
         If IsNumeric(AString) Then
-            A = CInt(Math.Max(0, Math.Min(ClassblockListor.maxA, CDbl(AString))))
-            TempKurva.Signummer = A
+            TempKurva.Signummer = CInt(Math.Max(0, Math.Min(ClassblockListor.maxA, CDbl(AString))))
         End If
     End Sub
     ''' <summary>
@@ -394,12 +392,10 @@ Public Class TRSVLFRM
     ''' and "25" stores 10 while the box still shows 25.
     ''' </summary>
     Private Sub TjockTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TjockTextBox.TextChanged
-        Dim Tjocklek As Integer
         Dim TjockString As String
         TjockString = TjockTextBox.Text
         If IsNumeric(TjockString) Then
-            Tjocklek = CInt(Math.Max(1, Math.Min(10, CDbl(TjockString))))
-            TempKurva.Tjocklek = Tjocklek
+            TempKurva.Tjocklek = CInt(Math.Max(1, Math.Min(10, CDbl(TjockString))))
         End If
     End Sub
 #End Region
