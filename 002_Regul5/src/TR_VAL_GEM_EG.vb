@@ -239,20 +239,20 @@ Partial Public Class TR_VAL_GEM_EG
         Me.FontDialog1.ShowEffects = False
         Me.FontDialog1.AllowScriptChange = False
         Me.FontDialog1.ScriptsOnly = False
-        ' IntLink starts as the stored font so the dialog opens preselected, and it is replaced
+        ' NewFont starts as the stored font so the dialog opens preselected, and it is replaced
         ' only when the user confirms.
-        Dim IntLink As System.Drawing.Font = TrendSetup.Font_ti(BasicInfo.VBild)
-        Me.FontDialog1.Font = IntLink
+        Dim NewFont As System.Drawing.Font = TrendSetup.Font_ti(BasicInfo.VBild)
+        Me.FontDialog1.Font = NewFont
         MyDialogResult = Me.FontDialog1.ShowDialog
         If MyDialogResult <> Windows.Forms.DialogResult.Cancel Then
-            IntLink = Me.FontDialog1.Font
+            NewFont = Me.FontDialog1.Font
         Else
             Avbrytet = True
         End If
         If Avbrytet = False Then
-            TrendSetup.Font_ti(BasicInfo.VBild) = IntLink
+            TrendSetup.Font_ti(BasicInfo.VBild) = NewFont
             Me.Font_Y_titel_label.Text = BasicMethod.CreateFontInfo(TrendSetup.Font_ti(BasicInfo.VBild))
-            Font_Y_titel_label.Font = IntLink
+            Font_Y_titel_label.Font = NewFont
         End If
     End Sub
     ''' <summary>
@@ -265,8 +265,8 @@ Partial Public Class TR_VAL_GEM_EG
         Me.FontDialog1.ShowEffects = False
         Me.FontDialog1.AllowScriptChange = False
         Me.FontDialog1.ScriptsOnly = False
-        Dim IntLink As Font = TrendSetup.FontSkalor_Labels(BasicInfo.VBild)
-        Me.FontDialog1.Font = IntLink
+        Dim NewFont As Font = TrendSetup.FontSkalor_Labels(BasicInfo.VBild)
+        Me.FontDialog1.Font = NewFont
 
         MyDialogResult = Me.FontDialog1.ShowDialog
         If MyDialogResult <> Windows.Forms.DialogResult.Cancel Then
@@ -290,18 +290,18 @@ Partial Public Class TR_VAL_GEM_EG
         Me.FontDialog1.ShowEffects = False
         Me.FontDialog1.AllowScriptChange = False
         Me.FontDialog1.ScriptsOnly = False
-        Dim IntLink As Font = TrendSetup.FontTextrutor(BasicInfo.VBild)
-        Me.FontDialog1.Font = IntLink
+        Dim NewFont As Font = TrendSetup.FontTextrutor(BasicInfo.VBild)
+        Me.FontDialog1.Font = NewFont
         MyDialogResult = Me.FontDialog1.ShowDialog
         If MyDialogResult <> Windows.Forms.DialogResult.Cancel Then
-            IntLink = Me.FontDialog1.Font
+            NewFont = Me.FontDialog1.Font
         Else
             Avbrytet = True
         End If
         If Avbrytet = False Then
-            TrendSetup.FontTextrutor(BasicInfo.VBild) = IntLink
+            TrendSetup.FontTextrutor(BasicInfo.VBild) = NewFont
             Me.Font_text_label.Text = BasicMethod.CreateFontInfo(TrendSetup.FontTextrutor(BasicInfo.VBild))
-            Font_text_label.Font = IntLink
+            Font_text_label.Font = NewFont
         End If
 
     End Sub
