@@ -457,8 +457,7 @@ Partial Public Class TR_VAL_GEM_EG
        
         If IsNumeric(Y_max_text.Text) = True Then
             ' Convert.ToSingle parses with the current culture's number format.
-            Dim Temp As Single = Convert.ToSingle(Y_max_text.Text)
-            TrendSetup.YMax = Temp
+            TrendSetup.YMax = Convert.ToSingle(Y_max_text.Text)
 
         End If
 
@@ -469,8 +468,7 @@ Partial Public Class TR_VAL_GEM_EG
     Private Sub Y_min_text_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Y_min_text.TextChanged
 
         If IsNumeric(Y_min_text.Text) = True Then
-            Dim Temp As Single = Convert.ToSingle(Y_min_text.Text)
-            TrendSetup.YMin = Temp
+            TrendSetup.YMin = Convert.ToSingle(Y_min_text.Text)
 
         End If
 
@@ -633,8 +631,7 @@ Partial Public Class TR_VAL_GEM_EG
     ''' rejected. For example, 12 becomes 8 and 0 becomes 1.
     ''' </summary>
     Private Sub Ant_kurv_text_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ant_kurv_text.TextChanged
-        Dim Dummy As String = Ant_kurv_text.Text
-        If IsNumeric(Dummy) = True Then
+        If IsNumeric(Ant_kurv_text.Text) = True Then
             ' CInt rounds a decimal entry, so "2.5" stores 2 (round half to even).
             TrendSetup.AntalKurvor = CInt(Ant_kurv_text.Text)
         End If
