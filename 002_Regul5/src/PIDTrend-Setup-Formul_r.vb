@@ -495,11 +495,8 @@ Public Class PIDTrendSetupFormulär
     ''' validated independently of each other.
     ''' </summary>
     Private Sub Y_max_text_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Y_max_text.TextChanged
-        Dim Dummy As Single
-
         If IsNumeric(Y_max_text.Text) Then
-            Dummy = Convert.ToSingle(Y_max_text.Text)
-            PIDtestTemp.Ymax = Dummy
+            PIDtestTemp.Ymax = Convert.ToSingle(Y_max_text.Text)
         End If
     End Sub
 
@@ -508,10 +505,8 @@ Public Class PIDTrendSetupFormulär
     ''' Any numeric text is stored as Ymin with no range restriction.
     ''' </summary>
     Private Sub Y_min_text_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Y_min_text.TextChanged
-        Dim Dummy As Single
         If IsNumeric(Y_min_text.Text) Then
-            Dummy = Convert.ToSingle(Y_min_text.Text)
-            PIDtestTemp.Ymin = Dummy
+            PIDtestTemp.Ymin = Convert.ToSingle(Y_min_text.Text)
         End If
     End Sub
     ''' <summary>
