@@ -340,10 +340,10 @@ Public Class UtFormulär
 
     Private Sub UtFormulär_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DoubleClick
 
-        Dim B As New OutLimitsFormulär(Regnr)
+        Dim OutLimitsForm As New OutLimitsFormulär(Regnr)
         ' Modal, so this window waits; when focus returns, Activated re-runs PopulateForm and the
         ' limit labels pick up any changed limits.
-        B.ShowDialog()
+        OutLimitsForm.ShowDialog()
 
 
     End Sub
@@ -430,21 +430,21 @@ Public Class UtFormulär
 
 
     Private Sub UtMinLabel_Click(sender As Object, e As EventArgs) Handles UtMinLabel.Click
-        Dim B As New OutLimitsFormulär(Regnr)
-        B.ShowDialog()
+        Dim OutLimitsForm As New OutLimitsFormulär(Regnr)
+        OutLimitsForm.ShowDialog()
     End Sub
     Private Sub UtMaxLabel_Click(sender As Object, e As EventArgs) Handles UtMaxLabel.Click
-        Dim B As New OutLimitsFormulär(Regnr)
-        B.ShowDialog()
+        Dim OutLimitsForm As New OutLimitsFormulär(Regnr)
+        OutLimitsForm.ShowDialog()
     End Sub
     Private Sub GränsLabel1_Click(sender As Object, e As EventArgs) Handles GränsLabel1.Click
-        Dim B As New OutLimitsFormulär(Regnr)
-        B.ShowDialog()
+        Dim OutLimitsForm As New OutLimitsFormulär(Regnr)
+        OutLimitsForm.ShowDialog()
     End Sub
 
     Private Sub GränsLabel2_Click(sender As Object, e As EventArgs) Handles GränsLabel2.Click
-        Dim B As New OutLimitsFormulär(Regnr)
-        B.ShowDialog()
+        Dim OutLimitsForm As New OutLimitsFormulär(Regnr)
+        OutLimitsForm.ShowDialog()
     End Sub
 
     Private Sub ApplyImmediateCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles ApplyImmediateCheckBox.CheckedChanged
