@@ -1367,7 +1367,7 @@ Private Sub TrendChartFormulär_Load(ByVal sender As Object, ByVal e As System.E
         dc2 = gr_form.GetHdc
         BitBlt(dc1, 0, 0, _
             Me.ClientSize.Width, Me.ClientSize.Height, _
-            dc2, 0, 0, &HCC0020)
+            dc2, 0, 0, HuvudFormulär.SRCCOPY)
         gr_form.ReleaseHdc(dc2)
         gr_bm.ReleaseHdc(dc1)
         gr_bm.Dispose()
