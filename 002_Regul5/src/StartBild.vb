@@ -160,51 +160,29 @@ Public Class StartBild
         ProgramTypeLabel.Top = FormHeight / 5.4 - ProgramTypeLabel.Height / 2
     End Sub
     Private Sub PlaceCopyRight1Label1()
-        Dim LabelText As String
-
-        LabelText = "All kopiering förbjuden"
-
-
-        CopyRightLabel1.Text = LabelText
+        CopyRightLabel1.Text = "All kopiering förbjuden"
         CopyRightLabel1.Left = FormWidth / 2 - CopyRightLabel1.Width / 2
         CopyRightLabel1.Top = FormHeight / 2 - CopyRightLabel1.Height / 2
     End Sub
     Private Sub PlaceCopyRight1Label2()
-        Dim LabelText As String
-
-        LabelText = "© Jalvelin Automation HB"
-
-
-        CopyRightLabel2.Text = LabelText
+        CopyRightLabel2.Text = "© Jalvelin Automation HB"
         CopyRightLabel2.Left = FormWidth / 2 - CopyRightLabel2.Width / 2
         ' The address, start and counter-code rows below follow at fixed fractions of the height;
         ' for example, at 1040 pixels AdressLabel3 centres at 1040 / 1.3 = 800.
         CopyRightLabel2.Top = FormHeight / 1.8 - CopyRightLabel2.Height / 2
     End Sub
     Private Sub PlaceAdressLabel1()
-        Dim LabelText As String
-
-        LabelText = "Försäljning och distribution:"
-
-        AdressLabel1.Text = LabelText
+        AdressLabel1.Text = "Försäljning och distribution:"
         AdressLabel1.Left = FormWidth / 2 - AdressLabel1.Width / 2
         AdressLabel1.Top = FormHeight / 1.5 - AdressLabel1.Height / 2
     End Sub
     Private Sub PlaceAdressLabel2()
-        Dim LabelText As String
-
-        LabelText = "JALVELIN AUTOMATION HB  Exempelvägen 1  12345 Exempelstad"
-
-        AdressLabel2.Text = LabelText
+        AdressLabel2.Text = "JALVELIN AUTOMATION HB  Exempelvägen 1  12345 Exempelstad"
         AdressLabel2.Left = FormWidth / 2 - AdressLabel2.Width / 2
         AdressLabel2.Top = FormHeight / 1.4 - AdressLabel2.Height / 2
     End Sub
     Private Sub PlaceAdressLabel3()
-        Dim LabelText As String
-
-        LabelText = "WWW.JALVELIN.EXAMPLE  Tfn: 000 0000000"
-
-        AdressLabel3.Text = LabelText
+        AdressLabel3.Text = "WWW.JALVELIN.EXAMPLE  Tfn: 000 0000000"
         AdressLabel3.Left = FormWidth / 2 - AdressLabel3.Width / 2
         AdressLabel3.Top = FormHeight / 1.3 - AdressLabel3.Height / 2
     End Sub
