@@ -280,8 +280,7 @@ Public Class PIDSetFormulär
         VerkställKnapp.Height = CInt(VerkställKnapp_höjd * FormulärHöjd)
 
         Dim a As Single = VerkställKnapp.Font.Height
-        Dim StandardFont As New Font("Arial", VerkställKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        VerkställKnapp.Font = StandardFont
+        VerkställKnapp.Font = New Font("Arial", VerkställKnapp_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraDirButton()
@@ -292,8 +291,7 @@ Public Class PIDSetFormulär
         DirButton.Height = CInt(DirButton_höjd * FormulärHöjd)
 
         Dim a As Single = VerkställKnapp.Font.Height
-        Dim StandardFont As New Font("Arial", DirButton_höjd * FormulärHöjd, FontStyle.Bold)
-        DirButton.Font = StandardFont
+        DirButton.Font = New Font("Arial", DirButton_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraCloseKnapp()
@@ -305,8 +303,7 @@ Public Class PIDSetFormulär
         CloseKnapp.Text = "  Avbryt  "
 
         Dim a As Single = CloseKnapp.Font.Height
-        Dim StandardFont As New Font("Arial", CloseKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        CloseKnapp.Font = StandardFont
+        CloseKnapp.Font = New Font("Arial", CloseKnapp_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraOKKnapp()
@@ -318,8 +315,7 @@ Public Class PIDSetFormulär
         OKKnapp.Text = "     OK     "
 
         Dim a As Single = OKKnapp.Font.Height
-        Dim StandardFont As New Font("Arial", OKKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        OKKnapp.Font = StandardFont
+        OKKnapp.Font = New Font("Arial", OKKnapp_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraP_Label()
@@ -330,8 +326,7 @@ Public Class PIDSetFormulär
         P_Label.Height = CInt(P_Label_höjd * FormulärHöjd)
 
         Dim a As Single = P_Label.Font.Height
-        Dim StandardFont As New Font("Arial", P_Label_höjd * FormulärHöjd, FontStyle.Bold)
-        P_Label.Font = StandardFont
+        P_Label.Font = New Font("Arial", P_Label_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraP_Text()
@@ -342,8 +337,7 @@ Public Class PIDSetFormulär
         P_Text.Height = CInt(P_text_höjd * FormulärHöjd)
 
         Dim a As Single = P_Text.Font.Height
-        Dim StandardFont As New Font("Arial", P_text_höjd * FormulärHöjd, FontStyle.Bold)
-        P_Text.Font = StandardFont
+        P_Text.Font = New Font("Arial", P_text_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraI_Label()
@@ -361,8 +355,7 @@ Public Class PIDSetFormulär
         End If
 
         Dim a As Single = I_Label.Font.Height
-        Dim StandardFont As New Font("Arial", I_Label_höjd * FormulärHöjd, FontStyle.Bold)
-        I_Label.Font = StandardFont
+        I_Label.Font = New Font("Arial", I_Label_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraI_Text()
@@ -373,8 +366,7 @@ Public Class PIDSetFormulär
         I_Text.Height = CInt(I_text_höjd * FormulärHöjd)
 
         Dim a As Single = I_Text.Font.Height
-        Dim StandardFont As New Font("Arial", I_text_höjd * FormulärHöjd, FontStyle.Bold)
-        I_Text.Font = StandardFont
+        I_Text.Font = New Font("Arial", I_text_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraD_Label()
@@ -385,8 +377,7 @@ Public Class PIDSetFormulär
         D_Label.Height = CInt(D_Label_höjd * FormulärHöjd)
 
         Dim a As Single = D_Label.Font.Height
-        Dim StandardFont As New Font("Arial", D_Label_höjd * FormulärHöjd, FontStyle.Bold)
-        D_Label.Font = StandardFont
+        D_Label.Font = New Font("Arial", D_Label_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraD_Text()
@@ -397,8 +388,7 @@ Public Class PIDSetFormulär
         D_Text.Height = CInt(D_text_höjd * FormulärHöjd)
 
         Dim a As Single = D_Text.Font.Height
-        Dim StandardFont As New Font("Arial", D_text_höjd * FormulärHöjd, FontStyle.Bold)
-        D_Text.Font = StandardFont
+        D_Text.Font = New Font("Arial", D_text_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraFF_button()
@@ -409,8 +399,7 @@ Public Class PIDSetFormulär
         FF_Button.Height = CInt(FF_Button_höjd * FormulärHöjd)
 
         Dim a As Single = FF_Button.Font.Height
-        Dim StandardFont As New Font("Arial", FF_Button_höjd * FormulärHöjd, FontStyle.Bold)
-        FF_Button.Font = StandardFont
+        FF_Button.Font = New Font("Arial", FF_Button_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraFF_Text()
@@ -421,8 +410,7 @@ Public Class PIDSetFormulär
         FF_Text.Height = CInt(FF_text_höjd * FormulärHöjd)
 
         Dim a As Single = FF_Text.Font.Height
-        Dim StandardFont As New Font("Arial", FF_text_höjd * FormulärHöjd, FontStyle.Bold)
-        FF_Text.Font = StandardFont
+        FF_Text.Font = New Font("Arial", FF_text_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
 
