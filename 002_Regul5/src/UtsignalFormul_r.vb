@@ -156,8 +156,7 @@ Public Class UtFormulär
         Dim ChH As Single = VerkställKnapp.Font.Height
         ' The font's em size in points equals the control's pixel height, e.g. 0.04 × 395 = 15.8
         ' for both; any sizing style of this kind makes the text scale with the window.
-        Dim cF As New Font("Arial", VerkställKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        VerkställKnapp.Font = cF
+        VerkställKnapp.Font = New Font("Arial", VerkställKnapp_höjd * FormulärHöjd, FontStyle.Bold)
     End Sub
     Private Sub PlaceraCloseKnapp()
         CloseKnapp.Top = CloseKnapp_y * FormulärHöjd
@@ -166,8 +165,7 @@ Public Class UtFormulär
         CloseKnapp.Height = CloseKnapp_höjd * FormulärHöjd
         CloseKnapp.Text = "  Avbryt  "
         Dim ChH As Single = CloseKnapp.Font.Height
-        Dim cF As New Font("Arial", CloseKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        CloseKnapp.Font = cF
+        CloseKnapp.Font = New Font("Arial", CloseKnapp_höjd * FormulärHöjd, FontStyle.Bold)
 
     End Sub
     Private Sub PlaceraOKKnapp()
@@ -177,8 +175,7 @@ Public Class UtFormulär
         OKKnapp.Height = OKKnapp_höjd * FormulärHöjd
         OKKnapp.Text = "     OK     "
         Dim ChH As Single = OKKnapp.Font.Height
-        Dim cF As New Font("Arial", OKKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        OKKnapp.Font = cF
+        OKKnapp.Font = New Font("Arial", OKKnapp_höjd * FormulärHöjd, FontStyle.Bold)
     End Sub
     Private Sub PlaceraUttExtBox()
 
@@ -190,8 +187,7 @@ Public Class UtFormulär
         ' handler writes.
         UtTextBox.Text = RegForm(Regnr).FixaUtText(T_UtVärde, Regnr)
         Dim ChH As Single = UtTextBox.Font.Height
-        Dim cF As New Font("Arial", UtText_höjd * FormulärHöjd, FontStyle.Bold)
-        UtTextBox.Font = cF
+        UtTextBox.Font = New Font("Arial", UtText_höjd * FormulärHöjd, FontStyle.Bold)
     End Sub
     Private Sub PlaceraGränsLabel1()
 
@@ -201,8 +197,7 @@ Public Class UtFormulär
         GränsLabel1.Height = Gränslabel_Höjd * FormulärHöjd
 
         Dim ChH As Single = GränsLabel1.Font.Height
-        Dim cF As New Font("Arial", Gränslabel_Höjd * FormulärHöjd, FontStyle.Regular)
-        GränsLabel1.Font = cF
+        GränsLabel1.Font = New Font("Arial", Gränslabel_Höjd * FormulärHöjd, FontStyle.Regular)
 
     End Sub
     Private Sub PlaceraGränsLabel2()
@@ -213,8 +208,7 @@ Public Class UtFormulär
         GränsLabel2.Height = Gränslabel_Höjd * FormulärHöjd
 
         Dim ChH As Single = GränsLabel1.Font.Height
-        Dim cF As New Font("Arial", Gränslabel_Höjd * FormulärHöjd, FontStyle.Regular)
-        GränsLabel2.Font = cF
+        GränsLabel2.Font = New Font("Arial", Gränslabel_Höjd * FormulärHöjd, FontStyle.Regular)
 
     End Sub
     Private Sub PlaceraUtScroll()
