@@ -813,12 +813,10 @@ Partial Public Class RegulatorFormulär
     ''' </summary>
     Private Sub PlaceraMO_Label()
 
-        Dim newFont As System.Drawing.Font
         If Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerHeightInPix <= 0 Then Exit Sub
         MO_Label.Top = CInt(Mo_label_y * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerHeightInPix)
         MO_Label.Left = CInt(Mo_label_x * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerWidthInPix)
-        newFont = New Font("Arial", Mo_label_hojd * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerHeightInPix, FontStyle.Bold)
-        MO_Label.Font = newFont
+        MO_Label.Font = New Font("Arial", Mo_label_hojd * Reg.Regulator(CInt(Me.Tag)).RegAreaPosAndSize.GetRegRutaInnerHeightInPix, FontStyle.Bold)
     End Sub
 
     ''' <summary>
