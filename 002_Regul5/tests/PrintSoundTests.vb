@@ -66,7 +66,7 @@ Public Class PrintSoundTests
             Sub(h)
                 Dim g As New GrafikListaFormulär
                 g.Show()
-                StartMenuTests.Dialogs(Sub() g.PrintButton.PerformClick(), Sub(f) CType(f.AcceptButton, Button).PerformClick())
+                StartMenuTests.Dialogs(Sub() g.PrintButton.PerformClick(), Sub(f) f.AcceptButton.PerformClick())
                 g.Dispose()
             End Sub) > 1000)
     End Sub
