@@ -47,7 +47,7 @@ Public Class IOCardTests
         IOCommand.NbrOfADSamplesToAvg = 2
         IOCommand.Connected = False : IOCommand.ConnectFailed = False
         ReDim IOCommand.DAValuesPrev(4)     ' nothing sent to the card yet
-        For n As Integer = 1 To 500
+        For n As Integer = 1 To ClassblockListor.BlocklistMax
             BlockLista.Block(n).Btyp = 0
         Next
         BlockLista.UpdateRateSetP = 10
@@ -275,7 +275,7 @@ Public Class IOCardTests
     <Fact>
     Public Sub IOSetupTakesTheAnalogInputOfASubroutine()
         LoadConfiguration()
-        For n As Integer = 1 To 500
+        For n As Integer = 1 To ClassblockListor.BlocklistMax
             BlockLista.Block(n).Btyp = 0
         Next
         BlockLista.NumberOfSubs = 1
