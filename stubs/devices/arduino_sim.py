@@ -106,8 +106,7 @@ def report():
 
 buf = b""
 while True:
-    timeout = 0.05
-    r, _, _ = select.select([master], [], [], timeout)
+    r, _, _ = select.select([master], [], [], 0.05)
     if r:
         try:
             buf += os.read(master, 4096)
