@@ -42,7 +42,7 @@ Public Class IOCardTests
         ConfigKorttyp = IOCommand.IO_Korttyp
         BasicInfo.JALVELIN_PC = True
         IOCommand.IO_Korttyp = Korttyp
-        IOCommand.ShowIOStatusForm = (Korttyp = 3)
+        IOCommand.ShowIOStatusForm = (Korttyp = IOKorttyper.Velleman)
         IOCommand.Infotid = 0.2
         IOCommand.NbrOfADSamplesToAvg = 2
         IOCommand.Connected = False : IOCommand.ConnectFailed = False
@@ -98,7 +98,7 @@ Public Class IOCardTests
 
     <Fact>
     Public Sub K8061WorkerStartedByTheMainPageLoopsTheAnalogOutputBackAndShowsItsStatus()
-        Dim Huvud As HuvudFormulär = StartMainPage(3, 25, 24)
+        Dim Huvud As HuvudFormulär = StartMainPage(IOKorttyper.Velleman, 25, 24)
         Try
             Assert.True(BGWorkerForm.BackgroundWorker1.IsBusy)
             ' 50 % out: 50 * 2.56 * 0.76 + 48.7 = 146 on D/A 1, read back as 146 * 1023 / 255 = 585,
@@ -119,7 +119,7 @@ Public Class IOCardTests
 
     <Fact>
     Public Sub K8061InputsListedOutOfChannelOrderEachReadTheirOwnChannel()
-        Dim Huvud As HuvudFormulär = StartMainPage(3, 25, 24)
+        Dim Huvud As HuvudFormulär = StartMainPage(IOKorttyper.Velleman, 25, 24)
         Try
             ' Channel 2 listed first, into A(4), then channel 1 into A(2); A(3) = 20 goes out on D/A 2.
             With BlockLista.Block(2) : .Ipar1 = 2 : .Ipar2 = 4 : End With
@@ -157,7 +157,7 @@ Public Class IOCardTests
 
     <Fact>
     Public Sub ArduinoStatusPanelShowsTheValuesBelowTheMenuAndClosesWithStängOrTheMenu()
-        Dim Huvud As HuvudFormulär = StartMainPage(4, 78, 77, 0)
+        Dim Huvud As HuvudFormulär = StartMainPage(IOKorttyper.Arduinokort, 78, 77, 0)
         Try
             Dim Status As ArduinoBGFormulär = Arduino.ArduinoBGForm
             Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
@@ -190,7 +190,7 @@ Public Class IOCardTests
                                         End Function,
                 Sub(h)
                     ConfigKorttyp = IOCommand.IO_Korttyp
-                    IOCommand.IO_Korttyp = 4
+                    IOCommand.IO_Korttyp = IOKorttyper.Arduinokort
                     IOCommand.ShowIOStatusForm = False
                     h.HjälpToolstripSubMenuItem(4).PerformClick()
                     Arduino.ArduinoBGForm.CloseButton.PerformClick()
@@ -208,7 +208,7 @@ Public Class IOCardTests
 
     <Fact>
     Public Sub PropellerStatusPanelComesAndGoesWithTheMenu()
-        Dim Huvud As HuvudFormulär = StartMainPage(6, 78, 77, 0)
+        Dim Huvud As HuvudFormulär = StartMainPage(IOKorttyper.Propeller, 78, 77, 0)
         Try
             PropBGSerialform = New Regul5.SimpleSerial.PropellerBGSerialForm
             Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
@@ -227,7 +227,7 @@ Public Class IOCardTests
         BasicInfo.JALVELIN_PC = True
         Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
         Try
-            IOCommand.IO_Korttyp = 4
+            IOCommand.IO_Korttyp = IOKorttyper.Arduinokort
             Arduino = New ClassArduino
             Io.Show()
             For Each Line As String In {"ConfigReceived", "Ready", "B31", "W1234"}
@@ -249,7 +249,7 @@ Public Class IOCardTests
         Dim Board As Process = StartBoard("arduino_sim.py", "/dev/ttyACM10", Setting)
         LoadConfiguration()
         BasicInfo.JALVELIN_PC = True
-        IOCommand.IO_Korttyp = 4
+        IOCommand.IO_Korttyp = IOKorttyper.Arduinokort
         Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
         Try
             Io.Show()
@@ -295,7 +295,7 @@ Public Class IOCardTests
         Dim Board As Process = StartBoard("propeller_sim.py", "/dev/ttyUSB10", Setting)
         LoadConfiguration()
         BasicInfo.JALVELIN_PC = True
-        IOCommand.IO_Korttyp = 6
+        IOCommand.IO_Korttyp = IOKorttyper.Propeller
         IOCommand.ShowIOStatusForm = False
         PropBGSerialform = Nothing
         Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
@@ -327,7 +327,7 @@ Public Class IOCardTests
         Dim Huvud As HuvudFormulär = Nothing
         Try
             Assert.Equal("SERIALPORT_DESCRIPTIONS=/dev/ttyACM9=Arduino Uno", Setting)
-            Huvud = StartMainPage(4, 78, 77)
+            Huvud = StartMainPage(IOKorttyper.Arduinokort, 78, 77)
             Assert.Equal(0, ArduinoStartSequenceIndex)
             Assert.True(Pump(Function() Arduino.StartTimer Is Nothing, 20), "step " & ArduinoStartSequenceIndex)
             Assert.True(IOCommand.Connected)
@@ -349,7 +349,7 @@ Public Class IOCardTests
         Dim Board As Process = StartBoard("propeller_sim.py", "/dev/ttyUSB9", Setting)
         Dim Huvud As HuvudFormulär = Nothing
         Try
-            Huvud = StartMainPage(6, 78, 77)
+            Huvud = StartMainPage(IOKorttyper.Propeller, 78, 77)
             Assert.True(Pump(Function() PropellerStartSequenceIndex = -1 AndAlso Huvud.BlockTimer.Enabled, 20), "step " & PropellerStartSequenceIndex)
             Assert.Equal("/dev/ttyUSB9", Arduino.selPort)
             Assert.True(PropBGSerialform.SerialPort1.IsOpen)
