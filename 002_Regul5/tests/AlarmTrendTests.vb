@@ -12,7 +12,7 @@ Public Class AlarmTrendTests
         RegulatorObjekt.CreateLarmLista()
         RegForm(1) = New RegulatorFormulär(1)
         With Reg.Regulator(1)
-            .RegTyp = 2 : .Used = True : .KretsNamn = "LIC-01"
+            .RegTyp = RegulatorTypeEnum.PID_Reg : .Used = True : .KretsNamn = "LIC-01"
             .LågLarm = 20 : .HögLarm = 80 : .Ärvärde = 50
         End With
         Global.Regul5.My.MyProject.Forms.HuvudFormulär.LarmfönstertoolstripMenuItem = New ToolStripMenuItem

@@ -360,7 +360,7 @@ Public Class PIDTests
         Dim savedPBand = RegModul.Reg.PBandUsed
         If RegModul.RegForm(n) Is Nothing Then RegModul.RegForm(n) = New RegulatorFormulär(n)
         Dim r As New ClassRegulator(n)
-        r.RegTyp = 2 : r.Gain = 2 : r.Itid = 0 : r.Dtid = 0 : r.DR_status = 1
+        r.RegTyp = RegulatorTypeEnum.PID_Reg : r.Gain = 2 : r.Itid = 0 : r.Dtid = 0 : r.DR_status = 1
         r.UtMin = 0 : r.UtMax = 100 : r.Börvärde = 50 : r.Ärvärde = 60
         RegModul.Reg.Regulator(n) = r
         RegModul.Reg.PBandUsed = False
