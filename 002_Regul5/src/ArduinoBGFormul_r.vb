@@ -3,7 +3,7 @@ Imports System.IO.Ports
 Imports System.Threading
 Imports System.Text
 Imports System.Math
-Imports Softgroup.Resize
+Imports Softgroup.NetResize
 Imports RegModul
 Imports Adda_Globals_Module
 

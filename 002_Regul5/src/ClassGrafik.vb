@@ -3,7 +3,7 @@ Imports System.Drawing.Imaging
 Imports System.Drawing.Text
 Imports System.IO
 Imports System.Windows.Forms
-Imports Softgroup.CtrlResizer
+Imports Softgroup.NetResize
 Imports System.Math
 
 

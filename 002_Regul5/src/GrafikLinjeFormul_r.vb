@@ -1,4 +1,4 @@
-Imports Microsoft.VisualBasic.PowerPacks.Vs
+Imports Microsoft.VisualBasic.PowerPacks
 
 
 ''' <summary>

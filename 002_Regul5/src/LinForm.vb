@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Math
-Imports QCChart2D
+Imports com.quinncurtis.chart2dnet
 Imports System.Windows.Forms.DataVisualization
 Partial Public Class LinForm
     Inherits System.Windows.Forms.Form

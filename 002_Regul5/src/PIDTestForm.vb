@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports QCRTGNet.QCRTGraph
+Imports com.quinncurtis.rtgraphnet
 Imports System.Drawing.Printing
 
 Partial Public Class PIDTestFormulär

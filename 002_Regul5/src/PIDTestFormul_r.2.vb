@@ -7,7 +7,7 @@ Imports Microsoft.VisualBasic.CallType
 Imports System.Drawing.Drawing2D
 Imports System.Math
 Imports com.quinncurtis.chart2dnet
-Imports com.quinncurtis.chartrt2dnet
+Imports com.quinncurtis.rtgraphnet
 
 
 Partial Public Class PIDTestFormulär

@@ -1,9 +1,9 @@
 Imports System.Math
-Imports QCRTGraphNet
+Imports com.quinncurtis.rtgraphnet
 Imports Regul5.RegulatorObjekt
 Imports Regul5.StorlekModule
 Imports Regul5.Loggfil_modul
-Imports Softgroup.NetResize40
+Imports Softgroup.NetResize
 Imports System.Net.Mail
 Imports System.net
 Imports System.Security.Cryptography

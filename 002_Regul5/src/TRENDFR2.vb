@@ -2,7 +2,7 @@ Imports System.Drawing.Point
 Imports System.Drawing.Printing
 Imports System.Runtime.InteropServices
 Imports com.quinncurtis.chart2dnet
-Imports com.quinncurtis.realtimechart2dnet
+Imports com.quinncurtis.rtgraphnet
 
 ''' <summary>
 ''' A window bound to one trend, whose index TrendNr selects every setting in RegModul.Trend. The
