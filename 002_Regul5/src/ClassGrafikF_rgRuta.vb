@@ -64,7 +64,7 @@ Public Class ClassGrafikFärgRuta
     Public Ratio As Single = 0
 
     ''' <summary>
-    ''' Used as the upper clamp for the signal value, giving an input range of 0 to 100.
+    ''' The colour timer's interval in milliseconds (ClassGrafik sets ColorTimer.Interval from it).
     ''' </summary>
     Public Const TimerInterval As Single = 100
 
@@ -182,7 +182,7 @@ Public Class ClassGrafikFärgRuta
 
         ' Clamping to 0 to 100 keeps the colour position between the first and last configured
         ' colour.
-        If Temp > TimerInterval Then Temp = TimerInterval
+        If Temp > 100 Then Temp = 100
         If Temp < 0 Then Temp = 0
 
         ' The fractional result splits into a colour index and a blend fraction: with 5 colours
