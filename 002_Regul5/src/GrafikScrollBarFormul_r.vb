@@ -659,11 +659,11 @@ Public Class GrafikScrollBarFormulär
         ' Get graphics form the event handler 
         Dim g As Graphics = e.Graphics
         Dim myPen As Pen = Pens.Black
-        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox1.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 0, 5, 0, GroupBox1.ClientRectangle.Height - 2)
         g.DrawLine(myPen, 0, 5, 10, 5)
-        g.DrawLine(myPen, 50, 5, CInt(GroupBox1.ClientRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(GroupBox1.ClientRectangle.Width - 2), 5, CInt(GroupBox1.ClientRectangle.Width - 2), (GroupBox1.ClientRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(GroupBox1.ClientRectangle.Width - 2), (GroupBox1.ClientRectangle.Height - 2), 0, CInt(GroupBox1.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 50, 5, GroupBox1.ClientRectangle.Width - 2, 5)
+        g.DrawLine(myPen, GroupBox1.ClientRectangle.Width - 2, 5, GroupBox1.ClientRectangle.Width - 2, (GroupBox1.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, GroupBox1.ClientRectangle.Width - 2, (GroupBox1.ClientRectangle.Height - 2), 0, GroupBox1.ClientRectangle.Height - 2)
     End Sub
 
     ''' <summary>
@@ -710,11 +710,11 @@ Public Class GrafikScrollBarFormulär
     Private Sub GroupBox2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox2.Paint
         Dim g As Graphics = e.Graphics
         Dim myPen As Pen = Pens.Black
-        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox2.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 0, 5, 0, GroupBox2.ClientRectangle.Height - 2)
         g.DrawLine(myPen, 0, 5, 10, 5)
-        g.DrawLine(myPen, 102, 5, CInt(GroupBox2.ClientRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(GroupBox2.ClientRectangle.Width - 2), 5, CInt(GroupBox2.ClientRectangle.Width - 2), CInt(GroupBox2.ClientRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(GroupBox2.ClientRectangle.Width - 2), CInt(GroupBox2.ClientRectangle.Height - 2), 0, CInt(GroupBox2.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 102, 5, GroupBox2.ClientRectangle.Width - 2, 5)
+        g.DrawLine(myPen, GroupBox2.ClientRectangle.Width - 2, 5, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2)
+        g.DrawLine(myPen, GroupBox2.ClientRectangle.Width - 2, GroupBox2.ClientRectangle.Height - 2, 0, GroupBox2.ClientRectangle.Height - 2)
     End Sub
 
     ''' <summary>
@@ -723,11 +723,11 @@ Public Class GrafikScrollBarFormulär
     Private Sub GroupBox3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox3.Paint
         Dim g As Graphics = e.Graphics
         Dim myPen As Pen = Pens.Black
-        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox3.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 0, 5, 0, GroupBox3.ClientRectangle.Height - 2)
         g.DrawLine(myPen, 0, 5, 5, 5)
-        g.DrawLine(myPen, 55, 5, CInt(GroupBox3.ClientRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(GroupBox3.ClientRectangle.Width - 2), 5, CInt(GroupBox3.ClientRectangle.Width - 2), CInt(GroupBox3.ClientRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(GroupBox3.ClientRectangle.Width - 2), CInt(GroupBox3.ClientRectangle.Height - 2), 0, CInt(GroupBox3.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 55, 5, GroupBox3.ClientRectangle.Width - 2, 5)
+        g.DrawLine(myPen, GroupBox3.ClientRectangle.Width - 2, 5, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2)
+        g.DrawLine(myPen, GroupBox3.ClientRectangle.Width - 2, GroupBox3.ClientRectangle.Height - 2, 0, GroupBox3.ClientRectangle.Height - 2)
     End Sub
 
     ''' <summary>
@@ -736,11 +736,11 @@ Public Class GrafikScrollBarFormulär
     Private Sub GroupBox4_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox4.Paint
         Dim g As Graphics = e.Graphics
         Dim myPen As Pen = Pens.Black
-        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox4.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 0, 5, 0, GroupBox4.ClientRectangle.Height - 2)
         g.DrawLine(myPen, 0, 5, 5, 5)
-        g.DrawLine(myPen, 35, 5, CInt(GroupBox4.ClientRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(GroupBox4.ClientRectangle.Width - 2), 5, CInt(GroupBox4.ClientRectangle.Width - 2), CInt(GroupBox4.ClientRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(GroupBox4.ClientRectangle.Width - 2), CInt(GroupBox4.ClientRectangle.Height - 2), 0, CInt(GroupBox4.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 35, 5, GroupBox4.ClientRectangle.Width - 2, 5)
+        g.DrawLine(myPen, GroupBox4.ClientRectangle.Width - 2, 5, GroupBox4.ClientRectangle.Width - 2, GroupBox4.ClientRectangle.Height - 2)
+        g.DrawLine(myPen, GroupBox4.ClientRectangle.Width - 2, GroupBox4.ClientRectangle.Height - 2, 0, GroupBox4.ClientRectangle.Height - 2)
     End Sub
 
     ''' <summary>
@@ -749,11 +749,11 @@ Public Class GrafikScrollBarFormulär
     Private Sub GroupBox5_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox5.Paint
         Dim g As Graphics = e.Graphics
         Dim myPen As Pen = Pens.Black
-        g.DrawLine(myPen, 0, 5, 0, CInt(GroupBox5.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 0, 5, 0, GroupBox5.ClientRectangle.Height - 2)
         g.DrawLine(myPen, 0, 5, 5, 5)
-        g.DrawLine(myPen, 55, 5, CInt(GroupBox5.ClientRectangle.Width - 2), 5)
-        g.DrawLine(myPen, CInt(GroupBox5.ClientRectangle.Width - 2), 5, CInt(GroupBox5.ClientRectangle.Width - 2), CInt(GroupBox5.ClientRectangle.Height - 2))
-        g.DrawLine(myPen, CInt(GroupBox5.ClientRectangle.Width - 2), CInt(GroupBox5.ClientRectangle.Height - 2), 0, CInt(GroupBox5.ClientRectangle.Height - 2))
+        g.DrawLine(myPen, 55, 5, GroupBox5.ClientRectangle.Width - 2, 5)
+        g.DrawLine(myPen, GroupBox5.ClientRectangle.Width - 2, 5, GroupBox5.ClientRectangle.Width - 2, GroupBox5.ClientRectangle.Height - 2)
+        g.DrawLine(myPen, GroupBox5.ClientRectangle.Width - 2, GroupBox5.ClientRectangle.Height - 2, 0, GroupBox5.ClientRectangle.Height - 2)
     End Sub
 
     ''' <summary>
@@ -951,7 +951,7 @@ Public Class GrafikScrollBarFormulär
         Grafik.AddScrollBarObjectToList(MyGrafikScrollBarObjekt, BasicInfo.VBild)
         HuvudFormulär.Controls.Remove(MyGrafikScrollBarObjekt.ScrollBarPanel)
         Dim Antal As Integer
-        Antal = CType(Grafik.Grafiklista(BasicInfo.VBild).Count, Integer)
+        Antal = Grafik.Grafiklista(BasicInfo.VBild).Count
         Grafik.CreateAndPlaceScrollBarPanel(Grafik.Grafiklista(BasicInfo.VBild).Item(Antal - 1))
 
         Me.Dispose()
@@ -1237,7 +1237,7 @@ Public Class GrafikScrollBarFormulär
     ''' step.
     ''' </summary>
     Private Sub IndikatorCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndikatorCheckBox.CheckedChanged
-        MyGrafikScrollBarObjekt.Indikator = CType(IndikatorCheckBox.Checked, Boolean)
+        MyGrafikScrollBarObjekt.Indikator = IndikatorCheckBox.Checked
         SetGroupBox4and5()
     End Sub
 
@@ -1259,7 +1259,7 @@ Public Class GrafikScrollBarFormulär
     ''' timer.
     ''' </summary>
     Private Sub OwnTimerUsedCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OwnTimerUsedCheckBox.CheckedChanged
-        MyGrafikScrollBarObjekt.OwnTimerUsed = CType(OwnTimerUsedCheckBox.Checked, Boolean)
+        MyGrafikScrollBarObjekt.OwnTimerUsed = OwnTimerUsedCheckBox.Checked
         PopulateForm()
     End Sub
 
