@@ -179,7 +179,7 @@ Public Class GrafikRotameterFormulär
         Dim RadioSpace As Single
         Dim RadioButtonIndex As Integer
         Dim SigTypBoxFontHeight As Single = CSng(GroupBox5.Font.Height / 2)
-        Dim GroupBoxAvailableHeight As Single = CSng(GroupBox5.ClientRectangle.Height * 0.95 - CSng(SigTypBoxFontHeight))
+        Dim GroupBoxAvailableHeight As Single = CSng(GroupBox5.ClientRectangle.Height * 0.95 - SigTypBoxFontHeight)
         Dim GroupBoxWidth As Single = GroupBox5.ClientRectangle.Width
         RadioSpace = CSng(GroupBoxAvailableHeight / 4)
         RadioHeight = CSng(RadioSpace * 0.65)
@@ -335,7 +335,7 @@ Public Class GrafikRotameterFormulär
         Dim SigTypBoxFontHeight As Single = CSng(GroupBox1.Font.Height / 2)
         Dim GroupBoxLeft As Single = GroupBox1.Left
         Dim GroupBoxTop As Single = GroupBox1.Top
-        Dim GroupBoxAvailableHeight As Single = CSng(GroupBox1.ClientRectangle.Height * 0.95 - CSng(SigTypBoxFontHeight))
+        Dim GroupBoxAvailableHeight As Single = CSng(GroupBox1.ClientRectangle.Height * 0.95 - SigTypBoxFontHeight)
         Dim GroupBoxWidth As Single = GroupBox1.ClientRectangle.Width
         RadioSpace = CSng(GroupBoxAvailableHeight / 6)
         RadioHeight = CSng(RadioSpace * 0.65)
@@ -469,7 +469,7 @@ Public Class GrafikRotameterFormulär
         Dim RadioSpace As Single
         Dim RadioButtonIndex As Integer
         Dim SigTypBoxFontHeight As Single = CSng(GroupBox2.Font.Height / 2)
-        Dim GroupBoxAvailableHeight As Single = CSng(GroupBox2.ClientRectangle.Height * 0.95 - CSng(SigTypBoxFontHeight))
+        Dim GroupBoxAvailableHeight As Single = CSng(GroupBox2.ClientRectangle.Height * 0.95 - SigTypBoxFontHeight)
         Dim GroupBoxWidth As Single = GroupBox2.ClientRectangle.Width
         RadioSpace = CSng(GroupBoxAvailableHeight / 8)
         RadioHeight = CSng(RadioSpace * 0.65)
