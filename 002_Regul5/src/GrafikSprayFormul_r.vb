@@ -1399,7 +1399,7 @@ Public Class GrafikSprayFormulär
         If IsNumeric(TestText) Then
             Svar = CSng(TestText)
             If Svar >= 0 And Svar <= 100 Then
-                MyGrafikSprayObjekt.MaxLevelRel = CSng(Svar)
+                MyGrafikSprayObjekt.MaxLevelRel = Svar
                 MyGrafikSprayObjekt.MaxlevelP = CInt(CSng(Svar / 100) * MyGrafikSprayObjekt.HeightP)
 
                 MyGrafikSprayObjekt.ConvertSprayAreaToRel()
