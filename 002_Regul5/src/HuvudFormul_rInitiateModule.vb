@@ -37,7 +37,7 @@ Module HuvudformulärInitiateModule
             ' be mapped back to Reg.Regulator(Index).
             RegForm(Index) = New RegulatorFormulär(Index)
             RegForm(Index).MdiParent = HuvudFormulär
-            RegForm(Index).Tag = CObj(Index)
+            RegForm(Index).Tag = Index
             ' Kolla om invisibel och gömmm        
             For i = 1 To 20
                Reg.Regulator(Index).Placerad = False
