@@ -288,7 +288,7 @@ Public Class HMeny
 
     End Sub
     Private Sub ConfigViewButton_Click(sender As Object, e As EventArgs) Handles ConfigViewButton.Click
-        RegModul.BasicInfo.PMode = 2
+        RegModul.BasicInfo.PMode = ProgramModes.Configuration
         ' VBild 0 is replaced by 1 before the main form is shown, since PID_Button_Click leaves it
         ' at 0.
         If RegModul.BasicInfo.VBild = 0 Then
@@ -320,7 +320,7 @@ Public Class HMeny
         ' Sets PMode to 1, rebuilds the block list, the block subroutines and the loads in that
         ' order, and zeroes TickStart, ADCounter and GångTid. All of this happens before the main
         ' form opens modally.
-        RegModul.BasicInfo.PMode = 1
+        RegModul.BasicInfo.PMode = ProgramModes.Driftläge
         Call RegModul.Blocks.InitBlockList()
         Call RegModul.BlocksSub.InitBlockListSubs()
         Call RegModul.LastInfo.InitLaster()

@@ -357,7 +357,7 @@ Public Class HuvudFormulär
 
         Next LocalBild
         ' Store binruta area
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = ProgramModes.Configuration Then
 
 
             ' Runs only when PMode is 2. It stores the indicator-box areas for the old page and

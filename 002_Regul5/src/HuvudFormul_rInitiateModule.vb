@@ -183,7 +183,7 @@ Module HuvudformulärInitiateModule
          ' PMode 1 is run mode. Under NIVE_PC the block timer starts only if the I/O object for
          ' the chosen card type exists: K8061 for type 3, which first builds its AD list, and
          ' Arduino for types 4 and 5. Without NIVE_PC it always starts.
-         If BasicInfo.PMode = 1 Then   ' Körning
+         If BasicInfo.PMode = ProgramModes.Driftläge Then   ' Körning
             If BasicInfo.JALVELIN_PC Then
                If IOCommand.IO_Korttyp = 3 Then
                   If K8061 Is Nothing = False Then
@@ -252,7 +252,7 @@ Module HuvudformulärInitiateModule
             HuvudFormulär.InitiateAlarmSound()
          End If
 
-         If BasicInfo.PMode = 1 Then
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
             ' The alarm timer runs only in run mode, and only after its interval and the alarm
             ' sound have been set up above.
             HuvudFormulär.AlarmTimer.Enabled = True
@@ -313,7 +313,7 @@ Module HuvudformulärInitiateModule
 
       label = (CType(sender, Label))
       With HuvudFormulär
-         If BasicInfo.PMode = 1 Then
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
             Exit Sub
          End If
          LastIndex = CInt(label.Tag)
@@ -407,7 +407,7 @@ Module HuvudformulärInitiateModule
       Dim label As Label
       label = (CType(sender, Label))
       With HuvudFormulär
-         If BasicInfo.PMode = 1 Then
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
             Exit Sub
          End If
          LastIndex = CInt(label.Tag)
@@ -429,7 +429,7 @@ Module HuvudformulärInitiateModule
       Dim RezizeCursor As Boolean = False
       b = (CType(sender, Button))
       With HuvudFormulär
-         If BasicInfo.PMode = 1 Then
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
             Exit Sub
          End If
          BinButtonIndex = CInt(b.Tag)
@@ -478,11 +478,11 @@ Module HuvudformulärInitiateModule
       b = (CType(sender, Button))
       With HuvudFormulär
          i = CInt(b.Tag)
-         If BasicInfo.PMode = 1 Then
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
             BinKnapp(i).SetKnappStatus()
             Exit Sub
          Else
-            If (BasicInfo.PMode = 2) AndAlso (e.Button = Windows.Forms.MouseButtons.Right) Then
+            If (BasicInfo.PMode = ProgramModes.Configuration) AndAlso (e.Button = Windows.Forms.MouseButtons.Right) Then
                Dim BinKnappSetFormulär As New KnappSetFormulär(i, BasicInfo.VBild)
                BinKnappSetFormulär.ShowDialog()
                Exit Sub
@@ -525,7 +525,7 @@ Module HuvudformulärInitiateModule
       Dim b As Button
       b = (CType(sender, Button))
       With HuvudFormulär
-         If BasicInfo.PMode = 1 Then
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
             Exit Sub
          End If
          Dim i As Int32 = CInt(b.Tag)
@@ -544,7 +544,7 @@ Module HuvudformulärInitiateModule
       Dim b As Button
       b = (CType(sender, Button))
       With HuvudFormulär
-         If BasicInfo.PMode = 1 Then
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
             Exit Sub
          End If
          Dim i As Int32 = CInt(b.Tag)

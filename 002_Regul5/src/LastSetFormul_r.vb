@@ -45,7 +45,7 @@ Public Class LastSetFormulär
         YPos = LastInfo.Last(LastNr).LastLabelArea.GetLastRutaTopPosInPix(BasicInfo.VBild)
 
         'Fullversion Lastsetformulär
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = ProgramModes.Configuration Then
             MoreButton.Visible = True       'Visa mer knappen
             XYLabel.Visible = True          'X och Y position
             XTextBox.Visible = True
@@ -167,7 +167,7 @@ Public Class LastSetFormulär
         LastInfo.Last(LastNr).Startvärde = LastVärdeRaw
         LastInfo.Last(LastNr).Decimals = Decimals                               'Antal decimaler
         ' Only PMode 1 sets the timer here. In other modes only the checkbox handler switches it.
-        If BasicInfo.PMode = 1 Then
+        If BasicInfo.PMode = ProgramModes.Driftläge Then
             HuvudFormulär.LastTimer(LastNr).Enabled = LastAuto                       'Ställ in autoldags
         End If
         ' Runs last, so the label is set up from the values just stored.
@@ -231,7 +231,7 @@ Public Class LastSetFormulär
         LastInfo.Last(LastNr).Värde = LastVärdeRaw                               'Spara värdet
         LastInfo.Last(LastNr).Startvärde = LastVärdeRaw
         LastInfo.Last(LastNr).Decimals = Decimals                               'Antal decimaler
-        If BasicInfo.PMode = 1 Then
+        If BasicInfo.PMode = ProgramModes.Driftläge Then
             HuvudFormulär.LastTimer(LastNr).Enabled = LastAuto                       'Ställ in autoldags
         End If
         LastInfo.Last(LastNr).SetLastLabelProperties(BasicInfo.VBild)

@@ -483,10 +483,10 @@ Module MenuModule
         MyForm = HuvudFormulär
         With MyForm
             Grafik.RemoveAllGraphicObjectsOnScreen(BasicInfo.VBild)
-            If BasicInfo.PMode = 2 Then
+            If BasicInfo.PMode = ProgramModes.Configuration Then
                 If KeyWorker.CheckCP() Then
                     BasicInfo.GångTid = 0
-                    BasicInfo.PMode = 1
+                    BasicInfo.PMode = ProgramModes.Driftläge
                     Blocks.InitBlockList()
                     SetMenuItemsONOFF(False)
                     ' For card type 3, clearing GoToSleep lets the board work again in PMode 1.
@@ -505,7 +505,7 @@ Module MenuModule
                     End If
                 End If
             Else
-                BasicInfo.PMode = 2
+                BasicInfo.PMode = ProgramModes.Configuration
                 If BasicInfo.JALVELIN_PC Then
                     ' Outputs are only parked when IOCommand.OutputOff is set. Card type 3 is put
                     ' to sleep, and card type 4 has its outputs turned off through the Arduino
@@ -743,15 +743,15 @@ Module MenuModule
             Next i
             DebugForm.Close()
             LastInfo.SparaNyaLastvärden()
-            If BasicInfo.PMode = 1 Then
+            If BasicInfo.PMode = ProgramModes.Driftläge Then
                 For i = 1 To 10
                     HuvudFormulär.LastTimer(i).Dispose()
                 Next i
             End If
-            If BasicInfo.PMode = 2 Then
+            If BasicInfo.PMode = ProgramModes.Configuration Then
                 BasicMethod.StoreVisibleObjectPositions(True)
             End If
-            If BasicInfo.PMode = 1 Then
+            If BasicInfo.PMode = ProgramModes.Driftläge Then
                 .Dispose_Reg_Trend_Last_Knapp_BinRuta()
             End If
             Blocks.DisposeDeadTimeFunctionBlocks()
