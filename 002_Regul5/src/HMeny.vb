@@ -256,7 +256,7 @@ Public Class HMeny
         RegModul.BasicInfo.VBild = 0
         RegModul.PidTestForm = New PIDTestFormulär
         If Not IsNothing(RegModul.Grafik) Then
-            For Kurva As Integer = 1 To 20
+            For Kurva As Integer = 1 To ClassBasicInfo.AntalBilder
                 RegModul.Grafik.StopGrafikTimers(Kurva)
             Next
         End If

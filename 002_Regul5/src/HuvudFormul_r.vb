@@ -213,7 +213,7 @@ Public Class HuvudFormulär
         Next LocalBild
 
         'Init All Trends:
-        For LocalBild = 1 To 20
+        For LocalBild = 1 To ClassBasicInfo.AntalTrender
             ' Only trends visible on the current page are removed here; DisposeTrends at the end
             ' removes and clears all twenty.
             If Not IsNothing(Trend(LocalBild)) Then
@@ -239,7 +239,7 @@ Public Class HuvudFormulär
         LastInfo = Nothing
         'Init All BinKnappar:
 
-        For LocalBild = 1 To 20
+        For LocalBild = 1 To ClassBasicInfo.AntalKnappar
             If Not BinKnapp(LocalBild) Is Nothing Then
                 BinKnapp(LocalBild).Created = False
                 Me.Controls.Remove(BinButton(LocalBild))
@@ -249,7 +249,7 @@ Public Class HuvudFormulär
         Next LocalBild
 
         'Init All Binärrutor
-        For LocalBild = 1 To 10
+        For LocalBild = 1 To ClassBasicInfo.AntalBinärRutor
             ' Indicator boxes are removed and disposed only when they are visible on the current
             ' page; the others are left in place.
             If Not IsNothing(BinärRutaInfo(LocalBild)) Then
@@ -273,7 +273,7 @@ Public Class HuvudFormulär
     ''' </summary>
     Public Sub DisposeTrends()
         Dim Trend_i As Integer
-        For Trend_i = 1 To 20
+        For Trend_i = 1 To ClassBasicInfo.AntalTrender
             Me.Controls.Remove(TrendChartForm(Trend_i))
             If Not TrendChartForm(Trend_i) Is Nothing Then
                 TrendChartForm(Trend_i).Dispose()
@@ -362,7 +362,7 @@ Public Class HuvudFormulär
 
             ' Runs only when PMode is 2. It stores the indicator-box areas for the old page and
             ' marks that page's regulators as not placed.
-            For LocalBild = 1 To 10
+            For LocalBild = 1 To ClassBasicInfo.AntalBinärRutor
                 If BinrutaForm(LocalBild).Visible Then
                     BinärRutaInfo(LocalBild).BinrutaArea.StoreBinRutaArea(BasicInfo.VBild)
                 End If
@@ -410,7 +410,7 @@ Public Class HuvudFormulär
         Next LocalBild
 
         'Init All Trends:
-        For LocalBild = 1 To 20
+        For LocalBild = 1 To ClassBasicInfo.AntalTrender
             If Trend(LocalBild).Synlig(BasicInfo.VBild) Then
                 TrendChartForm(LocalBild).Visible = True
                 TrendChartForm(LocalBild).SetChartSizeAndPos(BasicInfo.VBild)
@@ -450,7 +450,7 @@ Public Class HuvudFormulär
         Next LocalBild
 
         'Init All Binärrutor
-        For LocalBild = 1 To 10
+        For LocalBild = 1 To ClassBasicInfo.AntalBinärRutor
             If BinärRutaInfo(LocalBild).Synlig(NyBild) Then
 
                 ' A MalformedLineException while placing an indicator box is ignored, and the page
@@ -640,7 +640,7 @@ Public Class HuvudFormulär
         Next i
         ' Update BinRutors
         '
-        For i = 1 To 10
+        For i = 1 To ClassBasicInfo.AntalBinärRutor
             If B(BinärRutaInfo(i).Indikator_B_signal) = True Then
                 BinrutaForm(i).IndikatorLabel.BackColor = BinärRutaInfo(i).IndikatorcolorOn
             Else
@@ -852,7 +852,7 @@ Public Class HuvudFormulär
 
 
         '____________________________________SOUND OFF
-        For Regulatorvar = 1 To 20
+        For Regulatorvar = 1 To ClassBasicInfo.AntalBilder
             Grafik.StopAllSound(Regulatorvar)
         Next
 

@@ -39,7 +39,7 @@ Module HuvudformulärInitiateModule
             RegForm(Index).MdiParent = HuvudFormulär
             RegForm(Index).Tag = Index
             ' Kolla om invisibel och gömmm        
-            For i = 1 To 20
+            For i = 1 To ClassBasicInfo.AntalBilder
                Reg.Regulator(Index).Placerad = False
                ' Used becomes True if the controller is visible in at least one of the 20
                ' pictures, and only those controllers get running timers further down.
@@ -75,7 +75,7 @@ Module HuvudformulärInitiateModule
             Reg.Regulator(Index).CreateDBuffer(False)
             RegForm(Index).UppDateraBor()
             Reg.Regulator(Index).Initierad = True
-            For i = 1 To 20
+            For i = 1 To ClassBasicInfo.AntalBilder
                If Reg.Regulator(Index).Synlig(i) = True Then Reg.Regulator(Index).Used = True
             Next i
          Next Index
@@ -98,7 +98,7 @@ Module HuvudformulärInitiateModule
             End If
          Next
          ' Hantera trenddiagram
-         For Index = 1 To 20
+         For Index = 1 To ClassBasicInfo.AntalTrender
             ' TrendCreated is cleared before the form is constructed. InitializeGraph runs before
             ' the form is shown and ApplyTrendConfiguration runs after Show, and only for trends
             ' visible in this picture.
@@ -143,7 +143,7 @@ Module HuvudformulärInitiateModule
             End If
          Next
          ' Lägg till Bin knappar
-         For Index = 1 To 20
+         For Index = 1 To ClassBasicInfo.AntalKnappar
             ' The 20 binary buttons share one set of handlers. Each button's index is read back
             ' from Tag, and RegModul.BinButton(Index) is the array those handlers use.
             Dim BinButton As Button = New Button
@@ -170,7 +170,7 @@ Module HuvudformulärInitiateModule
          Next
 
 
-         For Index = 1 To 10
+         For Index = 1 To ClassBasicInfo.AntalBinärRutor
             BinärRutaInfo(Index).CreateBinRuta()
             BinärRutaInfo(Index).SetBinRutaProperties(BasicInfo.VBild)
             If BinärRutaInfo(Index).Synlig(BasicInfo.VBild) = True Then

@@ -131,7 +131,7 @@ Module MenuModule
 
             .DisplayToolStripSubMenuItem(32) = New System.Windows.Forms.ToolStripMenuItem("&Binärrutor")
             .DisplayToolstripMenuItem.DropDownItems.Add(.DisplayToolStripSubMenuItem(32))
-            For i = 1 To 10
+            For i = 1 To ClassBasicInfo.AntalBinärRutor
                 ' Binary-box items use Tags 1–10, which index BinärRutaInfo and BinrutaForm in
                 ' BinärRutatoolstripSubMenuItem_Click.
                 .BinärRutaToolStripSubMenuItem(i) = New System.Windows.Forms.ToolStripMenuItem("&Binärruta " & Str(i))
@@ -460,7 +460,7 @@ Module MenuModule
         HuvudFormulär.AdjustTimer.Enabled = False
         ' Sound channels 1 to 20 are each stopped explicitly; StopAlarmSound above covers only the
         ' alarm sound.
-        For i = 1 To 20
+        For i = 1 To ClassBasicInfo.AntalBilder
             Grafik.StopAllSound(i)
         Next i
         BasicInfo.PMode = 0
@@ -651,7 +651,7 @@ Module MenuModule
                     Exit Sub
                 End If
             Next i
-            For i = 1 To 10
+            For i = 1 To ClassBasicInfo.AntalBinärRutor
 
                 If Not IsNothing(.BinärRutaToolStripSubMenuItem(i)) Then
                     If BinärRutaInfo(i).Synlig(BasicInfo.VBild) Then
