@@ -1198,14 +1198,14 @@ Module MenuModule
     ''' wins where both edges are near. The cursor changes to show which action applies.
     ''' </summary>
     Private Sub HandleDebugPanelMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Dim tl As Point
-        tl.X = HuvudFormulär.DebugPanel.Right
-        tl.Y = HuvudFormulär.DebugPanel.Bottom
-        Dim DxBR As Integer = Math.Abs(tl.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
+        Dim br As Point
+        br.X = HuvudFormulär.DebugPanel.Right
+        br.Y = HuvudFormulär.DebugPanel.Bottom
+        Dim DxBR As Integer = Math.Abs(br.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
         ' The vertical test subtracts the form's Top and the menu strip height from the screen Y
         ' before comparing it with Bottom. With Bottom 600, Top 20, a menu 24 high and the mouse
         ' at Y 640, the distance is |600 − 596| = 4, so the bottom edge is hit.
-        Dim DyBR As Integer = Math.Abs(tl.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
+        Dim DyBR As Integer = Math.Abs(br.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
         Dim right_bottom_corner As Boolean
         Dim bottom_line As Boolean
         Dim right_line As Boolean
@@ -1405,11 +1405,11 @@ Module MenuModule
     ''' corrected by the form's Top and the menu strip height.
     ''' </summary>
     Private Sub HandleLinPanelMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Dim tl As Point
-        tl.X = HuvudFormulär.LinPanel.Right
-        tl.Y = HuvudFormulär.LinPanel.Bottom
-        Dim DxBR As Integer = Math.Abs(tl.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
-        Dim DyBR As Integer = Math.Abs(tl.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
+        Dim br As Point
+        br.X = HuvudFormulär.LinPanel.Right
+        br.Y = HuvudFormulär.LinPanel.Bottom
+        Dim DxBR As Integer = Math.Abs(br.X - HuvudFormulär.PointToClient(Control.MousePosition).X)
+        Dim DyBR As Integer = Math.Abs(br.Y - Control.MousePosition.Y + HuvudFormulär.MenuStrip1.Height + HuvudFormulär.Top)
         Dim right_bottom_corner As Boolean
         Dim bottom_line As Boolean
         Dim right_line As Boolean
