@@ -248,7 +248,7 @@ Public Class HMeny
     End Sub
     Private Sub PID_Button_Click(sender As Object, e As EventArgs) Handles PID_Button.Click
 
-        ' Stops the main form's graphics timer and the per-curve timers 1 to 20 before the modal
+        ' Stops the main form's graphics timer and the graphic timers of pictures 1 to 20 before the modal
         ' PID test opens, and resets VBild to 0. A new PIDTestFormulär is created on every click.
         If IsNothing(HuvudFormulär) = False Then
             HuvudFormulär.GrafikTimer.Enabled = False
@@ -256,8 +256,8 @@ Public Class HMeny
         RegModul.BasicInfo.VBild = 0
         RegModul.PidTestForm = New PIDTestFormulär
         If Not IsNothing(RegModul.Grafik) Then
-            For Kurva As Integer = 1 To ClassBasicInfo.AntalBilder
-                RegModul.Grafik.StopGrafikTimers(Kurva)
+            For BildNr As Integer = 1 To ClassBasicInfo.AntalBilder
+                RegModul.Grafik.StopGrafikTimers(BildNr)
             Next
         End If
         RegModul.PidTestForm.ShowDialog()
