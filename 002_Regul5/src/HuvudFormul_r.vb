@@ -201,67 +201,67 @@ Public Class HuvudFormulär
     ''' boxes are then removed, and DisposeTrends finishes by removing all 20 trend charts.
     ''' </summary>
     Public Sub Dispose_Reg_Trend_Last_Knapp_BinRuta()
-        Dim LocalBild As Integer
-        For LocalBild = 1 To 8
-            Reg.Regulator(LocalBild).Placerad = False
-            If Not IsNothing(RegForm(LocalBild)) Then
-                Me.Controls.Remove(RegForm(LocalBild))
-                RegForm(LocalBild).Dispose()
+        Dim Nr As Integer
+        For Nr = 1 To 8
+            Reg.Regulator(Nr).Placerad = False
+            If Not IsNothing(RegForm(Nr)) Then
+                Me.Controls.Remove(RegForm(Nr))
+                RegForm(Nr).Dispose()
 
             End If
-            Reg.Regulator(LocalBild) = Nothing
-        Next LocalBild
+            Reg.Regulator(Nr) = Nothing
+        Next Nr
 
         'Init All Trends:
-        For LocalBild = 1 To ClassBasicInfo.AntalTrender
+        For Nr = 1 To ClassBasicInfo.AntalTrender
             ' Only trends visible on the current page are removed here; DisposeTrends at the end
             ' removes and clears all twenty.
-            If Not IsNothing(Trend(LocalBild)) Then
-                If Trend(LocalBild).Synlig(BasicInfo.VBild) Then
-                    Trend(LocalBild).Placerad = False
-                    Me.Controls.Remove(TrendChartForm(LocalBild))
-                    If Not TrendChartForm(LocalBild) Is Nothing Then
-                        TrendChartForm(LocalBild).Dispose()
+            If Not IsNothing(Trend(Nr)) Then
+                If Trend(Nr).Synlig(BasicInfo.VBild) Then
+                    Trend(Nr).Placerad = False
+                    Me.Controls.Remove(TrendChartForm(Nr))
+                    If Not TrendChartForm(Nr) Is Nothing Then
+                        TrendChartForm(Nr).Dispose()
                     End If
                 End If
             End If
-        Next LocalBild
+        Next Nr
 
         'Init All Lestvärden:
 
-        For LocalBild = 1 To 20
+        For Nr = 1 To 20
             If Not IsNothing(LastInfo) Then
-                LastInfo.Last(LocalBild).Created = False
-                Me.Controls.Remove(LastInfo.Last(LocalBild).LastLabel)
-                LastInfo.Last(LocalBild).LastLabel.Dispose()
+                LastInfo.Last(Nr).Created = False
+                Me.Controls.Remove(LastInfo.Last(Nr).LastLabel)
+                LastInfo.Last(Nr).LastLabel.Dispose()
             End If
-        Next LocalBild
+        Next Nr
         LastInfo = Nothing
         'Init All BinKnappar:
 
-        For LocalBild = 1 To ClassBasicInfo.AntalKnappar
-            If Not BinKnapp(LocalBild) Is Nothing Then
-                BinKnapp(LocalBild).Created = False
-                Me.Controls.Remove(BinButton(LocalBild))
-                BinButton(LocalBild).Dispose()
-                BinKnapp(LocalBild) = Nothing
+        For Nr = 1 To ClassBasicInfo.AntalKnappar
+            If Not BinKnapp(Nr) Is Nothing Then
+                BinKnapp(Nr).Created = False
+                Me.Controls.Remove(BinButton(Nr))
+                BinButton(Nr).Dispose()
+                BinKnapp(Nr) = Nothing
             End If
-        Next LocalBild
+        Next Nr
 
         'Init All Binärrutor
-        For LocalBild = 1 To ClassBasicInfo.AntalBinärRutor
+        For Nr = 1 To ClassBasicInfo.AntalBinärRutor
             ' Indicator boxes are removed and disposed only when they are visible on the current
             ' page; the others are left in place.
-            If Not IsNothing(BinärRutaInfo(LocalBild)) Then
-                If BinärRutaInfo(LocalBild).Synlig(BasicInfo.VBild) Then
-                    Me.Controls.Remove(BinrutaForm(LocalBild))
-                    If Not BinrutaForm(LocalBild) Is Nothing Then
-                        BinrutaForm(LocalBild).Dispose()
+            If Not IsNothing(BinärRutaInfo(Nr)) Then
+                If BinärRutaInfo(Nr).Synlig(BasicInfo.VBild) Then
+                    Me.Controls.Remove(BinrutaForm(Nr))
+                    If Not BinrutaForm(Nr) Is Nothing Then
+                        BinrutaForm(Nr).Dispose()
 
                     End If
                 End If
             End If
-        Next LocalBild
+        Next Nr
         ' Note: Number of trends is fixed in the program
         Call DisposeTrends()
     End Sub
@@ -288,16 +288,16 @@ Public Class HuvudFormulär
     ''' Reg.Regulator slots must be non-null, and each used one needs its RegForm.
     ''' </summary>
     Public Sub SetRegulatorMode(ByVal Mode As Boolean)
-        Dim LocalBild As Integer
-        For LocalBild = 1 To 8
-            If Reg.Regulator(LocalBild).Used Then
+        Dim Nr As Integer
+        For Nr = 1 To 8
+            If Reg.Regulator(Nr).Used Then
                 If Mode Then
-                    RegForm(LocalBild).RegTimer.Enabled = True
+                    RegForm(Nr).RegTimer.Enabled = True
                 Else
-                    RegForm(LocalBild).RegTimer.Enabled = False
+                    RegForm(Nr).RegTimer.Enabled = False
                 End If
             End If
-        Next LocalBild
+        Next Nr
     End Sub
 
     ''' <summary>
@@ -306,26 +306,26 @@ Public Class HuvudFormulär
     ''' also disposes them.
     ''' </summary>
     Public Sub CreateAndAddLastTimers()
-        Dim LocalBild As Integer
+        Dim Nr As Integer
         ReDim LastTimer(10)
-        For LocalBild = 1 To 10
-            LastTimer(LocalBild) = New System.Windows.Forms.Timer
-            LastTimer(LocalBild).Interval = CInt(LastInfo.Last(LocalBild).GetUpdateInterval)
+        For Nr = 1 To 10
+            LastTimer(Nr) = New System.Windows.Forms.Timer
+            LastTimer(Nr).Interval = CInt(LastInfo.Last(Nr).GetUpdateInterval)
             ' UpdateTime is the period derived from the rate: a rate of 4 gives 0.25. A rate of
             ' zero or below falls back to 1, which also avoids dividing by zero.
-            If LastInfo.Last(LocalBild).UpdateRate > 0 Then
-                LastInfo.Last(LocalBild).UpdateTime = 1 / LastInfo.Last(LocalBild).UpdateRate
+            If LastInfo.Last(Nr).UpdateRate > 0 Then
+                LastInfo.Last(Nr).UpdateTime = 1 / LastInfo.Last(Nr).UpdateRate
             Else
-                LastInfo.Last(LocalBild).UpdateTime = 1
+                LastInfo.Last(Nr).UpdateTime = 1
             End If
 
-            components.Add(LastTimer(LocalBild))
-            AddHandler LastTimer(LocalBild).Tick, AddressOf LastInfo.Last(LocalBild).HandleAutoTimerTick
+            components.Add(LastTimer(Nr))
+            AddHandler LastTimer(Nr).Tick, AddressOf LastInfo.Last(Nr).HandleAutoTimerTick
             ' Only entries with Auto set start ticking now; the others keep a disabled timer.
-            If LastInfo.Last(LocalBild).Auto Then
-                LastTimer(LocalBild).Enabled = True
+            If LastInfo.Last(Nr).Auto Then
+                LastTimer(Nr).Enabled = True
             End If
-        Next LocalBild
+        Next Nr
     End Sub
 
 
@@ -339,41 +339,41 @@ Public Class HuvudFormulär
     ''' checked for Nothing.
     ''' </summary>
     Public Sub BytBild(ByVal NuvarandeBild As Integer, ByVal NyBild As Integer)
-        Dim LocalBild As Integer
+        Dim Nr As Integer
         ' The old page's graphic timers are stopped first, so they no longer fire for objects that
         ' are about to be removed.
         Grafik.StopGrafikTimers(NuvarandeBild)
         ' Store regulator area
-        For LocalBild = 1 To 8
-            If Reg.Regulator(LocalBild).Synlig(BasicInfo.VBild) Then
-                Reg.Regulator(LocalBild).RegAreaPosAndSize.StoreRegRutaArea(BasicInfo.VBild)
+        For Nr = 1 To 8
+            If Reg.Regulator(Nr).Synlig(BasicInfo.VBild) Then
+                Reg.Regulator(Nr).RegAreaPosAndSize.StoreRegRutaArea(BasicInfo.VBild)
                 ' A regulator shown on both pages keeps its form visible; only regulators absent
                 ' from the new page are hidden.
-                If Not Reg.Regulator(LocalBild).Synlig(NyBild) Then
-                    RegForm(LocalBild).Visible = False
+                If Not Reg.Regulator(Nr).Synlig(NyBild) Then
+                    RegForm(Nr).Visible = False
 
                 End If
             End If
 
-        Next LocalBild
+        Next Nr
         ' Store binruta area
         If BasicInfo.PMode = ProgramModes.Configuration Then
 
 
             ' Runs only when PMode is 2. It stores the indicator-box areas for the old page and
             ' marks that page's regulators as not placed.
-            For LocalBild = 1 To ClassBasicInfo.AntalBinärRutor
-                If BinrutaForm(LocalBild).Visible Then
-                    BinärRutaInfo(LocalBild).BinrutaArea.StoreBinRutaArea(BasicInfo.VBild)
+            For Nr = 1 To ClassBasicInfo.AntalBinärRutor
+                If BinrutaForm(Nr).Visible Then
+                    BinärRutaInfo(Nr).BinrutaArea.StoreBinRutaArea(BasicInfo.VBild)
                 End If
-            Next LocalBild
+            Next Nr
             'Make regulator invisible:
 
-            For LocalBild = 1 To 8
-                If Reg.Regulator(LocalBild).Synlig(BasicInfo.VBild) Then
-                    Reg.Regulator(LocalBild).Placerad = False
+            For Nr = 1 To 8
+                If Reg.Regulator(Nr).Synlig(BasicInfo.VBild) Then
+                    Reg.Regulator(Nr).Placerad = False
                 End If
-            Next LocalBild
+            Next Nr
 
         End If
         ' The new page is laid out on the window's present size.
@@ -391,79 +391,79 @@ Public Class HuvudFormulär
         Next
         Call LoadBackGroundImage()
         'Init All REGULATORrutor:
-        For LocalBild = 1 To 8
-            If Reg.Regulator(LocalBild).Initierad Then
+        For Nr = 1 To 8
+            If Reg.Regulator(Nr).Initierad Then
 
 
-                If Reg.Regulator(LocalBild).Synlig(BasicInfo.VBild) Then
+                If Reg.Regulator(Nr).Synlig(BasicInfo.VBild) Then
                     ' Placerad is cleared so that PlaceraRegulator(True) lays the regulator out
                     ' anew. It is then set again before the inner objects and alarms are placed.
                     ' Setting SkalorRitade to False makes the scales redraw.
-                    Reg.Regulator(LocalBild).Placerad = False
-                    RegForm(LocalBild).PlaceraRegulator(True)
-                    Reg.Regulator(LocalBild).Placerad = True
-                    RegForm(LocalBild).PlaceraRegObjekt()
-                    RegForm(LocalBild).UppDateraLarm()
-                    RegForm(LocalBild).SkalorRitade = False
+                    Reg.Regulator(Nr).Placerad = False
+                    RegForm(Nr).PlaceraRegulator(True)
+                    Reg.Regulator(Nr).Placerad = True
+                    RegForm(Nr).PlaceraRegObjekt()
+                    RegForm(Nr).UppDateraLarm()
+                    RegForm(Nr).SkalorRitade = False
                 End If
             End If
-        Next LocalBild
+        Next Nr
 
         'Init All Trends:
-        For LocalBild = 1 To ClassBasicInfo.AntalTrender
-            If Trend(LocalBild).Synlig(BasicInfo.VBild) Then
-                TrendChartForm(LocalBild).Visible = True
-                TrendChartForm(LocalBild).SetChartSizeAndPos(BasicInfo.VBild)
-                TrendChartForm(LocalBild).ApplyTrendConfiguration(BasicInfo.VBild)
+        For Nr = 1 To ClassBasicInfo.AntalTrender
+            If Trend(Nr).Synlig(BasicInfo.VBild) Then
+                TrendChartForm(Nr).Visible = True
+                TrendChartForm(Nr).SetChartSizeAndPos(BasicInfo.VBild)
+                TrendChartForm(Nr).ApplyTrendConfiguration(BasicInfo.VBild)
             Else
-                TrendChartForm(LocalBild).Visible = False
+                TrendChartForm(Nr).Visible = False
             End If
-        Next LocalBild
+        Next Nr
 
         'Init All Lestvärden:
 
-        For LocalBild = 1 To 10
+        For Nr = 1 To 10
             ' The label's properties are applied before it is shown and then sized. At this point
             ' NyBild and BasicInfo.VBild name the same page.
-            If LastInfo.Last(LocalBild).Synlig(NyBild) Then
+            If LastInfo.Last(Nr).Synlig(NyBild) Then
 
-                LastInfo.Last(LocalBild).SetLastLabelProperties(BasicInfo.VBild)
-                LastInfo.Last(LocalBild).LastLabel.Show()
-                LastInfo.Last(LocalBild).LastLabelArea.SetLastLabelSizeAndPos(LocalBild, NyBild)
+                LastInfo.Last(Nr).SetLastLabelProperties(BasicInfo.VBild)
+                LastInfo.Last(Nr).LastLabel.Show()
+                LastInfo.Last(Nr).LastLabelArea.SetLastLabelSizeAndPos(Nr, NyBild)
 
             Else
-                LastInfo.Last(LocalBild).LastLabel.Visible = False
+                LastInfo.Last(Nr).LastLabel.Visible = False
             End If
-        Next LocalBild
+        Next Nr
 
         'Init All BinKnappar:
 
-        For LocalBild = 1 To 10
-            If BinKnapp(LocalBild).Använd(NyBild) Then
-                BinKnapp(LocalBild).SetKnappProperties(BasicInfo.VBild)
-                BinButton(LocalBild).Show()
-                BinKnapp(LocalBild).SetKnappSizeAndPos(BasicInfo.VBild)
+        For Nr = 1 To 10
+            If BinKnapp(Nr).Använd(NyBild) Then
+                BinKnapp(Nr).SetKnappProperties(BasicInfo.VBild)
+                BinButton(Nr).Show()
+                BinKnapp(Nr).SetKnappSizeAndPos(BasicInfo.VBild)
             Else
-                BinButton(LocalBild).Visible = False
+                BinButton(Nr).Visible = False
             End If
 
-        Next LocalBild
+        Next Nr
 
         'Init All Binärrutor
-        For LocalBild = 1 To ClassBasicInfo.AntalBinärRutor
-            If BinärRutaInfo(LocalBild).Synlig(NyBild) Then
+        For Nr = 1 To ClassBasicInfo.AntalBinärRutor
+            If BinärRutaInfo(Nr).Synlig(NyBild) Then
 
                 ' A MalformedLineException while placing an indicator box is ignored, and the page
                 ' switch continues with the next box.
                 Try
-                    BinärRutaInfo(LocalBild).SetBinRutaSizeAndPos(BasicInfo.VBild)
+                    BinärRutaInfo(Nr).SetBinRutaSizeAndPos(BasicInfo.VBild)
                 Catch err As Microsoft.VisualBasic.FileIO.MalformedLineException
                 End Try
             Else
-                BinrutaForm(LocalBild).Hide()
+                BinrutaForm(Nr).Hide()
             End If
 
-        Next LocalBild
+        Next Nr
         ' Remove all graphic objects on screen
         Grafik.RemoveAllGraphicObjectsOnScreen(NuvarandeBild)
         ' Create graph objects from List
@@ -1023,7 +1023,7 @@ Public Class HuvudFormulär
     Private Sub AdjustTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdjustTimer.Tick
         ' Val 1: Adjust Blocktimer:
         Dim NewInterval As Integer
-        Dim LocalBild As Integer
+        Dim Nr As Integer
         If BlockLista.UpdateRateActual < BlockLista.UpdateRateSetP Then
             NewInterval = BlockTimer.Interval - BlockLista.UpdateRateTuningConstant
             If NewInterval > 0 Then
@@ -1034,21 +1034,21 @@ Public Class HuvudFormulär
         End If
 
         'Adjust Regulators
-        For LocalBild = 1 To 8
+        For Nr = 1 To 8
             ' Only regulators with MA_STATUS set are tuned. When the actual rate exceeds the
             ' setpoint the controlled time grows by the constant; otherwise it shrinks. The new
             ' time is applied to RegTimer only while it is above 1.
-            If Reg.Regulator(LocalBild).MA_STATUS Then
-                If Reg.Regulator(LocalBild).UpdateRateRegleringSetpoint < Reg.Regulator(LocalBild).UpdRateVerklig Then
-                    Reg.Regulator(LocalBild).RegtimerControlledTime += Reg.Regulator(LocalBild).UpdateRateTuningConstant
+            If Reg.Regulator(Nr).MA_STATUS Then
+                If Reg.Regulator(Nr).UpdateRateRegleringSetpoint < Reg.Regulator(Nr).UpdRateVerklig Then
+                    Reg.Regulator(Nr).RegtimerControlledTime += Reg.Regulator(Nr).UpdateRateTuningConstant
                 Else
-                    Reg.Regulator(LocalBild).RegtimerControlledTime -= Reg.Regulator(LocalBild).UpdateRateTuningConstant
+                    Reg.Regulator(Nr).RegtimerControlledTime -= Reg.Regulator(Nr).UpdateRateTuningConstant
                 End If
-                If Reg.Regulator(LocalBild).RegtimerControlledTime > 1 Then
-                    RegForm(LocalBild).RegTimer.Interval = CInt(Reg.Regulator(LocalBild).RegtimerControlledTime)
+                If Reg.Regulator(Nr).RegtimerControlledTime > 1 Then
+                    RegForm(Nr).RegTimer.Interval = CInt(Reg.Regulator(Nr).RegtimerControlledTime)
                 End If
             End If
-        Next LocalBild
+        Next Nr
 
     End Sub
 
