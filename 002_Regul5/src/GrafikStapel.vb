@@ -497,15 +497,15 @@ Public Class GrafikStapelFormulär
     ''' </summary>
     Private Sub LValueTextBox_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LValueTextBox.LostFocus
         Dim ValueString As String
-        Dim TestLong As Integer
+        Dim TestInteger As Integer
 
         ValueString = LValueTextBox.Text
         If IsNumeric(ValueString) Then
-            TestLong = CType(ValueString, Long)
+            TestInteger = CType(ValueString, Long)
             'check range
-            If TestLong > 0 And TestLong < 11 Then
-                LValueTextBox.Text = Str(TestLong)
-                MyGrafikStapelObjekt.SigNummer = TestLong
+            If TestInteger > 0 And TestInteger < 11 Then
+                LValueTextBox.Text = Str(TestInteger)
+                MyGrafikStapelObjekt.SigNummer = TestInteger
             Else
                 LValueTextBox.BackColor = System.Drawing.Color.Red
             End If
@@ -560,15 +560,15 @@ Public Class GrafikStapelFormulär
     ''' </summary>
     Private Sub AValueTextBox_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AValueTextBox.LostFocus
         Dim ValueString As String
-        Dim TestLong As Integer
+        Dim TestInteger As Integer
 
         ValueString = AValueTextBox.Text
         If IsNumeric(ValueString) Then
-            TestLong = CType(ValueString, Long)
+            TestInteger = CType(ValueString, Long)
             'check range
-            If TestLong > 0 And TestLong < 500 Then
-                AValueTextBox.Text = Str(TestLong)
-                MyGrafikStapelObjekt.SigNummer = TestLong
+            If TestInteger > 0 And TestInteger < 500 Then
+                AValueTextBox.Text = Str(TestInteger)
+                MyGrafikStapelObjekt.SigNummer = TestInteger
             Else
                 AValueTextBox.BackColor = System.Drawing.Color.Red
             End If
@@ -668,15 +668,15 @@ Public Class GrafikStapelFormulär
     ''' </summary>
     Private Sub ApplyXPos()
         Dim ValueString As String
-        Dim TestLong As Integer
+        Dim TestInteger As Integer
 
         ValueString = XPosTextBox.Text
         If IsNumeric(ValueString) Then
-            TestLong = CType(ValueString, Integer)
+            TestInteger = CType(ValueString, Integer)
             'check range
-            If TestLong >= BasicInfo.WorkArea.Left And TestLong <= BasicInfo.WorkArea.Right Then
-                XPosTextBox.Text = Str(TestLong)
-                MyGrafikStapelObjekt.XposP = TestLong
+            If TestInteger >= BasicInfo.WorkArea.Left And TestInteger <= BasicInfo.WorkArea.Right Then
+                XPosTextBox.Text = Str(TestInteger)
+                MyGrafikStapelObjekt.XposP = TestInteger
             Else
                 XPosTextBox.BackColor = System.Drawing.Color.Red
             End If
@@ -778,15 +778,15 @@ Public Class GrafikStapelFormulär
     ''' </summary>
     Private Sub ApplyYPos()
         Dim ValueString As String
-        Dim TestLong As Integer
+        Dim TestInteger As Integer
 
         ValueString = YPosTextBox.Text
         If IsNumeric(ValueString) Then
-            TestLong = CType(ValueString, Integer)
+            TestInteger = CType(ValueString, Integer)
             'check range
-            If TestLong >= BasicInfo.WorkArea.Top And TestLong <= BasicInfo.WorkArea.Bottom Then
-                YPosTextBox.Text = Str(TestLong)
-                MyGrafikStapelObjekt.YposP = TestLong
+            If TestInteger >= BasicInfo.WorkArea.Top And TestInteger <= BasicInfo.WorkArea.Bottom Then
+                YPosTextBox.Text = Str(TestInteger)
+                MyGrafikStapelObjekt.YposP = TestInteger
             Else
                 YPosTextBox.BackColor = System.Drawing.Color.Red
             End If
@@ -895,15 +895,15 @@ Public Class GrafikStapelFormulär
     ''' </summary>
     Private Sub ApplyLängd()
         Dim ValueString As String
-        Dim TestLong As Integer
+        Dim TestInteger As Integer
 
         ValueString = LängdTextBox.Text
         If IsNumeric(ValueString) Then
-            TestLong = CType(ValueString, Integer)
+            TestInteger = CType(ValueString, Integer)
             'check range
-            If TestLong > 0 Then
-                LängdTextBox.Text = Str(TestLong)
-                MyGrafikStapelObjekt.LängdP = TestLong
+            If TestInteger > 0 Then
+                LängdTextBox.Text = Str(TestInteger)
+                MyGrafikStapelObjekt.LängdP = TestInteger
             Else
                 LängdTextBox.BackColor = System.Drawing.Color.Red
             End If
@@ -965,15 +965,15 @@ Public Class GrafikStapelFormulär
     ''' </summary>
     Private Sub BTextBox_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTextBox.LostFocus
         Dim ValueString As String
-        Dim TestLong As Integer
+        Dim TestInteger As Integer
 
         ValueString = BTextBox.Text
         If IsNumeric(ValueString) Then
-            TestLong = CType(ValueString, Integer)
+            TestInteger = CType(ValueString, Integer)
             'check range
-            If TestLong >= 0 And TestLong < 500 Then
-                BTextBox.Text = Str(TestLong)
-                MyGrafikStapelObjekt.BIndex = TestLong
+            If TestInteger >= 0 And TestInteger < 500 Then
+                BTextBox.Text = Str(TestInteger)
+                MyGrafikStapelObjekt.BIndex = TestInteger
             Else
                 BTextBox.BackColor = System.Drawing.Color.Red
             End If
