@@ -192,7 +192,7 @@ Public Class GrafikVärdeFormulär
 
         Dim RadioButtonHeight As Single
         Dim MText As Single
-        Dim RadioButtonWidthDif As Single
+        Dim RadioButtonHeightDif As Single
         Dim RadioButtonCount As Integer
         Dim GroupStartToClose As Single
         Dim GroupStartToTop As Single
@@ -210,12 +210,11 @@ Public Class GrafikVärdeFormulär
         WorkAreaHeight = 0.95 * GroupBox1.ClientRectangle.Height - MText
         WorkAreaWidth = GroupBox1.ClientRectangle.Width
 
-        ' One sixth of the height per button. The name says width, but the value is the vertical
-        ' spacing between the buttons.
-        RadioButtonWidthDif = WorkAreaHeight / 6
+        ' One sixth of the height per button: the vertical spacing between the buttons.
+        RadioButtonHeightDif = WorkAreaHeight / 6
 
         'Radioknapparnas höjd
-        RadioButtonHeight = RadioButtonWidthDif * 0.65
+        RadioButtonHeight = RadioButtonHeightDif * 0.65
 
         'Placerar ut radio knapparna 
         For RadioButtonCount = 1 To 6
@@ -230,7 +229,7 @@ Public Class GrafikVärdeFormulär
             End If
             ' Centres each button in its slot: slot n runs from (n-1)*step to n*step, and the top
             ' is placed at its middle.
-            ValueRadioButton(RadioButtonCount).Top = ((RadioButtonWidthDif * RadioButtonCount) - RadioButtonWidthDif / 2)
+            ValueRadioButton(RadioButtonCount).Top = ((RadioButtonHeightDif * RadioButtonCount) - RadioButtonHeightDif / 2)
 
         Next RadioButtonCount
 
@@ -427,7 +426,7 @@ Public Class GrafikVärdeFormulär
 
         Dim RadioButtonHeight As Single
         Dim MText As Single
-        Dim RadioButtonWidthDif As Single
+        Dim RadioButtonHeightDif As Single
         Dim RadioButtonCount As Integer
         Dim WorkAreaHeight As Single
         Dim WorkAreaWidth As Single
@@ -438,16 +437,16 @@ Public Class GrafikVärdeFormulär
         WorkAreaHeight = 0.95 * GroupBox2.ClientRectangle.Height - MText
         WorkAreaWidth = GroupBox2.ClientRectangle.Width
 
-        RadioButtonWidthDif = WorkAreaHeight / 8
+        RadioButtonHeightDif = WorkAreaHeight / 8
 
         'Radioknapparnas höjdskillnad
-        RadioButtonHeight = RadioButtonWidthDif * 0.65
+        RadioButtonHeight = RadioButtonHeightDif * 0.65
 
         'Placerar ut radio knapparna 
         For RadioButtonCount = 1 To 8
             RegRadioButton(RadioButtonCount).Height = RadioButtonHeight
             RegRadioButton(RadioButtonCount).Left = ((WorkAreaWidth / 2) * 0.15)
-            RegRadioButton(RadioButtonCount).Top = ((RadioButtonWidthDif * RadioButtonCount) - RadioButtonWidthDif / 2)
+            RegRadioButton(RadioButtonCount).Top = ((RadioButtonHeightDif * RadioButtonCount) - RadioButtonHeightDif / 2)
         Next RadioButtonCount
 
     End Sub
