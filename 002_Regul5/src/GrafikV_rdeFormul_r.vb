@@ -453,16 +453,16 @@ Public Class GrafikVärdeFormulär
 
     ''' <summary>
     ''' Checks the object's stored fields, not the text boxes, and passes only if every rule holds.
-    ''' OneError starts True and any failed rule sets it to False. The result enables Verkställ and
+    ''' AllOK starts True and any failed rule sets it to False. The result enables Verkställ and
     ''' sets Objectvalidated.
     ''' </summary>
     Private Sub ValidationCheck()
-        Dim OneError As Boolean
+        Dim AllOK As Boolean
 
         'Rutin som kollar om värdena i objektet ligger inom "rimliga" gränser.
         'Temporär kontroll.. måste kalibreras mot en given fasta gränser
 
-        OneError = True
+        AllOK = True
 
         ' Also covers the TextChanged events raised while InitializeComponent sets the designer
         ' texts, before the constructor has assigned the object; in that case nothing is changed.
@@ -472,11 +472,11 @@ Public Class GrafikVärdeFormulär
         ' otherwise any position passes.
         If BasicInfo.PMode < 3 Then
             If MyGrafikVärdeObjekt.XPosP < BasicInfo.WorkArea.Left Or MyGrafikVärdeObjekt.XPosP > BasicInfo.WorkArea.Right Then
-                OneError = False
+                AllOK = False
             End If
 
             If MyGrafikVärdeObjekt.YPosP < BasicInfo.WorkArea.Top Or MyGrafikVärdeObjekt.YPosP > BasicInfo.WorkArea.Bottom Then
-                OneError = False
+                AllOK = False
             End If
         End If
 
@@ -485,40 +485,40 @@ Public Class GrafikVärdeFormulär
         If MyGrafikVärdeObjekt.SigTyp < 1 Or MyGrafikVärdeObjekt.SigTyp > 6 Then
             ' SigTyp must be one of the six radio-button types, so a new object with type 0 cannot
             ' be applied.
-            OneError = False
+            AllOK = False
         End If
 
         'Kollar Regulatornumret
         If MyGrafikVärdeObjekt.SigTyp = 1 Or MyGrafikVärdeObjekt.SigTyp = 2 Or MyGrafikVärdeObjekt.SigTyp = 3 Then
             ' For types 1 to 3, SigNummer must be a controller number from 1 to 8.
             If MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > 8 Then
-                OneError = False
+                AllOK = False
             End If
         End If
 
         'Kollar talinmatatningen
         If MyGrafikVärdeObjekt.SigTyp = 4 AndAlso (MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > 20) Then
             ' Type 4 accepts numbers 1 to 20 here, while types 5 and 6 below accept 1 to 500.
-            OneError = False
+            AllOK = False
         End If
 
         'Kollar Binvärden
         If MyGrafikVärdeObjekt.SigTyp = 5 AndAlso (MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > 500) Then
-            OneError = False
+            AllOK = False
         End If
 
         'Kollar Analogvärden
         If MyGrafikVärdeObjekt.SigTyp = 6 AndAlso (MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > 500) Then
-            OneError = False
+            AllOK = False
         End If
 
         ' Between 0 and 6 decimals, the same range that DecTextBox_LostFocus accepts.
         If MyGrafikVärdeObjekt.DecAntal < 0 Or MyGrafikVärdeObjekt.DecAntal > 6 Then
-            OneError = False
+            AllOK = False
         End If
 
-        ApplyButton.Enabled = OneError
-        Objectvalidated = OneError
+        ApplyButton.Enabled = AllOK
+        Objectvalidated = AllOK
     End Sub
 
     ''' <summary>
