@@ -302,7 +302,7 @@ Public Class InitListFormulär
         AIndexSelected = CInt(DataGridView1.Rows(RowIndex).Cells(0).Value)
 
 
-        If AIndexSelected > 0 And AIndexSelected <= 500 Then
+        If AIndexSelected > 0 And AIndexSelected <= ClassblockListor.maxA Then
 
             RemoveARowButton.Enabled = True
         Else
@@ -329,7 +329,7 @@ Public Class InitListFormulär
 
         ReadDataFromDataGridView1()
 
-        If AIndexSelected > 0 And AIndexSelected <= 500 Then
+        If AIndexSelected > 0 And AIndexSelected <= ClassblockListor.maxA Then
 
             For I = 0 To BlockLista.AInitList.Count - 1
                 If BlockLista.AInitList(I).AIndex = AIndexSelected Then
@@ -380,7 +380,7 @@ Public Class InitListFormulär
         ReadDataFromDataGridView2()
 
 
-        If BIndexSelected > 0 And BIndexSelected <= 500 Then
+        If BIndexSelected > 0 And BIndexSelected <= ClassblockListor.maxB Then
 
             For I = 0 To BlockLista.BInitList.Count - 1
                 If BlockLista.BInitList(I).BIndex = BIndexSelected Then
@@ -407,7 +407,7 @@ Public Class InitListFormulär
         BIndexSelected = CInt(DataGridView2.Rows(RowIndex).Cells(0).Value)
 
 
-        If BIndexSelected > 0 And BIndexSelected <= 500 Then
+        If BIndexSelected > 0 And BIndexSelected <= ClassblockListor.maxB Then
 
             RemoveBRowButton.Enabled = True
         Else
