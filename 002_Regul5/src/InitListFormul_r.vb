@@ -297,9 +297,7 @@ Public Class InitListFormulär
     ''' </summary>
     Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
         If e.RowIndex < 0 Then Exit Sub
-        Dim RowIndex As Integer = e.RowIndex
-
-        AIndexSelected = CInt(DataGridView1.Rows(RowIndex).Cells(0).Value)
+        AIndexSelected = CInt(DataGridView1.Rows(e.RowIndex).Cells(0).Value)
 
 
         If AIndexSelected > 0 And AIndexSelected <= ClassblockListor.maxA Then
@@ -402,9 +400,7 @@ Public Class InitListFormulär
     ''' </summary>
     Private Sub DataGridView2_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseDown
         If e.RowIndex < 0 Then Exit Sub
-        Dim RowIndex As Integer = e.RowIndex
-
-        BIndexSelected = CInt(DataGridView2.Rows(RowIndex).Cells(0).Value)
+        BIndexSelected = CInt(DataGridView2.Rows(e.RowIndex).Cells(0).Value)
 
 
         If BIndexSelected > 0 And BIndexSelected <= ClassblockListor.maxB Then
