@@ -56,7 +56,7 @@ Public Class InställningarFormulär
         StartPageComboBox.Items.Clear()
         ' Entry N is page N with its heading, so a combo index is always the page number minus
         ' one.
-        For I1 As Integer = 1 To 20
+        For I1 As Integer = 1 To ClassBasicInfo.AntalBilder
             StartPageComboBox.Items.Add(Str(I1) & " " & BildEgenskaper(I1).ÖverskriftText)
         Next
         ' A stored 0 is turned into page 1 in BasicInfo itself, so SelectedIndex becomes 0 rather
