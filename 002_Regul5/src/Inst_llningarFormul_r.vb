@@ -100,8 +100,7 @@ Public Class InställningarFormulär
                 KonfigFileMethods.ShowKonfigFileLoadedOrSaved(True)
             End If
         Else
-            Dim PATH As String = BasicInfo.WorkingDirectory
-            MessageBox.Show("Hittar inte konfigureringsfilen 'Ny.KFG'" & vbCrLf & "Sökväg " & PATH & "\", "Ny konfigurering", MessageBoxButtons.OK)
+            MessageBox.Show("Hittar inte konfigureringsfilen 'Ny.KFG'" & vbCrLf & "Sökväg " & BasicInfo.WorkingDirectory & "\", "Ny konfigurering", MessageBoxButtons.OK)
         End If
     End Sub
     ''' <summary>
