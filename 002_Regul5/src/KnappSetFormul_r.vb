@@ -270,7 +270,7 @@ Public Class KnappSetFormulär
         ' previous B_signal in place without any message, while " 12" stores 12.
         If IsNumeric(B_TextBox.Text) AndAlso Math.Abs(Math.Round(CDbl(B_TextBox.Text))) <= Integer.MaxValue Then
             Dim TempTal As Int32 = B_TextBox.Text
-            If TempTal > 0 And TempTal <= 500 Then
+            If TempTal > 0 And TempTal <= ClassblockListor.maxB Then
                 TempKnapp.B_signal = TempTal
             End If
         End If
@@ -318,7 +318,7 @@ Public Class KnappSetFormulär
         ' Same 1 to 500 rule as B_TextBox_TextChanged, applied to the second signal.
         If IsNumeric(B_TextBox_2.Text) AndAlso Math.Abs(Math.Round(CDbl(B_TextBox_2.Text))) <= Integer.MaxValue Then
             Dim TempTal As Int32 = B_TextBox_2.Text
-            If TempTal > 0 And TempTal <= 500 Then
+            If TempTal > 0 And TempTal <= ClassblockListor.maxB Then
                 TempKnapp.B_signal_2 = TempTal
             End If
         End If
