@@ -140,39 +140,33 @@ Public Class LarmSetFormulär
     ''' </summary>
     Private Sub PlaceraVerkställKnapp()
         Dim temp As Single
-        Dim VerkställFont As Font
         VerkställKnapp.Top = VerkställKnapp_y * FormulärHöjd
         VerkställKnapp.Left = VerkställKnapp_x * FormulärBredd
         VerkställKnapp.Width = VerkställKnapp_Bredd * FormulärBredd
         VerkställKnapp.Height = VerkställKnapp_höjd * FormulärHöjd
 
         temp = VerkställKnapp.Font.Height
-        VerkställFont = New Font("Arial", VerkställKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        VerkställKnapp.Font = VerkställFont
+        VerkställKnapp.Font = New Font("Arial", VerkställKnapp_höjd * FormulärHöjd, FontStyle.Bold)
     End Sub
     Private Sub PlaceraCloseKnapp()
         Dim temp As Single
-        Dim VerkställFont As Font
         CloseKnapp.Top = CloseKnapp_y * FormulärHöjd
         CloseKnapp.Left = CloseKnapp_x * FormulärBredd
         CloseKnapp.Width = CloseKnapp_Bredd * FormulärBredd
         CloseKnapp.Height = CloseKnapp_höjd * FormulärHöjd
         CloseKnapp.Text = "  Avbryt  "
         temp = CloseKnapp.Font.Height
-        VerkställFont = New Font("Arial", CloseKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        CloseKnapp.Font = VerkställFont
+        CloseKnapp.Font = New Font("Arial", CloseKnapp_höjd * FormulärHöjd, FontStyle.Bold)
     End Sub
     Private Sub PlaceraOKKnapp()
         Dim temp As Single
-        Dim VerkställFont As Font
         OKKnapp.Top = OKKnapp_y * FormulärHöjd
         OKKnapp.Left = OKKnapp_x * FormulärBredd
         OKKnapp.Width = OKKnapp_Bredd * FormulärBredd
         OKKnapp.Height = OKKnapp_höjd * FormulärHöjd
         OKKnapp.Text = "     OK     "
         temp = OKKnapp.Font.Height
-        VerkställFont = New Font("Arial", OKKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        OKKnapp.Font = VerkställFont
+        OKKnapp.Font = New Font("Arial", OKKnapp_höjd * FormulärHöjd, FontStyle.Bold)
     End Sub
     ''' <summary>
     ''' The button label reflects LarmFnuttOn at the time of layout; the click handler keeps it in
@@ -180,7 +174,6 @@ Public Class LarmSetFormulär
     ''' </summary>
     Private Sub PlaceraLarmVKnapp()
         Dim temp As Single
-        Dim VerkställFont As Font
         Dim LarmVOn As Boolean
         LarmVOn = Reg.Regulator(ARP).LarmFnuttOn
         LarmVisningButton.Top = LarmVKnapp_y * FormulärHöjd
@@ -193,15 +186,13 @@ Public Class LarmSetFormulär
             LarmVisningButton.Text = "LarmVisning är AV"
         End If
         temp = LarmVisningButton.Font.Height
-        VerkställFont = New Font("Arial", LarmVKnapp_höjd * FormulärHöjd, FontStyle.Bold)
-        LarmVisningButton.Font = VerkställFont
+        LarmVisningButton.Font = New Font("Arial", LarmVKnapp_höjd * FormulärHöjd, FontStyle.Bold)
     End Sub
     ''' <summary>
     ''' In percent mode the working value is shown as is. Otherwise it is converted to engineering
     ''' units: 20% with Slope 1.5 and Offset 10 shows 40.
     ''' </summary>
     Private Sub PlaceraLTextBox()
-        Dim VerkställFont As Font
         LText.Top = LHText_y * FormulärHöjd
         LText.Left = LText_x * FormulärBredd
         LText.Width = LHText_bredd * FormulärBredd
@@ -217,15 +208,13 @@ Public Class LarmSetFormulär
 
         Dim sft As Single
         sft = LText.Font.Height
-        VerkställFont = New Font("Arial", LHText_höjd * FormulärHöjd, FontStyle.Regular)
-        LText.Font = VerkställFont
+        LText.Font = New Font("Arial", LHText_höjd * FormulärHöjd, FontStyle.Regular)
     End Sub
     ''' <summary>
     ''' Same as the low text box, for the high limit. Assigning HText.Text here raises
     ''' HText_TextChanged, which parses the formatted text back into T_Höglarm.
     ''' </summary>
     Private Sub PlaceraHTextBox()
-        Dim VerkställFont As Font
         HText.Top = LHText_y * FormulärHöjd
         HText.Left = HText_x * FormulärBredd
         HText.Width = LHText_bredd * FormulärBredd
@@ -238,8 +227,7 @@ Public Class LarmSetFormulär
 
         Dim sft As Single
         sft = HText.Font.Height
-        VerkställFont = New Font("Arial", LHText_höjd * FormulärHöjd, FontStyle.Regular)
-        HText.Font = VerkställFont
+        HText.Font = New Font("Arial", LHText_höjd * FormulärHöjd, FontStyle.Regular)
     End Sub
     ''' <summary>
     ''' Value = 100 - limit puts higher limits nearer the top; a 20% limit gives Value 80. The
