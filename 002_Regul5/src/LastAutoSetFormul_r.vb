@@ -182,20 +182,20 @@ Public Class LastAutoSetFormulär
         End If
     End Sub
     Private Sub HandleSinusWaveLengthDynamicTextbox_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim SenderAmplitudeTextBox As TextBox
-        Dim NewSinusAmplitudeValue As Single
+        Dim SenderWaveLengthTextBox As TextBox
+        Dim NewSinusWaveLengthValue As Single
 
         Dim TextBoxIndex As Integer
 
-        SenderAmplitudeTextBox = sender
-        TextBoxIndex = SenderAmplitudeTextBox.Tag
+        SenderWaveLengthTextBox = sender
+        TextBoxIndex = SenderWaveLengthTextBox.Tag
 
         If IsNumeric(SinusWaveLengthTextBox(TextBoxIndex).Text) = True Then
-            NewSinusAmplitudeValue = CSng(SinusWaveLengthTextBox(TextBoxIndex).Text)
+            NewSinusWaveLengthValue = CSng(SinusWaveLengthTextBox(TextBoxIndex).Text)
         End If
         'Acceptera endast positiva värden
-        If NewSinusAmplitudeValue > 0 Then
-            TempLast.SinusWaveLength(TextBoxIndex) = NewSinusAmplitudeValue
+        If NewSinusWaveLengthValue > 0 Then
+            TempLast.SinusWaveLength(TextBoxIndex) = NewSinusWaveLengthValue
         End If
     End Sub
     Private Sub MinÄndringTextbox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinÄndringTextbox.TextChanged
