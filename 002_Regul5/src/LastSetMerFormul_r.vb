@@ -151,17 +151,13 @@ Public Class LastSetMerFormulär
         ' Text that is not numeric, such as an empty box or a lone "-", is ignored, so TempLast
         ' keeps the last numeric value typed.
         If IsNumeric(MaxLastTextBox.Text) Then
-            Dim N As Single
-            N = CSng(MaxLastTextBox.Text)
-            TempLast.Max = N
+            TempLast.Max = CSng(MaxLastTextBox.Text)
         End If
     End Sub
 
     Private Sub MinLastTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinLastTextBox.TextChanged
         If IsNumeric(MinLastTextBox.Text) Then
-            Dim N As Single
-            N = CSng(MinLastTextBox.Text)
-            TempLast.Min = N
+            TempLast.Min = CSng(MinLastTextBox.Text)
         End If
     End Sub
 
