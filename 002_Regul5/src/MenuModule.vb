@@ -772,86 +772,86 @@ Module MenuModule
     ''' before it disappears, so showing it again on this page restores where it was.
     ''' </summary>
     Private Sub DisplayToolstripSubMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim A As Integer
+        Dim Nr As Integer
         Dim tmsi As System.Windows.Forms.ToolStripMenuItem
         tmsi = CType(sender, System.Windows.Forms.ToolStripMenuItem)
 
-        A = CInt(tmsi.Tag)
-        If A > 0 And A < 9 Then
+        Nr = CInt(tmsi.Tag)
+        If Nr > 0 And Nr < 9 Then
             ' Controllers are placed with PlaceraRegulator(True) each time they are shown, after
             ' the form has been made visible.
-            Reg.Regulator(A).Synlig(BasicInfo.VBild) = Not Reg.Regulator(A).Synlig(BasicInfo.VBild)
-            If Reg.Regulator(A).Synlig(BasicInfo.VBild) Then
-                RegForm(A).Visible = True
-                RegForm(A).PlaceraRegulator(True)
+            Reg.Regulator(Nr).Synlig(BasicInfo.VBild) = Not Reg.Regulator(Nr).Synlig(BasicInfo.VBild)
+            If Reg.Regulator(Nr).Synlig(BasicInfo.VBild) Then
+                RegForm(Nr).Visible = True
+                RegForm(Nr).PlaceraRegulator(True)
             Else
-                RegForm(A).Visible = False
+                RegForm(Nr).Visible = False
             End If
         End If
-        If A > 8 And A < 21 Then
+        If Nr > 8 And Nr < 21 Then
             ' For trends, the chart's and the y-axis label's resize multipliers are set to 1.0
             ' both before and after the form becomes visible. ApplyTrendConfiguration then applies
             ' the settings for the current page.
-            Trend(A - 8).Synlig(BasicInfo.VBild) = Not Trend(A - 8).Synlig(BasicInfo.VBild)
-            If Trend(A - 8).Synlig(BasicInfo.VBild) Then
-                TrendChartForm(A - 8).UserChartControl11.SetResizeMultiplier(1.0)
-                TrendChartForm(A - 8).UserChartControl11.yAxisLab.SetResizeMultiplier(1.0)
-                TrendChartForm(A - 8).Visible = True
+            Trend(Nr - 8).Synlig(BasicInfo.VBild) = Not Trend(Nr - 8).Synlig(BasicInfo.VBild)
+            If Trend(Nr - 8).Synlig(BasicInfo.VBild) Then
+                TrendChartForm(Nr - 8).UserChartControl11.SetResizeMultiplier(1.0)
+                TrendChartForm(Nr - 8).UserChartControl11.yAxisLab.SetResizeMultiplier(1.0)
+                TrendChartForm(Nr - 8).Visible = True
 
-                TrendChartForm(A - 8).UserChartControl11.SetResizeMultiplier(1.0)
-                TrendChartForm(A - 8).UserChartControl11.yAxisLab.SetResizeMultiplier(1.0)
+                TrendChartForm(Nr - 8).UserChartControl11.SetResizeMultiplier(1.0)
+                TrendChartForm(Nr - 8).UserChartControl11.yAxisLab.SetResizeMultiplier(1.0)
 
-                TrendChartForm(A - 8).ApplyTrendConfiguration(BasicInfo.VBild)
+                TrendChartForm(Nr - 8).ApplyTrendConfiguration(BasicInfo.VBild)
 
             Else
                 ' The trend area is stored for this page before the form is hidden, while its size
                 ' and position can still be read.
-                Trend(A - 8).TrendAreaPosAndSize.StoreTrendRutaPosAndSize(BasicInfo.VBild)
-                TrendChartForm(A - 8).Visible = False
+                Trend(Nr - 8).TrendAreaPosAndSize.StoreTrendRutaPosAndSize(BasicInfo.VBild)
+                TrendChartForm(Nr - 8).Visible = False
             End If
         End If
-        If A > 20 And A < 31 Then
+        If Nr > 20 And Nr < 31 Then
             ' For loads, the label is shown, sized for this page, styled and brought to the front
             ' so it is not covered by other controls. For example, Tag 25 works on
             ' LastInfo.Last(5).
-            LastInfo.Last(A - 20).Synlig(BasicInfo.VBild) = Not LastInfo.Last(A - 20).Synlig(BasicInfo.VBild)
-            If LastInfo.Last(A - 20).Synlig(BasicInfo.VBild) Then
-                LastInfo.Last(A - 20).LastLabel.Visible = True
-                LastInfo.Last(A - 20).LastLabelArea.SetLastLabelSizeAndPos((A - 20), BasicInfo.VBild)
-                LastInfo.Last(A - 20).SetLastLabelProperties(BasicInfo.VBild)
+            LastInfo.Last(Nr - 20).Synlig(BasicInfo.VBild) = Not LastInfo.Last(Nr - 20).Synlig(BasicInfo.VBild)
+            If LastInfo.Last(Nr - 20).Synlig(BasicInfo.VBild) Then
+                LastInfo.Last(Nr - 20).LastLabel.Visible = True
+                LastInfo.Last(Nr - 20).LastLabelArea.SetLastLabelSizeAndPos((Nr - 20), BasicInfo.VBild)
+                LastInfo.Last(Nr - 20).SetLastLabelProperties(BasicInfo.VBild)
 
-                LastInfo.Last(A - 20).LastLabel.BringToFront()
+                LastInfo.Last(Nr - 20).LastLabel.BringToFront()
 
             Else
-                LastInfo.Last(A - 20).LastLabelArea.StoreLastrutaPosAndSize(BasicInfo.VBild)
-                LastInfo.Last(A - 20).LastLabel.Visible = False
+                LastInfo.Last(Nr - 20).LastLabelArea.StoreLastrutaPosAndSize(BasicInfo.VBild)
+                LastInfo.Last(Nr - 20).LastLabel.Visible = False
             End If
         End If
         UpdateMenuToolstripCheckmarks()
     End Sub
     ''' <summary>
     ''' Flips the button's use flag for the current page. A shown button is brought to the front,
-    ''' sized for this page and captioned "Knapp" followed by Str(A), which gives "Knapp 3" for Tag
+    ''' sized for this page and captioned "Knapp" followed by Str(Nr), which gives "Knapp 3" for Tag
     ''' 3 because of Str's leading space. Before a button is hidden, SparaKnappPos records its
     ''' position.
     ''' </summary>
     Private Sub KnapptoolstripSubMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim A As Integer
+        Dim Nr As Integer
         Dim tmsi As System.Windows.Forms.ToolStripMenuItem
         tmsi = CType(sender, System.Windows.Forms.ToolStripMenuItem)
         Dim MyForm As HuvudFormulär
         MyForm = HuvudFormulär
 
-        A = CInt(tmsi.Tag)
-        BinKnapp(A).Använd(BasicInfo.VBild) = Not BinKnapp(A).Använd(BasicInfo.VBild)
-        If BinKnapp(A).Använd(BasicInfo.VBild) Then
-            BinButton(A).Visible = True
-            BinButton(A).BringToFront()
-            BinKnapp(A).SetKnappSizeAndPos(BasicInfo.VBild)
-            BinButton(A).Text = "Knapp" + Str(A)
+        Nr = CInt(tmsi.Tag)
+        BinKnapp(Nr).Använd(BasicInfo.VBild) = Not BinKnapp(Nr).Använd(BasicInfo.VBild)
+        If BinKnapp(Nr).Använd(BasicInfo.VBild) Then
+            BinButton(Nr).Visible = True
+            BinButton(Nr).BringToFront()
+            BinKnapp(Nr).SetKnappSizeAndPos(BasicInfo.VBild)
+            BinButton(Nr).Text = "Knapp" + Str(Nr)
         Else
-            MyForm.SparaKnappPos(A)
-            BinButton(A).Visible = False
+            MyForm.SparaKnappPos(Nr)
+            BinButton(Nr).Visible = False
         End If
         UpdateMenuToolstripCheckmarks()
         MyForm = Nothing
@@ -863,18 +863,18 @@ Module MenuModule
     ''' position are set from BinärRutaInfo for that page.
     ''' </summary>
     Private Sub BinärRutatoolstripSubMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim A As Integer
+        Dim Nr As Integer
         Dim tmsi As System.Windows.Forms.ToolStripMenuItem
         tmsi = CType(sender, System.Windows.Forms.ToolStripMenuItem)
 
-        A = CInt(tmsi.Tag)
-        BinärRutaInfo(A).Synlig(BasicInfo.VBild) = Not BinärRutaInfo(A).Synlig(BasicInfo.VBild)
-        If BinärRutaInfo(A).Synlig(BasicInfo.VBild) Then
-            BinrutaForm(A).Visible = True
-            BinärRutaInfo(A).SetBinRutaSizeAndPos(BasicInfo.VBild)
+        Nr = CInt(tmsi.Tag)
+        BinärRutaInfo(Nr).Synlig(BasicInfo.VBild) = Not BinärRutaInfo(Nr).Synlig(BasicInfo.VBild)
+        If BinärRutaInfo(Nr).Synlig(BasicInfo.VBild) Then
+            BinrutaForm(Nr).Visible = True
+            BinärRutaInfo(Nr).SetBinRutaSizeAndPos(BasicInfo.VBild)
 
         Else
-            BinrutaForm(A).Visible = False
+            BinrutaForm(Nr).Visible = False
         End If
         UpdateMenuToolstripCheckmarks()
     End Sub
@@ -884,12 +884,12 @@ Module MenuModule
     ''' nothing.
     ''' </summary>
     Private Sub PropertiestoolstripSubMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim A As Integer
+        Dim Nr As Integer
         Dim tmsi As System.Windows.Forms.ToolStripMenuItem
         tmsi = CType(sender, System.Windows.Forms.ToolStripMenuItem)
 
-        A = CInt(tmsi.Tag)
-        Select Case A
+        Nr = CInt(tmsi.Tag)
+        Select Case Nr
             Case 1
                 BilderPropertiestoolstripSubMenuItem()
             Case 2
@@ -970,14 +970,14 @@ Module MenuModule
     ''' by the full refresh.
     ''' </summary>
     Private Sub LarmFönstertoolstripSubMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim A As Integer
+        Dim Nr As Integer
         Dim tmsi As System.Windows.Forms.ToolStripMenuItem
         tmsi = CType(sender, System.Windows.Forms.ToolStripMenuItem)
 
-        A = CInt(tmsi.Tag)
+        Nr = CInt(tmsi.Tag)
         Dim MyForm As HuvudFormulär
         MyForm = HuvudFormulär
-        Select Case A
+        Select Case Nr
             Case 1
                 LarmFormulär.Show()
             Case 2
@@ -1002,13 +1002,13 @@ Module MenuModule
     ''' 2 starts the Windows calculator as a separate process.
     ''' </summary>
     Private Sub HjälpToolstripSubMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim A As Integer
+        Dim Nr As Integer
         Dim tmsi As System.Windows.Forms.ToolStripMenuItem
         tmsi = CType(sender, System.Windows.Forms.ToolStripMenuItem)
 
-        A = CInt(tmsi.Tag)
+        Nr = CInt(tmsi.Tag)
         If Not BasicInfo.JALVELIN_PC Then
-            Select Case A
+            Select Case Nr
                 ' The performance panel is shown or removed by ShowPrestandaForm, but
                 ' IOCommand.ShowPrestandaForm is set to True on every click.
                 Case 1
@@ -1022,7 +1022,7 @@ Module MenuModule
                     AboutBox.ShowDialog()
             End Select
         Else
-            Select Case A
+            Select Case Nr
                 Case 1
                     ShowPrestandaForm()
                     IOCommand.ShowPrestandaForm = True
