@@ -8,7 +8,7 @@ Public Class PIDGlobaltForm
     Dim T_DMax As Single
     Dim T_DBufferSize As Integer
 
-    Public Sub BildEgenskaperForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub PIDGlobaltForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         T_Pband_used = RegModul.Reg.PBandUsed
         T_DMax = RegModul.Reg.DMax
         T_DBufferSize = RegModul.Reg.DBufferSize
