@@ -243,11 +243,11 @@ Public Class PIDInfoFormulär
     ''' RegNr must be set before Load runs, because every Place and Update routine indexes the
     ''' channel with it.
     ''' </summary>
-    Public Sub New(ByVal RegDummy As Integer)
+    Public Sub New(ByVal MyRegNr As Integer)
         MyBase.New()
         ' Call to Initialize . . .
         InitializeComponent()
-        RegNr = RegDummy
+        RegNr = MyRegNr
     End Sub
 
     ''' <summary>
