@@ -575,13 +575,13 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub LValueTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles LValueTextBox.LostFocus
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = LValueTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If TextBox1Value > 0 And TextBox1Value < 11 Then
-                LValueTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.SigNummer = TextBox1Value
+            TextBoxValue = CInt(TempString)
+            If TextBoxValue > 0 And TextBoxValue < 11 Then
+                LValueTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.SigNummer = TextBoxValue
             Else
                 LValueTextBox.BackColor = System.Drawing.Color.Red
             End If
@@ -632,12 +632,12 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub AValueTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles AValueTextBox.LostFocus
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = AValueTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If TextBox1Value > 0 And TextBox1Value < 500 Then
-                MyGrafikRotameterObjekt.SigNummer = TextBox1Value
+            TextBoxValue = CInt(TempString)
+            If TextBoxValue > 0 And TextBoxValue < 500 Then
+                MyGrafikRotameterObjekt.SigNummer = TextBoxValue
             Else
                 AValueTextBox.BackColor = System.Drawing.Color.Red
             End If
@@ -742,14 +742,14 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub ApplyXPos()
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = XPosTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If (TextBox1Value >= BasicInfo.WorkArea.Left) And (TextBox1Value <= _
+            TextBoxValue = CInt(TempString)
+            If (TextBoxValue >= BasicInfo.WorkArea.Left) And (TextBoxValue <= _
                                                   BasicInfo.WorkArea.Right) Then
-                XPosTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.XPosP = TextBox1Value
+                XPosTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.XPosP = TextBoxValue
             Else
                 XPosTextBox.BackColor = Color.Red
             End If
@@ -878,14 +878,14 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub ApplyYPos()
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = YPosTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If (TextBox1Value >= BasicInfo.WorkArea.Top) And (TextBox1Value <= _
+            TextBoxValue = CInt(TempString)
+            If (TextBoxValue >= BasicInfo.WorkArea.Top) And (TextBoxValue <= _
                                                   BasicInfo.WorkArea.Bottom) Then
-                YPosTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.YPosP = TextBox1Value
+                YPosTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.YPosP = TextBoxValue
             Else
                 YPosTextBox.BackColor = Color.Red
             End If
@@ -942,13 +942,13 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub ApplyBredd()
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = BreddTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If TextBox1Value >= 0 Then
-                BreddTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.PanelBreddP = TextBox1Value
+            TextBoxValue = CInt(TempString)
+            If TextBoxValue >= 0 Then
+                BreddTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.PanelBreddP = TextBoxValue
             Else
                 BreddTextBox.BackColor = Color.Red
             End If
@@ -995,13 +995,13 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub ApplyLängd()
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = LängdTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If TextBox1Value >0 Then 
-                LängdTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.PanelHöjdP = TextBox1Value
+            TextBoxValue = CInt(TempString)
+            If TextBoxValue >0 Then 
+                LängdTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.PanelHöjdP = TextBoxValue
             Else
                 LängdTextBox.BackColor = Color.Red
             End If
@@ -1142,13 +1142,13 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub RecWidthTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RecWidthTextBox.LostFocus
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = RecWidthTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If TextBox1Value > 0 Then
-                RecWidthTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.RotBreddP = TextBox1Value
+            TextBoxValue = CInt(TempString)
+            If TextBoxValue > 0 Then
+                RecWidthTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.RotBreddP = TextBoxValue
             Else
                 RecWidthTextBox.BackColor = Color.Red
             End If
@@ -1168,13 +1168,13 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub RecLengthTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RecLengthTextBox.LostFocus
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = RecLengthTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If TextBox1Value > 0 Then
-                RecLengthTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.RotLängdP = TextBox1Value
+            TextBoxValue = CInt(TempString)
+            If TextBoxValue > 0 Then
+                RecLengthTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.RotLängdP = TextBoxValue
             Else
                 RecLengthTextBox.BackColor = Color.Red
             End If
@@ -1193,13 +1193,13 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub RecYPosTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RecYPosTextBox.LostFocus
         Dim TempString As String
-        Dim TextBox1Value As Integer
+        Dim TextBoxValue As Integer
         TempString = RecYPosTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CInt(TempString)
-            If TextBox1Value > 0 Then
-                RecYPosTextBox.Text = Str(TextBox1Value)
-                MyGrafikRotameterObjekt.RotTopP = TextBox1Value
+            TextBoxValue = CInt(TempString)
+            If TextBoxValue > 0 Then
+                RecYPosTextBox.Text = Str(TextBoxValue)
+                MyGrafikRotameterObjekt.RotTopP = TextBoxValue
             Else
                 RecYPosTextBox.BackColor = Color.Red
             End If
@@ -1302,13 +1302,13 @@ Public Class GrafikRotameterFormulär
     ''' </summary>
     Private Sub UpdateRateTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateRateTextBox.LostFocus
         Dim TempString As String
-        Dim TextBox1Value As Single
+        Dim TextBoxValue As Single
         TempString = UpdateRateTextBox.Text
         If IsNumeric(TempString) Then
-            TextBox1Value = CSng(TempString)
-            If TextBox1Value > 0 Then
-                UpdateRateTextBox.Text = CStr(TextBox1Value)
-                MyGrafikRotameterObjekt.UpdateRate = TextBox1Value
+            TextBoxValue = CSng(TempString)
+            If TextBoxValue > 0 Then
+                UpdateRateTextBox.Text = CStr(TextBoxValue)
+                MyGrafikRotameterObjekt.UpdateRate = TextBoxValue
             Else
                 UpdateRateTextBox.BackColor = Color.Red
             End If
