@@ -821,22 +821,22 @@ Public Class HuvudFormulär
     ''' LastTimer must already hold ten timers from CreateAndAddLastTimers.
     ''' </summary>
     Public Sub CloseObjectsOnPage()
-        Dim Regulatorvar As Integer
-        For Regulatorvar = 1 To 8
-            If Not IsNothing(RegForm(Regulatorvar)) Then
-                RegForm(Regulatorvar).RegBildUpdateTimer.Enabled = False
+        Dim Nr As Integer
+        For Nr = 1 To 8
+            If Not IsNothing(RegForm(Nr)) Then
+                RegForm(Nr).RegBildUpdateTimer.Enabled = False
             End If
 
-            Reg.Regulator(Regulatorvar).LåglarmStatus = AlarmStates.AlarmOff
-            Reg.Regulator(Regulatorvar).HöglarmStatus = AlarmStates.AlarmOff
-            Reg.Regulator(Regulatorvar).SenasteLarmTyp = AlarmTypes.Inget
-        Next Regulatorvar
+            Reg.Regulator(Nr).LåglarmStatus = AlarmStates.AlarmOff
+            Reg.Regulator(Nr).HöglarmStatus = AlarmStates.AlarmOff
+            Reg.Regulator(Nr).SenasteLarmTyp = AlarmTypes.Inget
+        Next Nr
         DebugForm.Close()
         LastInfo.SparaNyaLastvärden()
         If BasicInfo.PMode = ProgramModes.Driftläge Then
-            For Regulatorvar = 1 To 10
-                LastTimer(Regulatorvar).Dispose()
-            Next Regulatorvar
+            For Nr = 1 To 10
+                LastTimer(Nr).Dispose()
+            Next Nr
         End If
 
         If BasicInfo.PMode = ProgramModes.Configuration Then
@@ -846,14 +846,14 @@ Public Class HuvudFormulär
         End If
 
 
-        For Regulatorvar = 1 To 20
-            LastInfo.Last(Regulatorvar).LastLabel.Visible = False
+        For Nr = 1 To 20
+            LastInfo.Last(Nr).LastLabel.Visible = False
         Next
 
 
         '____________________________________SOUND OFF
-        For Regulatorvar = 1 To ClassBasicInfo.AntalBilder
-            Grafik.StopAllSound(Regulatorvar)
+        For Nr = 1 To ClassBasicInfo.AntalBilder
+            Grafik.StopAllSound(Nr)
         Next
 
         LarmFormulär.Dispose()
@@ -886,13 +886,13 @@ Public Class HuvudFormulär
             If Not BlockLista Is Nothing Then
                 ' Each debug sub-form from 1 to NumberOfSubs is closed and its panel removed
                 ' before the main debug form and its panel.
-                For Regulatorvar = 1 To BlockLista.NumberOfSubs
+                For Nr = 1 To BlockLista.NumberOfSubs
                     If Not DebugForm.DebugFormSub Is Nothing Then
-                        DebugForm.DebugFormSub(Regulatorvar).Close()
-                        Me.Controls.Remove(DebugPanelSub(Regulatorvar))
-                        DebugPanelSub(Regulatorvar) = Nothing
+                        DebugForm.DebugFormSub(Nr).Close()
+                        Me.Controls.Remove(DebugPanelSub(Nr))
+                        DebugPanelSub(Nr) = Nothing
                     End If
-                Next Regulatorvar
+                Next Nr
                 DebugForm.Close()
                 Me.Controls.Remove(DebugPanel)
                 DebugPanel = Nothing
