@@ -157,7 +157,7 @@ Public Class GrafikScrollBarFormulär
     Private Sub InitializeBackgroundPanel()
         Dim RTObj As RT3DFrame
         RTObj = New RT3DFrame(New CartesianCoordinates(), New Rectangle2D(0.0, 0.0, 1.0, 1.0), facePlateAttrib, 3)
-        userchartcontrol11.AddChartObject(CType(RTObj, GraphObj))
+        userchartcontrol11.AddChartObject(RTObj)
     End Sub
 
 
