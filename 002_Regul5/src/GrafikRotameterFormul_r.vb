@@ -519,7 +519,7 @@ Public Class GrafikRotameterFormulär
         End If
         If MyGrafikRotameterObjekt.SigTyp = 6 Then
             If (MyGrafikRotameterObjekt.SigNummer < 1) Or _
-               (MyGrafikRotameterObjekt.SigNummer > 500) Then
+               (MyGrafikRotameterObjekt.SigNummer > ClassblockListor.maxA) Then
                 InputOk = False
             End If
         End If

@@ -561,7 +561,7 @@ Public Class GrafikScrollBarFormulär
         If MyGrafikScrollBarObjekt.SigTyp = 4 AndAlso (MyGrafikScrollBarObjekt.SigNummer < 1 Or MyGrafikScrollBarObjekt.SigNummer > 20) Then
             Validated = False
         End If
-        If MyGrafikScrollBarObjekt.SigTyp = 6 AndAlso (MyGrafikScrollBarObjekt.SigNummer < 1 Or MyGrafikScrollBarObjekt.SigNummer > 500) Then
+        If MyGrafikScrollBarObjekt.SigTyp = 6 AndAlso (MyGrafikScrollBarObjekt.SigNummer < 1 Or MyGrafikScrollBarObjekt.SigNummer > ClassblockListor.maxA) Then
             Validated = False
         End If
 

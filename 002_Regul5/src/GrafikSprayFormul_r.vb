@@ -497,7 +497,7 @@ Public Class GrafikSprayFormulär
         If MyGrafikSprayObjekt.SigTyp < 1 Or MyGrafikSprayObjekt.SigTyp > 6 Then validated = False
         If (MyGrafikSprayObjekt.SigTyp = 1 Or MyGrafikSprayObjekt.SigTyp = 2 Or MyGrafikSprayObjekt.SigTyp = 3) AndAlso (MyGrafikSprayObjekt.SigNummer < 1 Or MyGrafikSprayObjekt.SigNummer > 8) Then validated = False
         If MyGrafikSprayObjekt.SigTyp = 4 AndAlso (MyGrafikSprayObjekt.SigNummer < 1 Or MyGrafikSprayObjekt.SigNummer > 20) Then validated = False
-        If MyGrafikSprayObjekt.SigTyp = 6 AndAlso (MyGrafikSprayObjekt.SigNummer < 1 Or MyGrafikSprayObjekt.SigNummer > 500) Then validated = False
+        If MyGrafikSprayObjekt.SigTyp = 6 AndAlso (MyGrafikSprayObjekt.SigNummer < 1 Or MyGrafikSprayObjekt.SigNummer > ClassblockListor.maxA) Then validated = False
 
         ' Drop width, drop height, drop type and intensity must each be at least 1. The cone's
         ' widths, height and max level are not checked here.

@@ -503,12 +503,12 @@ Public Class GrafikVärdeFormulär
         End If
 
         'Kollar Binvärden
-        If MyGrafikVärdeObjekt.SigTyp = 5 AndAlso (MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > 500) Then
+        If MyGrafikVärdeObjekt.SigTyp = 5 AndAlso (MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > ClassblockListor.maxB) Then
             AllOK = False
         End If
 
         'Kollar Analogvärden
-        If MyGrafikVärdeObjekt.SigTyp = 6 AndAlso (MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > 500) Then
+        If MyGrafikVärdeObjekt.SigTyp = 6 AndAlso (MyGrafikVärdeObjekt.SigNummer < 1 Or MyGrafikVärdeObjekt.SigNummer > ClassblockListor.maxA) Then
             AllOK = False
         End If
 
