@@ -1216,7 +1216,7 @@ Public Class GrafikRotameterFormulär
     ''' Writes the comment into the object on every keystroke, so the object always holds the text
     ''' now shown.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafikRotameterObjekt.Comment = CommentTextBox.Text
 
     End Sub

@@ -1207,7 +1207,7 @@ Public Class GrafikScrollBarFormulär
     ''' <summary>
     ''' Stored on every change, including the initial fill in Load.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafikScrollBarObjekt.Comment = CommentTextBox.Text
     End Sub
 

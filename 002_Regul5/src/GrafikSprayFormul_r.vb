@@ -1546,7 +1546,7 @@ Public Class GrafikSprayFormulär
     ''' <summary>
     ''' The comment is written to the object on every keystroke, so it needs no apply step.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafikSprayObjekt.Comment = CommentTextBox.Text
     End Sub
 

@@ -990,7 +990,7 @@ Public Class GrafikStapelFormulär
     ''' <summary>
     ''' Copies the comment into the object on every keystroke, so no separate apply step is needed.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
+    Private Sub CommentTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommentTextBox.TextChanged
         MyGrafikStapelObjekt.Comment = CommentTextBox.Text
     End Sub
 
