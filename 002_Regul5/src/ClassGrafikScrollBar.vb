@@ -94,12 +94,12 @@ Public Class ClassGrafikScrollBar
     ''' control.
     ''' </summary>
     <NonSerialized()> Public userchartcontrol11 As PIDtestUserChartControl1
-    <NonSerialized()> Public temperatureSetpoint As com.quinncurtis.rtgraphnet.RTProcessVar
+    <NonSerialized()> Public Setpoint As com.quinncurtis.rtgraphnet.RTProcessVar
     ''' <summary>
-    ''' Starting value for temperatureSetpoint when the track bar is initialized. The
-    ''' TemperatureSetpointValue property changes it.
+    ''' Starting value for Setpoint when the track bar is initialized. The
+    ''' SetpointValue property changes it.
     ''' </summary>
-    Private temperatureSetpointValueD As Double = 70.0
+    Private SetpointValueD As Double = 70.0
     ''' <summary>
     ''' The track bar runs from 0 to 100. Its RTValue is the single value shared between operator
     ''' input and the simulation model in UpdateScrollBarPanel.
@@ -292,15 +292,15 @@ Public Class ClassGrafikScrollBar
 
         End If
 
-        ' The process variable is limited to 0 to 100 and starts at temperatureSetpointValueD.
-        temperatureSetpoint = New com.quinncurtis.rtgraphnet.RTProcessVar("Set", _
+        ' The process variable is limited to 0 to 100 and starts at SetpointValueD.
+        Setpoint = New com.quinncurtis.rtgraphnet.RTProcessVar("Set", _
               New com.quinncurtis.chart2dnet.ChartAttribute(Color.Green, 1, _
              Drawing2D.DashStyle.Solid, Color.Green))
-        temperatureSetpoint.MinimumValue = 0.0
-        temperatureSetpoint.MaximumValue = 100.0
-        temperatureSetpoint.DefaultMinimumDisplayValue = 0.0
-        temperatureSetpoint.DefaultMaximumDisplayValue = 100.0
-        temperatureSetpoint.SetCurrentValue(temperatureSetpointValueD)
+        Setpoint.MinimumValue = 0.0
+        Setpoint.MaximumValue = 100.0
+        Setpoint.DefaultMinimumDisplayValue = 0.0
+        Setpoint.DefaultMaximumDisplayValue = 100.0
+        Setpoint.SetCurrentValue(SetpointValueD)
 
         ' Unit coordinates with a 1% border on each side, so the track bar nearly fills the chart
         ' control.
@@ -487,16 +487,16 @@ Public Class ClassGrafikScrollBar
 
     ''' <summary>
     ''' Keeps the stored value and moves the track bar to it when the bar exists. Before the bar
-    ''' exists, the stored value only becomes the start value of temperatureSetpoint.
+    ''' exists, the stored value only becomes the start value of Setpoint.
     ''' </summary>
-    Public Property TemperatureSetpointValue() As Double
+    Public Property SetpointValue() As Double
         Get
-            Return temperatureSetpointValueD
+            Return SetpointValueD
         End Get
         Set(ByVal value As Double)
-            temperatureSetpointValueD = value
+            SetpointValueD = value
             If RullningsList IsNot Nothing Then
-                RullningsList.RTValue = temperatureSetpointValueD
+                RullningsList.RTValue = SetpointValueD
             End If
         End Set
     End Property
@@ -711,15 +711,15 @@ Public Class ClassGrafikScrollBar
         KontrollText = "Kontroll"
         VisningText = "Visning"
 
-        temperatureSetpoint = New com.quinncurtis.rtgraphnet.RTProcessVar("Set", _
+        Setpoint = New com.quinncurtis.rtgraphnet.RTProcessVar("Set", _
             New com.quinncurtis.chart2dnet.ChartAttribute(Color.Green, 1, _
            Drawing2D.DashStyle.Solid, Color.Green))
-        temperatureSetpoint.MinimumValue = 0.0
-        temperatureSetpoint.MaximumValue = 100.0
-        temperatureSetpoint.DefaultMinimumDisplayValue = 0.0
-        temperatureSetpoint.DefaultMaximumDisplayValue = 100.0
-        temperatureSetpoint.SetCurrentValue(0.0)
-        temperatureSetpoint.DatasetEnableUpdate = True
+        Setpoint.MinimumValue = 0.0
+        Setpoint.MaximumValue = 100.0
+        Setpoint.DefaultMinimumDisplayValue = 0.0
+        Setpoint.DefaultMaximumDisplayValue = 100.0
+        Setpoint.SetCurrentValue(0.0)
+        Setpoint.DatasetEnableUpdate = True
         userchartcontrol11 = New PIDtestUserChartControl1()
 
         ' A temporary bar; InitializeTrackBarControl replaces it with a 0 to 100 bar that has its

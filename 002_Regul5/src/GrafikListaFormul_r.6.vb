@@ -246,7 +246,7 @@ Partial Public Class GrafikListaFormulär
                 ' The set-point variable and the trackbar are recreated with fixed values rather
                 ' than taken from the source. The trackbar must exist before formControlTrackBar1
                 ' wraps it.
-                objectcopy.temperatureSetpoint = New RTProcessVar("Set", _
+                objectcopy.Setpoint = New RTProcessVar("Set", _
                         New ChartAttribute( _
                             Color.Green, 1.0, _
                             DashStyle.Solid, Color.Green))

@@ -159,7 +159,7 @@ Partial Public Class GrafikListaFormulär
                 scrollbar.userchartcontrol11 = New PIDtestUserChartControl1
                 ' The setpoint process variable is created before the track bar and panel meter
                 ' that use it.
-                scrollbar.temperatureSetpoint = New RTProcessVar("Set", New ChartAttribute(Color.Green, 1.0, Drawing2D.DashStyle.Solid, Color.Green))
+                scrollbar.Setpoint = New RTProcessVar("Set", New ChartAttribute(Color.Green, 1.0, Drawing2D.DashStyle.Solid, Color.Green))
                 ' RullningsList has to exist before formControlTrackBar1, which wraps it with
                 ' attrib1.
                 scrollbar.RullningsList = New RTControlTrackBar(0, 100, 0.1, 0.1, 10.0)

@@ -57,12 +57,12 @@ Public Class GrafikScrollBarFormulär
     ''' Process variable and trackbar built by InitializeTrackBarControl; the trackbar stays Nothing
     ''' until that method runs, which the property setter checks.
     ''' </summary>
-    Private temperatureSetpoint As RTProcessVar
-    Private temperatureSetpointTrackbar As RTControlTrackBar
+    Private Setpoint As RTProcessVar
+    Private SetpointTrackbar As RTControlTrackBar
     ''' <summary>
-    ''' Backing field of TemperatureSetpointValue, starting at 70.
+    ''' Backing field of SetpointValue, starting at 70.
     ''' </summary>
-    Private temperatureSetpointValueD As Double = 70.0
+    Private SetpointValueD As Double = 70.0
     Public chartVu As ChartView
     ''' <summary>
     ''' Silver attribute for the 3D frame drawn by InitializeBackgroundPanel.
@@ -162,7 +162,7 @@ Public Class GrafikScrollBarFormulär
 
 
     ''' <summary>
-    ''' Initialize temperature setpoint trackbar
+    ''' Initialize setpoint trackbar
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub InitializeTrackBarControl()
@@ -184,55 +184,55 @@ Public Class GrafikScrollBarFormulär
         userchartcontrol11.Top = 0
 
         '-- -- -- PROCESS VARIABLES -- -- --
-        '-- -- -- TEMPERATURE -- -- --
         '-- -- -- SETPOINT -- -- --
-        temperatureSetpoint = New RTProcessVar("Set", New ChartAttribute(Color.Green, 1.0, DashStyle.Solid, Color.Green))
+        '-- -- -- SETPOINT -- -- --
+        Setpoint = New RTProcessVar("Set", New ChartAttribute(Color.Green, 1.0, DashStyle.Solid, Color.Green))
         ' The setpoint is limited to 0..100 and shown over the same range, starting at
-        ' temperatureSetpointValueD.
-        temperatureSetpoint.MinimumValue = 0.0
-        temperatureSetpoint.MaximumValue = 100.0
-        temperatureSetpoint.DefaultMinimumDisplayValue = 0.0
-        temperatureSetpoint.DefaultMaximumDisplayValue = 100.0
-        temperatureSetpoint.SetCurrentValue(temperatureSetpointValueD)
-        temperatureSetpoint.DatasetEnableUpdate = True
+        ' SetpointValueD.
+        Setpoint.MinimumValue = 0.0
+        Setpoint.MaximumValue = 100.0
+        Setpoint.DefaultMinimumDisplayValue = 0.0
+        Setpoint.DefaultMaximumDisplayValue = 100.0
+        Setpoint.SetCurrentValue(SetpointValueD)
+        Setpoint.DatasetEnableUpdate = True
 
         coord = New CartesianCoordinates(0.0, 0.0, 1.0, 1.0)
         coord.SetGraphBorderDiagonal(o1, o2, o3, o4)
 
         attrib = New ChartAttribute(Color.Black, 3.0, DashStyle.Solid, Color.Red)
         ' -- --  SETUP TRACKBAR -- --
-        temperatureSetpointTrackbar = New RTControlTrackBar(0, 100, 0.2, 2, 20)
-        temperatureSetpointTrackbar.Orientation = Orientation.Vertical
-        temperatureSetpointTrackbar.RTValue = TemperatureSetpointValue
-        RTObj = New RTFormControlPanelMeter(coord, temperatureSetpointTrackbar, attrib)
+        SetpointTrackbar = New RTControlTrackBar(0, 100, 0.2, 2, 20)
+        SetpointTrackbar.Orientation = Orientation.Vertical
+        SetpointTrackbar.RTValue = SetpointValue
+        RTObj = New RTFormControlPanelMeter(coord, SetpointTrackbar, attrib)
         ' The meter is cast to RTSingleValueIndicator to set RTDataSource, so it reads its value
-        ' from temperatureSetpoint.
-        CType(RTObj, RTSingleValueIndicator).RTDataSource = temperatureSetpoint
+        ' from Setpoint.
+        CType(RTObj, RTSingleValueIndicator).RTDataSource = Setpoint
         RTObj.InternalAction = True
         RTObj.SetLocation(0.0, 0.0, 1)
         RTObj.FormControlSize = New Dimension(1.0, 1.0)
         chartVu.AddChartObject(RTObj)
 
-        temperatureSetpointTrackbar.RTValue = 83
-        dum = temperatureSetpointTrackbar.RTValue
+        SetpointTrackbar.RTValue = 83
+        dum = SetpointTrackbar.RTValue
         ' -- --  END OF SETUP TRACKBAR -- --
         userchartcontrol11.UpdateDraw()
     End Sub
 
-    ' -- --  Temperature Setpoint data -- --
+    ' -- --  Setpoint data -- --
     ''' <summary>
-    ''' gets or sets the current temperature setpoint value
+    ''' gets or sets the current setpoint value
     ''' </summary>
-    ''' <returns>the temperature setpoint value</returns>
+    ''' <returns>the setpoint value</returns>
     ''' <remarks></remarks>
-    Public Property TemperatureSetpointValue() As Double
+    Public Property SetpointValue() As Double
         Get
-            Return (temperatureSetpointValueD)
+            Return (SetpointValueD)
         End Get
         Set(ByVal value As Double)
-            temperatureSetpointValueD = value
-            If (temperatureSetpointTrackbar IsNot Nothing) Then
-                temperatureSetpointTrackbar.RTValue = temperatureSetpointValueD
+            SetpointValueD = value
+            If (SetpointTrackbar IsNot Nothing) Then
+                SetpointTrackbar.RTValue = SetpointValueD
             End If
         End Set
     End Property
