@@ -1,15 +1,15 @@
 #!/usr/bin/env bash
-# Builds both parts (001_SLCOPYGDLib with its example, 002_Regul5 with its stand-ins and tests),
+# Builds both parts (SLCOPYGDLib with its example, Regul5 with its stand-ins and tests),
 # puts the configuration data where the program reads it, and runs the tests under Xvfb.
 set -euo pipefail
 root="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$root"
-dotnet build 001_SLCOPYGDLib/example/SLCOPYGDExample.csproj -nologo -v q -c Release
-mono 001_SLCOPYGDLib/example/bin/Release/net48/SLCOPYGDExample.exe
-dotnet build 002_Regul5/tests/Regul5.Tests.vbproj -nologo -v q -c Release
-out=002_Regul5/tests/bin/Release/net48
+dotnet build SLCOPYGDLib/example/SLCOPYGDExample.csproj -nologo -v q -c Release
+mono SLCOPYGDLib/example/bin/Release/net48/SLCOPYGDExample.exe
+dotnet build Regul5/tests/Regul5.Tests.vbproj -nologo -v q -c Release
+out=Regul5/tests/bin/Release/net48
 bash stubs/native/build.sh "$out"
-bash 002_Regul5/install-data.sh
+bash Regul5/install-data.sh
 # The printer: cups-pdf, so that a print produces a PDF in ~/PDF.
 if command -v cupsd >/dev/null; then
   lpstat -r 2>/dev/null | grep -q "is running" || cupsd
