@@ -425,7 +425,7 @@ Partial Public Class ClassGrafikSpray
 
         ' Outline and level line are drawn only when PMode is 2. The line sits MaxlevelP above
         ' the bottom; HeightP 90 and MaxlevelP 80 put it at y = 10.
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
 
             e.Graphics.DrawPolygon(SprayPolygonPen, SprayPolygon)
             If AIndex > 0 Then
@@ -468,7 +468,7 @@ Partial Public Class ClassGrafikSpray
 
         ' Drops are placed only when PMode is 1, so nothing is sprayed while editing in PMode
         ' 2.
-        If BasicInfo.PMode = 1 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
             CalcRandomPoint(DropStatus)
         End If
 

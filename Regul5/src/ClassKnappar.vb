@@ -124,15 +124,15 @@ Public Class ClassKnappar
         End If
         ' When PMode is 1, an Osynlig button's background is made transparent, overriding the
         ' state colour.
-        If BasicInfo.PMode = 1 And BinKnapp(KnappNr).Osynlig Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Execute And BinKnapp(KnappNr).Osynlig Then
             BinButton(KnappNr).BackColor = Color.Transparent
             BinButton(KnappNr).BringToFront()
         End If
 
         BinButton(KnappNr).Font = CType(BinKnapp(KnappNr).KnappFont(Bild), Drawing.Font)
         ' Str puts a leading space before a positive number, so button 3 reads "Knapp 3".
-        If BasicInfo.PMode = 2 Then BinButton(KnappNr).Text = "Knapp" & Str(KnappNr)
-        If BasicInfo.PMode = 1 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then BinButton(KnappNr).Text = "Knapp" & Str(KnappNr)
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
             If BinKnapp(KnappNr).Status Then BinButton(KnappNr).Text = BinKnapp(KnappNr).TextOn Else BinButton(KnappNr).Text = BinKnapp(KnappNr).TextOff
         End If
 

@@ -304,7 +304,7 @@
             Reg.Regulator(0).Offset = 0
             If Reg.RegRitade = True Then
                 'Placera MO Och MET label
-                If BasicInfo.PMode = 1 Then
+                If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
                     RegForm(0).MO_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
                     RegForm(0).MET_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
                     RegForm(0).MO_Label.Text = "0 - 100"
@@ -331,7 +331,7 @@
         Reg.Regulator(0).Offset = Reg.Regulator(0).Mmin
 
         ' Both PMode branches write the same colours and texts.
-        If BasicInfo.PMode = 1 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
             RegForm(0).MO_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
             RegForm(0).MET_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
             RegForm(0).MO_Label.Text = Reg.Regulator(0).MO

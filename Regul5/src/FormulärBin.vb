@@ -58,7 +58,7 @@ Public Class BinärRutaFormulär
     End Sub
 
     Private Sub BinRutaFormulär_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
-        If BasicInfo.PMode = 2 Then
+        If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
             If e.Button = System.Windows.Forms.MouseButtons.Right Then
                 Using BinRutaSetFom As New BinärRutaSetFormulär(BinärRutaNr, BasicInfo.VBild)
                     BinRutaSetFom.ShowDialog()

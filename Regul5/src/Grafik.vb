@@ -144,7 +144,7 @@ Imports System.Drawing.Imaging
         ' Make sure the PictureBox is visible.
         AnimatePictureBox.Refresh()
 
-        If (BasicInfo.PMode = 2) Then
+        If (BasicInfo.PMode = BasicInfo.ProgramMode.Design) Then
             ' put on some kind of border
             AnimatePanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         End If
@@ -152,7 +152,7 @@ Imports System.Drawing.Imaging
         ' laddar bilden till pictureboxen och skalar om
         PopulatePictureBox(PictureFileName)
         ' hook up mouse handlers
-        If (BasicInfo.PMode = 2) Then
+        If (BasicInfo.PMode = BasicInfo.ProgramMode.Design) Then
             AddHandler AnimatePictureBox.MouseDown, New System.Windows.Forms.MouseEventHandler(AddressOf HandleDynamicAnimatePanelMouseDown)
             AddHandler AnimatePictureBox.MouseMove, New System.Windows.Forms.MouseEventHandler(AddressOf HandleDynamicAnimatePanelMouseMove)
             AddHandler AnimatePictureBox.MouseUp, New System.Windows.Forms.MouseEventHandler(AddressOf HandleDynamicAnimatePanelMouseUp)

@@ -333,7 +333,7 @@ Module RegModul
 	Public Sub BeräknaSlope(ByVal I As Object)
 		' In mode 2 an empty range shows a message and leaves the old Slope and Offset unchanged;
 		' in other modes, Mmin = Mmax gives Slope 0.
-		If BasicInfo.PMode = 2 Then
+		If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
 			Dim Svar As Integer
 			Dim Meddelande As String
 			Meddelande = "Min/Max-värde för RUTA" & Str(I) & " felaktigt. Klicka på Egenskaper ruta" & Str(I) & " för att åtgärda"
@@ -349,7 +349,7 @@ Module RegModul
 			Reg.Regulator(I).Slope = 1
 			Reg.Regulator(I).Offset = 0
 			If Reg.RegRitade Then
-				If BasicInfo.PMode = 1 Then
+				If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
 					RegForm(I).MO_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
 					RegForm(I).MET_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
 					RegForm(I).MO_Label.Text = "0 - 100"
@@ -370,7 +370,7 @@ Module RegModul
 			' Labels are updated only once the regulator forms have been drawn; both PMode
 			' branches set the same values.
 			If Reg.RegRitade Then
-				If BasicInfo.PMode = 1 Then
+				If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
 					RegForm(I).MO_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
 					RegForm(I).MET_Label.ForeColor = Reg.RegRutEgenskaper.Meto_farg
 					RegForm(I).MO_Label.Text = Reg.Regulator(I).MO
@@ -659,7 +659,7 @@ Public Class ClassLaster
 	''' </summary>
 	Public Sub HandleAutoTimerTick()
 		Värde = VärdeExSinus
-		If BasicInfo.PMode <> 1 Then Exit Sub
+		If BasicInfo.PMode <> BasicInfo.ProgramMode.Execute Then Exit Sub
 
 		If TimeLeft < 0 Then
 			Dim Change_Mxn As Integer
@@ -746,7 +746,7 @@ Public Class ClassLaster
 			Autosträng = ""
 		End If
 
-		If BasicInfo.PMode = 1 Then
+		If BasicInfo.PMode = BasicInfo.ProgramMode.Execute Then
 			If Not Reg.Procent Then
 				LastLabel.Text = Autosträng & FormatNumber(LastInfo.Last(LastIndex).Värde * LastInfo.Last(LastIndex).Slope + LastInfo.Last(LastIndex).Offset, Decimals) & LastInfo.Last(LastIndex).Enhet
 			Else
@@ -768,7 +768,7 @@ Public Class ClassLaster
 		LastInfo.Last(LastIndex).LastLabel.ForeColor = LastInfo.Last(LastIndex).TextColor
 
 		' A transparent background is used only in mode 1.
-		If BasicInfo.PMode = 1 And LastInfo.Last(LastIndex).Trans(Bild) Then
+		If BasicInfo.PMode = BasicInfo.ProgramMode.Execute And LastInfo.Last(LastIndex).Trans(Bild) Then
 			LastInfo.Last(LastIndex).LastLabel.BackColor = Color.Transparent
 		End If
 
@@ -781,7 +781,7 @@ Public Class ClassLaster
 
 		LastInfo.Last(LastIndex).LastLabel.Font = LastInfo.Last(LastIndex).Font_(Bild)
 
-		If BasicInfo.PMode = 2 Then
+		If BasicInfo.PMode = BasicInfo.ProgramMode.Design Then
 			LastInfo.Last(LastIndex).LastLabel.Text = "Last" & Str(LastIndex)
 		Else
 			LastInfo.Last(LastIndex).UpdateLastValueIndikator()
