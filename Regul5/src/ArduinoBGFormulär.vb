@@ -109,7 +109,7 @@ Public Class ArduinoBGFormulär
                         ' Card types 4 and 6 send one channel digit and then the value times ten,
                         ' e.g. "A2253" gives channel 2 = 25.3. A non-numeric field throws and
                         ' lands in the Catch below.
-                        If IOCommand.IO_Korttyp = 4 OrElse IOCommand.IO_Korttyp = 6 Then
+                        If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort OrElse IOCommand.IO_Korttyp = IOKorttyper.Propeller Then
                             ADCnbr = CInt(Mid(myString, 2, 1))
                             myFloat = CSng(Mid(myString, 3)) / 10
                             Arduino.ADValue(ADCnbr) = myFloat
@@ -127,7 +127,7 @@ Public Class ArduinoBGFormulär
                         End If
                         ' Card type 5 uses a three-digit channel, e.g. "A0121234" gives A(12) =
                         ' 123.4. Exit Sub skips the display code that follows.
-                        If IOCommand.IO_Korttyp = 5 Then
+                        If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                             ADCnbr = CInt(Mid(myString, 2, 3))
                             myFloat = CSng(Mid(myString, 5)) / 10
                             A(ADCnbr) = myFloat
@@ -153,7 +153,7 @@ Public Class ArduinoBGFormulär
                         ' For card type 5 the same line is read again with a three-digit channel
                         ' from position 2 and a value times ten from position 5; any nonzero value
                         ' sets B True.
-                        If IOCommand.IO_Korttyp = 5 Then
+                        If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                             BinOutCnbr = CInt(Mid(myString, 2, 3))
                             myFloat = CSng(Mid(myString, 5)) / 10
                             B(BinOutCnbr) = If(myFloat = 0, False, True)
@@ -171,7 +171,7 @@ Public Class ArduinoBGFormulär
                         End If
 
                     Case "P" 'Board Manager Reg Output.
-                        If IOCommand.IO_Korttyp = 5 Then
+                        If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                             ' Fixed-width record: position 2 is the controller number, and
                             ' five-character fields holding values times ten start at positions 3,
                             ' 8 and 13, plus 18, 23, 28 and 33 for the derivative terms. Only
@@ -816,13 +816,13 @@ Public Class ArduinoBGFormulär
         Dim CommandString As String
         Dim ChannelValueStr As String
 
-        If IOCommand.IO_Korttyp = 5 Then
+        If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
             IValue = CInt(Value * 10)
 
         Else
             IValue = CInt(Value * IOCommand.ADDAChannelInfo(Channel).ScaledDAslope + IOCommand.ADDAChannelInfo(Channel).DAOffset)
         End If
-        If IOCommand.IO_Korttyp <> 5 Then
+        If IOCommand.IO_Korttyp <> IOKorttyper.ArduinoMF50 Then
             If IValue > 255 Then
                 IValue = 255
             ElseIf IValue < 0 Then

@@ -326,7 +326,7 @@ Public Class BorFormulär
                 ' The value goes to the card only when all three conditions hold: a JALVELIN_PC
                 ' setup, card type 5, and Arduino.SendPIDToCard.
                 If BasicInfo.JALVELIN_PC Then
-                    If Adda_Globals_Module.IOCommand.IO_Korttyp = 5 Then
+                    If Adda_Globals_Module.IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                         If Arduino.SendPIDToCard Then
                             Arduino.ArduinoBGForm.SendPIDValues(Regnr, False, True, False)
                         End If
@@ -369,7 +369,7 @@ Public Class BorFormulär
             RegForm(Regnr).UppDateraBor()
 
             If BasicInfo.JALVELIN_PC Then
-                If Adda_Globals_Module.IOCommand.IO_Korttyp = 5 Then
+                If Adda_Globals_Module.IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                     If Arduino.SendPIDToCard Then
                         Arduino.ArduinoBGForm.SendPIDValues(Regnr, False, True, False)
                     End If

@@ -342,10 +342,10 @@ Public Class ClassArduino
     ''' one, and any other value does nothing.
     ''' </summary>
     Public Sub ArduinostartTimerTickHandler(ByVal sender As Object, ByVal e As EventArgs)
-        If IOCommand.IO_Korttyp = 4 Then
+        If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
             ArduinoStandardStartSequence()
         End If
-        If IOCommand.IO_Korttyp = 5 Then
+        If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
             ArduinoSpecialStartSequence()
         End If
     End Sub

@@ -103,8 +103,8 @@ Partial Public Class ClassBlockExecute
             ' servo channels 1 and 2 before any output block runs.
             If BasicInfo.JALVELIN_PC = True Then
                 ApplyScaledSlopeOffset()
-                If (IOCommand.IO_Korttyp = 4 Or
-                    IOCommand.IO_Korttyp = 5) Then
+                If (IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Or
+                    IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50) Then
                     Arduino.CalcServoRange(1)
                     Arduino.CalcServoRange(2)
                 End If
@@ -373,7 +373,7 @@ Partial Public Class ClassBlockExecute
                 ' start sequence running, the Arduino path is taken when connected: the servo
                 ' command if that channel is marked as a servo, else the plain analog command.
                 Case 78
-                    If IOCommand.IO_Korttyp = 6 And PropellerModule.PropellerStartSequenceIndex = -1 Then
+                    If IOCommand.IO_Korttyp = IOKorttyper.Propeller And PropellerModule.PropellerStartSequenceIndex = -1 Then
                         If PropBGSerialform.SerialPort1.IsOpen Then
                             ARDACOPYTODAPROPELLER(n, BlockLista.Block(n).Ipar1, BlockLista.Block(n).Ipar2)
                         End If
@@ -1761,7 +1761,7 @@ Partial Public Class ClassBlockExecute
     ''' 0..100.
     ''' </summary>
     Private Sub ARDADCOPYTOA(ByVal IPar1 As Integer, ByVal IPar2 As Integer)
-        If IOCommand.IO_Korttyp = 6 Then
+        If IOCommand.IO_Korttyp = IOKorttyper.Propeller Then
             A(IPar2) = Arduino.ADValue(IPar1) / 10
         Else
             A(IPar2) = Arduino.ADValue(IPar1)
@@ -1878,7 +1878,7 @@ Partial Public Class ClassBlockExecute
     ''' </summary>
     Private Sub SKIPANAUPD(ByRef BlockIndex As Integer, ByVal IPar1 As Integer, ByVal Rows As Integer)
 
-        If IOCommand.IO_Korttyp = 6 Then
+        If IOCommand.IO_Korttyp = IOKorttyper.Propeller Then
             If Not Arduino.ADUpdated(IPar1) Then
                 BlockIndex += Rows
             End If
@@ -1961,7 +1961,7 @@ Partial Public Class ClassBlockExecute
             ' values once the active and external setpoints differ by more than MaxLE_Diff, before
             ' they are made equal below.
             If BasicInfo.JALVELIN_PC Then
-                If (IOCommand.IO_Korttyp = 5) AndAlso _
+                If (IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50) AndAlso _
                     Arduino.SendPIDToCard AndAlso Math.Abs(Reg.Regulator(regnr).Abörvärde - Reg.Regulator(regnr).Externvärde) > Reg.Regulator(regnr).MaxLE_Diff Then
                     If Not IsNothing(Arduino.ArduinoBGForm) Then
                         cardsend = True
@@ -2170,10 +2170,10 @@ Partial Public Class ClassBlockExecute
     ''' </summary>
     Private Sub ApplyScaledSlopeOffset()
         Dim ADDAChMaxIndex As Integer
-        If IOCommand.IO_Korttyp = 4 Then ADDAChMaxIndex = 2
-        If IOCommand.IO_Korttyp = 3 Then ADDAChMaxIndex = 4
+        If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then ADDAChMaxIndex = 2
+        If IOCommand.IO_Korttyp = IOKorttyper.Velleman Then ADDAChMaxIndex = 4
         If BasicInfo.JALVELIN_PC Then
-            If IOCommand.IO_Korttyp = 4 Then
+            If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
                 'Analogkort 8030,
                 For i As Integer = 1 To ADDAChMaxIndex
                     IOCommand.ADDAChannelInfo(i).ScaledDAslope = CSng(IOCommand.ADDAChannelInfo(i).DAslope * (255 / 100))

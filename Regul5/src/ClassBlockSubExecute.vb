@@ -2042,7 +2042,7 @@ Public Class ClassBlockSubExecute
     Private Sub SKIPANAUPD(ByRef BI As Integer, ByVal IPar1 As Integer, ByVal Rows As Integer)
 
 
-        If Adda_Globals_Module.IOCommand.IO_Korttyp = 6 Then
+        If Adda_Globals_Module.IOCommand.IO_Korttyp = IOKorttyper.Propeller Then
             If Not Arduino.ADUpdated(IPar1) Then BI = BI + Rows
         Else
             Arduino.ADUpdated(IPar1) = False

@@ -411,7 +411,7 @@
         ' Samples are dropped only when all three conditions hold. These are NIVE_PC, IO_Korttyp
         ' 5, and the regulator at RegNr having RegTyp 4, the PID-Funktionsblock type.
         If RegModul.BasicInfo.JALVELIN_PC Then
-            If (Adda_Globals_Module.IOCommand.IO_Korttyp = 5) Then
+            If (Adda_Globals_Module.IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50) Then
                 If RegModul.Reg.Regulator(RegNr).RegTyp = 4 Then
                     Exit Sub
                 End If

@@ -185,7 +185,7 @@ Module HuvudformulärInitiateModule
          ' Arduino for types 4 and 5. Without NIVE_PC it always starts.
          If BasicInfo.PMode = ProgramModes.Driftläge Then   ' Körning
             If BasicInfo.JALVELIN_PC Then
-               If IOCommand.IO_Korttyp = 3 Then
+               If IOCommand.IO_Korttyp = IOKorttyper.Velleman Then
                   If K8061 Is Nothing = False Then
                      K8061.ByggADLista()
                      HuvudFormulär.BlockTimer.Enabled = True
@@ -198,7 +198,7 @@ Module HuvudformulärInitiateModule
                   End If
                End If
                ' Arduino i/o
-               If (IOCommand.IO_Korttyp = 4) Or (IOCommand.IO_Korttyp = 5) Then
+               If (IOCommand.IO_Korttyp = IOKorttyper.Arduinokort) Or (IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50) Then
                   If Arduino IsNot Nothing Then
                      HuvudFormulär.BlockTimer.Enabled = True
                      StartArduinoStartSequence()

@@ -421,7 +421,7 @@ Module MenuModule
         If BasicInfo.JALVELIN_PC Then
             ' Card type 4 has its analog reading stopped before anything else touches the I/O
             ' forms.
-            If IOCommand.IO_Korttyp = 4 Then
+            If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
                 Arduino.ArduinoBGForm.StopADReading()
             End If
 
@@ -511,10 +511,10 @@ Module MenuModule
                     ' to sleep, and card type 4 has its outputs turned off through the Arduino
                     ' form.
                     If IOCommand.OutputOff Then
-                        If IOCommand.IO_Korttyp = 3 Then
+                        If IOCommand.IO_Korttyp = IOKorttyper.Velleman Then
                             IOCommand.GoToSleep = True
                         End If
-                        If IOCommand.IO_Korttyp = 4 Then
+                        If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Then
                             Arduino.ArduinoBGForm.TurnOffOutPuts()
                         End If
                     End If
@@ -1035,7 +1035,7 @@ Module MenuModule
                     ' type. Type 3 shows or hides K8061StatusPanel, types 4 and 5 use the Arduino
                     ' panel, and type 6 uses the Propeller panel. Any other card type leaves the
                     ' flag unchanged, and the check mark is refreshed in every case.
-                    If IOCommand.IO_Korttyp = 3 Then
+                    If IOCommand.IO_Korttyp = IOKorttyper.Velleman Then
                         IOCommand.ShowIOStatusForm = Not IOCommand.ShowIOStatusForm
                         If IOCommand.ShowIOStatusForm = True Then
                             K8061statusFormulär.ShowK8061StatusPanel()
@@ -1044,7 +1044,7 @@ Module MenuModule
                             HuvudFormulär.K8061StatusPanel.Visible = False
                         End If
                     End If
-                    If IOCommand.IO_Korttyp = 4 Or IOCommand.IO_Korttyp = 5 Then
+                    If IOCommand.IO_Korttyp = IOKorttyper.Arduinokort Or IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                         IOCommand.ShowIOStatusForm = Not IOCommand.ShowIOStatusForm
                         If IOCommand.ShowIOStatusForm = True Then
                             ShowArduinoBGForm()
@@ -1052,7 +1052,7 @@ Module MenuModule
                             CloseArduinoBGForm()
                         End If
                     End If
-                    If IOCommand.IO_Korttyp = 6 Then
+                    If IOCommand.IO_Korttyp = IOKorttyper.Propeller Then
                         IOCommand.ShowIOStatusForm = Not IOCommand.ShowIOStatusForm
                         If IOCommand.ShowIOStatusForm = True Then
                             ShowPropellerBGForm()

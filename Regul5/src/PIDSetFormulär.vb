@@ -542,7 +542,7 @@ Public Class PIDSetFormulär
 
         ' Om MF50 används så ska den uppdateras
         If RegModul.BasicInfo.JALVELIN_PC Then 'EXKLUDERAS INLINE
-            If Adda_Globals_Module.IOCommand.IO_Korttyp = 5 Then
+            If Adda_Globals_Module.IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                 If RegModul.Arduino.SendPIDToCard Then '930515
                     RegModul.Arduino.ArduinoBGForm.SendPIDValues(RegNr, True, False, False)
                 End If
@@ -707,7 +707,7 @@ Public Class PIDSetFormulär
         End If
         ' Om MF50 används så ska den uppdateras
         If RegModul.BasicInfo.JALVELIN_PC Then 'EXKLUDERAS INLINE
-            If Adda_Globals_Module.IOCommand.IO_Korttyp = 5 Then
+            If Adda_Globals_Module.IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                 If RegModul.Arduino.SendPIDToCard Then '930515
                     RegModul.Arduino.ArduinoBGForm.SendPIDValues(RegNr, True, False, False)
                 End If

@@ -1216,7 +1216,7 @@ Partial Public Class RegulatorFormulär
 
         Me.Show_MA_status()
         If BasicInfo.JALVELIN_PC Then
-            If IOCommand.IO_Korttyp = 5 Then
+            If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                 If Arduino.SendPIDToCard = True Then
                     Arduino.ArduinoBGForm.SendPIDValues(CInt(Me.Tag), True, False, False)
                 End If
@@ -1233,7 +1233,7 @@ Partial Public Class RegulatorFormulär
         Me.ShowLEstatus()
 
         If BasicInfo.JALVELIN_PC Then
-            If IOCommand.IO_Korttyp = 5 Then
+            If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                 If Arduino.SendPIDToCard = True Then
                     Arduino.ArduinoBGForm.SendPIDValues(CInt(Me.Tag), True, False, False)
                 End If
