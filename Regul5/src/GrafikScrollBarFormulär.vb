@@ -185,7 +185,6 @@ Public Class GrafikScrollBarFormulär
 
         '-- -- -- PROCESS VARIABLES -- -- --
         '-- -- -- SETPOINT -- -- --
-        '-- -- -- SETPOINT -- -- --
         Setpoint = New RTProcessVar("Set", New ChartAttribute(Color.Green, 1.0, DashStyle.Solid, Color.Green))
         ' The setpoint is limited to 0..100 and shown over the same range, starting at
         ' SetpointValueD.
