@@ -377,8 +377,7 @@ Public Class GrafikScrollBarFormulär
         ' Update rate stuff
         OwnTimerUsedCheckBox.Checked = MyGrafikScrollBarObjekt.OwnTimerUsed
 
-        ' Rounded to two decimals and written by Str, which always uses a period: 0.3333 becomes "
-        ' 0.33".
+        ' Rounded to two decimals, written in the current culture: 0.3333 becomes "0.33" or "0,33".
         UpdateRateTextBox.Text = CStr(System.Math.Round(MyGrafikScrollBarObjekt.UpdateRate, 2))
         ' Setting Checked to its current value raises no CheckedChanged, so calling PopulateForm
         ' from that handler doesn't loop. The rate box is editable only with an own timer.

@@ -307,8 +307,8 @@ Public Class GrafikSprayFormulär
         ' Checked already matches the object, so no further event fires and the recursion stops
         ' after one level.
         OwnTimerUsedCheckBox.Checked = MyGrafikSprayObjekt.OwnTimerUsed
-        ' The rate is shown rounded to two decimals, and Str adds a leading space: 1.5 becomes "
-        ' 1.5".
+        ' The rate is shown rounded to two decimals, written in the current culture: 1.5 becomes
+        ' "1.5" or "1,5".
         UpdateRateTextBox.Text = CStr(Math.Round(CDbl(MyGrafikSprayObjekt.UpdateRate), 2))
 
         'Kolla om egen timer används.
