@@ -529,7 +529,6 @@ Partial Public Class LinForm
 
             Me.Controls.Remove(SlopeLabel(Index))
             SlopeLabel(Index).Dispose()
-            SlopeLabel(Index) = Nothing
         Next Index
 
 
@@ -771,14 +770,14 @@ Partial Public Class LinForm
 
     Private Sub LinForm_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         ' Resizing re-lays out the columns and keeps the working values.
-        LayOutKeepingValues(TLinTabell.ShowScaleEU)
+        LayOutKeepingValues()
     End Sub
 
-    Private Sub LayOutKeepingValues(ByVal ShowScale As Boolean)
+    Private Sub LayOutKeepingValues()
         Dim SavedOffset As Object = TLinTabell.Offset.Clone()
         Dim SavedXValueInPt As Object = TLinTabell.XValueInPt.Clone()
         Dim SavedXValueInEU As Object = TLinTabell.XValueInEU.Clone()
-        ShowScaleControls(ShowScale)
+        ShowScaleControls(TLinTabell.ShowScaleEU)
         TLinTabell.Offset = SavedOffset
         TLinTabell.XValueInPt = SavedXValueInPt
         TLinTabell.XValueInEU = SavedXValueInEU
@@ -931,7 +930,7 @@ Partial Public Class LinForm
 
     Private Sub ScaleEUCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScaleEUCheckBox.CheckedChanged
         TLinTabell.ShowScaleEU = ScaleEUCheckBox.Checked
-        LayOutKeepingValues(TLinTabell.ShowScaleEU)
+        LayOutKeepingValues()
     End Sub
 
     Private Sub CalcPtUtValues()
