@@ -230,9 +230,6 @@ Imports System.Drawing.Imaging
         Else
             Return 2
         End If
-        If AnimatePictureBox.Image Is Nothing Then
-            Return 3
-        End If
 
 
         ' Determine ImageAspect

@@ -258,10 +258,6 @@ Public Class GrafikAnimeringFormular
             Return (2)
         End If
 
-        If PictureBox1.Image Is Nothing Then
-            Return (3)
-        End If
-
         ' Height over width; for example, a 200 wide, 100 high picture gives 0.5. A zero width
         ' falls back to 1, so there is no division by zero.
         If (ImageBredd > 0) Then

@@ -146,8 +146,6 @@ Public Class GrafikBildVinkelFormulär
       Return 2
     End If
 
-    If PictureBox1.Image Is Nothing Then Return 3       'Firl exists men filen är skadad
-
     ' Height over width; a 200 wide, 100 high image gives 0.5. A zero width gives 1, so the
     ' division never runs on zero.
     If ImageWidth > 0 Then

@@ -307,11 +307,6 @@ Public Class GrafikBildVisningFormulär
             Return 2    ' The file could not be found in intended path
         End If
 
-        ' Status 3 is also returned if the load above left PictureBox1 without an image.
-        If IsNothing(PictureBox1.Image) Then
-            Return 3    ' Image could not be loaded, the file may have been corrupted
-        End If
-
         ' Guards the height-to-width ratio: a 200 by 100 image gives 0.5, and a width of 0 falls
         ' back to 1.
         If BildStorlekX > 0 Then
