@@ -178,7 +178,7 @@ Partial Public Class GrafikManometerFormular
         If IsNumeric(SignalValw) Then
             ' Numeric text with decimals is rounded, so "3.7" becomes 4.
             SignalVal = CLng(SignalValw)
-            If (SignalVal > 0) And (SignalVal < 501) Then
+            If (SignalVal > 0) And (SignalVal <= ClassblockListor.maxA) Then
                 LValueTextBox.Text = Str(SignalVal)
                 MyGrafikManometerObjekt.SigNummer = SignalVal
             Else
