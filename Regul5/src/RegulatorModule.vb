@@ -683,15 +683,6 @@ Public Class ClassLaster
 			Else
 				Värde += Ändring
 				Ändring = 0
-
-				' Clamp the value to be within reasonable limits.
-				If Värde < 0 Then
-					Värde = 0
-				End If
-
-				If Värde > 100 Then
-					Värde = 100
-				End If
 			End If
 		Else
 			' Ramp step: adds the per-tick change and forces a graphics redraw.
