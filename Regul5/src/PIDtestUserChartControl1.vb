@@ -536,7 +536,7 @@ Inherits ChartView
             Timer2.Enabled = DataAccessOK And RegModul.BasicMethod.GetTrendIsUsedSomewhere(TrendNr)
 
             ' The start time in milliseconds is stored as a Single.
-            TimeStart = GetTickCount() And &HFFFFFFFFL
+            TimeStart = GetTickCount()
         Else
             Timer2.Enabled = False
         End If
