@@ -64,14 +64,12 @@ Module BlockListaSubrutiner
     Dim SuggestionForm As New SuggestionFormulär(NewName)
     If SuggestionForm.ShowDialog = DialogResult.OK Then
       NewName = Trim(SuggestionForm.TextBox1.Text)
-      SuggestionForm.Dispose()
       BlockLista.NumberOfSubs += 1
       ReDim Preserve BlockListaSubs(BlockLista.NumberOfSubs)
       BlockListaSubs(BlockLista.NumberOfSubs) = New ClassBlocklistaSubroutines(BlockLista.NumberOfSubs, NewName)
       CreateSubRoutineMenus()
-    Else
-      SuggestionForm.Dispose()
     End If
+    SuggestionForm.Dispose()
   End Sub
 
   ''' <summary>
