@@ -343,10 +343,10 @@ Public Class BildEgenskaperFormulär
             ' Non-numeric text, and values at or below 0 or at or above 50, leave the previous
             ' rate in place.
             If IsNumeric(UpDateRateText(I).Text) Then
-                TempValue = CInt(CSng(UpDateRateText(I).Text))
+                TempValue = Math.Round(CSng(UpDateRateText(I).Text))
                 If TempValue > 0 And TempValue < 50 Then
-                    ' CInt rounds half to even, so 2.5 becomes 2, 49.6 becomes 50 and 0.3 becomes
-                    ' 0; the range check applies to the rounded value.
+                    ' Math.Round rounds half to even, so 2.5 becomes 2, 49.6 becomes 50 and 0.3
+                    ' becomes 0; the range check applies to the rounded value.
                     TempBildegenskaper(I).UpdateRate = CInt(TempValue)
                 End If
             End If
