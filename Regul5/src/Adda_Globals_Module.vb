@@ -160,9 +160,8 @@ Module Adda_Globals_Module
                 K8061ConnectForm = New IOConnectFormulär(InfoString, IOCommand.Infotid * 1000, "Problem med IO-Kort")
                 K8061ConnectForm.TopLevel = False
             End If
-            ' While the card stays disconnected, the first call builds and shows the panel. The
-            ' next call finds the panel present and disposes both it and the form, and the call
-            ' after that rebuilds them, so the warning is present only on every other call.
+            ' While the card stays disconnected, the first call builds and shows the panel; it
+            ' stays up until a call finds the card connected again.
             If HuvudFormulär.K8061ConnectPanel Is Nothing Then
                 HuvudFormulär.K8061ConnectPanel = New Panel
                 HuvudFormulär.K8061ConnectPanel.Size = K8061ConnectForm.Size
@@ -174,13 +173,6 @@ Module Adda_Globals_Module
                 ' give Left = 960 − 200 = 760.
                 HuvudFormulär.K8061ConnectPanel.Left = BasicInfo.WorkArea.Width / 2 - HuvudFormulär.K8061ConnectPanel.Width / 2
                 HuvudFormulär.K8061ConnectPanel.Top = BasicInfo.WorkArea.Height / 2 - HuvudFormulär.K8061ConnectPanel.Height / 2
-            Else
-                If Not K8061ConnectForm Is Nothing Then
-                    K8061ConnectForm.Dispose()
-                    K8061ConnectForm = Nothing
-                    HuvudFormulär.K8061ConnectPanel.Dispose()
-                    HuvudFormulär.K8061ConnectPanel = Nothing
-                End If
             End If
         End If
 

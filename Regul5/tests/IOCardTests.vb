@@ -145,11 +145,12 @@ Public Class IOCardTests
         DecodeProgressInfo()
         Assert.NotNull(Huvud.K8061ConnectPanel)
         Assert.Equal("Problem med IO-Kort", CType(Huvud.K8061ConnectPanel.Controls(0), IOConnectFormulär).Text)
-        ' The next report while still without contact takes the warning down.
+        ' The next report while still without contact keeps the same warning up.
+        Dim Panel As Panel = Huvud.K8061ConnectPanel
         DecodeProgressInfo()
-        Assert.Null(Huvud.K8061ConnectPanel)
-        ' So does the first report once the card answers.
-        DecodeProgressInfo()
+        Assert.Same(Panel, Huvud.K8061ConnectPanel)
+        Assert.False(Panel.IsDisposed)
+        ' The first report once the card answers takes it down.
         IOCommand.Connected = True : IOCommand.PowerGood = True
         DecodeProgressInfo()
         Assert.Null(Huvud.K8061ConnectPanel)
