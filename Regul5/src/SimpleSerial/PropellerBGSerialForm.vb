@@ -16,7 +16,7 @@ Partial Public Class PropellerBGSerialForm
     Public SerialInTotalCount As Long
     ''' <summary>
     ''' Signature of DisplayText, so that SerialPort1_DataReceived can hand each received line to
-    ''' the UI thread through Invoke.
+    ''' the UI thread through BeginInvoke.
     ''' </summary>
     Delegate Sub myMethodDelegate(ByVal [text] As String)
 
@@ -201,8 +201,8 @@ Partial Public Class PropellerBGSerialForm
 
     Private recievedData As Queue(Of Byte) = New Queue(Of Byte)()
     ''' <summary>
-    ''' Delegate instance reused for every Invoke from the serial thread. Both Invoke and
-    ''' DisplayText run on the UI thread.
+    ''' Delegate instance reused for every BeginInvoke from the serial thread. DisplayText runs on
+    ''' the UI thread.
     ''' </summary>
     Private myD1 As myMethodDelegate = New myMethodDelegate(AddressOf DisplayText)
     Private Sub displayBox(ByVal i As Object)
@@ -219,9 +219,9 @@ Partial Public Class PropellerBGSerialForm
     End Sub
 
     ''' <summary>
-    ''' Runs on the UI thread through Invoke, once per line read by ReadLine. The line is decoded
-    ''' first, then echoed to this form and to IO_Form when they are visible. IO_Form is echoed only
-    ''' while its txtSerialText pause flag is False.
+    ''' Runs on the UI thread through BeginInvoke, once per line read by ReadLine. The line is
+    ''' decoded first, then echoed to this form and to IO_Form when they are visible. IO_Form is
+    ''' echoed only while its txtSerialText pause flag is False.
     ''' </summary>
     Private Sub DisplayText(ByVal InMessage As String)
 
@@ -545,9 +545,8 @@ Partial Public Class PropellerBGSerialForm
                 SerialPort1.StopBits = StopBits.Two
         End Select
 
-        ' The window handle must exist before the port opens: while Mono is still making it,
-        ' InvokeRequired is False and the Invoke in SerialPort1_DataReceived runs DisplayText on the
-        ' serial thread itself, beside the UI thread.
+        ' The window handle must exist before the port opens: the BeginInvoke in
+        ' SerialPort1_DataReceived posts DisplayText to the UI thread through it.
         If Not IsHandleCreated Then CreateHandle()
 
         If SerialPort1.IsOpen = False Then
@@ -598,8 +597,8 @@ Partial Public Class PropellerBGSerialForm
 
             tbxSerialData.ReadOnly = False
 
-            ' Shown only when the status form is wanted; the window handle, which the Invoke in
-            ' SerialPort1_DataReceived needs, is made above. A window shown and at once hidden
+            ' Shown only when the status form is wanted; the window handle, which the BeginInvoke
+            ' in SerialPort1_DataReceived needs, is made above. A window shown and at once hidden
             ' again can stay on screen under a window manager, an empty frame never drawn.
             If IOCommand.ShowIOStatusForm Then Me.Show()
 
@@ -649,7 +648,7 @@ Partial Public Class PropellerBGSerialForm
     End Sub
 
     ''' <summary>
-    ''' SerialPort raises this event on a worker thread, so all UI work goes through Invoke.
+    ''' SerialPort raises this event on a worker thread, so all UI work goes through BeginInvoke.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
 
@@ -662,9 +661,10 @@ Partial Public Class PropellerBGSerialForm
                     ' ReadLine blocks until the port's NewLine text arrives. A timeout or a closed
                     ' port throws, and the empty Catch ends the read loop.
                     inMsg = SerialPort1.ReadLine()
-                    ' Invoke is synchronous, so the serial thread waits for DisplayText to finish
-                    ' each line before reading the next.
-                    Invoke(myD1, New Object() {inMsg})
+                    ' BeginInvoke queues the lines for DisplayText in arrival order without
+                    ' waiting, so a close of the port on the UI thread never waits on this thread
+                    ' while it waits on the UI thread.
+                    BeginInvoke(myD1, New Object() {inMsg})
                 Loop While SerialPort1.BytesToRead <> 0
             Catch ex As Exception
             End Try
