@@ -37,8 +37,8 @@ Public Class ArduinoBGFormulär
     Public WithEvents SerialPort As New SerialPort
 
     ''' <summary>
-    ''' Built once and passed to Invoke, so every received line is parsed on the form's UI thread
-    ''' instead of the port's event thread.
+    ''' Built once and passed to BeginInvoke, so every received line is parsed on the form's UI
+    ''' thread instead of the port's event thread.
     ''' </summary>
     Private myD1 As New myMethodDelegate(AddressOf myShowStringMethod)
     Public Delegate Sub myMethodDelegate(ByVal [text] As String) 'delegate declaration
@@ -59,10 +59,11 @@ Public Class ArduinoBGFormulär
         Try
             Do
                 ' ReadLine blocks until the port's NewLine arrives, so a partial line waits for
-                ' its remainder. Invoke is synchronous, so lines are parsed strictly in arrival
-                ' order.
+                ' its remainder. BeginInvoke queues the lines, so they are parsed in arrival
+                ' order, and this thread never waits on the UI thread while that one closes the
+                ' port.
                 myBuffer = SerialPort.ReadLine()
-                Me.Invoke(myD1, myBuffer)
+                Me.BeginInvoke(myD1, myBuffer)
 
                 ' Keep reading while unread bytes remain, because one event can cover several
                 ' lines.
