@@ -145,7 +145,7 @@ Partial Public Class ClassSaveGetMethods
                 Else
                     GrafikLista_v4(k2).UpdateRate = 2
                 End If
-                Grafik.UpdateRate(k2) = CSng(BasicMethod.ConvertToCorrectDecimalSeparator(currentrow))
+                Grafik.UpdateRate(k2) = GrafikLista_v4(k2).UpdateRate
             End If
             ' Five page-level reserve rows close each page record and are discarded.
             Pos = Pos + 1 : currentrow = BasicInfo.Mystrings(Pos)

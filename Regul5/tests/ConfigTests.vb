@@ -55,4 +55,27 @@ Public Class ConfigTests
         LoadShipped()
     End Sub
 
+    ' An older file stores each page's update time; the page rate is its reciprocal, 2 for a time of zero.
+    <Fact>
+    Public Sub OlderFilePageUpdateTimeGivesItsRate()
+        LoadShipped()
+        Dim Rows As New List(Of String) From {""}
+        For Page = 1 To 20
+            Rows.Add("0")
+            For Obj = 1 To 50
+                For r = 1 To 30
+                    Rows.Add(If(r = 19 Or r = 20, "False", "0"))
+                Next
+            Next
+            Rows.Add(If(Page = 1, "0.5", "0"))
+            Rows.AddRange({"", "", "", "", ""})
+        Next
+        RegModul.BasicInfo.Mystrings = Rows.ToArray()
+        RegModul.KonfigFileMethods.VersionMajor = "4"
+        RegModul.KonfigFileMethods.DecodeConfigStrings_GrafikLista_v4(0, "")
+        Assert.Equal(2.0F, RegModul.Grafik.UpdateRate(1))
+        Assert.Equal(2.0F, RegModul.Grafik.UpdateRate(2))
+        LoadShipped()
+    End Sub
+
 End Class
