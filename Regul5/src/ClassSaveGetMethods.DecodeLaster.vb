@@ -83,8 +83,8 @@ Partial Public Class ClassSaveGetMethods
     End Sub
 
     ''' <summary>
-    ''' Each of the 20 load channels is read as one block. In versions other than "5" a block is 16
-    ''' rows; in version "5" it is 52 rows: 11 fields, 5 extra fields, 30 sine rows, the comment and
+    ''' Each of the 20 load channels is read as one block. In versions other than "5" a block is 15
+    ''' rows; in version "5" it is 51 rows: 10 fields, 5 extra fields, 30 sine rows, the comment and
     ''' 5 trailing rows.
     ''' </summary>
     Public Sub DecodeConfigStrings_Laster(ByRef Pos As Integer, ByRef currentrow As String)
