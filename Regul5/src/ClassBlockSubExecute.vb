@@ -697,7 +697,6 @@ Public Class ClassBlockSubExecute
     ''' </summary>
     Private Sub DIV(ByVal IPar1 As Integer, ByVal IPar2 As Integer, ByVal IPar3 As Integer, ByVal FPar1 As Single)
         If IPar2 > 0 Then
-            A(IPar3) = A(IPar1) + A(IPar2)
             If A(IPar2) > 0 Then
                 A(IPar3) = A(IPar1) / A(IPar2)
             End If
