@@ -752,13 +752,11 @@ Partial Public Class ClassBlockExecute
     End Sub
 
     ''' <summary>
-    ''' Division leaves A(IPar3) unchanged when the constant divisor is not positive. With a
-    ''' variable divisor, A(IPar3) is first given A(IPar1) + A(IPar2) and is overwritten by the
-    ''' quotient only when A(IPar2) &gt; 0.
+    ''' Division leaves A(IPar3) unchanged when the divisor, the constant or A(IPar2), is not
+    ''' positive.
     ''' </summary>
     Private Sub DIV(ByVal Index As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer, ByVal IPar3 As Integer, ByVal FPar1 As Single)
         If IPar2 > 0 Then
-            A(IPar3) = A(IPar1) + A(IPar2)
             If A(IPar2) > 0 Then
                 A(IPar3) = A(IPar1) / A(IPar2)
             End If
