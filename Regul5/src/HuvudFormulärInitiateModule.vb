@@ -270,7 +270,7 @@ Module HuvudformulärInitiateModule
          BasicInfo.GångTid = 0   ' Starta gångtid
 
          ' Rita värden och attribut                 
-         For Index = 1 To 12
+         For Index = 1 To 8
             ' Scales are redrawn only for controllers visible in the current picture, after the
             ' shared aValue variables have been loaded.
             If Reg.Regulator(Index).Synlig(BasicInfo.VBild) = True Then
@@ -359,7 +359,8 @@ Module HuvudformulärInitiateModule
 
    ''' <summary>
    ''' Decides what kind of edit a press starts and records it in flags on HuvudFormulär that all
-   ''' labels and buttons share. Move and MouseUp read these flags.
+   ''' labels and buttons share. Move and MouseUp read these flags. Run mode (PMode 1) sets none,
+   ''' as MouseUp clears none there.
    ''' </summary>
    Private Sub HandleDynamicLabelMouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
       Dim LastIndex As Int32
@@ -367,6 +368,9 @@ Module HuvudformulärInitiateModule
 
       label = (CType(sender, Label))
       With HuvudFormulär
+         If BasicInfo.PMode = ProgramModes.Driftläge Then
+            Exit Sub
+         End If
          LastIndex = CInt(label.Tag)
          ._mouseDown = True
          ' Kolla om mus står på ram i x led för storleks förändring
