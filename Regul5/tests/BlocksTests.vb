@@ -108,6 +108,19 @@ Public Class BlocksTests
         Assert.True(RegModul.B(4))
     End Sub
 
+    ' DIV by a signal of 0, in the main list and in a subroutine, leaves the output as it was.
+    <Fact>
+    Public Sub DivisionByAZeroSignalKeepsTheOutput()
+        NyLista()
+        RegModul.A(1) = 6 : RegModul.A(3) = 9 : RegModul.A(4) = 9
+        Rad(RegModul.BlockLista, 1, 16, 1, 2, 3)           ' A3 = A1 / A2, A2 = 0
+        Rad(RegModul.BlockLista, 2, 51, 0, 0, 0)
+        RegModul.BlockLista.Block(2).Ipar4 = 1             ' CALL Sub1
+        Rad(RegModul.BlockListaSubs(1).SubRoutineBlockList, 1, 16, 1, 2, 4)   ' sub: A4 = A1 / A2
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.Equal({9.0F, 9.0F}, {RegModul.A(3), RegModul.A(4)})
+    End Sub
+
     <Fact>
     Public Sub CountedJumpBackRepeatsRowsOnEveryPass()
         NyLista()
