@@ -66,7 +66,6 @@ Public Class ClassBlockSubExecute
 
         Dim bt As Integer
         Dim IB, ISBlk, CalledSubIndex As Integer
-        Dim nn As Integer
 
         ' Index 0 is never run, and returning here also skips the jump reset, the LoopCount step
         ' and the FirstTimeFlag update below.
@@ -340,14 +339,11 @@ Public Class ClassBlockSubExecute
             ResetJMPBlocks()
         End If
 
-        ' Every subroutine whose NumberOfJMP is above 0 is then asked to reset its jump blocks
-        ' through its own ResetJMPBlocks.
-        For nn = 1 To BlockLista.NumberOfSubs
-            If BlockListaSubs(nn).NumberOfJMP > 0 Then
-                Call BlockListaSubs(nn).ResetJMPBlocks()
-            End If
-
-        Next
+        ' This subroutine's own jump blocks are then reset, so its next call counts from 0; a
+        ' subroutine that called this one inside a counted loop keeps its count.
+        If BlockListaSubs(SubIndex).NumberOfJMP > 0 Then
+            Call BlockListaSubs(SubIndex).ResetJMPBlocks()
+        End If
 
         With BlockListaSubs(SubIndex).SubRoutineBlockList
             ' LoopCount counts completed calls of this subroutine; when it reaches UInt64.MaxValue
