@@ -151,6 +151,29 @@ Public Class BlocksTests
         Assert.Equal(5.0F, RegModul.A(5))
     End Sub
 
+    ' A subroutine that repeats a call of another subroutine 3 times comes to its end.
+    <Fact>
+    Public Sub CountedLoopAroundACallInASubroutineEnds()
+        NyLista()
+        RegModul.BlockLista.NumberOfSubs = 2
+        ReDim Preserve RegModul.BlockListaSubs(2)
+        RegModul.BlockListaSubs(2) = New ClassBlocklistaSubroutines(2, "Sub2")
+        Dim S As ClassblockListor = RegModul.BlockListaSubs(1).SubRoutineBlockList
+        Rad(S, 1, 51, 0, 0, 0)
+        S.Block(1).Ipar4 = 2                               ' sub 1: CALL Sub2
+        Rad(S, 2, 49, 0, 0, 0, 0, 3)                       ' JMP to row 0, 3 times
+        RegModul.BlockListaSubs(1).CreateJMPList()
+        Rad(RegModul.BlockListaSubs(2).SubRoutineBlockList, 1, 12, 1, 0, 1, 1)   ' sub 2: A1 = A1 + 1
+        Rad(RegModul.BlockLista, 1, 51, 0, 0, 0)
+        RegModul.BlockLista.Block(1).Ipar4 = 1             ' CALL Sub1
+        Dim Run As New Threading.Thread(Sub() RegModul.Blocks.ExecuteBlockList())
+        Run.Start()
+        Dim Ended As Boolean = Run.Join(5000)
+        If Not Ended Then Run.Abort()
+        Assert.True(Ended)
+        Assert.Equal(3.0F, RegModul.A(1))
+    End Sub
+
     <Fact>
     Public Sub DeadTimeDelaysTheInputByItsBufferOfPasses()
         NyLista()
