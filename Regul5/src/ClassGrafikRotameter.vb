@@ -383,12 +383,12 @@ Public Class ClassGrafikRotameter
                 ScaleTop = RotTopP
                 ScaleBottom = RotTopP + RotLängdP - RotBreddP
                 ScaleLength = ScaleBottom - ScaleTop
-            ' Rightward travel is taken from the tube width and panel height instead;
-            ' UpdateRotameter adds NewPos to the rectangle's X.
+            ' Rightward travel is the tube width less the circle, whose diameter is the tube
+            ' height; UpdateRotameter adds NewPos to the rectangle's X.
             Case 2 'Skall riktning vara höger?
                 ScaleRight = XPosP + RotBreddP
                 Scaleleft = XPosP
-                ScaleLength = RotBreddP - PanelHöjdP
+                ScaleLength = RotBreddP - RotLängdP
         End Select
 
 
