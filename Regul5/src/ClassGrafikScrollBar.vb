@@ -136,13 +136,14 @@ Public Class ClassGrafikScrollBar
         ScrollBarPanel.Height = LängdP
 
 
-        ' A new chart control is created on each call. It stays unsized until
-        ' InitializeTrackBarControl positions it and points chartVu at it. A panel built before
-        ' (the editor's preview, an earlier page show) is emptied first, so only this track bar
-        ' lies in it.
+        ' A new chart control is created on each call and becomes chartVu at once, so the frame
+        ' is added to it. It stays unsized until InitializeTrackBarControl positions it. A panel
+        ' built before (the editor's preview, an earlier page show) is emptied first, so only this
+        ' track bar lies in it.
         ScrollBarPanel.Controls.Clear()
         userchartcontrol11 = New PIDtestUserChartControl1
         userchartcontrol11.Parent = ScrollBarPanel
+        chartVu = userchartcontrol11
         Call InitializeBackgroundPanel()
 
         Call InitializeTrackBarControl()
@@ -254,6 +255,10 @@ Public Class ClassGrafikScrollBar
             ' 65.
             indikatordelta = IndikatorLabel.Bottom
         Else
+            ' The labels are still made, hidden, since the scale labels copy the caption's size
+            ' and every update writes the value label's text.
+            BarTextLabel = New Label
+            IndikatorLabel = New Label
             BarTextLabel.Visible = False
             IndikatorLabel.Visible = False
             indikatordelta = 0
