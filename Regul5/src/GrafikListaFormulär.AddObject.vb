@@ -364,6 +364,8 @@ Partial Public Class GrafikListaFormulär
         SelectGrafikTypForm.Close()
     End Sub
     Private Sub DataGridView1_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        ' A click on a column header (RowIndex -1) chooses no object.
+        If e.RowIndex < 0 Then Exit Sub
         ' Uses the grid's current cell, which has already moved to the clicked row when CellClick
         ' fires.
         Dim CurrentRowIndex As Integer = DataGridView1.CurrentCell.RowIndex    ' Skapa en referens ett aktuellt Grafikobject
@@ -535,8 +537,8 @@ Partial Public Class GrafikListaFormulär
     ''' row's look through SetRowEnable, and then hides or shows the object on the page.
     ''' </summary>
     Private Sub DataGridView1_CellMouseDown(sender As System.Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
-        If e.Button = Windows.Forms.MouseButtons.Right Then
-            ' Right-click
+        If e.Button = Windows.Forms.MouseButtons.Right And e.RowIndex >= 0 Then
+            ' Right-click on a row; one on a column header (RowIndex -1) does nothing
             DataGridView1.CurrentCell = DataGridView1.Item(e.ColumnIndex, e.RowIndex)
             Grafik.Grafiklista(BasicInfo.VBild)(e.RowIndex + 1).used = Not Grafik.Grafiklista(BasicInfo.VBild)(e.RowIndex + 1).used
             SetRowEnable(e.RowIndex, Grafik.Grafiklista(BasicInfo.VBild)(e.RowIndex + 1).Used)
