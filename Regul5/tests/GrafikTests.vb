@@ -217,6 +217,30 @@ Public Class GrafikTests
         Assert.Equal(80.0F, Setpoint)
     End Sub
 
+    ' A page's scroll bar without its indicator is built and updated, and its 3D frame lies on the
+    ' chart in its panel.
+    <Fact>
+    Public Sub ScrollBarWithoutIndicatorIsBuiltWithItsFrame()
+        Prepare(2, 10)
+        RegModul.A(5) = 30.0F
+        Dim s As New ClassGrafikScrollBar(0) With {.SigTyp = 6, .SigNummer = 5, .StyrA = False, .Indikator = False}
+        RegModul.Grafik.AddScrollBarObjectToList(s, 10)
+        RegModul.Grafik.CreateAndDrawAllObjects(10)
+        RegModul.Grafik.StopGrafikTimers(10)
+        s.UpdateScrollBarPanel(10, 1, True)
+        Dim Drawn = CType(GetType(com.quinncurtis.chart2dnet.ChartView).GetField("ChartObjects", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(s.userchartcontrol11), IEnumerable)
+        Assert.Contains(s.frame3d, Drawn.Cast(Of Object)())
+    End Sub
+
+    ' Rightward, at 100 % the circle (as wide as the tube is high) reaches the tube's right end.
+    <Fact>
+    Public Sub RightwardRotameterTravelEndsAtTheTubesRightEnd()
+        Dim r As New ClassGrafikRotameter(0) With {.Riktning = 2, .PanelBreddP = 400, .PanelHöjdP = 40}
+        r.ConvertRotAreaToPixels()
+        r.CalcScalePositions()
+        Assert.Equal(r.RotBreddP, r.ScaleLength + r.RotLängdP)   ' 80 = 46 + 34
+    End Sub
+
     ' Run mode: the line's stroke sits on the signal's position, 20 % up from the foot.
     <Fact>
     Public Sub LineStrokeFollowsItsSignal()
@@ -336,6 +360,27 @@ Public Class GrafikTests
                                    End Sub)
             Click(0)
             Assert.Equal(RegModul.Grafik.Grafiklista(13)(1).Tag, f.ObjectTag)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ' A click and a right-click on a column header choose, hide and throw nothing. The handlers
+    ' get them as the grid raises them on Windows (Mono raises no cell events for headers).
+    <Fact>
+    Public Sub GraphicsListClicksOnAColumnHeaderDoNothing()
+        Prepare(2, 13)
+        RegModul.Grafik.AddVärdeObjectToList(New ClassGrafikVärde With {.SigTyp = 6, .SigNummer = 1}, 13)
+        RegModul.Grafik.CreateAndDrawAllObjects(13)
+        Dim f As New GrafikListaFormulär
+        f.Show()
+        Application.DoEvents()
+        Try
+            Dim Handle = Sub(Name As String, e As EventArgs) GetType(GrafikListaFormulär).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.DataGridView1, e})
+            Handle("DataGridView1_CellClick", New DataGridViewCellEventArgs(0, -1))
+            Handle("DataGridView1_CellMouseDown", New DataGridViewCellMouseEventArgs(0, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+            Assert.False(f.EditButton.Enabled)
+            Assert.True(RegModul.Grafik.Grafiklista(13)(1).Used)
         Finally
             f.Dispose()
         End Try
