@@ -398,9 +398,11 @@ Public Class ClassStapelPanelInfo
                 End If
 
             Case 2 'I
-                If Reg.Regulator(0).idu > 0 Then
+                ' In bias mode the bar shows the Bias, as the I label and the sum do.
+                Dim Ivärde As Single = If(Reg.Regulator(0).BiasStatus, Reg.Regulator(0).Bias, Reg.Regulator(0).idu)
+                If Ivärde > 0 Then
 
-                    sizeProc = Reg.Regulator(0).idu / PIDtest.MaxLimit
+                    sizeProc = Ivärde / PIDtest.MaxLimit
                     Astapelhojd = sizeProc * StapelSizePlus
                     ANeg = StapelZero - Astapelhojd
                     APos = ANeg + Astapelhojd
@@ -409,7 +411,7 @@ Public Class ClassStapelPanelInfo
                     PidTestForm.IStapelLabel.Height = Astapelhojd
                     PidTestForm.IStapelLabel.Top = ANeg + anychange + 1
                 Else
-                    sizeProc = Math.Abs(Reg.Regulator(0).idu / PIDtest.MinLimit)
+                    sizeProc = Math.Abs(Ivärde / PIDtest.MinLimit)
                     PidTestForm.IStapelLabel.Height = sizeProc * StapelSizeMinus
                     PidTestForm.IStapelLabel.Top = StapelZero
 
