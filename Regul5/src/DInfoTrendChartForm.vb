@@ -362,10 +362,13 @@ Public Class DInfoTrendChartFormulär
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
-        ' Closing switches the D input back to the measured value before the form is disposed.
-        RegModul.Reg.RegInfoSettings.DMeasSinusSelection = False
         Me.Close()
         Me.Dispose()
+    End Sub
+
+    Private Sub DInfoTrendChartFormulär_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' However the form is closed, the D input goes back to the measured value.
+        RegModul.Reg.RegInfoSettings.DMeasSinusSelection = False
     End Sub
 
     Private Sub LabelsUpdateTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelsUpdateTimer.Tick
