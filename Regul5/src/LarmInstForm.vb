@@ -200,9 +200,9 @@ Public Class LarmInstForm
     End Sub
 
     ''' <summary>
-    ''' The full path chosen in the dialog goes to RegModul.LarmHantering.Soundfile. The text box
-    ''' then gets only the file name, and its TextChanged stores that name in the temp copy. This
-    ''' must happen before CheckWav, because CheckWav reads the temp Soundfile extension.
+    ''' The full path chosen in the dialog goes to the temp copy's Soundfile. The text box then
+    ''' gets only the file name, and its TextChanged stores that name in the temp copy. This must
+    ''' happen before CheckWav, because CheckWav reads the temp Soundfile extension.
     ''' </summary>
     Private Sub SoundFileTextBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SoundFileTextBox.Click
         Dim appPath As String = ""
@@ -219,9 +219,9 @@ Public Class LarmInstForm
         If OpenFileDialog1.ShowDialog() = DialogResult.Cancel Then
             FileCancelled = True
         Else
-            RegModul.LarmHantering.Soundfile = OpenFileDialog1.FileName
+            LarmHanteringTemp.Soundfile = OpenFileDialog1.FileName
         End If
-        PopulateFileTextBox(RegModul.LarmHantering.Soundfile)
+        PopulateFileTextBox(LarmHanteringTemp.Soundfile)
         CheckWav()
         ValidationCheck()
     End Sub
@@ -272,9 +272,8 @@ Public Class LarmInstForm
         If Not IsNothing(MyLarmSoundObjekt) Then
             MyLarmSoundObjekt.snd.Kill("Sound0")
             MyLarmSoundObjekt.InitiateSound()
-            ' Plays the full path held in RegModul.LarmHantering, with the repeat and volume from
-            ' the temp copy.
-            Dim PlayFileName As String = RegModul.LarmHantering.Soundfile
+            ' Plays the file, repeat and volume from the temp copy.
+            Dim PlayFileName As String = LarmHanteringTemp.Soundfile
             If LarmHanteringTemp.SoundLength > 0 Then 'Hantera maxlängd
                 ' Seconds are turned into timer milliseconds. For example, 2.5 gives 2500. A
                 ' length of 0 leaves the timer off.
