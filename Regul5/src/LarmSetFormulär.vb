@@ -5,9 +5,9 @@
 ''' area, then every control is laid out as a fraction of the client area, and ResizeEnd repeats
 ''' that layout. The scrollbars are inverted (Value = 100 - limit), and the text boxes show either
 ''' percent or engineering units (percent * Slope + Offset), depending on Reg.Procent. Typed values
-''' are parsed back through the inverse mapping, and the LLarmOK/HLarmOK flags carry their validity
-''' to the apply buttons. On closing, position and, when resizable, size are stored back as
-''' percentages.
+''' in engineering units are parsed back through the inverse mapping, and the LLarmOK/HLarmOK flags
+''' carry their validity to the apply buttons. On closing, position and, when resizable, size are
+''' stored back as percentages.
 ''' </summary>
 Public Class LarmSetFormulär
     ''' <summary>
@@ -336,8 +336,9 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
         End If
     End Sub
     ''' <summary>
-    ''' Normalizes the decimal separator, clears any red background left by a failed apply, then
-    ''' inverts the engineering mapping: 40 with Offset 10 and Slope 1.5 gives (40-10)/1.5 = 20%.
+    ''' Normalizes the decimal separator, clears any red background left by a failed apply, then,
+    ''' outside percent mode, inverts the engineering mapping: 40 with Offset 10 and Slope 1.5 gives
+    ''' (40-10)/1.5 = 20%.
     ''' Only results in 0–100 inclusive are accepted; anything else, or non-numeric text, sets
     ''' LLarmOK False so the apply buttons mark it red.
     ''' </summary>
@@ -351,7 +352,7 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
         LText.BackColor = Color.White
         If IsNumeric(temp) Then
             Dim RefIn As Single = CDbl(temp)
-            Dim MätV As Single = (RefIn - Offset) / slope
+            Dim MätV As Single = If(Reg.Procent, RefIn, (RefIn - Offset) / slope)
             If MätV >= 0 And MätV <= 100 Then
                 T_Låglarm = MätV
                 LLarmOK = True
@@ -376,7 +377,7 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
         HText.BackColor = Color.White
         If IsNumeric(temp) Then
             Dim RefIn As Single = CDbl(temp)
-            Dim MätV As Single = (RefIn - Offset) / slope
+            Dim MätV As Single = If(Reg.Procent, RefIn, (RefIn - Offset) / slope)
             If MätV >= 0 And MätV <= 100 Then
                 T_Höglarm = MätV
                 HLarmOK = True
@@ -425,7 +426,7 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
         LText.BackColor = Color.White
         If IsNumeric(HText.Text) Then
             Dim RefIn As Single = Val(HText.Text)
-            Dim MätV As Single = (RefIn - Offset) / slope
+            Dim MätV As Single = If(Reg.Procent, RefIn, (RefIn - Offset) / slope)
             If MätV >= 0 And MätV <= 100 Then
                 T_Höglarm = MätV
                 HLarmOK = True
