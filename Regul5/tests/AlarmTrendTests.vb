@@ -63,6 +63,24 @@ Public Class AlarmTrendTests
         Assert.True(d.IsDisposed)
     End Sub
 
+    ' Percent mode on a loop scaled 0..200: a low limit typed (Enter) is taken as percent, and the
+    ' high limit the dialog shows is kept as it was.
+    <Fact>
+    Public Sub LimitDialogInPercentModeTakesTheTypedPercent()
+        SetUp()
+        BasicInfo.WorkArea = New Rectangle(0, 24, 1200, 700)
+        ARP = 1
+        Reg.Procent = True
+        Reg.Regulator(1).Slope = 2
+        Dim d As New LarmSetFormulär(1)
+        d.Show()
+        d.LText.Text = "30"
+        d.GetType().GetMethod("Validate_LText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, Nothing)
+        d.OKKnapp.PerformClick()
+        Assert.Equal(30.0F, Reg.Regulator(1).LågLarm)
+        Assert.Equal(80.0F, Reg.Regulator(1).HögLarm)
+    End Sub
+
     ' Alarm window settings: OK puts the edited copy in place and rebuilds the alarm list.
     <Fact>
     Public Sub AlarmWindowSettingsTakeEffectOnOK()
@@ -75,6 +93,26 @@ Public Class AlarmTrendTests
         Assert.Equal(15, LarmHantering.NumberOfGridRows)
         Assert.True(LarmHantering.auto_size)
         Assert.Equal(15, Larmlista.GetUpperBound(0))
+    End Sub
+
+    ' Alarm window settings: a sound file picked in the file dialog, then Avbryt, leave the alarm's
+    ' sound as it was.
+    <Fact>
+    Public Sub SoundFilePickedThenAvbrytKeepsTheAlarmSound()
+        SetUp()
+        Dim d As New LarmInstForm
+        d.Show()
+        Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Wav As String = Path.Combine(Path.GetTempPath(), "Larm.wav")
+        File.WriteAllBytes(Wav, {})
+        StartMenuTests.Dialogs(Sub() d.GetType().GetMethod("SoundFileTextBox_Click", Flags).Invoke(d, {d.SoundFileTextBox, EventArgs.Empty}),
+            Sub(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(d.OpenFileDialog1), ComboBox).Text = Wav
+                CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(d.OpenFileDialog1), Button).PerformClick()
+            End Sub)
+        Assert.Equal("Larm.wav", d.SoundFileTextBox.Text)
+        d.AvbrytButton.PerformClick()
+        File.Delete(Wav)
+        Assert.Equal("Siren.mp3", LarmHantering.Soundfile)
     End Sub
 
     ' Binary alarm settings: a row added with flag B(300) reaches LarmHantering on OK.

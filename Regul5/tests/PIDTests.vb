@@ -69,6 +69,23 @@ Public Class PIDTests
         f.CloseButton.PerformClick()
     End Sub
 
+    ' Bias mode with P 50 and Bias 50: the I bar stands for the Bias, as tall as the P bar.
+    <Fact>
+    Public Sub BiasModeIBarShowsTheBias()
+        Dim f = OpenPidTest()
+        With RegModul.Reg.Regulator(0)
+            .BiasStatus = True : .Bias = 50 : .idu = 0 : .pdu = 50
+        End With
+        Try
+            f.StapelPanelInfo.UpdateStapelPanel()
+            Assert.Equal(f.PStapelLabel.Top, f.IStapelLabel.Top)
+            Assert.Equal(f.PStapelLabel.Height, f.IStapelLabel.Height)
+        Finally
+            RegModul.Reg.Regulator(0).BiasStatus = False
+            f.CloseButton.PerformClick()
+        End Try
+    End Sub
+
     ' The configuration's P/I/D scale (-50 to 50) stands the right way up, and ↑ widens it.
     <Fact>
     Public Sub PidScaleIsTheRightWayUpAndUpWidensIt()
@@ -232,6 +249,21 @@ Public Class PIDTests
             RegModul.Reg.RegInfoSettings.MinLimit = MinLimit
             r.Dispose()
         End Try
+    End Sub
+
+    ' D-info with the sine chosen as its input, closed otherwise than by Stäng (Alt+F4): the D input
+    ' goes back to the measured value.
+    <Fact>
+    Public Sub DInfoClosedByAltF4GoesBackToTheMeasuredValue()
+        LoadDefaultKfg()
+        Dim d As New DInfoTrendChartFormulär(3)
+        d.Show()
+        Application.DoEvents()
+        Dim Sinus As RadioButton = d.NyGroupBox1.Controls.OfType(Of RadioButton)().Single(Function(b) b.Text = "Sinus")
+        Sinus.PerformClick()
+        Assert.True(RegModul.Reg.RegInfoSettings.DMeasSinusSelection)
+        d.Close()
+        Assert.False(RegModul.Reg.RegInfoSettings.DMeasSinusSelection)
     End Sub
 
     ' D-info: once the chart scrolls on past its 120 s, the red D scale stays at the plot's right edge
