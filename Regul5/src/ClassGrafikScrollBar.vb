@@ -90,8 +90,8 @@ Public Class ClassGrafikScrollBar
     Public VisningText As String
 
     ''' <summary>
-    ''' Hosts the chart objects. After InitializeTrackBarControl, chartVu refers to this same
-    ''' control.
+    ''' Hosts the chart objects. InitiateScrollBarPanel points chartVu at this same control as
+    ''' soon as it creates it.
     ''' </summary>
     <NonSerialized()> Public userchartcontrol11 As PIDtestUserChartControl1
     <NonSerialized()> Public Setpoint As com.quinncurtis.rtgraphnet.RTProcessVar
@@ -263,7 +263,6 @@ Public Class ClassGrafikScrollBar
             IndikatorLabel.Visible = False
             indikatordelta = 0
         End If
-        chartVu = userchartcontrol11
         If Indikator Then
             ' Vertical: a strip 10 px wide at the left edge, 5 px short of the panel bottom.
             ' Horizontal: a strip 15 px high, inset 10 px on each side, so a 200 px panel gives
