@@ -77,18 +77,18 @@ Partial Public Class GrafikManometerFormular
         Dim IncrementY As Single
         Dim Rheight As Single
         Dim font_height As Single
-        Dim DialogWidth As Single
+        Dim GroupBoxWidth As Single
         Dim i As Integer
         font_height = CSng(GroupBox2.Font.Height() / 2.0)
         ' Half a font height is kept clear below the last slot so the bottom button does not meet
         ' the frame.
         StartY = 0.95 * GroupBox2.ClientRectangle.Height - font_height
-        DialogWidth = GroupBox2.ClientRectangle.Width
+        GroupBoxWidth = GroupBox2.ClientRectangle.Width
         IncrementY = StartY / 8
         Rheight = IncrementY * 0.65
         For i = 1 To 8
             RegRadioButton(i).Height = CInt(Rheight)
-            RegRadioButton(i).Left = CInt(DialogWidth / 2.0 * (0.15))
+            RegRadioButton(i).Left = CInt(GroupBoxWidth / 2.0 * (0.15))
             ' Subtracting half a slot centres each button vertically in its own slot.
             RegRadioButton(i).Top = CInt(IncrementY * i - IncrementY / 2)
         Next
