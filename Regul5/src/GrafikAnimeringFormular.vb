@@ -43,8 +43,7 @@ Public Class GrafikAnimeringFormular
     Private PathAndFileName As String = ""
     ''' <summary>
     ''' FrameDim and FrameDimGuid are filled in Load from the first frame dimension of the loaded
-    ''' image and used once
-    ''' to count its frames.
+    ''' image and used once to count its frames.
     ''' </summary>
     Private FrameDim As FrameDimension
     Private FrameDimGuid As Guid = New Guid
@@ -402,8 +401,8 @@ Public Class GrafikAnimeringFormular
                 FrameCountText = "Antal 'Frames' i animeringen " & Str(MyGrafikAnimateObjekt.FrameCount)
                 AnimateTimeText = "Tid för animeringen [mS] " & Str(MyGrafikAnimateObjekt.ClipAnimateTime)
             Else
-                ' TempAnimering is a throwaway
-                ' object used only to read FrameCount and ClipAnimateTime after the split.
+                ' TempAnimering is a throwaway object used only to read FrameCount and
+                ' ClipAnimateTime after the split.
                 Dim TempAnimering As New ClassGrafikAnimering
                 TempAnimering.MyFrames = TempAnimering.SeparateGif(MyImage)
                 FrameCountText = "Antal 'Frames' i animeringen " & Str(TempAnimering.FrameCount)
