@@ -238,8 +238,8 @@ Public Class DInfoTrendChartFormulär
     End Sub
     ''' <summary>
     ''' Lays out the two buttons inside the group box's client area, one above and one below its
-    ''' middle. For example, font height 13 and client height 50
-    ''' give padding 6.5, Yspace 28.25 and BoxSize about 15.5, so the tops are about 11.6 and 29.4.
+    ''' middle. For example, font height 13 and client height 50 give padding 6.5, Yspace 28.25
+    ''' and BoxSize about 15.5, so the tops are about 11.6 and 29.4.
     ''' </summary>
     Private Sub PlaceRadioButtons()
         Dim BoxSize, padding As Single, ybox, xbox, Yspace As Single
