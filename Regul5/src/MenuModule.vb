@@ -458,8 +458,8 @@ Module MenuModule
         MyForm.StopAlarmSound()
 
         HuvudFormulär.AdjustTimer.Enabled = False
-        ' Sound channels 1 to 20 are each stopped explicitly; StopAlarmSound above covers only the
-        ' alarm sound.
+        ' The sounds of pictures 1 to 20 are each stopped explicitly; StopAlarmSound above covers
+        ' only the alarm sound.
         For i = 1 To ClassBasicInfo.AntalBilder
             Grafik.StopAllSound(i)
         Next i
