@@ -475,9 +475,9 @@ Public Class RegSignalInfoFormulär
     End Sub
 
     ''' <summary>
-    ''' Stores MinLimit as soon as the text becomes numeric, but the scale only moves when
-    ''' CalcStapelLimits runs next, which happens on Enter, a resize, a mouse-up or the periodic
-    ''' tick recount.
+    ''' Stores MinLimit and shows it on the scale's end label as soon as the text becomes numeric,
+    ''' but the zero line only moves when CalcStapelLimits runs next, which happens on Enter, a
+    ''' resize, a mouse-up or the periodic tick recount.
     ''' </summary>
     Private Sub MinTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinTextBox.TextChanged
         Dim MinLimit As Single
