@@ -1441,10 +1441,8 @@ Partial Public Class RegulatorFormulär
     ''' </summary>
     Public Sub CentreraMetLabel()
         Dim moxpos As Integer
-        Dim metxpos As Integer
         Dim mobredd, metbredd As Integer
         moxpos = MO_Label.Left
-        metxpos = MET_Label.Left
         mobredd = MO_Label.Width
         metbredd = MET_Label.Width
         MET_Label.Left = CInt(moxpos + mobredd / 2 - metbredd / 2)
