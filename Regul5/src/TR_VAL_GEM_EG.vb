@@ -265,8 +265,7 @@ Partial Public Class TR_VAL_GEM_EG
         Me.FontDialog1.ShowEffects = False
         Me.FontDialog1.AllowScriptChange = False
         Me.FontDialog1.ScriptsOnly = False
-        Dim NewFont As Font = TrendSetup.FontSkalor_Labels(BasicInfo.VBild)
-        Me.FontDialog1.Font = NewFont
+        Me.FontDialog1.Font = TrendSetup.FontSkalor_Labels(BasicInfo.VBild)
 
         MyDialogResult = Me.FontDialog1.ShowDialog
         If MyDialogResult <> Windows.Forms.DialogResult.Cancel Then
