@@ -208,17 +208,19 @@ Public Class AlarmTrendTests
         Assert.Equal(10, LarmHantering.BinLarm(1).Status)
     End Sub
 
-    ' Trend 1 with two curves on page 1, built as InitiateMainPage builds a trend window.
-    Private Shared Function TrendWindow() As TrendChartFormulär
+    ' Trend Nr (1 if not given) with two curves on page 1, built as InitiateMainPage builds a trend
+    ' window.
+    Private Shared Function TrendWindow(Optional ByVal Nr As Integer = 1) As TrendChartFormulär
         SetUp()
         BasicInfo.VBild = 1
         Trend(0) = New ClassTrender(0)
         Trend(1) = New ClassTrender(1)
-        Trend(1).AntalKurvor = 2
-        Trend(1).Synlig(1) = True
-        TrendChartForm(1) = New TrendChartFormulär(1)
-        Dim f As TrendChartFormulär = TrendChartForm(1)
-        f.UserChartControl11.InitializeGraph(1)
+        Trend(Nr) = New ClassTrender(Nr)
+        Trend(Nr).AntalKurvor = 2
+        Trend(Nr).Synlig(1) = True
+        TrendChartForm(Nr) = New TrendChartFormulär(Nr)
+        Dim f As TrendChartFormulär = TrendChartForm(Nr)
+        f.UserChartControl11.InitializeGraph(Nr)
         f.Show()
         f.ApplyTrendConfiguration(1)
         Return f
@@ -303,16 +305,7 @@ Public Class AlarmTrendTests
     ' Trend 2's window on picture 1 takes trend 2's label font when its settings are applied.
     <Fact>
     Public Sub TrendWindowTakesItsOwnTrendsLabelFont()
-        SetUp()
-        BasicInfo.VBild = 1
-        Trend(0) = New ClassTrender(0)
-        Trend(1) = New ClassTrender(1)
-        Trend(2) = New ClassTrender(2)
-        Trend(2).Synlig(1) = True
-        TrendChartForm(2) = New TrendChartFormulär(2)
-        Dim f As TrendChartFormulär = TrendChartForm(2)
-        f.UserChartControl11.InitializeGraph(2)
-        f.Show()
+        Dim f As TrendChartFormulär = TrendWindow(2)
         Trend(2).FontAutoSize_t = False
         Trend(2).FontTextrutor(1) = New Font(FontFamily.GenericSerif, 13)
         f.ApplyTrendConfiguration(1)
