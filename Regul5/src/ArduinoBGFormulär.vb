@@ -276,14 +276,14 @@ Public Class ArduinoBGFormulär
 
     ''' <summary>
     ''' Sends E and a line feed. Strings.Trim strips only spaces, so the line feed that ends the
-    ''' command survives.
+    ''' command survives. A closed port is opened first; when that fails nothing is sent.
     ''' </summary>
     Public Sub Echo()
         If SerialPort.IsOpen Then
             SerialPort.Write(Trim("E" & Chr(10)))
         Else
             Call OpenSerialPort()
-            SerialPort.Write(Trim("E" & Chr(10)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("E" & Chr(10)))
         End If
     End Sub
 
@@ -295,7 +295,7 @@ Public Class ArduinoBGFormulär
             SerialPort.Write(Trim("M" & Chr(10)))
         Else
             Call OpenSerialPort()
-            SerialPort.Write(Trim("M" & Chr(10)))
+            If SerialPort.IsOpen Then SerialPort.Write(Trim("M" & Chr(10)))
         End If
     End Sub
 
@@ -613,7 +613,7 @@ Public Class ArduinoBGFormulär
                 Arduino.ArduinoBGForm.SerialPort.Write(CommandString)
             Else
                 Arduino.ArduinoBGForm.OpenSerialPort()
-                Arduino.ArduinoBGForm.SerialPort.Write(CommandString)
+                If Arduino.ArduinoBGForm.SerialPort.IsOpen Then Arduino.ArduinoBGForm.SerialPort.Write(CommandString)
             End If
         End If
     End Sub
@@ -865,7 +865,7 @@ Public Class ArduinoBGFormulär
             SerialPort.Write("P" & Strings.Trim(Str(Channel)) & OnOff & Chr(10))
         Else
             Call OpenSerialPort()
-            SerialPort.Write("P" & Strings.Trim(Str(Channel)) & OnOff & Chr(10))
+            If SerialPort.IsOpen Then SerialPort.Write("P" & Strings.Trim(Str(Channel)) & OnOff & Chr(10))
         End If
     End Sub
 

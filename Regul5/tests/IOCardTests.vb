@@ -272,6 +272,16 @@ Public Class IOCardTests
         End Try
     End Sub
 
+    ' A board that is gone when a binary output or the reading is sent: nothing is sent, no error.
+    <Fact>
+    Public Sub ArduinoSendsToAMissingPortWithoutError()
+        LoadConfiguration()
+        Arduino.selPort = "/dev/ttyACM12"
+        Arduino.ArduinoBGForm.SendBinaryOut(True, 1)
+        Arduino.ArduinoBGForm.StartADReading()
+        Assert.False(Arduino.ArduinoBGForm.SerialPort.IsOpen)
+    End Sub
+
     ' The setup takes an analog input of a subroutine, with its filter time, like one of the main list.
     <Fact>
     Public Sub IOSetupTakesTheAnalogInputOfASubroutine()
