@@ -237,7 +237,7 @@ Module HuvudformulärInitiateModule
             ' at least 1.
             HuvudFormulär.AlarmTimer.Interval = CInt((1 / Tider.AlarmBlinkUpdateRate) * 1000)
             ' Om Arduino används... skall timervärdet nollas då det inte skall detekteras, men den går bara inte att sälla till 0
-            If BasicInfo.JALVELIN_PC = True And (IOCommand.IO_Korttyp = 4) Then ' Arduino
+            If BasicInfo.JALVELIN_PC = True And (IOCommand.IO_Korttyp = 4) AndAlso Arduino IsNot Nothing Then ' Arduino
                HuvudFormulär.AlarmTimer.Interval = Arduino.InitDelay
             End If
          Else

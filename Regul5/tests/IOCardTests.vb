@@ -207,6 +207,20 @@ Public Class IOCardTests
         Assert.False(Marked)
     End Sub
 
+    ' Card type 4 with no Arduino object (the case the run-mode start checks for) still builds the page.
+    <Fact>
+    Public Sub MainPageWithArduinoCardButNoArduinoObjectIsBuilt()
+        Dim Huvud As HuvudFormulär = StartMainPage(IOKorttyper.Arduinokort, 78, 77, 0)
+        Dim Kort As ClassArduino = Arduino
+        Try
+            Arduino = Nothing
+            HuvudformulärInitiateModule.InitiateMainPage()
+        Finally
+            Arduino = Kort
+            StopMainPage(Huvud)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PropellerStatusPanelComesAndGoesWithTheMenu()
         Dim Huvud As HuvudFormulär = StartMainPage(IOKorttyper.Propeller, 78, 77, 0)
