@@ -139,21 +139,22 @@ Public Class ArduinoBGFormulär
                     Case "B"
                         ' Position 2 is the input and position 3 its status, e.g. "B31" sets input
                         ' 3 to True; any status other than 1 means False. This one-digit parse
-                        ' runs for every card type.
-                        BinInCnbr = CInt(Mid(myString, 2, 1))
-                        BinStatus = CInt(Mid(myString, 3, 1))
-                        If BinStatus = 1 Then Arduino.BinInValue(BinInCnbr) = True Else Arduino.BinInValue(BinInCnbr) = False
-                        If IO_Form.Visible Then
-                            IO_Form.txtSerialText.AppendText(Str(Arduino.BinInValue(BinInCnbr)) & vbCrLf)
-                            IO_Form.BinInStatusLabel(BinInCnbr).Text = Str(Arduino.BinInValue(BinInCnbr))
+                        ' is for every card type but 5.
+                        If IOCommand.IO_Korttyp <> IOKorttyper.ArduinoMF50 Then
+                            BinInCnbr = CInt(Mid(myString, 2, 1))
+                            BinStatus = CInt(Mid(myString, 3, 1))
+                            If BinStatus = 1 Then Arduino.BinInValue(BinInCnbr) = True Else Arduino.BinInValue(BinInCnbr) = False
+                            If IO_Form.Visible Then
+                                IO_Form.txtSerialText.AppendText(Str(Arduino.BinInValue(BinInCnbr)) & vbCrLf)
+                                IO_Form.BinInStatusLabel(BinInCnbr).Text = Str(Arduino.BinInValue(BinInCnbr))
+                            End If
+                            If Me.Visible Then
+                                txtSerialText.AppendText(Str(Arduino.BinInValue(BinInCnbr)) & vbCrLf)
+                                BinInStatusLabel(BinInCnbr).Text = Str(BinStatus)
+                            End If
                         End If
-                        If Me.Visible Then
-                            txtSerialText.AppendText(Str(Arduino.BinInValue(BinInCnbr)) & vbCrLf)
-                            BinInStatusLabel(BinInCnbr).Text = Str(BinStatus)
-                        End If
-                        ' For card type 5 the same line is read again with a three-digit channel
-                        ' from position 2 and a value times ten from position 5; any nonzero value
-                        ' sets B True.
+                        ' Card type 5 sends a three-digit channel from position 2 and a value
+                        ' times ten from position 5; any nonzero value sets B True.
                         If IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50 Then
                             BinOutCnbr = CInt(Mid(myString, 2, 3))
                             myFloat = CSng(Mid(myString, 5)) / 10

@@ -258,6 +258,31 @@ Public Class IOCardTests
         End Try
     End Sub
 
+    ' Card type 5 sends a binary value with a three-digit channel: it goes to B() only, with
+    ' I/O-setup on screen too.
+    <Fact>
+    Public Sub IOSetupOnScreenCardType5BinaryLineSetsB()
+        BasicInfo.JALVELIN_PC = True
+        Dim Kort As Integer = IOCommand.IO_Korttyp
+        Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
+        Try
+            IOCommand.IO_Korttyp = IOKorttyper.ArduinoMF50
+            Arduino = New ClassArduino
+            Arduino.SetupMode = False
+            Io.Show()
+            B(3) = False : B(111) = False
+            Arduino.ArduinoBGForm.myShowStringMethod("B00310")
+            Arduino.ArduinoBGForm.myShowStringMethod("B11110")
+            Assert.True(B(3))
+            Assert.True(B(111))
+            Assert.False(Arduino.BinInValue(1))
+        Finally
+            Io.Close()
+            IOCommand.IO_Korttyp = Kort
+            BasicInfo.JALVELIN_PC = False
+        End Try
+    End Sub
+
     <Fact>
     Public Sub IOSetupListsThePortsAndSendsTheConfigurationToTheChosenBoard()
         Dim Setting As String = ""
