@@ -525,8 +525,9 @@ Public Class ArduinoBGFormulär
         End If
 
 
-        ' Binary outputs 1 and 2 are checked, and their bits are OR-ed into ADFilterByte for the B
-        ' command.
+        ' ADFilterByte is cleared of the input bits, then the bits of binary outputs 1 and 2 are
+        ' OR-ed into it for the B command.
+        ADFilterByte = 0
         For BinOutNbr As Integer = 1 To 2
             If Arduino.BinOutUsed(BinOutNbr) Then
                 Select Case BinOutNbr

@@ -75,13 +75,14 @@ Public Class IOCardTests
         IOCommand.IO_Korttyp = ConfigKorttyp
     End Sub
 
-    ' Starts a simulated board and returns it with the setting line it prints (NAME=value).
-    Private Shared Function StartBoard(ByVal Script As String, ByVal Link As String, ByRef Setting As String) As Process
+    ' Starts a simulated board and returns it with the setting line it prints (NAME=value); Options
+    ' go to the script after the link.
+    Private Shared Function StartBoard(ByVal Script As String, ByVal Link As String, ByRef Setting As String, Optional ByVal Options As String = "") As Process
         Dim Dir As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not IO.Directory.Exists(IO.Path.Combine(Dir.FullName, "stubs", "devices"))
             Dir = Dir.Parent
         End While
-        Dim Info As New ProcessStartInfo("python3", IO.Path.Combine(Dir.FullName, "stubs", "devices", Script) & " --link " & Link)
+        Dim Info As New ProcessStartInfo("python3", IO.Path.Combine(Dir.FullName, "stubs", "devices", Script) & " --link " & Link & " " & Options)
         Info.UseShellExecute = False
         Info.RedirectStandardOutput = True
         Dim Board As Process = Process.Start(Info)
@@ -307,6 +308,30 @@ Public Class IOCardTests
             Arduino.ArduinoBGForm.CloseSerialPort()
             Io.Close()
             BasicInfo.JALVELIN_PC = False
+            StopBoard(Board)
+        End Try
+    End Sub
+
+    ' Binary input 1 and binary output 2 used: the setup marks input 1 (b1) and output 2 only (B2).
+    <Fact>
+    Public Sub IOSetupSendsTheUsedBinaryOutputsApartFromTheInputs()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("arduino_sim.py", "/dev/ttyACM11", Setting, "--trace")
+        LoadConfiguration()
+        Try
+            Arduino.selPort = "/dev/ttyACM11"
+            For n As Integer = 1 To 4 : Arduino.BinInUsed(n) = (n = 1) : Next
+            Arduino.BinOutUsed(1) = False : Arduino.BinOutUsed(2) = True
+            Arduino.ArduinoBGForm.OpenSerialPort()
+            Arduino.ArduinoBGForm.SendSetup()
+            Dim Lines As New List(Of String)
+            Do
+                Lines.Add(Board.StandardOutput.ReadLine())
+            Loop Until Lines.Last() Is Nothing OrElse Lines.Last() = "C"
+            Assert.Contains("b1", Lines)
+            Assert.Contains("B2", Lines)
+        Finally
+            Arduino.ArduinoBGForm.CloseSerialPort()
             StopBoard(Board)
         End Try
     End Sub

@@ -11,14 +11,16 @@ Mono lists among the serial ports). It answers the line protocol that Regul5 spe
 Its outputs are wired back to its inputs: PWM output k drives analog input k (10 bits,
 raw = pwm * 1023 / 255) and binary output k drives binary input k. Each report sends, for the used
 inputs, A<ch><value*10> with value = slope * raw / 10.24 + offset, B<ch><0|1>, and W<loop us>.
-Usage: arduino_sim.py [--link /dev/ttyACM0] [--description "Arduino Uno"]
-It prints the SERIALPORT_DESCRIPTIONS setting to give Regul5 (read by stubs/Management).
+Usage: arduino_sim.py [--link /dev/ttyACM0] [--description "Arduino Uno"] [--trace]
+It prints the SERIALPORT_DESCRIPTIONS setting to give Regul5 (read by stubs/Management), and with
+--trace then each line it receives.
 """
 import argparse, os, pty, select, signal, sys, time, tty
 
 ap = argparse.ArgumentParser()
 ap.add_argument("--link", default="/dev/ttyACM0")
 ap.add_argument("--description", default="Arduino Uno")
+ap.add_argument("--trace", action="store_true")
 args = ap.parse_args()
 
 master, slave = pty.openpty()
@@ -58,6 +60,8 @@ def handle(line):
     global bin_in_used, navg, interval_us, next_report
     if not line:
         return
+    if args.trace:
+        print(line, flush=True)
     c, rest = line[0], line[1:]
     try:
         if line == "s":
