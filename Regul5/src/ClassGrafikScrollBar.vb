@@ -740,20 +740,20 @@ Public Class ClassGrafikScrollBar
     End Sub
 
     ''' <summary>
-    ''' Stores the distance from the control's top-left corner to the cursor in screen coordinates,
-    ''' so that MouseMove keeps the grab point under the cursor. Example: cursor X 300 and Left 250
-    ''' give off.X 50, and a later cursor X of 320 puts Left at 270.
+    ''' Stores the distance from the parent panel's top-left corner to the cursor in screen
+    ''' coordinates, so that MouseMove keeps the grab point under the cursor. Example: cursor X 300
+    ''' and panel Left 250 give off.X 50, and a later cursor X of 320 puts the panel's Left at 270.
     ''' </summary>
     Public Sub HandleDynamicLabelMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        My.Forms.HuvudFormulär.off.X = Windows.Forms.Control.MousePosition.X - sender.Left
-        My.Forms.HuvudFormulär.off.Y = Windows.Forms.Control.MousePosition.Y - sender.Top
+        My.Forms.HuvudFormulär.off.X = Windows.Forms.Control.MousePosition.X - sender.parent.Left
+        My.Forms.HuvudFormulär.off.Y = Windows.Forms.Control.MousePosition.Y - sender.parent.Top
 
     End Sub
 
     ''' <summary>
     ''' Within 15 px of the control's bottom-right corner the cursor becomes a cross and a
-    ''' left-button move resizes; elsewhere a left-button move drags. Both apply to the sender and
-    ''' its parent panel, and the new geometry is then recorded.
+    ''' left-button move resizes the sender and its parent panel; elsewhere a left-button move drags
+    ''' the parent panel, and the sender keeps its place in it. The new geometry is then recorded.
     ''' </summary>
     Public Sub HandleDynamicLabelMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
@@ -777,8 +777,6 @@ Public Class ClassGrafikScrollBar
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If resizeable = False Then
-                sender.Left = Windows.Forms.Control.MousePosition.X - My.Forms.HuvudFormulär.off.X
-                sender.Top = Windows.Forms.Control.MousePosition.Y - My.Forms.HuvudFormulär.off.Y
                 sender.parent.Left = Windows.Forms.Control.MousePosition.X - My.Forms.HuvudFormulär.off.X
                 sender.parent.Top = Windows.Forms.Control.MousePosition.Y - My.Forms.HuvudFormulär.off.Y
             Else

@@ -232,6 +232,23 @@ Public Class GrafikTests
         Assert.Contains(s.frame3d, Drawn.Cast(Of Object)())
     End Sub
 
+    ' Configure mode: a left-button drag on a scroll bar's caption, the cursor still where it was
+    ' pressed, leaves the panel in its place on the page and the caption in its place in the panel.
+    <Fact>
+    Public Sub ScrollBarCaptionDragMovesOnlyItsPanel()
+        Prepare(2, 10)
+        Dim s As New ClassGrafikScrollBar(0) With {.SigTyp = 6, .SigNummer = 5, .XposP = 600, .YposP = 600}
+        RegModul.Grafik.AddScrollBarObjectToList(s, 10)
+        RegModul.Grafik.CreateAndDrawAllObjects(10)
+        RegModul.Grafik.StopGrafikTimers(10)
+        Dim Panel As Point = s.ScrollBarPanel.Location, Caption As Point = s.BarTextLabel.Location
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+        s.HandleDynamicLabelMouseDown(s.BarTextLabel, e)
+        s.HandleDynamicLabelMouseMove(s.BarTextLabel, e)
+        Assert.Equal(Panel, s.ScrollBarPanel.Location)
+        Assert.Equal(Caption, s.BarTextLabel.Location)
+    End Sub
+
     ' Rightward, at 100 % the circle (as wide as the tube is high) reaches the tube's right end.
     <Fact>
     Public Sub RightwardRotameterTravelEndsAtTheTubesRightEnd()
