@@ -10,9 +10,14 @@ Partial Public Class LinForm
     ''' <summary>
     ''' Working copy of the selected table. Most edits land here and are copied back to
     ''' RegModul.BlockLista.LinTabell only in OKButton_Click. AddItems and VerifyNumberOfPoints do
-    ''' write to the shared table directly.
+    ''' write to the shared table directly; CloseButton_Click puts back SavedLinTabell.
     ''' </summary>
     Dim TLinTabell As Lintabeller
+    ''' <summary>
+    ''' Copy of the shared table as LinForm_Load found it, put back when the form is closed with
+    ''' AVBRYT.
+    ''' </summary>
+    Dim SavedLinTabell As Lintabeller
     Public ImmediateMode As Boolean
     Dim s As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series
 
@@ -76,6 +81,7 @@ Partial Public Class LinForm
         ' by AddItems and ResizeItems once the real count is read.
         TLinTabell = New Lintabeller(NumberOfpoints - 1)
         'Buffra till arbetsvariabler
+        SavedLinTabell = RegModul.BasicMethod.CloneViaSerialization(RegModul.BlockLista.LinTabell(RegModul.BlockLista.SelectedLinTable))
         NumberOfpoints = RegModul.BlockLista.LinTabell(RegModul.BlockLista.SelectedLinTable).NumberOfBreakPoints
         TLinTabell.ShowScaleEU = RegModul.BlockLista.LinTabell(RegModul.BlockLista.SelectedLinTable).ShowScaleEU
         TLinTabell.Decimals = RegModul.BlockLista.LinTabell(RegModul.BlockLista.SelectedLinTable).Decimals
@@ -142,10 +148,11 @@ Partial Public Class LinForm
     End Sub
 
     ''' <summary>
-    ''' Closes without copying TLinTabell back. A point count already changed through
-    ''' VerifyNumberOfPoints stays in the shared table.
+    ''' Closes without copying TLinTabell back, and puts back the shared table as it was when the
+    ''' form was loaded, so a point count already changed through VerifyNumberOfPoints is undone.
     ''' </summary>
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+        RegModul.BlockLista.LinTabell(RegModul.BlockLista.SelectedLinTable) = SavedLinTabell
         ' Close the form.
         Me.Dispose()
     End Sub
@@ -808,7 +815,7 @@ Partial Public Class LinForm
     ''' <summary>
     ''' Ignores non-numeric input, counts outside 2 to 50 and unchanged counts. Otherwise it
     ''' rebuilds all column controls for the new count, then writes that count straight into the
-    ''' shared table, where it stays even if the form is closed with AVBRYT.
+    ''' shared table, from where AVBRYT takes it back.
     ''' </summary>
     Private Sub VerifyNumberOfPoints()
         Dim verifiedValue As Integer

@@ -319,6 +319,28 @@ Public Class GrafikTests
         End Try
     End Sub
 
+    ' A new point count, then AVBRYT: the table keeps its count and its points.
+    <Fact>
+    Public Sub LinearisationEditorCancelKeepsThePointCount()
+        If RegModul.BlockLista Is Nothing Then RegulatorObjekt.CreateBlockLista()
+        If RegModul.BlockLista.LinTabell.Length < 4 Then RegModul.BlockLista.CreateLinTabeller()
+        RegModul.BlockLista.SelectedLinTable = 3
+        Dim Old As Lintabeller = RegModul.BasicMethod.CloneViaSerialization(RegModul.BlockLista.LinTabell(3))
+        Dim f As New LinForm(False)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.PointsCountTextBox.Text = "2"
+            StartMenuTests.Raise(f.PointsCountTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            f.CloseButton.PerformClick()
+            Assert.Equal(Old.NumberOfBreakPoints, RegModul.BlockLista.LinTabell(3).NumberOfBreakPoints)
+            Assert.Equal(Old.XValueInPt, RegModul.BlockLista.LinTabell(3).XValueInPt)
+        Finally
+            RegModul.BlockLista.LinTabell(3) = Old
+            f.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub GraphicsListShowsThePageObjectsWithTheirSignalType()
         Prepare(2, 5)
