@@ -828,7 +828,8 @@ ByVal MyColor As Color, ByVal Thickness As Integer)
 
     ''' <summary>
     ''' Appends one line to the log file in ProgramDatafolder, so it depends on SetProgramType. A
-    ''' missing file is created first and gets a creation header line. The text is padded with
+    ''' missing file is created first and gets a creation header line; one that can't be created is
+    ''' only reported, and nothing is written. The text is padded with
     ''' spaces to PadLength before the timestamp, so "Start" with 10 gives "Start" plus five spaces
     ''' and then the time; longer text is not cut.
     ''' </summary>
@@ -851,6 +852,7 @@ ByVal MyColor As Color, ByVal Thickness As Integer)
                 NewFile = True
             Catch ex As Exception
                 MsgBox("Kan inte skapa logfil !")
+                Exit Sub
             End Try
         End If
 

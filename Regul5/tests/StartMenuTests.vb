@@ -94,6 +94,21 @@ Public Class StartMenuTests
         Assert.False(RegModul.KeyWorker.CheckCP())
     End Sub
 
+    ' With the data folder missing, the log file can't be made: that is said, and the wrong code still costs its try.
+    <Fact>
+    Public Sub WrongCounterCodeWithoutALogFileStillCostsATry()
+        Dim f As StartBild = ShownStartBild()
+        Dim Folder As String = BasicInfo.ProgramDatafolder
+        BasicInfo.ProgramDatafolder = Folder & "\Saknas"
+        Try
+            Dim seen As List(Of String) = Dialogs(Sub() f.CheckMotkod("x"))
+            Assert.Equal({"MessageBoxForm:Regul5", "MessageBoxForm:Felaktig motkod"}, seen)
+            Assert.Equal("Du har 2 försök kvar.", f.CCLabel1.Text)
+        Finally
+            BasicInfo.ProgramDatafolder = Folder
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SpentTriesCloseTheCodeBoxAndNeverUnlock()
         Dim f As StartBild = ShownStartBild()
