@@ -395,6 +395,27 @@ Public Class IOCardTests
         End Try
     End Sub
 
+    ' A board found on a port the system's port list doesn't name (a UART, /dev/ttyAMA*) is added to the list.
+    <Fact>
+    Public Sub IOSetupDetectsAPropellerOnAPortOutsideThePortList()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("propeller_sim.py", "/dev/ttyAMA10", Setting)
+        LoadConfiguration()
+        BasicInfo.JALVELIN_PC = True
+        IOCommand.IO_Korttyp = IOKorttyper.Propeller
+        Dim Io As IO_Form = Global.Regul5.My.MyProject.Forms.IO_Form
+        Try
+            Io.Show()
+            Io.BeginInvoke(New MethodInvoker(AddressOf Io.SendSetupButton.PerformClick))
+            Assert.True(Pump(Function() Arduino.selPort = "/dev/ttyAMA10", 10))
+            Assert.Equal("/dev/ttyAMA10 Propeller", Io.cbxSerialPort.Text)
+        Finally
+            Io.Close()
+            BasicInfo.JALVELIN_PC = False
+            StopBoard(Board)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ArduinoStartSequenceConnectsToTheBoardAndItsInputsFollowTheOutputs()
         Dim Setting As String = ""

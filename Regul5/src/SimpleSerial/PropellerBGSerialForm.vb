@@ -452,9 +452,11 @@ Partial Public Class PropellerBGSerialForm
             tbxPropPortFound.Text = dataPortnr
             tbxPropChipVersion.Text = dataChipVersion
             selectedport = IO_Form.cbxSerialPort.FindString(dataPortnr)
+            ' A port the list doesn't hold (FindString gives -1) is added to it.
+            If selectedport = -1 Then selectedport = IO_Form.cbxSerialPort.Items.Add(dataPortnr)
             IO_Form.cbxSerialPort.SelectedIndex = selectedport
-            ' The matched entry is relabelled with " Propeller" after the port name. selPort keeps
-            ' the bare name, which is what StartPropCommunication opens.
+            ' The matched or added entry is relabelled with " Propeller" after the port name.
+            ' selPort keeps the bare name, which is what StartPropCommunication opens.
             IO_Form.cbxSerialPort.Items(selectedport) = dataPortnr + " " + "Propeller"
 
             ' ShowDialog blocks until the info form closes. Its second argument is
