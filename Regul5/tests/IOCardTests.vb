@@ -238,6 +238,37 @@ Public Class IOCardTests
         End Try
     End Sub
 
+    ' Types Text into the Propeller panel's send box, key by key, and presses "Send Data".
+    Private Shared Sub SendFromPropellerPanel(ByVal Text As String)
+        Dim Box As TextBox = CType(PropBGSerialform.Controls.Find("tbxSendData", True)(0), TextBox)
+        For Each c As Char In Text
+            Dim Key As New KeyPressEventArgs(c)
+            StartMenuTests.Raise(Box, "OnKeyPress", Key)
+            If Not Key.Handled Then Box.AppendText(c)
+        Next
+        StartMenuTests.Raise(PropBGSerialform.Controls.Find("btnSend", True)(0), "OnClick", EventArgs.Empty)
+    End Sub
+
+    ' On the connected board, a command typed into the panel and sent arrives once: output 3 to 25 %.
+    <Fact>
+    Public Sub PropellerPanelSendsATypedCommandOnce()
+        Dim Setting As String = ""
+        Dim Board As Process = StartBoard("propeller_sim.py", "/dev/ttyUSB11", Setting)
+        Dim Huvud As HuvudFormulär = Nothing
+        Try
+            Huvud = StartMainPage(IOKorttyper.Propeller, 78, 77)
+            Assert.True(Pump(Function() PropellerStartSequenceIndex = -1 AndAlso PropBGSerialform.SerialPort1.IsOpen, 20), "step " & PropellerStartSequenceIndex)
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            SendFromPropellerPanel("A3250E")
+            Assert.True(Pump(Function() Arduino.ADValue(3) = 250, 5), "A3 = " & Arduino.ADValue(3))
+        Finally
+            If PropBGSerialform IsNot Nothing Then PropBGSerialform.SerialPort1.Close()
+            PropBGSerialform = Nothing
+            If Huvud IsNot Nothing Then StopMainPage(Huvud)
+            StopBoard(Board)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub IOSetupShowsWhatTheArduinoCardSends()
         BasicInfo.JALVELIN_PC = True

@@ -630,22 +630,8 @@ Partial Public Class PropellerBGSerialForm
 
     Private Sub tbxSendData_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbxSendData.KeyPress
 
-        If SerialPort1.IsOpen = False Then
-            ' Keystrokes are forwarded only while the port is open; otherwise they just go into
-            ' the box.
-            Exit Sub
-        End If
-
-        ' Convert the character that the user typed into a byte array
-        Dim singleByteToWrite As Byte() = New Byte(0) {}
-        ' Convert.ToByte throws OverflowException for characters above 255, so such keys are not
-        ' sent.
-        singleByteToWrite(0) = Convert.ToByte(e.KeyChar)
-
-        ' Send the byte to the serial port
-        SerialPort1.Write(singleByteToWrite, 0, 1)
-
-        ' Leaving Handled False lets the typed character also appear in tbxSendData.
+        ' Typed characters only go into the box: btnSend sends the whole line, ended by a carriage
+        ' return, once. Leaving Handled False lets the typed character appear in tbxSendData.
         e.Handled = False
     End Sub
 
