@@ -269,6 +269,21 @@ Public Class IOCardTests
         End Try
     End Sub
 
+    ' With the port closed, "Send Data" sends nothing and keeps the typed command.
+    <Fact>
+    Public Sub PropellerPanelKeepsTheCommandWhileThePortIsClosed()
+        Dim Huvud As HuvudFormulär = StartMainPage(IOKorttyper.Propeller, 78, 77, 0)
+        Try
+            PropBGSerialform = New Regul5.SimpleSerial.PropellerBGSerialForm
+            Huvud.HjälpToolstripSubMenuItem(4).PerformClick()
+            SendFromPropellerPanel("A3250E")
+            Assert.Equal("A3250E", PropBGSerialform.Controls.Find("tbxSendData", True)(0).Text)
+        Finally
+            PropBGSerialform = Nothing
+            StopMainPage(Huvud)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub IOSetupShowsWhatTheArduinoCardSends()
         BasicInfo.JALVELIN_PC = True

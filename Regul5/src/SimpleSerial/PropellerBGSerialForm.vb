@@ -376,7 +376,8 @@ Partial Public Class PropellerBGSerialForm
 
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
 
-        ' Propeller
+        ' Propeller. With the port closed nothing is sent and the text stays in the box.
+        If SerialPort1.IsOpen = False Then Exit Sub
         serialPortWrite(tbxSendData.Text)
         tbxSendData.Text = ""
 
