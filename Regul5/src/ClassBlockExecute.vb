@@ -775,12 +775,12 @@ Partial Public Class ClassBlockExecute
     End Sub
 
     ''' <summary>
-    ''' The output takes the input only when the absolute input exceeds the stored value FTemp1 by
-    ''' more than FPar1. With FPar1 not negative, a falling input never passes this test. FTemp1 is
-    ''' the block's own field passed ByRef, so the stored value persists between ticks.
+    ''' The output takes the input only when the input differs from the stored value FTemp1, up or
+    ''' down, by more than FPar1. FTemp1 is the block's own field passed ByRef, so the stored value
+    ''' persists between ticks.
     ''' </summary>
     Private Sub TRÖGHET(ByVal Index As Integer, ByVal IPar1 As Integer, ByVal IPar2 As Integer, ByVal FPar1 As Single, ByRef FTemp1 As Single)
-        If ((Math.Abs(A(IPar1))) - FTemp1) > FPar1 Then
+        If Math.Abs(A(IPar1) - FTemp1) > FPar1 Then
             A(IPar2) = A(IPar1)
             FTemp1 = A(IPar2)
         End If

@@ -717,12 +717,12 @@ Public Class ClassBlockSubExecute
     End Sub
 
     ''' <summary>
-    ''' Updates A(IPar2) only when the absolute input exceeds FTemp1, the last value passed on, by
-    ''' more than FPar1. With FPar1 1 and FTemp1 20, input 21.5 is passed and stored, while 20.8 is
-    ''' held back.
+    ''' Updates A(IPar2) only when the input differs from FTemp1, the last value passed on, by more
+    ''' than FPar1. With FPar1 1 and FTemp1 20, inputs 21.5 and 18.5 are passed and stored, while
+    ''' 20.8 is held back.
     ''' </summary>
     Private Sub TRÖGHET(ByVal IPar1 As Integer, ByVal IPar2 As Integer, ByVal FPar1 As Single, ByRef FTemp1 As Single)
-        If Math.Abs(A(IPar1)) - FTemp1 > FPar1 Then
+        If Math.Abs(A(IPar1) - FTemp1) > FPar1 Then
             A(IPar2) = A(IPar1)
             FTemp1 = A(IPar2)
         End If

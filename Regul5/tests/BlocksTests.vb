@@ -121,6 +121,21 @@ Public Class BlocksTests
         Assert.Equal({9.0F, 9.0F}, {RegModul.A(3), RegModul.A(4)})
     End Sub
 
+    ' TRÖGHET passes a fall larger than its band, in the main list and in a subroutine.
+    <Fact>
+    Public Sub InertiaPassesAFallLargerThanItsBand()
+        NyLista()
+        Rad(RegModul.BlockLista, 1, 18, 1, 2, 0, 1)        ' A2 = A1 once A1 has moved more than 1
+        Rad(RegModul.BlockLista, 2, 51, 0, 0, 0)
+        RegModul.BlockLista.Block(2).Ipar4 = 1             ' CALL Sub1
+        Rad(RegModul.BlockListaSubs(1).SubRoutineBlockList, 1, 18, 1, 3, 0, 1)   ' sub: A3 likewise
+        RegModul.A(1) = 10
+        RegModul.Blocks.ExecuteBlockList()
+        RegModul.A(1) = 5
+        RegModul.Blocks.ExecuteBlockList()
+        Assert.Equal({5.0F, 5.0F}, {RegModul.A(2), RegModul.A(3)})
+    End Sub
+
     <Fact>
     Public Sub CountedJumpBackRepeatsRowsOnEveryPass()
         NyLista()
