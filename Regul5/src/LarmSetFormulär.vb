@@ -201,9 +201,6 @@ Public Class LarmSetFormulär
             LText.Text = RegForm(ARP).FixaLarmText(T_Låglarm, ARP)
         Else
             LText.Text = RegForm(ARP).FixaLarmText(T_Låglarm * Reg.Regulator(ARP).Slope + Reg.Regulator(ARP).Offset, ARP)
-            If Len(LText.Text) > 4 Then
-                Stop
-            End If
         End If
 
         Dim sft As Single
@@ -302,9 +299,6 @@ Public Class LarmSetFormulär
             LText.Text = RegForm(ARP).FixaLarmText(T_Låglarm, ARP)
         Else
             LText.Text = RegForm(ARP).FixaLarmText(T_Låglarm * Reg.Regulator(ARP).Slope + Reg.Regulator(ARP).Offset, ARP)
-            If Len(LText.Text) > 4 Then
-                Stop
-            End If
         End If
     End Sub
 
