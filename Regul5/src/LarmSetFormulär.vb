@@ -408,18 +408,20 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
     End Sub
 
     ''' <summary>
-    ''' Runs on every edit, including text set by code, and parses with Val on the raw text; Val
-    ''' reads digits up to the first character it cannot use and only takes '.' as decimal point. A
-    ''' partial entry therefore moves T_Höglarm and the scrollbar while the operator is typing.
+    ''' Runs on every edit, including text set by code, and parses the text as Validate_HText does
+    ''' (decimal separator normalized, then CDbl), so a comma decimal or the text PlaceraHTextBox
+    ''' wrote maps back to the same limit. A partial entry moves T_Höglarm and the scrollbar while
+    ''' the operator is typing, until the whole entry replaces it.
     ''' </summary>
     Private Sub HText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HText.TextChanged
         Dim slope As Single
         Dim Offset As Single
         slope = Reg.Regulator(ARP).Slope
         Offset = Reg.Regulator(ARP).Offset
+        Dim temp As String = BasicMethod.ConvertToCorrectDecimalSeparator(HText.Text)
         LText.BackColor = Color.White
-        If IsNumeric(HText.Text) Then
-            Dim RefIn As Single = Val(HText.Text)
+        If IsNumeric(temp) Then
+            Dim RefIn As Single = CDbl(temp)
             Dim MätV As Single = If(Reg.Procent, RefIn, (RefIn - Offset) / slope)
             If MätV >= 0 And MätV <= 100 Then
                 T_Höglarm = MätV

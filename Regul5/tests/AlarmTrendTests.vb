@@ -81,6 +81,42 @@ Public Class AlarmTrendTests
         Assert.Equal(80.0F, Reg.Regulator(1).HögLarm)
     End Sub
 
+    ' The limit dialog of regulator 1 (after SetUp and any scaling the test sets), shown.
+    Private Shared Function LimitDialog() As LarmSetFormulär
+        BasicInfo.WorkArea = New Rectangle(0, 24, 1200, 700)
+        ARP = 1
+        Dim d As New LarmSetFormulär(1)
+        d.Show()
+        Return d
+    End Function
+
+    ' Runs Act with the thread in culture Namn and BasicInfo's decimal separator to match.
+    Private Shared Sub InCulture(Namn As String, Act As Action)
+        Dim Kultur = Threading.Thread.CurrentThread.CurrentCulture, Sep As Char = BasicInfo.NumberDecimalSeparator
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(Namn)
+        BasicInfo.NumberDecimalSeparator = Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
+        Try
+            Act()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Kultur
+            BasicInfo.NumberDecimalSeparator = Sep
+        End Try
+    End Sub
+
+    ' Engineering units with a comma decimal: the dialog shows 121,5 for a high limit of 81 % on a
+    ' loop scaled 0..150, and OK with nothing typed keeps 81.
+    <Fact>
+    Public Sub LimitDialogKeepsTheHighLimitItShowsWithACommaDecimal()
+        SetUp()
+        Reg.Regulator(1).Slope = 1.5F : Reg.Regulator(1).HögLarm = 81
+        InCulture("sv-SE", Sub()
+                               Dim d = LimitDialog()
+                               Assert.Equal("121,5", d.HText.Text)
+                               d.OKKnapp.PerformClick()
+                           End Sub)
+        Assert.Equal(81.0F, Reg.Regulator(1).HögLarm)
+    End Sub
+
     ' Alarm window settings: OK puts the edited copy in place and rebuilds the alarm list.
     <Fact>
     Public Sub AlarmWindowSettingsTakeEffectOnOK()
