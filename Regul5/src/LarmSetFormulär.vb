@@ -333,8 +333,9 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
     ''' Normalizes the decimal separator, clears any red background left by a failed apply, then,
     ''' outside percent mode, inverts the engineering mapping: 40 with Offset 10 and Slope 1.5 gives
     ''' (40-10)/1.5 = 20%.
-    ''' Only results in 0–100 inclusive are accepted; anything else, or non-numeric text, sets
-    ''' LLarmOK False so the apply buttons mark it red.
+    ''' Only results in 0–100 inclusive and not above the working high limit are accepted, as the
+    ''' scrollbars keep low at most high; anything else, or non-numeric text, sets LLarmOK False so
+    ''' the apply buttons mark it red.
     ''' </summary>
     Private Sub Validate_LText()
         Dim temp As String
@@ -347,7 +348,7 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
         If IsNumeric(temp) Then
             Dim RefIn As Single = CDbl(temp)
             Dim MätV As Single = If(Reg.Procent, RefIn, (RefIn - Offset) / slope)
-            If MätV >= 0 And MätV <= 100 Then
+            If MätV >= 0 And MätV <= 100 And MätV <= T_Höglarm Then
                 T_Låglarm = MätV
                 LLarmOK = True
                 LLarmScroll.Value = 100 - T_Låglarm
@@ -359,7 +360,8 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
         End If
     End Sub
     ''' <summary>
-    ''' Same parsing and 0–100 check as Validate_LText, for the high limit and HLarmOK.
+    ''' Same parsing and 0–100 check as Validate_LText, for the high limit and HLarmOK; a high
+    ''' limit below the working low limit is refused.
     ''' </summary>
     Private Sub Validate_HText()
         Dim temp As String
@@ -372,7 +374,7 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
         If IsNumeric(temp) Then
             Dim RefIn As Single = CDbl(temp)
             Dim MätV As Single = If(Reg.Procent, RefIn, (RefIn - Offset) / slope)
-            If MätV >= 0 And MätV <= 100 Then
+            If MätV >= 0 And MätV <= 100 And MätV >= T_Låglarm Then
                 T_Höglarm = MätV
                 HLarmOK = True
                 HLarmScroll.Value = 100 - T_Höglarm

@@ -117,6 +117,21 @@ Public Class AlarmTrendTests
         Assert.Equal(81.0F, Reg.Regulator(1).HögLarm)
     End Sub
 
+    ' Limits 20 / 80: a low limit of 90 typed (Enter), then a high limit of 10, are refused like an
+    ' out-of-range entry, so Verkställ leaves 20 / 80 in the regulator.
+    <Fact>
+    Public Sub LimitDialogRefusesTypedLimitsThatCross()
+        SetUp()
+        Dim d = LimitDialog(), Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        d.LText.Text = "90"
+        d.GetType().GetMethod("Validate_LText", Flags).Invoke(d, Nothing)
+        d.HText.Text = "10"
+        d.GetType().GetMethod("Validate_HText", Flags).Invoke(d, Nothing)
+        d.VerkställKnapp.PerformClick()
+        Assert.Equal(20.0F, Reg.Regulator(1).LågLarm)
+        Assert.Equal(80.0F, Reg.Regulator(1).HögLarm)
+    End Sub
+
     ' Alarm window settings: OK puts the edited copy in place and rebuilds the alarm list.
     <Fact>
     Public Sub AlarmWindowSettingsTakeEffectOnOK()
