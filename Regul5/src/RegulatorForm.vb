@@ -1484,7 +1484,8 @@ Partial Public Class RegulatorFormulär
     End Sub
 
     ''' <summary>
-    ''' Alarm values use the process-value decimals Ärvdec, clamped to 0 to 10 as in FixaÄrvText.
+    ''' Alarm values use the process-value decimals Ärvdec, clamped to 0 to 10 as in FixaÄrvText,
+    ''' without digit grouping: the alarm-limit dialog reads its text boxes back as numbers.
     ''' </summary>
     Public Function FixaLarmText(ByVal LarmVärde As Single, ByVal rp As Integer) As String
         Dim dplaces As Integer
@@ -1494,7 +1495,7 @@ Partial Public Class RegulatorFormulär
         FormatStr = Trim("F" & Str(dplaces))
         If dplaces > 10 Then dplaces = 10
         If dplaces < 0 Then dplaces = 0
-        FixaLarmText = FormatNumber(LarmVärde, dplaces, TriState.True, TriState.UseDefault, TriState.UseDefault)
+        FixaLarmText = FormatNumber(LarmVärde, dplaces, TriState.True, TriState.UseDefault, TriState.False)
     End Function
 
     ''' <summary>

@@ -117,6 +117,23 @@ Public Class AlarmTrendTests
         Assert.Equal(81.0F, Reg.Regulator(1).HögLarm)
     End Sub
 
+    ' A loop scaled 0..2000 shown without decimals (en-US): limits 60 / 80 % are 1200 / 1600, and
+    ' Enter on the low limit as shown, then Verkställ, keeps 60 / 80.
+    <Fact>
+    Public Sub LimitDialogReadsBackLimitsOfAThousandOrMore()
+        SetUp()
+        With Reg.Regulator(1)
+            .Slope = 20 : .Ärvdec = 0 : .LågLarm = 60
+        End With
+        InCulture("en-US", Sub()
+                               Dim d = LimitDialog()
+                               d.GetType().GetMethod("Validate_LText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, Nothing)
+                               d.VerkställKnapp.PerformClick()
+                           End Sub)
+        Assert.Equal(60.0F, Reg.Regulator(1).LågLarm)
+        Assert.Equal(80.0F, Reg.Regulator(1).HögLarm)
+    End Sub
+
     ' Limits 20 / 80: a low limit of 90 typed (Enter), then a high limit of 10, are refused like an
     ' out-of-range entry, so Verkställ leaves 20 / 80 in the regulator.
     <Fact>
