@@ -496,6 +496,8 @@ Private Sub LText_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Form
                 If Reg.Regulator(ARP).LarmFnuttOn Then
                     RegForm(ARP).UppDateraLarm()
                 End If
+            Else
+                HText.BackColor = Color.Red
                 Beep()
             End If
         End If

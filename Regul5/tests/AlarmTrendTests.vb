@@ -149,6 +149,17 @@ Public Class AlarmTrendTests
         Assert.Equal(80.0F, Reg.Regulator(1).HögLarm)
     End Sub
 
+    ' A high limit of 150 % typed, then OK: the dialog stays open with the high box marked red.
+    <Fact>
+    Public Sub LimitDialogMarksARefusedHighLimitOnOK()
+        SetUp()
+        Dim d = LimitDialog()
+        d.HText.Text = "150"
+        d.OKKnapp.PerformClick()
+        Assert.False(d.IsDisposed)
+        Assert.Equal(Color.Red, d.HText.BackColor)
+    End Sub
+
     ' Alarm window settings: OK puts the edited copy in place and rebuilds the alarm list.
     <Fact>
     Public Sub AlarmWindowSettingsTakeEffectOnOK()
