@@ -105,7 +105,7 @@ Public Class GrafikBildVinkelFormulär
       Return False
     End If
 
-    ' LoadImage codes: 0 loaded, 1 empty name, 2 file missing, 3 no image in PictureBox1. Only 0
+    ' LoadImage codes: 0 loaded, 1 empty name, 2 file missing, 3 file not readable. Only 0
     ' and 3 are handled here; for 1 or 2 the function returns its initial False without a message.
     LoadResult = LoadImage(ImageFileNameFound)
     If LoadResult = 3 Then
@@ -123,7 +123,7 @@ Public Class GrafikBildVinkelFormulär
 
   ''' <summary>
   ''' Loads the file into PictureBox1 and returns a status code that TryPopulateImageBox turns into
-  ''' a message: 0 loaded, 1 empty name, 2 file not found, 3 PictureBox1 still without an image.
+  ''' a message: 0 loaded, 1 empty name, 2 file not found, 3 file not readable as an image.
   ''' </summary>
   Function LoadImage(ByVal ImageName As String) As Integer
     Dim ImageHeight As Integer
