@@ -266,7 +266,7 @@ Public Class GrafikBildVisningFormulär
 
     ''' <summary>
     ''' Returns 0 when the image is loaded into PictureBox1, 1 for an empty name, 2 when the file
-    ''' does not exist, and 3 when PictureBox1 has no image after loading. With AddPath True the
+    ''' does not exist, and 3 when the file can't be read as an image. With AddPath True the
     ''' name is appended to ProgramDatafolder and ImageFolder by plain concatenation with no
     ''' separator inserted, so a bare file name resolves only if ImageFolder ends with one. The
     ''' RemoveTrailingBackslash call in FileTextBox_Click assumes that trailing separator.
