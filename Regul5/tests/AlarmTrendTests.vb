@@ -68,12 +68,9 @@ Public Class AlarmTrendTests
     <Fact>
     Public Sub LimitDialogInPercentModeTakesTheTypedPercent()
         SetUp()
-        BasicInfo.WorkArea = New Rectangle(0, 24, 1200, 700)
-        ARP = 1
         Reg.Procent = True
         Reg.Regulator(1).Slope = 2
-        Dim d As New LarmSetFormulär(1)
-        d.Show()
+        Dim d = LimitDialog()
         d.LText.Text = "30"
         d.GetType().GetMethod("Validate_LText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, Nothing)
         d.OKKnapp.PerformClick()
