@@ -72,7 +72,7 @@ Public Class AlarmTrendTests
         Reg.Regulator(1).Slope = 2
         Dim d = LimitDialog()
         d.LText.Text = "30"
-        d.GetType().GetMethod("Validate_LText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, Nothing)
+        StartMenuTests.Raise(d.LText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
         d.OKKnapp.PerformClick()
         Assert.Equal(30.0F, Reg.Regulator(1).LågLarm)
         Assert.Equal(80.0F, Reg.Regulator(1).HögLarm)
@@ -124,7 +124,7 @@ Public Class AlarmTrendTests
         End With
         InCulture("en-US", Sub()
                                Dim d = LimitDialog()
-                               d.GetType().GetMethod("Validate_LText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, Nothing)
+                               StartMenuTests.Raise(d.LText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                                d.VerkställKnapp.PerformClick()
                            End Sub)
         Assert.Equal(60.0F, Reg.Regulator(1).LågLarm)
@@ -136,11 +136,11 @@ Public Class AlarmTrendTests
     <Fact>
     Public Sub LimitDialogRefusesTypedLimitsThatCross()
         SetUp()
-        Dim d = LimitDialog(), Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim d = LimitDialog()
         d.LText.Text = "90"
-        d.GetType().GetMethod("Validate_LText", Flags).Invoke(d, Nothing)
+        StartMenuTests.Raise(d.LText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
         d.HText.Text = "10"
-        d.GetType().GetMethod("Validate_HText", Flags).Invoke(d, Nothing)
+        StartMenuTests.Raise(d.HText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
         d.VerkställKnapp.PerformClick()
         Assert.Equal(20.0F, Reg.Regulator(1).LågLarm)
         Assert.Equal(80.0F, Reg.Regulator(1).HögLarm)
@@ -180,7 +180,7 @@ Public Class AlarmTrendTests
         d.Show()
         Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Wav As String = Path.Combine(Path.GetTempPath(), "Larm.wav")
         File.WriteAllBytes(Wav, {})
-        StartMenuTests.Dialogs(Sub() d.GetType().GetMethod("SoundFileTextBox_Click", Flags).Invoke(d, {d.SoundFileTextBox, EventArgs.Empty}),
+        StartMenuTests.Dialogs(Sub() StartMenuTests.Raise(d.SoundFileTextBox, "OnClick", EventArgs.Empty),
             Sub(f)
                 CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(d.OpenFileDialog1), ComboBox).Text = Wav
                 CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(d.OpenFileDialog1), Button).PerformClick()
