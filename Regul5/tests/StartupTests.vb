@@ -1,4 +1,5 @@
-' The start: the real StartBild, as My.Application creates it, loads and lays out the start screen.
+' The start: the real StartBild, as My.Application creates it, loads and lays out the start screen;
+' and the main page that Starta Programmet builds, in run mode.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class StartupTests
